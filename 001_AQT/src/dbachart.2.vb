@@ -1,0 +1,3 @@
+Partial Friend Class dbachart
+    Inherits System.Windows.Forms.Form
+End Class

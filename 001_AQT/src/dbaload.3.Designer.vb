@@ -1,0 +1,64 @@
+Partial Class dbaload
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkidentity As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Public WithEvents _frm_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _cmbfile_0 As System.Windows.Forms.ComboBox
+    Public WithEvents comviewf As System.Windows.Forms.Button
+    Public WithEvents chkrowflag As System.Windows.Forms.CheckBox
+    Public WithEvents txtsdelim As System.Windows.Forms.TextBox
+    Public WithEvents _comview_0 As System.Windows.Forms.Button
+    Public WithEvents _comselfile_0 As System.Windows.Forms.Button
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Label23 As System.Windows.Forms.Label
+    Public WithEvents _frm_5 As System.Windows.Forms.GroupBox
+    Public WithEvents txtecellc As System.Windows.Forms.TextBox
+    Public WithEvents txtecellr As System.Windows.Forms.TextBox
+    Public WithEvents txtscellc As System.Windows.Forms.TextBox
+    Public WithEvents txtscellr As System.Windows.Forms.TextBox
+    Public WithEvents _comselfile_1 As System.Windows.Forms.Button
+    Public WithEvents _comview_1 As System.Windows.Forms.Button
+    Public WithEvents chkrowflag_xl As System.Windows.Forms.CheckBox
+    Public WithEvents _cmbfile_1 As System.Windows.Forms.ComboBox
+    Public WithEvents cmbsheet As System.Windows.Forms.ComboBox
+    Public WithEvents comact As System.Windows.Forms.Button
+    Public WithEvents Label22 As System.Windows.Forms.Label
+    Public WithEvents Label21 As System.Windows.Forms.Label
+    Public WithEvents Label19 As System.Windows.Forms.Label
+    Public WithEvents Label16 As System.Windows.Forms.Label
+    Public WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents txtmsg As System.Windows.Forms.TextBox
+    Public WithEvents comdown As System.Windows.Forms.Button
+    Public WithEvents comup As System.Windows.Forms.Button
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Public WithEvents comedit As System.Windows.Forms.Button
+    Friend WithEvents chkxlnative As System.Windows.Forms.CheckBox
+    Public WithEvents btnauto As System.Windows.Forms.Button
+    Friend WithEvents chkcommadec As System.Windows.Forms.CheckBox
+    Friend WithEvents chkro As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbencoding As System.Windows.Forms.ComboBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Public WithEvents txtmapping As System.Windows.Forms.TextBox
+    Public WithEvents Label32 As System.Windows.Forms.Label
+    Private WithEvents xgTab As Xceed.Grid.GridControl
+    Private WithEvents drtT As Xceed.Grid.DataRow
+    Private WithEvents ColumnManagerRow1 As Xceed.Grid.ColumnManagerRow
+    Private WithEvents xgSource As Xceed.Grid.GridControl
+    Private WithEvents drtS As Xceed.Grid.DataRow
+    Private WithEvents ColumnManagerRow2 As Xceed.Grid.ColumnManagerRow
+    Friend WithEvents chkxldates As System.Windows.Forms.CheckBox
+    Friend WithEvents gpfunc As System.Windows.Forms.GroupBox
+    Public WithEvents txtcolfunc4 As System.Windows.Forms.TextBox
+    Public WithEvents txtcolfunc3 As System.Windows.Forms.TextBox
+    Public WithEvents txtcolfunc2 As System.Windows.Forms.TextBox
+    Public WithEvents txtcolfunc1 As System.Windows.Forms.TextBox
+    Public WithEvents txtcoltype4 As System.Windows.Forms.TextBox
+    Public WithEvents txtcoltype3 As System.Windows.Forms.TextBox
+    Public WithEvents txtcoltype2 As System.Windows.Forms.TextBox
+    Public WithEvents txtcoltype1 As System.Windows.Forms.TextBox
+
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,57 @@
+Partial Class dbasql
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmtabs As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents conkey As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents menedkeywords As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menreloadkey As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlsql As System.Windows.Forms.Panel
+    Friend WithEvents pnllst As System.Windows.Forms.Panel
+    Friend WithEvents menconn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pansql As System.Windows.Forms.Panel
+    Friend WithEvents pancol As System.Windows.Forms.Panel
+    Friend WithEvents panops As System.Windows.Forms.Panel
+    Friend WithEvents panvals As System.Windows.Forms.Panel
+    Friend WithEvents ConGrid As System.Windows.Forms.ContextMenuStrip
+    Public WithEvents menshowrow As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mennewrow As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents conXglAll As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents conXgCol As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents conXgRow As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents conXgCell As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyCellValueToSQLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyColumnNameToSQLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencopygrid As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menchart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mensumm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menrunall As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menintkey As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents meninttab As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menintcol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menintopt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menintvals As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tcgrid As System.Windows.Forms.TabControl
+    Public WithEvents statcol1 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents statcol2 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents statcol3 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents statcol As System.Windows.Forms.StatusStrip
+    Friend WithEvents statcol4 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents mensqlplus As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menwrap60 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents conselMultRel As System.Windows.Forms.ContextMenuStrip
+    Public WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+End Class

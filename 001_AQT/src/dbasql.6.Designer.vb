@@ -1,0 +1,54 @@
+Partial Class dbasql
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menshowhex As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menoraout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menexpl3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menresult As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menproc2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menopts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menrename As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DisplayMultipeGridsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menrevert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ClearAllGridsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menSpecial As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menref As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menrefg As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencolg As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menchars As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencopyR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menshortcut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menremc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mentotals As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mensqlmp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents stattran As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menlr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menrownum As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menhidecol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menunhidecol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menhidecolsm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menrewrite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menruncur As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mengby As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menselwithin As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menrunbrak As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menexpand As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mensubs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mencasestmt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menexplain2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menbatch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menfullcols As System.Windows.Forms.ToolStripMenuItem
+End Class

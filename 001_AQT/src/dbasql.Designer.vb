@@ -1,0 +1,60 @@
+Partial Class dbasql
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents menlistbn As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menlbox As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mencolsort As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents jj As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mentbcust_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mentbcust_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mentb As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ff As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents menline As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menwrap As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents x7 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents menbook As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menbookn As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menbookp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menview As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menrunquery As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menrunc As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mendb2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mensynt As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menexpl As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menrunt As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menfile As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menload As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menwin As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menout As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mennewtab As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menrcols_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menrcols_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menfilter As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents tt As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _ment_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_9 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _ment_10 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mantabh As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menddl As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mencre_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mencret As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mengui As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menrows As System.Windows.Forms.ToolStripMenuItem
+
+    Public WithEvents mendistinct As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menanal As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mendup As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menanalt As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menbegin As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mencom As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menroll As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mentrans As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menparms As System.Windows.Forms.ToolStripMenuItem
+End Class
