@@ -8,12 +8,6 @@ Partial Module Module1
 
     '26 letters
 
-    Public Const SQL_ODBC_SAG_CLI_CONFORMANCE As Int32 = 12
-    Public Const SQL_ODBC_SQL_CONFORMANCE As Int32 = 15
-
-    Public Const SQL_DBMS_VER As Int32 = 18
-    Public Const SQL_ACCESSIBLE_PROCEDURES As Int32 = 20
-    Public Const SQL_DEFAULT_TXN_ISOLATION As Int32 = 26
 
     Public Function check_trial_key(ByRef kval As String, Optional ByRef style As Short = 0) As Boolean
         Dim lic_date As String

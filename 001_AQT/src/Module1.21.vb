@@ -4,10 +4,6 @@ Partial Module Module1
 
 
 
-    'Constants needed for get_odbc_info
-    Public Const SQL_ODBC_SAG_CLI_CONFORMANCE As Integer = CInt(&HCS)    '-- ODBC ISO COMPLIANCE LEVEL
-    Public Const SQL_ODBC_SQL_CONFORMANCE As Integer = CInt(&HFS)    '-- ODBC SQL COMPLIANCE LEVEL
-    Public Const SQL_MAX_COLUMN_NAME_LEN As Integer = CInt((&H1ES))    '-- MAXIMUM COLUMN NAME LENGTH
 
     ''' <summary>
     ''' Loads table privileges into four grid columns. When showpref is False, an empty creator is

@@ -15,27 +15,7 @@ Imports System.Drawing.Printing
 
 Partial Module Module1
 
-    Public Const AQT_PUBLIC = "PUBLIC"
 
-    Public Const AQT_MSG_HIGHLIGHT As String = "---------->"
-    Public DLIM As Integer
-
-    Public errmsg As String 'error messages
-    Public last_result As String ''last error message from sql query, if any
-    Public philc As Boolean
-    Public colinfo_err As String
-    Public dbug As Boolean
-    Public numparms As Short ''number of parms
-    Public opt As AQTGlobalOptions
-    Public colinfo_lastslot As Short
-    Public sql_parms_value() As String
-
-    Public Const SQL_ODBC_VER = 10
-    Public Const SQL_ROW_UPDATES = 11
-
-    Public Parms() As String ''array of parm values, for insertion into sql before submitting
-
-    Public tabinfo() As table_info
 
 
     ''' <summary>

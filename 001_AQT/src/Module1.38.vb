@@ -11,7 +11,6 @@ Imports System.ComponentModel
 
 Partial Module Module1
 
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
     Public Sub OpenDbarowWindow(ByRef upmoden As Short, ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, dbarow_window As dbarownew, ByVal f As Form, Optional ByVal tabname As String = "")
 
@@ -478,16 +477,6 @@ ErrHandler:
 
         Return s
     End Function
-    Public Class Column_function_type
-        Public coltype As String
-        Public newname As String
-        Public is_rowid As Boolean
-        Sub New(ByVal typ As String, ByVal nname As String, ByVal isrowid As Boolean)
-            coltype = typ
-            newname = nname
-            is_rowid = isrowid
-        End Sub
-    End Class
     Public Function column_function(ByVal db As AQTDatabase, ByVal cinfo As column_type, ByVal cname As String) As Column_function_type
         Dim col_type As String
         column_function = Nothing

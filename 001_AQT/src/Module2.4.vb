@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 Imports Xceed.Editors
 Imports System.Data.SqlClient
 
-Module Module2
+Partial Module Module2
     Public Sub do_pivot_xg(ByVal db As AQTDatabase, ByRef from_xg As GridControl, ByRef to_xg As GridControl, ByRef stat As ToolStripStatusLabel, ByRef preview As Boolean, ByRef querycols As Collection)
         'subroutine to implement pivot table - reformat data from the from_xg and place in the to_xg
 

@@ -25,8 +25,6 @@ Partial Module Module1
 
     'Constants for SQLGetInfo
 
-    'Sleep function, used with DoEvents, doesn't seem to take as much CPU time
-    Declare Sub Sleep Lib "kernel32" Alias "Sleep" (ByVal dwMilliseconds As Integer)
 
     'Global error variables
 
