@@ -433,7 +433,7 @@ next_asrel:
 		
 	End Function
 	
-    Private Sub cmbdbs_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbdbs_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbdbs.TextChanged
         'this event is triggered either with text change, combo changes, or selfdirect change
         'use parent group, not real
         Try
@@ -464,20 +464,20 @@ next_asrel:
             Exit Sub
         End Try
     End Sub
-    Private Sub cmbdbs_SelectedIndexChanged(eventSender As Object, eventArgs As EventArgs)
+    Private Sub cmbdbs_SelectedIndexChanged(eventSender As Object, eventArgs As EventArgs) Handles cmbdbs.SelectedIndexChanged
         cmbdbs_TextChanged(cmbdbs, New System.EventArgs())
     End Sub
 
-    Private Sub comabort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comabort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comabort.Click
         abort = True
         abort2 = True
     End Sub
 
-    Private Sub comclose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comclose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comclose.Click
         Me.Close()
     End Sub
 
-    Private Sub comcomp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comcomp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comcomp.Click
         Dim j, m As Short
         Dim tabname(1) As String
         Dim should_abort As Boolean
@@ -627,7 +627,7 @@ next_asrel:
         End Try
     End Sub
 
-	Private Sub comfsel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub comfsel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comfsel.Click
 
 		Dim s2 As String
 

@@ -256,11 +256,11 @@ Partial Class admcompare
 err_exit:
     End Function
 
-    Private Sub comview_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub comview_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles comview.Click
         edit_file(txtfname.Text)
     End Sub
 
-    Private Sub admcompare_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub admcompare_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Load
         Try
             With Me
                 window_setpos_simple(Me, 3, 24, "CompareObjects", False, False, 0, 0, 0, 0, False)
@@ -348,7 +348,7 @@ err_exit:
     End Sub
 
 
-    Private Sub lstcomp_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub lstcomp_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles lstcomp.SelectedIndexChanged
 
         Dim pi As Int32
         Try
@@ -421,7 +421,7 @@ err_exit:
 
     End Sub
 
-    Private Sub lstobjparm_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub lstobjparm_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles lstobjparm.SelectedIndexChanged
         Try
 
 
@@ -471,7 +471,7 @@ err_exit:
         Close()
     End Sub
 
-    Private Sub mencopy_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencopy_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mencopy.Click
         DoCopy()
     End Sub
 
@@ -480,15 +480,15 @@ err_exit:
         do_copy_new_xg(selected_grid, ToolStripStatusLabel1, Me, True, selected_gridsel, False, False, True, False)
     End Sub
 
-    Private Sub menhelp_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menhelp_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles menhelp.Click
         show_help(57)
     End Sub
 
-    Private Sub menprint_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menprint_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles menprint.Click
         Grid_Print(selected_grid)
     End Sub
 
-    Private Sub menselall_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menselall_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles menselall.Click
         SelectAll()
     End Sub
 

@@ -218,7 +218,7 @@ Partial Friend Class admcompare
             Call err_msg_simple("admcompare > xgsub_CurrentCellChanged: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub ss_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ss_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ss.SelectedIndexChanged
         Static oldindex As Short = ss.SelectedIndex
         Try
             ' The edit menu is enabled only on tab index 1.
@@ -228,7 +228,7 @@ Partial Friend Class admcompare
             Call err_msg_simple("admcompare > ss_SelectedIndexChanged: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub txtfilter_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtfilter_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtfilter.DoubleClick
 
         Try
             ' The dialog reads and returns its value through dbatabfilt_value, so it must be set
@@ -515,7 +515,7 @@ err_Renamed:
         Next
         Return s
     End Function
-    Private Sub menfile_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menfile_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles menfile.DropDownOpening
         Dim ok As Boolean
         ok = Get_Setting("Options", "AllowObjcompBatch", "", False, False) = "Y"
         ok = (ralmevel Or ok) And schemamode

@@ -132,7 +132,7 @@ Partial Friend Class admcompare
         Return _comsel_1
     End Function
 
-    Private Sub txtfilter_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtfilter_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtfilter.TextChanged
         SetFilterColour(txtfilter)
     End Sub
 

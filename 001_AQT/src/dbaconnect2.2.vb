@@ -3,7 +3,7 @@ Option Explicit On
 Partial Friend Class dbaconnect2
     Inherits System.Windows.Forms.Form
 
-    Private Sub dbaconnect2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dbaconnect2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' iloc counts the steps reached, so the error message shows how far the load got.
         On Error GoTo abc
         Dim sdriver As String
@@ -238,13 +238,13 @@ abc:
         Resume Next
     End Sub
 
-    Private Sub pb2_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pb2_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pb2.MouseDown
         If opt.HideShowPassword.value Then Exit Sub
         ' Chr(0) removes the mask only while the button is held; MouseUp always restores "*". A
         ' stored password would show only DISPLAY_PWD, and set_recent disables pb2 in that case.
         txtpwd.PasswordChar = Chr(0)
     End Sub
-    Private Sub pb2_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pb2_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pb2.MouseUp
         txtpwd.PasswordChar = "*"c
     End Sub
     Sub GetDataSources(ByRef lvw As System.Windows.Forms.ListView)
@@ -388,15 +388,15 @@ abc:
         Call err_msg_simple("load_recent", Err.Description, "")
     End Sub
 
-    Private Sub btncan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btncan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncan.Click
         Me.Close()
     End Sub
 
-    Private Sub lvwall_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvwall_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwall.DoubleClick
         btnsignon_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub lvwall_ItemSelectionChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs)
+    Private Sub lvwall_ItemSelectionChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles lvwall.ItemSelectionChanged
         Debug.Print("lvwall_ItemSelectionChanged")
         If lvwall.SelectedItems.Count = 0 Then Exit Sub
         txtdbs.Text = lvwall.SelectedItems(0).Text
@@ -426,7 +426,7 @@ abc:
         End If
     End Sub
 
-    Private Sub chksetpwd_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chksetpwd_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksetpwd.CheckedChanged
         SetPwd = chksetpwd.Checked
     End Sub
 

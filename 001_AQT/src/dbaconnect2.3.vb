@@ -9,7 +9,7 @@ Imports System.Data.SqlClient
 
 Partial Friend Class dbaconnect2
 	Inherits System.Windows.Forms.Form
-	Private Sub btnsignon_Click(sender As System.Object, e As System.EventArgs)
+	Private Sub btnsignon_Click(sender As System.Object, e As System.EventArgs) Handles btnsignon.Click
 		Dim again As Boolean
 		Dim sn As Short
 		Signon_dbs = txtdbs.Text
@@ -297,7 +297,7 @@ sign_err:
         If LB.BackColor = Color.LightBlue Then LB.BackColor = Color.White
     End Sub
 
-    Private Sub lbladv_Click(sender As Object, e As EventArgs)
+    Private Sub lbladv_Click(sender As Object, e As EventArgs) Handles lbladv.Click
         pnladv.Visible = Not pnladv.Visible
     End Sub
 
@@ -368,7 +368,7 @@ do_filter_err:
         Exit Sub
     End Sub
 
-    Private Sub txtfilter_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtfilter_TextChanged(sender As Object, e As EventArgs) Handles txtfilter.TextChanged
         SetFilterColour(txtfilter)
         SetFilterColour(txtfilterD)
         Call do_filter(txtfilter.Text, txtfilterD.Text)
@@ -407,11 +407,11 @@ do_filter_err:
         Return ""
     End Function
 
-    Private Sub lvrecent_ColumnClick(sender As Object, e As ColumnClickEventArgs)
+    Private Sub lvrecent_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles lvrecent.ColumnClick
         lv_sort(lvrecent, e.Column, Me.lvrecent_so)
     End Sub
 
-    Private Sub lvrecent_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub lvrecent_DoubleClick(sender As Object, e As EventArgs) Handles lvrecent.DoubleClick
         Try
             ' sender and e are Nothing here, and any exception from the signon is dropped.
             Call btnsignon_Click(Nothing, Nothing)
@@ -419,7 +419,7 @@ do_filter_err:
         End Try
     End Sub
 
-    Private Sub lvrecent_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs)
+    Private Sub lvrecent_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles lvrecent.ItemSelectionChanged
 
         If lvrecent.SelectedItems.Count = 0 Then Exit Sub
         ' With several items selected only the first fills the fields.
@@ -432,7 +432,7 @@ do_filter_err:
         Call set_items_enabled(selectiontype, recne)
     End Sub
 
-    Private Sub Label14_Click(sender As Object, e As EventArgs)
+    Private Sub Label14_Click(sender As Object, e As EventArgs) Handles Label14.Click
         Call MovePanel(pnldirect, True)
     End Sub
 
@@ -520,7 +520,7 @@ do_filter_err:
         If increment < 0 Then pnl_moving = panel_moving Else pnl_moving = Nothing
     End Sub
 
-    Private Sub lstdrivers_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub lstdrivers_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles lstdrivers.SelectedIndexChanged
         Dim dname As String = lstdrivers.Text
         txtconn.Text = set_connection_string(dname, "", "")
         filetype = ""
@@ -561,7 +561,7 @@ do_filter_err:
         Return "Driver={" & driver & "};" & rv
     End Function
 
-    Private Sub comdsnsel_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub comdsnsel_Click(sender As System.Object, e As System.EventArgs) Handles comdsnsel.Click
         Try
             Dim s As String
             s = get_directory("Select File DSN directory", txtdsndir.Text, True)
@@ -573,7 +573,7 @@ do_filter_err:
         End Try
     End Sub
 
-    Private Sub txtdsndir_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtdsndir_TextChanged(sender As Object, e As EventArgs) Handles txtdsndir.TextChanged
         Call load_filedsn()
     End Sub
 
@@ -598,7 +598,7 @@ do_filter_err:
 
     End Sub
 
-    Private Sub lstdsn_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub lstdsn_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles lstdsn.SelectedIndexChanged
         txtdbs.Text = lstdsn.SelectedItem & ".dsn"
         txtuser.Text = ""
         txtpwd.Text = ""
@@ -611,7 +611,7 @@ do_filter_err:
 
     End Sub
 
-    Private Sub txtconn_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtconn_TextChanged(sender As Object, e As EventArgs) Handles txtconn.TextChanged
         ' Any edit of the connection string switches to type "c" and clears the name, user and
         ' password.
         selectiontype = "c"
@@ -630,7 +630,7 @@ do_filter_err:
 
     End Sub
 
-    Private Sub lblconn_Click(sender As Object, e As EventArgs)
+    Private Sub lblconn_Click(sender As Object, e As EventArgs) Handles lblconn.Click
         reset_checked(lblconn)
         MovePanel(pnldirect, True)
         If pnldbs.Left < 10 Then set_items_enabled("a")

@@ -2,7 +2,7 @@ Imports aqtdbinterface
 
 Partial Friend Class dbaconnect2
     Inherits System.Windows.Forms.Form
-    Private Sub lbldsn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lbldsn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbldsn.Click
 
         ' Only an empty field is filled: first from the FileDSNDir setting, otherwise with the
         ' program's folder.
@@ -16,7 +16,7 @@ Partial Friend Class dbaconnect2
         MovePanel(pnldsn, True)
         If pnldbs.Left < 10 Then set_items_enabled("a")
     End Sub
-    Private Sub lblpurge_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub lblpurge_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lblpurge.Click
 
 
         ' Answering No leaves the recent list untouched.
@@ -39,7 +39,7 @@ Partial Friend Class dbaconnect2
         End Try
 
     End Sub
-    Private Sub lblacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblacc.Click
 
         ' Clears the previous file before the recent Access list is reloaded.
         Me.txtacc.Text = ""
@@ -49,7 +49,7 @@ Partial Friend Class dbaconnect2
         If pnldbs.Left < 10 Then set_items_enabled("a")
 
     End Sub
-    Private Sub lblnew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblnew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblnew.Click
 
         Try
             Dim dbs As String = ""
@@ -89,7 +89,7 @@ dbsfound:       ' Not a new one
         End Try
 
     End Sub
-    Private Sub lblconfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblconfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblconfig.Click
 
 
         Try
@@ -175,7 +175,7 @@ errlabel:
         err_msg_simple("save_recent", Err.Description, "")
 
     End Sub
-    Private Sub comsel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comsel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comsel.Click
 
         Dim fname As String = ""
         Dim driver As String = Me.lstdrivers.Text
@@ -200,7 +200,7 @@ errlabel:
 
 
     End Sub
-    Private Sub comselacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comselacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comselacc.Click
 
         Try
             Dim fname As String = ""
@@ -357,12 +357,12 @@ errlabel:
         End Try
 
     End Sub
-    Private Sub lstacc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lstacc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstacc.SelectedIndexChanged
 
         Select_Access_Excel(Me.lstacc.Text)
 
     End Sub
-    Private Sub lblpurgeacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblpurgeacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblpurgeacc.Click
 
         If MsgBox("This will purge entries for files which no longer exist. Do you want to proceed?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle)) = MsgBoxResult.No Then
             Exit Sub
@@ -396,7 +396,7 @@ errlabel:
 
 
     End Sub
-    Private Sub chkconn_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkconn_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkconn.CheckedChanged
         Try
             If Me.lvrecent.SelectedItems.Count = 0 Then Exit Sub
             Dim itm As ListViewItem = lvrecent.SelectedItems(0)
@@ -429,7 +429,7 @@ errlabel:
         End Try
 
     End Sub
-    Private Sub lblrecdel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblrecdel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblrecdel.Click
 
 
         Try
@@ -449,7 +449,7 @@ errlabel:
         End Try
 
     End Sub
-    Private Sub lbldeldb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lbldeldb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbldeldb.Click
 
         Try
             Dim dsn As String = Me.txtdbs.Text
@@ -473,7 +473,7 @@ errlabel:
         End Try
 
     End Sub
-    Private Sub lblodbcmgr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblodbcmgr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblodbcmgr.Click
 
         On Error GoTo errlabel
         Dim winsys As String = GetWinDir()
@@ -496,7 +496,7 @@ errlabel:
 errlabel:
         err_msg_simple("dbasign>menadd", Err.Description, "")
     End Sub
-    Private Sub btnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnset.Click
 
         On Error GoTo errhandler
 
@@ -529,39 +529,39 @@ errlabel:
 errhandler:
         err_msg_debug("btset", Err.Description, "")
     End Sub
-    Private Sub mennew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mennew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mennew.Click
         show_help(1396)
     End Sub
-    Private Sub menhelp1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menhelp1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menhelp1.Click
         show_help(1)
     End Sub
-    Private Sub menhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menhelp.Click
 
         Dim hlp As Integer = showhelp()
         show_help(hlp)
 
     End Sub
-    Private Sub menreg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menreg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menreg.Click
         dbareg.ShowDialog()
         do_caption()
         Me.ToolStripStatusLabel1.Text = default_msg
     End Sub
-    Private Sub mensite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mensite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mensite.Click
         go_home("H")
     End Sub
-    Private Sub menforum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menforum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menforum.Click
         go_home("F")
     End Sub
-    Private Sub menemail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menemail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menemail.Click
         go_home("E")
     End Sub
-    Private Sub menupd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menupd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menupd.Click
         dbaver.Show(Me)
     End Sub
-    Private Sub menabout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menabout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menabout.Click
         dbaabout.ShowDialog()
     End Sub
-    Private Sub tsoptions_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub tsoptions_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tsoptions.Click
         ' The options dialog opens on the general tab with no database attached.
         opt_flag = "Y"
         dbaoptions.start_tab = "gen"

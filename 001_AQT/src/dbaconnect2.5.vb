@@ -2,7 +2,7 @@ Imports aqtdbinterface
 Partial Friend Class dbaconnect2
     Inherits Form
 
-    Private Sub mendemo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mendemo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mendemo.Click
         create_sample_database(True)
         ' Reloads the sources so the newly created sample database appears.
         load_datasources()
@@ -24,7 +24,7 @@ Partial Friend Class dbaconnect2
         lblver.Text = text_before(AQT_Version(), "(") & IIf(is_64bit_mode(), "(64-bit) ", "(32-bit) ") & regty
     End Sub
 
-    Private Sub lbldelacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lbldelacc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbldelacc.Click
 
         Try
             If lstacc.SelectedIndex < 0 Then Exit Sub
@@ -47,13 +47,13 @@ Partial Friend Class dbaconnect2
         End Try
     End Sub
 
-    Private Sub txtpwd_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtpwd_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtpwd.GotFocus
         ' Only the low bit of the inverted option counts, so the picture box is enabled only when
         ' the option is off (0 or False). Once the password has text, its state is left alone.
         If txtpwd.Text = "" Then pb2.Enabled = CBool(1 And Not opt.HideShowPassword.value)
     End Sub
 
-    Private Sub txtpwd_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtpwd_TextChanged(sender As Object, e As EventArgs) Handles txtpwd.TextChanged
         If txtpwd.Text = "" Then pb2.Enabled = CBool(1 And Not opt.HideShowPassword.value)
     End Sub
 
@@ -80,7 +80,7 @@ Partial Friend Class dbaconnect2
         End Select
     End Function
 
-    Private Sub mensortrec_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mensortrec_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mensortrec.Click
         ' Sorts by database name, ascending. This menu item is visible only in the narrow layout,
         ' where the header cannot be clicked.
         lvrecent_so.SortColumn = 0
@@ -88,7 +88,7 @@ Partial Friend Class dbaconnect2
         lvrecent.Sort()
     End Sub
 
-    Private Sub pbrec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbrec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbrec.Click
         Dim showdesc As Boolean
         ' Toggles between the two widths: below 400 the panel is in the narrow 243 layout, so it
         ' widens to show descriptions.
@@ -123,7 +123,7 @@ Partial Friend Class dbaconnect2
         pbrec.Left = lvrecent.Width - (10)
 
     End Sub
-    Private Sub mendesc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mendesc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mendesc.Click
         Try
             If lvrecent.IsDisposed Then Exit Sub
             If lvrecent.SelectedItems.Count = 0 Then Exit Sub
@@ -151,7 +151,7 @@ Partial Friend Class dbaconnect2
 
     End Sub
 
-    Private Sub txtfilterR_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtfilterR_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtfilterR.TextChanged
         ' Reloads the recent list on every keystroke.
         load_recent(True)
     End Sub
@@ -199,11 +199,11 @@ Partial Friend Class dbaconnect2
 
     End Function
 
-    Private Sub ToolStripStatusLabel1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripStatusLabel1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripStatusLabel1.TextChanged
         set_toolstrip_color(ToolStripStatusLabel1)
     End Sub
 
-    Private Sub lbldb2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lbldb2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbldb2.Click
         ' Fills in DB2's usual port only when the field is empty, so a port loaded from a saved
         ' string is kept.
         If txtdb2port.Text = "" Then txtdb2port.Text = 50000
@@ -215,7 +215,7 @@ Partial Friend Class dbaconnect2
         MovePanel(pnldb2, True)
     End Sub
 
-    Private Sub txtdb2host_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtdb2host_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdb2host.TextChanged
         SetDb2Name()
     End Sub
 
@@ -260,7 +260,7 @@ Partial Friend Class dbaconnect2
 
 
 
-    Private Sub txtdb2db_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtdb2db_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtdb2db.TextChanged
         SetDb2Name()
     End Sub
 
@@ -417,7 +417,7 @@ Partial Friend Class dbaconnect2
 
         End Try
     End Sub
-    Private Sub lbloracle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lbloracle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbloracle.Click
         Try
             ' Oracle's standard listener port and "XE" are used as defaults only when the fields
             ' are empty.
@@ -436,7 +436,7 @@ Partial Friend Class dbaconnect2
         End Try
     End Sub
 
-    Private Sub btncloseother_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btncloseother_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btncloseother.Click
         Try
             pnlother.Visible = False
             ' Returns to type "d". The name box becomes read-only again, because for that type it
@@ -450,7 +450,7 @@ Partial Friend Class dbaconnect2
         End Try
     End Sub
 
-    Private Sub lblother_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblother_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblother.Click
         Try
             pnlother.Visible = True
             pnlother.Left = pnldbs.Left
@@ -493,18 +493,18 @@ Partial Friend Class dbaconnect2
 
         End Try
     End Sub
-    Private Sub txtoratns_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtoratns_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtoratns.TextChanged
         SetOracleName()
     End Sub
 
-    Private Sub cmbdb2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbdb2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbdb2.SelectedIndexChanged
         lbldbtype.Text = cmbdb2.Text
     End Sub
-    Private Sub cmbora_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbora_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbora.SelectedIndexChanged
         lbldbtype.Text = cmbora.Text
     End Sub
 
-    Private Sub lblsqlserver_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblsqlserver_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblsqlserver.Click
         selectiontype = "sql"
         lbltype.Text = selectiontype
         SetSQLName()
@@ -513,23 +513,23 @@ Partial Friend Class dbaconnect2
         MovePanel(pnlsqlserver, True)
     End Sub
 
-    Private Sub txtsqlmach_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtsqlmach_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsqlmach.Enter
         lblsqlhint.Visible = True
     End Sub
 
-    Private Sub txtsqlmach_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtsqlmach_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsqlmach.Leave
         lblsqlhint.Visible = False
     End Sub
 
-    Private Sub txtsqlmach_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtsqlmach_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsqlmach.TextChanged
         SetSQLName()
     End Sub
 
-    Private Sub txtsqldbs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtsqldbs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsqldbs.TextChanged
         SetSQLName()
     End Sub
 
-    Private Sub lblmysql_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblmysql_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblmysql.Click
         selectiontype = "mysql"
         ' MySQL's standard port is used only when none is set.
         If txtmysqlport.Text = "" Then txtmysqlport.Text = 3306
@@ -540,15 +540,15 @@ Partial Friend Class dbaconnect2
         MovePanel(pnlmysql, True)
     End Sub
 
-    Private Sub txtmysqlhost_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtmysqlhost_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtmysqlhost.TextChanged
         SetMySQLName()
     End Sub
 
-    Private Sub txtmysqldbs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtmysqldbs_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtmysqldbs.TextChanged
         SetMySQLName()
     End Sub
 
-    Private Sub txtdb2alias_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtdb2alias_TextChanged(sender As Object, e As EventArgs) Handles txtdb2alias.TextChanged
         SetDb2Name()
     End Sub
 End Class

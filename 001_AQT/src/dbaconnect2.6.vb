@@ -125,7 +125,7 @@ Partial Friend Class dbaconnect2
 
     End Function
 
-    Private Sub btnshowconn_Click(sender As Object, e As EventArgs)
+    Private Sub btnshowconn_Click(sender As Object, e As EventArgs) Handles btnshowconn.Click
 
 
         Dim conn As String

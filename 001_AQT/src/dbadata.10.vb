@@ -531,7 +531,7 @@ Error_Renamed:
 		
 	End Sub
 	
-    Private Sub menapply_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menapply_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menapply.Click
 
         On Error GoTo Error_Renamed
 
@@ -590,7 +590,7 @@ Error_Renamed:
         err_msg_simple("menapply_Click", Err.Description, "")
     End Sub
 	
-	Private Sub menapply2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub menapply2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menapply2.Click
 		
 		menapply_Click(menapply, New System.EventArgs())
 		
@@ -615,7 +615,7 @@ Error_Renamed:
     End Sub
 
 
-    Private Sub mencellsum_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencellsum_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencellsum.Click
 
 
         ModGrid.ColSumCells(xgData, gridsel)

@@ -11,7 +11,7 @@ Imports Xceed.Chart.Standard
 Partial Friend Class dbadata
     Inherits System.Windows.Forms.Form
 
-    Private Sub mencols_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencols_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencols.Click
         'Change column properties
         If dbadata_retrieved Then
             MsgBox("Column Info not available for a Retrieved Query")
@@ -32,7 +32,7 @@ Partial Friend Class dbadata
     ''' Compares with another open result window. Grouped data is refused, since the comparison
     ''' works on the grid rows as they stand.
     ''' </summary>
-    Private Sub mencompa_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencompa_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencompa.Click
         'Compare this result with another result 
 
         If xgData.Groups.Count > 0 Then
@@ -58,7 +58,7 @@ Partial Friend Class dbadata
     ''' <summary>
     ''' Compares with a saved grid file. Any error ends the handler silently.
     ''' </summary>
-    Private Sub mencompare_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencompare_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencompare.Click
         On Error GoTo err_renamed
 
         'Compare your saved result with a saved (previous) result 
@@ -84,11 +84,11 @@ Partial Friend Class dbadata
 err_renamed:
     End Sub
 
-    Private Sub mencop2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencop2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencop2.Click
         CopyXG(xgData, gridsel)
     End Sub
 
-    Private Sub mencopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencopy.Click
 
         ' The related grid is copied, with its own selection, only when it has focus.
         If xgRel.Focused Then
@@ -99,11 +99,11 @@ err_renamed:
 
     End Sub
 
-    Private Sub mencopy3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencopy3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencopy3.Click
         CopyXG(xgData, gridsel)
     End Sub
 
-    Private Sub mencopyfile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencopyfile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencopyfile.Click
         Dim filename As String
         If xgData.CurrentCell Is Nothing Then
             Exit Sub
@@ -121,7 +121,7 @@ err_renamed:
 
     End Sub
 
-    Private Sub mendataformat_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mendataformat_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mendataformat.Click
         'Change data format
         dbadataformat.db = db
         dbadataformat.f = Me
@@ -133,7 +133,7 @@ err_renamed:
         ColVisibleChanged()
     End Sub
 
-    Private Sub mendelm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mendelm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mendelm.Click
         menerdel_Click(menerdel, New System.EventArgs())
     End Sub
 
@@ -146,7 +146,7 @@ err_renamed:
     ''' A current row that isn't a DataRow is cast to InsertionRow. Any other type, or no row,
     ''' throws and the empty Catch ignores it.
     ''' </summary>
-    Private Sub meneby_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub meneby_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles meneby.Click
         Dim dr As Xceed.Grid.DataRow
         Dim ir As InsertionRow
 
@@ -169,7 +169,7 @@ err_renamed:
 
     End Sub
 
-    Private Sub menecopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menecopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menecopy.Click
     End Sub
 
     Private Sub mened_Click(ByVal index As Integer)
@@ -208,7 +208,7 @@ err_renamed:
 
     End Sub
 
-    Private Sub menefr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menefr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menefr.Click
         If xgData.CurrentColumn Is Nothing Then
         Else
             xgData.CurrentColumn.Fixed = Not xgData.CurrentColumn.Fixed
@@ -221,7 +221,7 @@ err_renamed:
     ''' rowid column, a cached or fetched primary key, or one the user defines. Every failure
     ''' path ends at menee_2 with upd_mode False.
     ''' </summary>
-    Private Sub menemode_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menemode_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menemode.Click
 
         On Error GoTo err_renamed
 
@@ -386,7 +386,7 @@ err_renamed:
 
     End Sub
 
-    Private Sub meneo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub meneo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles meneo.Click
         opt_flag = "N"
         dbaoptions.start_tab = "edit"
         dbaoptions.db = db
@@ -394,7 +394,7 @@ err_renamed:
 
     End Sub
 
-    Private Sub menepk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menepk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menepk.Click
         'UPDATE Mode Definition
         If db Is Nothing Then
             MsgBox("Function not available.There is no connection to the database")
@@ -414,7 +414,7 @@ err_renamed:
     ''' A range of rows is deleted one by one in sorted display order. A single selected row
     ''' falls through to deleting only the current row.
     ''' </summary>
-    Private Sub menerdel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menerdel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menerdel.Click
 
         On Error GoTo delete_row_err
 
@@ -473,7 +473,7 @@ delete_row_err:
 
     End Sub
 
-    Private Sub menex_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menex_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menex.Click
         'edit current cell
         On Error GoTo err_renamed
         Dim ii As Short
@@ -523,7 +523,7 @@ err_renamed:
 
     End Sub
 
-    Private Sub menexit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menexit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menexit.Click
         Close()
 
     End Sub
@@ -592,11 +592,11 @@ err_renamed:
     End Function
 
 
-    Private Sub menexp0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menexp0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menexp0.Click
         GroupExpandCollapse(True)
     End Sub
 
-    Private Sub menexp1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menexp1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menexp1.Click
         GroupExpandCollapse(False)
     End Sub
 
@@ -615,7 +615,7 @@ err_renamed:
         Next
     End Sub
 
-    Private Sub menexport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menexport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menexport.Click
         On Error GoTo menexport_Click_err
         If opt.DisableExport(db) Then
             Exit Sub
@@ -697,7 +697,7 @@ menexport_Click_err:
     End Function
 
 
-    Private Sub menfindtext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menfindtext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menfindtext.Click
         'Find text in data window
         On Error Resume Next
         ' A negative style means not yet loaded, so the setting is read once, defaulting to 0.
@@ -766,18 +766,18 @@ menexport_Click_err:
 
     End Sub
 
-    Private Sub menfont_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menfont_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menfont.Click
         'Change data format
         mendataformat_Click(Nothing, Nothing)
 
     End Sub
 
-    Private Sub menfontd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menfontd_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menfontd.Click
         Exit Sub
 
     End Sub
 
-    Private Sub menfontp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menfontp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menfontp.Click
         Exit Sub
 
     End Sub
@@ -790,13 +790,13 @@ menexport_Click_err:
     End Sub
 
 
-    Private Sub mengby_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mengby_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mengby.Click
         GroupByRow1.Visible = Not GroupByRow1.Visible
         set_checked()
 
     End Sub
 
-    Private Sub mengetmore_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mengetmore_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mengetmore.Click
         GetMoreRows(True)
 
     End Sub

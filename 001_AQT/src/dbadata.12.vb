@@ -142,7 +142,7 @@ ErrHand:
         Resume NormalExit
     End Sub
 
-    Private Sub mengui_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mengui_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mengui.Click
         Dim d As dbagui
 
         On Error GoTo errh
@@ -225,7 +225,7 @@ ErrHand:
         err_msg_simple("Unable to save/load the layout", Err.Description, "")
     End Sub
 
-    Private Sub menlaya_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menlaya_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menlaya.Click
         Dim filename As String
 
         ' applyingLayout is True only for the duration of apply_layout.
@@ -245,7 +245,7 @@ ErrHand:
     End Sub
 
 
-    Private Sub menlinkb_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menlinkb_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menlinkb.Click
         Dim table As String
         Dim noloop As Boolean
 
@@ -312,10 +312,10 @@ ErrHand:
     End Sub
 
 
-    Private Sub menlock_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menlock_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menlock.Click
         dolock()
     End Sub
-    Private Sub menole_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menole_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menole.Click
         On Error GoTo ErrHand
         Exit Sub
 
@@ -336,7 +336,7 @@ ErrHand:
     End Sub
 
 
-    Private Sub menpaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menpaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpaste.Click
 
         Dim line, qst As String
         Dim qstcoll, wordcoll As Microsoft.VisualBasic.Collection
@@ -522,11 +522,11 @@ nextrow:
 
     End Sub
 
-    Private Sub menpaste2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menpaste2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpaste2.Click
         menpaste_Click(menpaste, New System.EventArgs())
     End Sub
 
-    Private Sub menpastea_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menpastea_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpastea.Click
 
         Dim colnum, currgridcol As Short
         Dim numcols As Integer
@@ -618,7 +618,7 @@ nextrow:
 
     End Sub
 
-    Private Sub menpastea2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menpastea2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpastea2.Click
     End Sub
     Private Sub menpiv_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpiv.Click
 
@@ -695,7 +695,7 @@ nextrow:
 
     End Sub
 
-    Private Sub menpk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menpk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpk.Click
 
         If db Is Nothing Then
             MsgBox("Function not available.There is no connection to the database")
@@ -708,11 +708,11 @@ nextrow:
     End Sub
 
 
-    Private Sub menprint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menprint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menprint.Click
         Grid_Print(xgData)
     End Sub
 
-    Private Sub menqclose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menqclose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menqclose.Click
         close_query()
         set_buttons()
     End Sub

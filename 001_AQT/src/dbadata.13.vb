@@ -99,13 +99,13 @@ Partial Friend Class dbadata
 dofilt_err:
         err_msg_simple("data_filt", Err.Description, "")
     End Sub
-    Private Sub menref0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menref0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menref0.Click
         refresh_data(0, False, True)
     End Sub
-    Private Sub menref1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menref1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menref1.Click
         refresh_data(1, False, True)
     End Sub
-    Private Sub menrefindtext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menrefindtext_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menrefindtext.Click
         Dim row As Integer
         Dim col As Short
         If xgData.Columns.Count = 0 Or xgData.DataRows.Count = 0 Then
@@ -131,7 +131,7 @@ dofilt_err:
         findit(row, col + 1, False, False)
         xgData.CurrentRow.BringIntoView()
     End Sub
-    Private Sub menrempend_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menrempend_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menrempend.Click
         Dim I As Integer
         ' Walk backwards so removing a row does not shift the indexes of rows still to be checked.
         For I = xgData.DataRows.Count - 1 To 0 Step -1
@@ -146,10 +146,10 @@ dofilt_err:
         has_pending_changes = False
         set_buttons()
     End Sub
-    Private Sub menrempend2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menrempend2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menrempend2.Click
         menrempend_Click(menrempend, New System.EventArgs())
     End Sub
-    Private Sub menretrieve_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menretrieve_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menretrieve.Click
         Dim fn As String
         Dim ofont As Font
         On Error GoTo retr_err
@@ -170,7 +170,7 @@ dofilt_err:
 ' Any error while loading ends the method without a message.
 retr_err:
     End Sub
-    Private Sub menrh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menrh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menrh.Click
         Cursor.Current = Cursors.WaitCursor
         ' The flag is flipped only after the call, so the row heights are set using the value it
         ' held before the click.
@@ -179,11 +179,11 @@ retr_err:
         grid_varh = Not grid_varh
         set_checked()
     End Sub
-    Private Sub menrownumbers_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menrownumbers_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menrownumbers.Click
         xgData.RowSelectorPane.Visible = Not xgData.RowSelectorPane.Visible
         set_checked()
     End Sub
-	Private Sub mensave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mensave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensave.Click
         Dim fn As String
         Dim lyf As String
         On Error GoTo save_err
@@ -202,7 +202,7 @@ retr_err:
 ' Save errors are ignored without a message.
 save_err:
     End Sub
-    Private Sub menselall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menselall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselall.Click
         ' Whichever grid has focus gets the selection; the data grid is the default.
         If xgRel.Focused Then
             SelectAll(CType(xgRel, Object), gridselRel)
@@ -211,7 +211,7 @@ save_err:
         SelectAll(CType(xgData, Object), gridsel)
         Exit Sub
     End Sub
-    Private Sub menselc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menselc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselc.Click
         If xgRel.Focused Then
             SelectCol(CType(xgRel, Object), gridselRel)
             Exit Sub
@@ -219,11 +219,11 @@ save_err:
         SelectCol(CType(xgData, Object), gridsel)
         Exit Sub
     End Sub
-    Private Sub menselcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menselcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselcol.Click
         SelectCol(CType(xgData, Object), gridsel)
         Exit Sub
     End Sub
-    Private Sub menselr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menselr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselr.Click
         If xgRel.Focused Then
             SelectRow(CType(xgRel, Object), gridselRel)
             Exit Sub
@@ -242,23 +242,23 @@ save_err:
         SelectRow(CType(xgData, Object), gridsel)
 	End Sub
 
-	Private Sub conXgRelAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub conXgRelAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXgRelAll.Click
 		SelectAll(CType(xgRel, Object), gridselRel)
 	End Sub
 
-	Private Sub conXgRelCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub conXgRelCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXgRelCol.Click
 		SelectCol(CType(xgRel, Object), gridselRel)
 	End Sub
 
-	Private Sub conXgRelRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub conXgRelRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXgRelRow.Click
 		SelectRow(CType(xgRel, Object), gridselRel)
 	End Sub
 
-	Private Sub conXgRelCell_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub conXgRelCell_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXgRelCell.Click
 		do_copy_new_xg(xgRel, ToolStripStatusLabel1, My.Forms.dbamdi, False, gridselRel, False, False, False, False)
 	End Sub
 
-	Private Sub menselrow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub menselrow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselrow.Click
 		SelectRow(CType(xgData, Object), gridsel)
         Exit Sub
     End Sub
@@ -278,7 +278,7 @@ save_err:
         On Error Resume Next
         set_find_buttons()
     End Sub
-	Private Sub mensql_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mensql_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensql.Click
 		Dim s As dbasql
 		On Error GoTo dsql_err
 		' The linked SQL window is reused unless it was never created or has since been closed and
@@ -308,7 +308,7 @@ save_err:
 dsql_err:
 		err_msg_simple("mensql", Err.Description, "")
 	End Sub
-    Private Sub mentbcust_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mentbcust_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mentbcust.Click
         If show_toolbar_customise(toollist, showcaption, default_toollist, toolbar_id, 1) Then
             show_toolbar()
         End If
@@ -321,10 +321,10 @@ dsql_err:
     Private Sub mentot_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mentot.Click
         MsgBox("show totals")
     End Sub
-	Private Sub mentotals_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mentotals_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mentotals.Click
 		show_totals(Not mentotals.Checked, True)
 	End Sub
-	Private Sub mentrans_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mentrans_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mentrans.Click
 		On Error GoTo mtc_err
 		' A non-empty return means failure; the message shown comes from errmsg, not from the
 		' return value.
@@ -338,7 +338,7 @@ dsql_err:
 mtc_err:
 		err_msg_simple("BeginTran", Err.Description, "")
 	End Sub
-	Private Sub mentransc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mentransc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mentransc.Click
 		If Not check_dbs_active Then
 			Exit Sub
         End If
@@ -356,7 +356,7 @@ mtc_err:
 		End If
 		setmode()
 	End Sub
-	Private Sub mentransr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mentransr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mentransr.Click
 		If Not check_dbs_active Then
 			Exit Sub
 		End If
@@ -377,7 +377,7 @@ mtc_err:
         End If
         setmode()
     End Sub
-    Private Sub menudr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menudr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menudr.Click
         show_udr(qinfo_Renamed.tab1)
     End Sub
     Private Sub menufc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menufc.Click
@@ -386,7 +386,7 @@ mtc_err:
             col.Fixed = False
         Next
     End Sub
-    Private Sub menvaddat_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menvaddat_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menvaddat.Click
         dbasendto.ShowDialog()
         build_sendto()
     End Sub

@@ -253,7 +253,7 @@ L0:
         msg_box(msg, Me, "View Detail", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
     End Sub
 
-    Private Sub ToolStripStatusLabel1_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub ToolStripStatusLabel1_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles ToolStripStatusLabel1.Click
         ' 40 is the same length used for the status panels. Shorter text is already fully visible.
         If Len(ToolStripStatusLabel1.Text) > 40 Then
             msg_box(ToolStripStatusLabel1.Text, Me, "View Detail", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
@@ -266,7 +266,7 @@ L0:
         ca.shown_Renamed = False
     End Sub
 
-    Private Sub ts_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ts_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ts.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' we probably should have a related table context menu or even allow all context menus.
             ' but TreeView does not have it 
@@ -277,7 +277,7 @@ L0:
         menquery_Click(sender, e)
     End Sub
 
-    Private Sub menreport_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menreport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menreport.Click
         Try
 
             If Not (regtype = "R" Or regtype = "X") Then
@@ -299,7 +299,7 @@ L0:
         End Try
     End Sub
 
-    Private Sub menfilterrow_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menfilterrow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menfilterrow.Click
         ' this code is used to display the filter row in the template, provided the user has the rowLayout "displayHint.FilterMode"
         m_showGridFilter = Not m_showGridFilter
         FilterRow()
@@ -696,7 +696,7 @@ L0:
         ColVisibleIndexChanged(Nothing, Nothing)
     End Sub
 
-    Private Sub cone_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub cone_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles cone.Opening
         menecopy.Visible = False
         _mened_2.Visible = True
 
@@ -706,7 +706,7 @@ L0:
     End Sub
 
 
-    Private Sub conrowopt_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub conrowopt_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles conrowopt.Opening
         If colClick Then Exit Sub
         Dim is_aqt_file As Boolean
         is_aqt_file = False
@@ -721,7 +721,7 @@ L0:
         End If
     End Sub
 
-    Private Sub conselmult_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub conselmult_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles conselmult.Opening
         If colClick Then Exit Sub
 
         mendelm.Visible = upd_mode

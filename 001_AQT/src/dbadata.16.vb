@@ -65,25 +65,25 @@ loc_err:
         Exit Sub
     End Sub
 
-    Private Sub Concolsel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Concolsel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Concolsel.Click
         If xgData.CurrentColumn Is Nothing Then Exit Sub
         gridsel.SelectColumn(xgData.CurrentColumn)
         SelectCol(xgData, gridsel)
     End Sub
 
-    Private Sub ConColcopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ConColcopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ConColcopy.Click
         If xgData.CurrentColumn Is Nothing Then Exit Sub
         gridsel.SelectColumn(xgData.CurrentColumn)
         CopyXG(xgData, gridsel)
     End Sub
 
-    Private Sub ConColsum_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ConColsum_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ConColsum.Click
         If xgData.CurrentColumn Is Nothing Then Exit Sub
         gridsel.SelectColumn(xgData.CurrentColumn)
         Call ColSumCells(Me.xgData, gridsel)
     End Sub
 
-    Private Sub ConColf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ConColf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ConColf.Click
         If Me.xgData.CurrentColumn Is Nothing Then Exit Sub
         ' colClick is True only while Fixed is being toggled, so code that checks it sees the
         ' change as coming from this menu.
@@ -98,11 +98,11 @@ loc_err:
         colClick = False
     End Sub
 
-    Private Sub Customize_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Customize_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Customize.Click
         Me.mentbcust.PerformClick()
     End Sub
 
-    Private Sub ToolStripStatusLabel1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ToolStripStatusLabel1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripStatusLabel1.TextChanged
         Dim height As Integer = ToolStripStatusLabel1.Height
         Call set_toolstrip_color(ToolStripStatusLabel1)
         ' doresize runs only when the label height changes; oldpanelheight is updated after it, so
@@ -113,7 +113,7 @@ loc_err:
         End If
     End Sub
 
-    Private Sub mengetmoreR_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mengetmoreR_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mengetmoreR.Click
         GetMoreRows(False)
         Exit Sub
     End Sub
@@ -135,7 +135,7 @@ loc_err:
         ShowSelectionInfo(xgRel, gridselRel)
     End Sub
 
-    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
         'view the contents of the selected cell
         If Me.xgRel.CurrentCell Is Nothing Then Exit Sub
         Dim s As String = Me.xgRel.CurrentCell.Value
@@ -162,7 +162,7 @@ loc_err:
         open_dbarow(4, xgData)
     End Sub
 
-    Private Sub _menshowrow_0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _menshowrow_0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menshowrow_0.Click
         ' The relation grid is used only while it has focus; in every other case the main grid is
         ' used.
         If xgRel.Focused Then
@@ -171,7 +171,7 @@ loc_err:
             open_dbarow(0, xgData)
         End If
     End Sub
-    Private Sub _menshowrow_1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _menshowrow_1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menshowrow_1.Click
         If xgRel.Focused Then
             open_dbarow(1, xgRel)
         Else
@@ -179,14 +179,14 @@ loc_err:
         End If
     End Sub
 
-    Private Sub _menshowrow_2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _menshowrow_2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menshowrow_2.Click
         If xgRel.Focused Then
             open_dbarow(2, xgRel)
         Else
             open_dbarow(2, xgData)
         End If
     End Sub
-    Private Sub _menshowrow_3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _menshowrow_3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menshowrow_3.Click
         If xgRel.Focused Then
             open_dbarow(3, xgRel)
         Else
@@ -194,7 +194,7 @@ loc_err:
         End If
     End Sub
 
-    Private Sub _menshowrow_4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub _menshowrow_4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _menshowrow_4.Click
         If xgRel.Focused Then
             open_dbarow(4, xgRel)
         Else
@@ -206,15 +206,15 @@ loc_err:
         open_dbarow(0, xgRel)
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripMenuItem2.Click
         open_dbarow(1, xgRel)
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripMenuItem3.Click
         open_dbarow(2, xgRel)
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ToolStripMenuItem4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripMenuItem4.Click
         open_dbarow(3, xgRel)
     End Sub
 
@@ -222,17 +222,17 @@ loc_err:
         open_dbarow(4, xgRel)
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripMenuItem6.Click
         'select all the columns in this row
         gridselRel.SetSelection(0, xgRel.DataRows.Count - 1, gridselRel.GetStartCol, gridselRel.GetEndCol)
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ToolStripMenuItem7_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripMenuItem7.Click
         'select all of the columns for this group
         gridselRel.SetSelection(gridselRel.GetStartRow, gridselRel.GetEndRow, 0, xgRel.Columns.Count - 1)
     End Sub
 
-    Private Sub ToolStripMenuItem8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ToolStripMenuItem8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripMenuItem8.Click
         Call CopyXG(xgRel, gridselRel)
     End Sub
 
@@ -242,7 +242,7 @@ loc_err:
         xgData_CurrentRowChanged(Nothing, Nothing)
     End Sub
 
-    Private Sub menconn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menconn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menconn.Click
         Try
             ' While doing_click is set the connect request is refused and only a status note is
             ' shown.
@@ -263,7 +263,7 @@ loc_err:
         If m_spacerRow Is Nothing Then Exit Sub
         m_spacerRow.Visible = InsertionRow1.Visible
     End Sub
-    Private Sub ConRel_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ConRel_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ConRel.Opening
 
     End Sub
 
@@ -324,7 +324,7 @@ loc_err:
             frm.Activate()
         End If
     End Sub
-    Private Sub menvsql_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menvsql_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menvsql.Click
         msg_box(qinfo_Renamed.sql, My.Forms.dbamdi, "SQL Text", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
     End Sub
 
@@ -344,7 +344,7 @@ loc_err:
         scrolling = False
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
         ' Selecting all replaces the user's current selection before the sum.
         gridsel.SelectAll()
         ColSumCells(Me.xgData, gridsel)
@@ -354,7 +354,7 @@ loc_err:
         If Not gridsel Is Nothing Then gridsel.ResetSelection()
     End Sub
 
-    Private Sub menexgrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menexgrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menexgrid.Click
         Try
             ' The default file is output.xml in the query directory for this database.
             Dim fn As String = opt.querydir(db) & "\output.xml"
@@ -368,7 +368,7 @@ loc_err:
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ts_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub ts_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ts.ItemClicked
         Dim sb As System.Windows.Forms.ToolStripSplitButton
         ' Items are matched by Name, so toolbar item names must match these cases exactly.
         If TypeOf (e.ClickedItem) Is System.Windows.Forms.ToolStripSeparator Then Exit Sub
@@ -479,7 +479,7 @@ loc_err:
         Me.sbutt.ToolTipText = ttip
     End Sub
 
-    Private Sub menshortcut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menshortcut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menshortcut.Click
         Try
             Dim ds As New dbaShortcutKeys
             ds.menuname = windowname
@@ -492,7 +492,7 @@ loc_err:
         End Try
     End Sub
 
-    Private Sub mencontot_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mencontot_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mencontot.Click
         On Error GoTo loc_err
         ' The check is flipped first and its new state is what grid_show_totals applies.
         mencontot.Checked = Not mencontot.Checked
@@ -518,7 +518,7 @@ loc_err:
         End Try
 
     End Sub
-    Private Sub menview_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menview_DropDownOpening(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menview.DropDownOpening
         set_buttons()
     End Sub
 
@@ -537,15 +537,15 @@ loc_err:
         End If
     End Sub
 
-    Private Sub menselrow2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menselrow2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menselrow2.Click
         SelectRow(xgData, gridsel)
     End Sub
 
-    Private Sub menhiderow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menhiderow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menhiderow.Click
         HideRows()
     End Sub
 
-    Private Sub menunhiderow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menunhiderow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menunhiderow.Click
         UnHideRows()
     End Sub
 End Class

@@ -48,7 +48,7 @@ Partial Friend Class dbadata
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub menrowhigh_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menrowhigh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menrowhigh.Click
         Try
             gridsel.ResetSelection()
             If xgData.CurrentRow IsNot Nothing Then
@@ -63,7 +63,7 @@ Partial Friend Class dbadata
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub menrowunhighA_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menrowunhighA_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menrowunhighA.Click
         Try
             Dim dr As DataRow
             For Each dr In xgData.DataRows
@@ -122,10 +122,10 @@ Partial Friend Class dbadata
         End If
     End Sub
 
-    Private Sub menunhiderows_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menunhiderows_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menunhiderows.Click
         UnHideRows()
     End Sub
-    Private Sub menhidecols_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menhidecols_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menhidecols.Click
         Try
             Dim c As Collection
             c = gridsel.GetCols()
@@ -141,7 +141,7 @@ Partial Friend Class dbadata
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub menhiderows_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menhiderows_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menhiderows.Click
         HideRows()
     End Sub
     Public Sub HideRows()
@@ -163,7 +163,7 @@ Partial Friend Class dbadata
         gridselRel.SetSelectionColors(True)
     End Sub
 
-    Private Sub menhidec_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menhidec_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menhidec.Click
         'This is low level menu click,a low level function is called to hide a column, followed by a screen level function
         HideColumn(xgData.CurrentColumn)
         ColVisibleChanged()
@@ -184,11 +184,11 @@ Partial Friend Class dbadata
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub menhidenull_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menhidenull_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menhidenull.Click
         'hide if column is only null
         HideRowsWhere(True)
     End Sub
-    Private Sub menhidew_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menhidew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menhidew.Click
         ' hide if column contains (you give the value)
         HideRowsWhere(False)
     End Sub
@@ -278,10 +278,10 @@ finished:
         ToolStripStatusLabel1.Text = format_word("column", ncolsh) & " hidden" & cols
     End Sub
 #End Region
-    Private Sub menlaysave_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menlaysave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menlaysave.Click
         Layout_Load_Save(True)
     End Sub
-    Private Sub menlayload_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menlayload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menlayload.Click
         Layout_Load_Save(False)
     End Sub
 
@@ -639,14 +639,14 @@ finished:
         End Try
     End Sub
 
-    Private Sub _mened_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _mened_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _mened_0.Click
         'this is the menu item, this code is the same, uses a different menu, the array is an historical change from how this button window was first implemented
         mened_Click(0)
     End Sub
-    Private Sub _mened_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _mened_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _mened_1.Click
         mened_Click(1)
     End Sub
-    Private Sub _mened_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _mened_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _mened_2.Click
         mened_Click(2)
     End Sub
 

@@ -586,7 +586,7 @@ oops:
         End Try
     End Sub
 
-    Private Sub mencopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencopy.Click
         If xg0.Focused Then
             do_copy_new_xg(xg0, ToolStripStatusLabel1, Me, False, gridsel_xg0, False, False, True, False)
         Else
@@ -596,21 +596,21 @@ oops:
         End If
     End Sub
 
-    Private Sub mencust_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencust_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencust.Click
 
         dbasendto.Show(dbamdi)
         build_sendto()
     End Sub
 
-    Private Sub mengprint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mengprint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mengprint.Click
         Grid_Print(xg0)
     End Sub
 
-    Private Sub tsmenuPrintRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmenuPrintRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmenuPrintRight.Click
         Grid_Print(xg1)
     End Sub
 
-    Private Sub menhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menhelp.Click
         Dim hlp As Short
         ' Tabs 1, 3 and 4 have their own help topic. Any other tab uses the general topic.
         Select Case ss.SelectedIndex
@@ -626,7 +626,7 @@ oops:
         show_help(hlp)
     End Sub
 
-    Private Sub mennonmatch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mennonmatch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mennonmatch.Click
         On Error GoTo oops
         Dim r As Integer 'row counter
         Dim nextrow As Integer 'row # after current row

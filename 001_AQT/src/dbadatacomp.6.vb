@@ -61,7 +61,7 @@ Open_Error:
 
     End Sub
 
-    Private Sub menoptions_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menoptions_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menoptions.Click
         Try
 
             'this shows the generic form options dialog
@@ -81,7 +81,7 @@ Open_Error:
 
     End Sub
 
-    Private Sub mensave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mensave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensave.Click
 
 
         ' Errors while saving end the save with no message.
@@ -115,7 +115,7 @@ Save_Error:
 
     End Sub
 
-    Private Sub mensellall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mensellall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensellall.Click
 
         Try
             If _txtquery_0.Focused Then
@@ -156,7 +156,7 @@ Save_Error:
 
     End Sub
 
-    Private Sub menview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menview_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menview.Click
 
         Dim rv As Boolean
         Try
@@ -178,7 +178,7 @@ Save_Error:
         End Try
     End Sub
 
-    Private Sub menviewdata_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menviewdata_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menviewdata.Click
 
         Try
             If xg0.Focused Then
@@ -374,7 +374,7 @@ S_err:
 
     End Sub
 
-    Private Sub ToolStripStatusLabel1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ToolStripStatusLabel1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ToolStripStatusLabel1.Click
         Try
             ' The full status text is shown in a box only when it exceeds 30 characters.
             If Len(ToolStripStatusLabel1.Text) > 30 Then
@@ -456,7 +456,7 @@ S_err:
 
     End Sub
 
-    Private Sub chksep_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chksep_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chksep.CheckedChanged
         set_sep_enab()
     End Sub
     Private Sub set_sep_enab()
@@ -477,7 +477,7 @@ S_err:
         chkseponly.Enabled = b
     End Sub
 
-    Private Sub _comref_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comref_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comref_0.Click
         Try
             Dim index As Short = 0
 
@@ -495,7 +495,7 @@ S_err:
 
     End Sub
 
-    Private Sub _comref_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comref_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comref_1.Click
         Try
             Dim index As Short = 1
 
@@ -511,7 +511,7 @@ S_err:
 
     End Sub
 
-    Private Sub _cominsert_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _cominsert_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cominsert_0.Click
 
         On Error GoTo above_err
 
@@ -583,7 +583,7 @@ above_err:
 
     End Sub
 
-    Private Sub _cominsert_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _cominsert_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cominsert_1.Click
         'all code to remove a row
 
         Try
@@ -602,7 +602,7 @@ above_err:
     End Sub
 
 
-    Private Sub xgcols0_CurrentRowChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub xgcols0_CurrentRowChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xgcols0.CurrentRowChanged
 
         Try
 
@@ -629,7 +629,7 @@ above_err:
         End Try
     End Sub
 
-    Private Sub xgcols1_CurrentRowChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub xgcols1_CurrentRowChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles xgcols1.CurrentRowChanged
 
         Try
 
@@ -656,25 +656,25 @@ above_err:
     End Sub
 
 
-    Private Sub comsepview_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comsepview_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comsepview_0.Click
         edit_file(txtgensep_0.Text.Trim)
     End Sub
-    Private Sub comsepview_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comsepview_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comsepview_1.Click
         edit_file(txtgensep_1.Text.Trim)
     End Sub
-    Private Sub comsepview_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comsepview_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comsepview_2.Click
         edit_file(txtgensep_2.Text.Trim)
     End Sub
 
-    Private Sub _comfsel_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comfsel_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comfsel_2.Click
         comfset_Click(2)
     End Sub
 
-    Private Sub _comfsel_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comfsel_3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comfsel_3.Click
         comfset_Click(3)
     End Sub
 
-    Private Sub _comfsel_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comfsel_4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comfsel_4.Click
         comfset_Click(4)
     End Sub
 

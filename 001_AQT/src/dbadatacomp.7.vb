@@ -48,7 +48,7 @@ _optgen_2.CheckedChanged
         End Try
     End Sub
 
-    Private Sub comviews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comviews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comviews.Click
         edit_file(txtgenfile(0).Text)
     End Sub
 
@@ -103,7 +103,7 @@ _optgen_2.CheckedChanged
         End Try
     End Sub
 
-    Private Sub xg0_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xg0_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xg0.CurrentCellChanged
         Try
             'check for shift and so on
             If gridsel_xg0 IsNot Nothing Then
@@ -119,12 +119,12 @@ _optgen_2.CheckedChanged
         End Try
     End Sub
 
-    Private Sub xg0_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub xg0_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xg0.MouseDoubleClick
         If xg0.CurrentCell Is Nothing Then Exit Sub
         viewdata(xg0)
     End Sub
 
-    Private Sub xg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xg1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xg1.CurrentCellChanged
         Try
             'check for shift and so on
             If gridsel_xg1 IsNot Nothing Then
@@ -139,34 +139,34 @@ _optgen_2.CheckedChanged
     End Sub
 
 
-    Private Sub xg1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub xg1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xg1.MouseDoubleClick
         If xg1.CurrentCell Is Nothing Then Exit Sub
         viewdata(xg1)
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         xg_moveupdown(xgcols1, False)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         xg_moveupdown(xgcols1, True)
     End Sub
 
-    Private Sub chktwopass_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chktwopass_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chktwopass.CheckedChanged
         txttwopassd.Enabled = chktwopass.Checked
         ' Two-pass mode forces the difference option to follow it, on or off.
         chkgendiff.Checked = chktwopass.Checked
     End Sub
 
-    Private Sub comdiffsel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comdiffsel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comdiffsel.Click
         comfset_Click(5)
     End Sub
 
-    Private Sub comdiffview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comdiffview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comdiffview.Click
         edit_file(txtdifffile.Text)
     End Sub
 
-    Private Sub comshowg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comshowg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comshowg.Click
         grid_visible(True)
     End Sub
 
@@ -183,7 +183,7 @@ _optgen_2.CheckedChanged
         comhideg.Visible = vis
     End Sub
 
-    Private Sub menclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menclose.Click
         Close()
     End Sub
 
@@ -200,7 +200,7 @@ _optgen_2.CheckedChanged
         If Len(ToolStripStatusLabel1.Text) > 50 Then msg_box(ToolStripStatusLabel1.Text, Me, "", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
     End Sub
 
-    Private Sub ToolStripStatusLabel1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripStatusLabel1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusLabel1.TextChanged
         Dim llng As Integer
 
         llng = ToolStripStatusLabel1.Height
@@ -214,7 +214,7 @@ _optgen_2.CheckedChanged
 
     End Sub
 
-    Private Sub xgcols0_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgcols0_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgcols0.CurrentCellChanged
         'check for shift and so on
         If gridsel_xgcols0 IsNot Nothing Then
             If My.Computer.Keyboard.ShiftKeyDown Then
@@ -225,7 +225,7 @@ _optgen_2.CheckedChanged
         End If
     End Sub
 
-    Private Sub xgcols1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgcols1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgcols1.CurrentCellChanged
         'check for shift and so on
         If gridsel_xgcols1 IsNot Nothing Then
             If My.Computer.Keyboard.ShiftKeyDown Then
@@ -546,7 +546,7 @@ _optgen_2.CheckedChanged
         End Select
     End Function
 
-    Private Sub _s_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _s_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _s_1.Click
         s_Click(1)
     End Sub
 
@@ -579,10 +579,10 @@ _optgen_2.CheckedChanged
                 Return _txttable_1
         End Select
     End Function
-    Private Sub _txttable_0_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _txttable_0_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txttable_0.Leave
         txttable_Leave(0)
     End Sub
-    Private Sub _txttable_1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _txttable_1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txttable_1.Leave
         txttable_Leave(1)
     End Sub
     Private Function txtquery(ByVal index As Short) As System.Windows.Forms.TextBox
@@ -592,27 +592,27 @@ _optgen_2.CheckedChanged
                 Return _txtquery_1
         End Select
     End Function
-    Private Sub _txtquery_0_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _txtquery_0_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txtquery_0.DoubleClick
         txtquery_DoubleClick(0)
     End Sub
 
-    Private Sub _txtquery_0_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _txtquery_0_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txtquery_0.Enter
         txtquery_Enter(0)
     End Sub
 
-    Private Sub _txtquery_0_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _txtquery_0_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txtquery_0.Leave
         txtquery_Leave(0)
     End Sub
 
-    Private Sub _txtquery_1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _txtquery_1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txtquery_1.DoubleClick
         txtquery_DoubleClick(1)
     End Sub
 
-    Private Sub _txtquery_1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _txtquery_1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txtquery_1.Enter
         txtquery_Enter(1)
     End Sub
 
-    Private Sub _txtquery_1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _txtquery_1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txtquery_1.Leave
         txtquery_Leave(1)
     End Sub
 

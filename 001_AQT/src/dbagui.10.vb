@@ -9,7 +9,7 @@ Imports Syncfusion.Windows.Forms.Diagram
 Partial Friend Class dbagui
     Inherits System.Windows.Forms.Form
 
-    Private Sub tc_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tc_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tc.SelectedIndexChanged
         Try
             Dim TabP As TabPage
             TabP = tc.SelectedTab
@@ -34,45 +34,45 @@ Partial Friend Class dbagui
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         open_dbarow(0)
     End Sub
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         open_dbarow(1)
     End Sub
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         open_dbarow(2)
     End Sub
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
         open_dbarow(3)
     End Sub
-    Private Sub ToolStripMenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
         open_dbarow(4)
     End Sub
     Private Sub open_dbarow(ByRef upmoden As Short)
         Module1.OpenDbarowWindow(upmoden, db, current_xg, dbarow_Window_GUI, Me, "")
     End Sub
-    Private Sub conXglAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub conXglAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conXglAll.Click
         If current_grdSel IsNot Nothing Then current_grdSel.SelectAll()
     End Sub
-    Private Sub ToolStripMenuItem10_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
         If current_xg.CurrentCell Is Nothing Then Exit Sub
         msg_box(CType(current_xg.CurrentCell.Value, String), Me, "", True, True, False, True, current_xg, False, Nothing, False, 0, False, False, "", False)
     End Sub
-    Private Sub conXgCol_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub conXgCol_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conXgCol.Click
         If current_xg.CurrentColumn Is Nothing Then Exit Sub
         current_grdSel.SelectColumn(current_xg.CurrentColumn)
     End Sub
-    Private Sub conXgRow_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub conXgRow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conXgRow.Click
         If current_xg.CurrentRow Is Nothing Then Exit Sub
         current_grdSel.SelectRow(CType(current_xg.CurrentRow, Xceed.Grid.DataRow))
     End Sub
-    Private Sub conXgCell_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub conXgCell_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles conXgCell.Click
         ' When export is disabled, the selection is narrowed to the current cell before copying.
         If opt.DisableExport(db) Then current_grdSel.SetSelectionCurrent()
         do_copy_new_xg(current_xg, statmsg, My.Forms.dbamdi, False, current_grdSel, False, False, False, False)
     End Sub
-    Private Sub SumCellsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SumCellsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SumCellsToolStripMenuItem.Click
         ColSumCells(current_xg, current_grdSel)
     End Sub
     Private Sub CopyToDataDisplayWindow(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -135,7 +135,7 @@ Partial Friend Class dbagui
 Err_Handler:
         err_msg_simple("mencopygrid", Err.Description)
     End Sub
-    Private Sub PrintToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PrintToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
         Grid_Print(current_xg)
     End Sub
     Private Sub xg_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -171,7 +171,7 @@ Err_Handler:
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub mendispres_Clicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mendispres_Clicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles mendispres.Click
         set_viewgrid_checked(Not DisplayQueryResultsOnThisWindow)
     End Sub
     Private Sub set_viewgrid_checked(ByVal chked As Boolean)
@@ -233,13 +233,13 @@ Err_Handler:
     Private Sub ColumnManagerRow1_MouseUp(ByVal sender As Object, ByVal e As System.EventArgs)
         colClick = False
     End Sub
-    Private Sub menrevert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menrevert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menrevert.Click
         'revert sql to latest executed sql
         Dim p As aqtsqlgridinfo
         p = CType(current_xg.Tag, aqtsqlgridinfo)
         setgui(db, p.FullSQL, 0)
     End Sub
-    Private Sub chkAS_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkAS_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAS.CheckedChanged
         On Error GoTo Err_Handler
         ' Qopt is Nothing until options are loaded, so early events are ignored.
         If Qopt Is Nothing Then Exit Sub
@@ -275,10 +275,10 @@ Err_Handler:
     Private Sub mensynt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mensynt.Click
         RunQuery(txtsql.Text, rundb, "X", queryname, querytime, Nothing)
     End Sub
-    Private Sub menref_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menref_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menref.Click
         RefreshGrid()
     End Sub
-    Private Sub menruna_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub menruna_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles menruna.DropDownItemClicked
         Dim item As ToolStripMenuItem
         item = CType(e.ClickedItem, ToolStripMenuItem)
         ' Items without a database Tag are ignored.
@@ -297,7 +297,7 @@ Err_Handler:
             RunQuery(txtsql.Text, rundb, "S", queryname, querytime, Nothing)
         End If
     End Sub
-    Private Sub menruna_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menruna_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles menruna.DropDownOpening
         'add items to 'run query with'
         load_databases()
     End Sub
@@ -335,7 +335,7 @@ Err_Handler:
             Return "(" & sql & ")"
         End If
     End Function
-    Private Sub menshortcut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menshortcut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menshortcut.Click
         Try
             Dim wform As New dbaShortcutKeys
             wform.menuname = windowname
@@ -346,14 +346,14 @@ Err_Handler:
             err_msg_simple("dbasql > menshortcut_Click: ", ex.Message)
         End Try
     End Sub
-    Private Sub txtcomm_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtcomm_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtcomm.Leave
         ' Leading comments are parsed out of the box when it loses focus.
         QB.Comments = get_start_comments(db, txtcomm.Text)
         gensql(db)
     End Sub
     Private Sub btngo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
-    Private Sub comexpqb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub comexpqb_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comexpqb.Click
         EditSQLInQueryBuilder(Nothing)
     End Sub
     ''' <summary>
@@ -404,7 +404,7 @@ Err_Handler:
     Public Sub init()
         parent_window = Nothing
     End Sub
-    Private Sub comexpedqb_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub comexpedqb_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comexpedqb.Click
         Try
             If xgtabs.CurrentRow Is Nothing Then Exit Sub
             Dim expression_qtab As QTab
@@ -458,7 +458,7 @@ Err_Handler:
             err_msg_simple("EdSQLinQB", ex.Message)
         End Try
     End Sub
-    Private Sub mentotals_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mentotals_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mentotals.Click
         'show totals
         Try
             ' The check state is toggled first, and the new state drives the totals.
@@ -467,7 +467,7 @@ Err_Handler:
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub menrename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menrename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menrename.Click
         'rename tab
         Dim pg As TabPage
         Dim txt As String
@@ -489,7 +489,7 @@ Err_Handler:
             err_msg_simple("dbagui > RenameTab: ", ex.Message)
         End Try
     End Sub
-    Private Sub chkQualCol_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkQualCol_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkQualCol.CheckedChanged
         'represent columns as 'tablename.columnname' in the fields instead of just columnname 
         On Error GoTo Err_Handler
         If Qopt Is Nothing Then Exit Sub
@@ -500,16 +500,16 @@ Err_Handler:
 Err_Handler:
         err_msg_simple("chkQualCol", Err.Description)
     End Sub
-    Private Sub txtfetch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtfetch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtfetch.TextChanged
         ' Every keystroke regenerates the SQL.
         QB.EndBit = txtfetch.Text
         gensql(db)
     End Sub
-    Private Sub txtinitial_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtinitial_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtinitial.TextChanged
         QB.SelBit = txtinitial.Text
         gensql(db)
     End Sub
-    Private Sub menrownum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menrownum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menrownum.Click
         'show row numbers
         Try
             If current_xg Is Nothing Then Exit Sub
@@ -518,7 +518,7 @@ Err_Handler:
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ConGrid_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ConGrid_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ConGrid.Opening
         Try
             If current_xg IsNot Nothing Then
                 ' Check marks are synced with the current grid before the menu shows.
@@ -528,13 +528,13 @@ Err_Handler:
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub tc_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
+    Private Sub tc_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles tc.DrawItem
         TabControl_DrawButton(tc, e)
     End Sub
     Private Sub tp_MouseMove(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         TabControl_MouseMove(tc, ToolTip1)
     End Sub
-    Private Sub tc_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tc_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tc.MouseLeave
         TabControl_ResetImages(tc)
         ToolTip1.Hide(Me)
     End Sub
@@ -561,7 +561,7 @@ Err_Handler:
     Public Function GetQB(ByVal queryno As Short) As aqtQB
         Return QBall.GetQB(queryno)
     End Function
-    Private Sub menunnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menunnext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menunnext.Click
         ' QBAll_current is 1-based and stays within 1 to NumQBs.
         If QBAll_current < QBall.NumQBs() Then
             ' Table positions are saved before the index changes, so the layout belongs to the
@@ -571,7 +571,7 @@ Err_Handler:
             UnionMoveLeftRight(QBAll_current)
         End If
     End Sub
-    Private Sub menunprev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menunprev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menunprev.Click
         If QBAll_current > 1 Then
             SaveTablePositions()
             QBAll_current -= 1
@@ -588,7 +588,7 @@ Err_Handler:
         setgui(gueQB)
         SSTab_SelectedIndexChanged(Nothing, Nothing)
     End Sub
-    Private Sub menunrem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menunrem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menunrem.Click
         'Remove SQL Statement from union
         Try
             ' A union always keeps at least one statement, so the last one cannot be removed.
@@ -608,7 +608,7 @@ Err_Handler:
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub menunadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menunadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menunadd.Click
         'Add SQL Statement to union
         Try
             ClearTabsFromDisplay()
@@ -648,13 +648,13 @@ Err_Handler:
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub chktypes_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chktypes_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chktypes.CheckedChanged
         xgcols.Columns(2).Visible = chktypes.Checked
     End Sub
-    Private Sub chkdesc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkdesc_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkdesc.CheckedChanged
         xgcols.Columns(3).Visible = chkdesc.Checked
     End Sub
-    Private Sub chksortcols_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chksortcols_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chksortcols.CheckedChanged
         ' Turning sorting off does not restore the original order, so the column list is reloaded.
         lstcols.Sorted = chksortcols.Checked
         If Not chksortcols.Checked Then cmbtabs_SelectedIndexChanged(Nothing, Nothing)

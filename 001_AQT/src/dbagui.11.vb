@@ -49,7 +49,7 @@ Partial Friend Class dbagui
 
         End Try
     End Sub
-    Private Sub mengby_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mengby_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mengby.Click
         Dim gb As Xceed.Grid.GroupByRow
         Try
             If current_xg Is Nothing Then
@@ -65,7 +65,7 @@ Partial Friend Class dbagui
         End Try
     End Sub
 
-    Private Sub mencleargrids_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mencleargrids_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mencleargrids.Click
 
         Try
             ClearAllTabs()
@@ -128,7 +128,7 @@ Partial Friend Class dbagui
         gensql(db)
     End Sub
 
-    Private Sub menunsql_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub menunsql_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles menunsql.CheckedChanged
         gensql(db)
     End Sub
 
@@ -179,16 +179,16 @@ Partial Friend Class dbagui
         Value = (Module2.Get_Setting("Settings", "QBShowGrid", "y") = "y")
         set_viewgrid_checked(Value)
     End Sub
-    Private Sub btnUnLBrakI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUnLBrakI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnLBrakI.Click
         ChangeUnionInc(0)
     End Sub
-    Private Sub btnUnLBrakD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUnLBrakD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnLBrakD.Click
         ChangeUnionInc(1)
     End Sub
-    Private Sub btnUnRBrak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUnRBrak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnRBrak.Click
         ChangeUnionInc(2)
     End Sub
-    Private Sub btnUnRBrakD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUnRBrakD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnRBrakD.Click
         ChangeUnionInc(3)
     End Sub
     Private Sub ChangeUnionInc(ByVal mode As Integer)
@@ -228,7 +228,7 @@ Partial Friend Class dbagui
 
         End Try
     End Sub
-    Private Sub btnUnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnAdd.Click
         Union_New("")
 
     End Sub
@@ -279,7 +279,7 @@ Partial Friend Class dbagui
 
     End Sub
 
-    Private Sub btnUnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnDel.Click
         Dim dr As Xceed.Grid.DataRow
         Dim qbo As aqtQBall.aqtQB_one
         Dim qb0 As aqtQB
@@ -312,7 +312,7 @@ Partial Friend Class dbagui
         End Try
 
     End Sub
-    Private Sub btnUnAddFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnUnAddFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnAddFile.Click
         Dim msg As String
         Dim readfile As Boolean
         Dim title As String
@@ -570,7 +570,7 @@ L0:
         err_msg_simple("xgu_drt_cvc", Err.Description)
     End Sub
 
-    Private Sub ts_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub ts_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles ts.Paint
 
         Call DrawComboBorder(ts, e)
     End Sub
@@ -667,7 +667,7 @@ L0:
         UnionMoveGridItemUpDown(False)
     End Sub
 
-    Private Sub btnundown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnundown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnundown.Click
         UnionMoveGridItemUpDown(True)
     End Sub
     Private Sub UnionMoveGridItemUpDown(ByVal moveup As Boolean)
@@ -736,7 +736,7 @@ L0:
         opt_stmt_type(CType(sender, System.Windows.Forms.CheckBox))
     End Sub
 
-    Private Sub xgunion_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgunion_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgunion.CurrentRowChanged
         UnionEnableUpDown()
     End Sub
     Private Sub txtcomm_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtcomm.TextChanged
@@ -772,13 +772,13 @@ L0:
                 optordname = _optordname_1
         End Select
     End Function
-    Private Sub _optordname_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _optordname_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _optordname_0.CheckedChanged
         optordname_CheckedChanged(_optordname_0, 0)
     End Sub
-    Private Sub _optordname_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _optordname_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _optordname_1.CheckedChanged
         optordname_CheckedChanged(_optordname_1, 1)
     End Sub
-    Private Sub _optordname_2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _optordname_2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _optordname_2.CheckedChanged
         optordname_CheckedChanged(_optordname_2, 2)
     End Sub
 
@@ -790,10 +790,10 @@ L0:
                 optouterjoin = _optouterjoin_0
         End Select
     End Function
-    Private Sub _optouterjoin_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _optouterjoin_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _optouterjoin_0.CheckedChanged
         optouterjoin_CheckedChanged(_optouterjoin_0, 0)
     End Sub
-    Private Sub _optouterjoin_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _optouterjoin_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _optouterjoin_1.CheckedChanged
         optouterjoin_CheckedChanged(_optouterjoin_1, 1)
     End Sub
 
@@ -804,10 +804,10 @@ L0:
                 opthaving = _opthaving_0
         End Select
     End Function
-    Private Sub _opthaving_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _opthaving_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _opthaving_0.CheckedChanged
         opthaving_CheckedChanged(_opthaving_0, 0)
     End Sub
-    Private Sub _opthaving_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _opthaving_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _opthaving_1.CheckedChanged
         opthaving_CheckedChanged(_opthaving_1, 1)
     End Sub
 
@@ -818,10 +818,10 @@ L0:
                 optinnerjoin = _optinnerjoin_0
         End Select
     End Function
-    Private Sub _optinnerjoin_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _optinnerjoin_0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _optinnerjoin_0.CheckedChanged
         optinnerjoin_CheckedChanged(_optinnerjoin_0, 0)
     End Sub
-    Private Sub _optinnerjoin_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _optinnerjoin_1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _optinnerjoin_1.CheckedChanged
         optinnerjoin_CheckedChanged(_optinnerjoin_1, 1)
     End Sub
 

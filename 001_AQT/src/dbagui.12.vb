@@ -6,15 +6,15 @@ Imports Xceed.Grid ' https://doc.xceedsoft.com/products/xceed-ultimate/doc/xceed
 Partial Friend Class dbagui
     Inherits System.Windows.Forms.Form
 
-    Private Sub _optkeycase_0_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _optkeycase_0_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _optkeycase_0.CheckedChanged
         optkeycase_CheckedChanged(_optkeycase_0, 0)
     End Sub
 
-    Private Sub _optkeycase_1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _optkeycase_1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _optkeycase_1.CheckedChanged
         optkeycase_CheckedChanged(_optkeycase_1, 1)
     End Sub
 
-    Private Sub _optkeycase_2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub _optkeycase_2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _optkeycase_2.CheckedChanged
         optkeycase_CheckedChanged(_optkeycase_2, 2)
     End Sub
 
@@ -248,7 +248,7 @@ err_:
         End Try
     End Sub
 
-    Private Sub chkdistinct_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkdistinct_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkdistinct.CheckedChanged
         Try
             ' Mirror of the ALL handler: a checked DISTINCT disables ALL, and the loading guard
             ' below applies the same way.
@@ -265,7 +265,7 @@ err_:
         End Try
     End Sub
 
-    Private Sub sc_SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub sc_SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles sc.SplitterMoved
         ' The table list is resized only when tab 1 is showing.
         If sstab.SelectedIndex = 1 Then
             resize_tablist()

@@ -639,7 +639,7 @@ eh:
 
 
     End Sub
-    Private Sub chkbkey_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chkbkey_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkbkey.CheckStateChanged
         On Error GoTo eh
         ' Qopt can be Nothing while the form is still loading. The change is then ignored.
         If Qopt Is Nothing Then
@@ -656,7 +656,7 @@ eh:
 eh:
         err_msg_simple("chkbkey", Err.Description, "")
     End Sub
-    Private Sub chkbon_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chkbon_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkbon.CheckStateChanged
         On Error GoTo eh
         If Qopt Is Nothing Then
             Exit Sub
@@ -669,7 +669,7 @@ eh:
 eh:
         err_msg_simple("chkbon", Err.Description, "")
     End Sub
-    Private Sub chkbtab_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chkbtab_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkbtab.CheckStateChanged
         On Error GoTo eh
         If Qopt Is Nothing Then
             Exit Sub
@@ -684,7 +684,7 @@ eh:
 eh:
         err_msg_simple("chktab", Err.Description, "")
     End Sub
-    Private Sub chkbwhere_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chkbwhere_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkbwhere.CheckStateChanged
         On Error GoTo eh
         If Qopt Is Nothing Then
             Exit Sub
@@ -697,7 +697,7 @@ eh:
 eh:
         err_msg_simple("chkbwhere", Err.Description, "")
     End Sub
-    Private Sub chknewcols_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chknewcols_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chknewcols.CheckStateChanged
         On Error GoTo eh
         ' Only Checked (1) counts as True. The setting is stored without regenerating the SQL.
         Qopt.newcols = (CType(chknewcols.CheckState, Short) = 1)
@@ -705,7 +705,7 @@ eh:
 eh:
         err_msg_simple("chkncols", Err.Description, "")
     End Sub
-    Private Sub chkqual_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chkqual_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkqual.CheckStateChanged
         On Error GoTo eh
         If Qopt Is Nothing Then
             Exit Sub
@@ -719,7 +719,7 @@ eh:
 eh:
         err_msg_simple("chkqual", Err.Description, "")
     End Sub
-    Private Sub chkqualcase_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chkqualcase_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkqualcase.CheckStateChanged
         On Error GoTo eh
         If Qopt Is Nothing Then
             Exit Sub
@@ -731,7 +731,7 @@ eh:
 eh:
         err_msg_simple("chkqualc", Err.Description, "")
     End Sub
-    Private Sub chksavepos_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chksavepos_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chksavepos.CheckStateChanged
         On Error GoTo eh
         ' Stored only; the SQL is not regenerated.
         Qopt.savepos = (CType(chksavepos.CheckState, Short) = 1)
@@ -739,7 +739,7 @@ eh:
 eh:
         err_msg_simple("chksavep", Err.Description, "")
     End Sub
-    Private Sub chkselast_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chkselast_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkselast.CheckStateChanged
         On Error GoTo eh
         If Qopt Is Nothing Then
             Exit Sub

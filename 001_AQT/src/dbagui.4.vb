@@ -16,7 +16,7 @@ Partial Friend Class dbagui
     Inherits System.Windows.Forms.Form
 	
 	
-    Private Sub chksortcol_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chksortcol_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksortcol.CheckStateChanged
         On Error GoTo err_handler
 
         Qopt.sortcols = (chksortcol.CheckState = System.Windows.Forms.CheckState.Checked)
@@ -33,11 +33,11 @@ err_handler:
         QB.sql_gen_viewcols = (chkviewcol.CheckState = System.Windows.Forms.CheckState.Checked)
         gensql(db)
     End Sub
-	Private Sub chkwnum_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub chkwnum_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkwnum.CheckStateChanged
         txtwhere.Text = QB.GenWhereText(db, chkwnum.Checked, 0, "", False)
 	End Sub
 	
-    Private Sub cmbtabs_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbtabs_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbtabs.SelectedIndexChanged
         'When a Table is selected
         Dim t As QTab
         Dim li As ListItemObj
@@ -60,15 +60,15 @@ err_handler:
         Call err_msg_simple("cmbtabs", Err.Description, "")
     End Sub
 
-    Private Sub comabort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comabort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comabort.Click
         abort = True
     End Sub
 
-    Private Sub comdef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comdef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comdef.Click
         load_options()
         flash_caption(comdef)
     End Sub
-    Private Sub comdelcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comdelcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comdelcol.Click
 
         Dim c As QCol
         Dim r As XCG.DataRow
@@ -110,7 +110,7 @@ err_handler:
         Call err_msg_simple("delcol", Err.Description, "")
     End Sub
 
-    Private Sub comdeltab_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comdeltab_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comdeltab.Click
         Dim t As QTab
         Dim df As dbaguitab
         On Error GoTo err_handler
@@ -144,7 +144,7 @@ err_handler:
 
     End Sub
 
-    Private Sub comexpnew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comexpnew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comexpnew.Click
         Dim s As String, mess As String
         Dim e As Boolean
         Dim newcol As Short
@@ -189,7 +189,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("comexpn", Err.Description, "")
     End Sub
-    Private Sub comexpr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comexpr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comexpr.Click
         Dim t As QTab
         Dim sorig As String
         Dim df As dbaguitab
@@ -246,7 +246,7 @@ err_handler:
     Private Sub comgroupexp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         show_help(230)
 	End Sub
-    Private Sub comjdel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comjdel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comjdel.Click
         On Error GoTo err_handler
         If xgjoins.CurrentRow Is Nothing Then Exit Sub
 
@@ -283,7 +283,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("comlinb", Err.Description, "")
     End Sub
-    Private Sub commodcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub commodcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles commodcol.Click
         Dim c As QCol
         On Error GoTo err_handler
         If xgcols.CurrentRow Is Nothing = False Then
@@ -308,7 +308,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("modcol", Err.Description, "")
     End Sub
-    Private Sub commodjoin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub commodjoin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles commodjoin.Click
         On Error GoTo err_handler
         If xgjoins.CurrentRow Is Nothing Then Exit Sub
 
@@ -331,7 +331,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("gui_mod_join", Err.Description, "")
     End Sub
-    Private Sub comnewcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comnewcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comnewcol.Click
         On Error GoTo err_handler
         dbasqlcol_calltype = "a"
 		dbasqlcol.QB = QB
@@ -348,7 +348,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("newcol", Err.Description, "")
     End Sub
-    Private Sub comnewjoin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comnewjoin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comnewjoin.Click
         On Error GoTo err_handler
         'this is used to add another join for a table that has already been joined
         dbajoin.joinmode = "n"
@@ -365,14 +365,14 @@ err_handler:
 err_handler:
         Call err_msg_simple("newjoin", Err.Description, "")
     End Sub
-    Private Sub comnewtab_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comnewtab_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comnewtab.Click
         add_table("T", False)
     End Sub
-    Private Sub comsave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comsave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comsave.Click
         save_options()
         flash_caption(comsave)
     End Sub
-    Private Sub comselall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comselall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comselall.Click
         Dim t As QTab
         Dim li As ListItemObj
         Dim tc As QTabCol
@@ -407,7 +407,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("selall", Err.Description, "")
     End Sub
-    Private Sub comselnone_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comselnone_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comselnone.Click
         Dim t As QTab
         Dim li As ListItemObj
         On Error GoTo err_handler
@@ -419,7 +419,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("selnone", Err.Description, "")
     End Sub
-    Private Sub comwdel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comwdel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comwdel.Click
         Dim w As QWhere
         Dim r As XCG.Row
         Dim rows As New Microsoft.VisualBasic.Collection
@@ -462,7 +462,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("wdel", Err.Description, "")
     End Sub
-    Private Sub comwmod_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comwmod_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comwmod.Click
         Dim w As QWhere
         On Error GoTo err_handler
         If xgwhere.CurrentRow Is Nothing = True OrElse xgwhere.CurrentRow.Tag Is Nothing = True Then
@@ -493,7 +493,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("comwmod_Click", Err.Description, "")
     End Sub
-    Private Sub comwnew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comwnew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comwnew.Click
         On Error GoTo err_handler
 
         pass_where_action = "n"
@@ -569,7 +569,7 @@ err_handler:
         setup_form()
     End Sub
 	
-    Private Sub dbagui_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub dbagui_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error GoTo err_handler
         Dim l As String
         Dim s As String

@@ -522,7 +522,7 @@ err_:
         dbamdi.do_unload(Me)
         dbattip.Hide()
     End Sub
-    Private Sub lstcols_ItemCheck(ByVal sender As CheckedListBox, ByVal e As ItemCheckEventArgs)
+    Private Sub lstcols_ItemCheck(ByVal sender As CheckedListBox, ByVal e As ItemCheckEventArgs) Handles lstcols.ItemCheck
         Dim Index As Integer
         Dim qtabcolx As QTabCol
         Dim lstitemx As ListItemObj

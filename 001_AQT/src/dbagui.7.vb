@@ -343,7 +343,7 @@ err_:
 	End Sub
 
 
-	Public Sub menconn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Public Sub menconn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menconn.Click
 		' open database dialog
 		dbamdi.database_connect(Nothing, False, False)
 

@@ -182,17 +182,17 @@ opttabid_err:
         format_tabname = tab.formatted_name
     End Function
 
-    Private Sub pictgui_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub pictgui_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles pictgui.Click
         On Error Resume Next
         reset_selected_cols()
     End Sub
 
-    Private Sub pictgui_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub pictgui_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles pictgui.DoubleClick
         newtab_querytabnum = querytabnum
         add_table("I", True)
     End Sub
 
-    Private Sub pictgui_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub pictgui_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles pictgui.MouseMove
         Dim lc As Boolean
         ' True only when no mouse button is held during the move.
         lc = eventArgs.Button = MouseButtons.None
@@ -499,7 +499,7 @@ getpks_err:
         err_msg_simple("getpks", Err.Description, "")
     End Sub
 
-    Private Sub tvopt_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As TreeNodeMouseClickEventArgs)
+    Private Sub tvopt_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As TreeNodeMouseClickEventArgs) Handles tvopt.NodeMouseClick
         Dim node As TreeNode = eventArgs.Node
         tvopt_clicked(node)
     End Sub

@@ -142,13 +142,13 @@ err:
 
     End Sub
 
-    Private Sub ts_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub ts_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ts.ItemClicked
   
         toolbar_item_clicked(e.ClickedItem.Name)
 
     End Sub
 
-    Private Sub pictgui_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pictgui_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pictgui.MouseUp
         ' Releasing the mouse ends any join drag that is in progress.
         If sql_startjoin_form IsNot Nothing Then
             reset_doing_join()
@@ -156,12 +156,12 @@ err:
 
     End Sub
 
-    Private Sub pictgui_Paint1(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub pictgui_Paint1(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pictgui.Paint
         Me.do_repaint()
 
     End Sub
 
-    Private Sub xgtabs_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgtabs_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgtabs.CurrentRowChanged
         On Error GoTo err
 
         ' The button is disabled first, so it stays disabled when the grid is empty or the current
@@ -189,12 +189,12 @@ err:
 
     End Sub
 
-    Private Sub xgtabs_DataRowsChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgtabs_DataRowsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgtabs.DataRowsChanged
 
     End Sub
 
 
-    Private Sub xgjoins_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgjoins_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgjoins.CurrentCellChanged
         On Error Resume Next
 
         If xgjoins_loading Then Exit Sub
@@ -208,7 +208,7 @@ err:
 
 
 
-    Private Sub xgjoins_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgjoins_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgjoins.CurrentRowChanged
         On Error Resume Next
         ' The selection is cleared first, so a row without a QJoin tag leaves no join selected.
         selectedjoin = Nothing
@@ -219,14 +219,14 @@ err:
 
     End Sub
 
-    Private Sub xgjoins_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub xgjoins_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xgjoins.MouseDoubleClick
         On Error Resume Next
 
         commodjoin_Click(sender, e)
 
     End Sub
 
-    Private Sub xgjoin_drt_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgjoin_drt_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgjoin_drt.CellValueChanged
         On Error GoTo err
         If QB Is Nothing Or xgjoins_loading Then Exit Sub
 
@@ -292,7 +292,7 @@ err:
 
     End Sub
 
-    Private Sub xgcols_drt_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgcols_drt_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgcols_drt.CellValueChanged
         On Error GoTo err
         If xgcols_loading Or xgcols.CurrentRow Is Nothing Then Exit Sub
 
@@ -372,11 +372,11 @@ err:
 
     End Sub
 
-    Private Sub xgcols_drt_EditEnded(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgcols_drt_EditEnded(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgcols_drt.EditEnded
 
     End Sub
 
-    Private Sub xgcols_drt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub xgcols_drt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles xgcols_drt.KeyDown
         On Error GoTo err
         If xgcols.CurrentRow Is Nothing Then Exit Sub
         Dim qc As QCol = DirectCast(xgcols.CurrentRow.Tag, QCol)
@@ -418,26 +418,26 @@ err:
 
     End Sub
 
-    Private Sub xgcols_drt_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub xgcols_drt_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles xgcols_drt.MouseDown
 
     End Sub
 
-    Private Sub xgcols_drt_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgcols_drt_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgcols_drt.MouseEnter
 
     End Sub
 
-    Private Sub comcolup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comcolup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comcolup.Click
         col_move(True)
 
     End Sub
 
-    Private Sub comcoldown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comcoldown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comcoldown.Click
         col_move(False)
 
     End Sub
 
 
-    Private Sub xgtabs_drt_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgtabs_drt_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgtabs_drt.CellValueChanged
         On Error GoTo err
         If QB Is Nothing Or xgtabs_loading Then Exit Sub
         Dim dr As Xceed.Grid.DataRow = DirectCast(sender, Xceed.Grid.DataRow)
@@ -460,7 +460,7 @@ err:
 
     End Sub
 
-    Private Sub chksumm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chksumm_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chksumm.CheckedChanged
         On Error Resume Next
         QB.GroupBy = chksumm.Checked
         ' Column 8, the group order, is shown only while grouping is on.
@@ -488,18 +488,18 @@ err:
 
     End Sub
 
-    Private Sub comwup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comwup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comwup.Click
         where_move(True)
 
     End Sub
 
-    Private Sub comwdown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub comwdown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comwdown.Click
         where_move(False)
 
     End Sub
 
 
-    Private Sub xgwhere_drt_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub xgwhere_drt_CellValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgwhere_drt.CellValueChanged
         On Error GoTo err
         If xgwhere_loading Or xgwhere.CurrentRow Is Nothing Then Exit Sub
         Dim dr As Xceed.Grid.DataRow = DirectCast(sender, Xceed.Grid.DataRow)
@@ -526,24 +526,24 @@ err:
 
     End Sub
 
-    Private Sub txtsqlheight_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtsqlheight_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsqlheight.TextChanged
         ' Val gives 0 for text that is not numeric, so such input stores 0.
         optsql_gui_height = CInt(Val(txtsqlheight.Text))
 
     End Sub
 
-    Private Sub txtsqlwidth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtsqlwidth_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtsqlwidth.TextChanged
         optsql_gui_width = CInt(Val(txtsqlwidth.Text))
 
     End Sub
 
 
-    Private Sub Panel1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub Panel1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Panel1.MouseMove
 
     End Sub
 
 
-    Private Sub statmsg_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub statmsg_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles statmsg.TextChanged
         set_toolstrip_color(statmsg)
 
         ' Every status message change recolours the strip and resizes the window.
@@ -624,7 +624,7 @@ err:
 
 
     End Sub
-    Private Sub tc_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub tc_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tc.MouseClick
 
         Dim mp As Point = e.Location
         ' guessed height and width of the close x

@@ -366,7 +366,7 @@ Public Class dbajobs
         Me.Close()
     End Sub
 
-    Private Sub tsref_Click(sender As Object, e As EventArgs)
+    Private Sub tsref_Click(sender As Object, e As EventArgs) Handles tsref.Click
 
     End Sub
     Private Sub tsJ_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles tsJ.ItemClicked

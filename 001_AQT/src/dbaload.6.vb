@@ -212,7 +212,7 @@ Partial Friend Class dbaload
 
     End Sub
 
-    Private Sub chkcreate_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkcreate_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkcreate.CheckStateChanged
         Dim chk As Boolean = chkcreate.Checked
         frmtab.Enabled = chk
         create_table_mode = chk
@@ -245,7 +245,7 @@ Partial Friend Class dbaload
 
         set_warning()
     End Sub
-    Private Sub chkdrop_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chkdrop_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkdrop.CheckStateChanged
         set_warning()
     End Sub
 
@@ -261,7 +261,7 @@ Partial Friend Class dbaload
         End Try
     End Sub
 
-    Private Sub chksametab1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chksametab1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksametab1.CheckStateChanged
         Try
             load_options.same_schema_name = chksametab1.CheckState = System.Windows.Forms.CheckState.Checked
             If load_options.same_schema_name Then
@@ -272,7 +272,7 @@ Partial Friend Class dbaload
             err_msg_simple("dbaload > chksametab1_CheckStateChanged: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub chksametab2_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub chksametab2_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chksametab2.CheckStateChanged
         Try
             load_options.same_name = chksametab2.CheckState = System.Windows.Forms.CheckState.Checked
             If load_options.same_name Then
@@ -333,11 +333,11 @@ Partial Friend Class dbaload
         End Try
     End Sub
 
-    Private Sub cmbmode_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbmode_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbmode.TextChanged
         set_warning()
     End Sub
 
-    Private Sub cmbmode_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbmode_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbmode.SelectedIndexChanged
         Try
 
 
@@ -354,7 +354,7 @@ Partial Friend Class dbaload
             err_msg_simple("dbaload > cmbmode_SelectedIndexChanged: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub cmbsheet_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbsheet_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbsheet.TextChanged
 
         _comview_1.Enabled = cmbsheet.Text <> ""
     End Sub
@@ -371,7 +371,7 @@ Partial Friend Class dbaload
     End Sub
 
 
-    Private Sub _cmbtable_0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _cmbtable_0_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbtable_0.SelectedIndexChanged
         Try
 
             change_table_name(0)
@@ -380,7 +380,7 @@ Partial Friend Class dbaload
             err_msg_simple("dbaload > _cmbtable_0_SelectedIndexChanged: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub _cmbtable_1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _cmbtable_1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbtable_1.SelectedIndexChanged
         Try
             change_table_name(1)
         Catch ex As Exception
@@ -388,7 +388,7 @@ Partial Friend Class dbaload
             err_msg_simple("dbaload > _cmbtable_1_SelectedIndexChanged: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub _cmbtable_0_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _cmbtable_0_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbtable_0.Leave
         Try
             change_table_name(0)
             table_name_changed = False
@@ -397,7 +397,7 @@ Partial Friend Class dbaload
             err_msg_simple("dbaload > _cmbtable_0_Leave: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub _cmbtable_1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _cmbtable_1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbtable_1.Leave
         Try
             change_table_name(1)
             table_name_changed = False
@@ -407,7 +407,7 @@ Partial Friend Class dbaload
         End Try
     End Sub
 
-    Private Sub comabort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comabort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comabort.Click
         ' The abort flag is set before AbortQuery so loops that poll it stop as well.
         abort = True
         AbortQuery(db, comabort.Tag)
@@ -430,11 +430,11 @@ Partial Friend Class dbaload
         End Try
     End Sub
 
-    Private Sub comexit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comexit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comexit.Click
         Me.Close()
     End Sub
 
-    Private Sub comkey_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub comkey_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comkey.Click
         ' A key lookup needs a target table, so an empty name stops here.
         If _cmbtable_0.Text = "" Then
             MsgBox("Specify a target table first")

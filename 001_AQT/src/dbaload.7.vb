@@ -142,7 +142,7 @@ Partial Friend Class dbaload
             Call err_msg_simple("dabload > comload_Click: ", ex.Message, "")
         End Try
 	End Sub
-	Private Sub comdef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub comdef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Comdef.Click
 		Dim source_row As Short
 		Dim def_value As String
 		Dim src_total As Short
@@ -211,17 +211,17 @@ Partial Friend Class dbaload
             Call err_msg_simple("dabload > comdef_Click: ", ex.Message, "")
         End Try
 	End Sub
-	Private Sub comrefresh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub comrefresh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comrefresh.Click
         change_table_name(0)
 	End Sub
-	Private Sub comreset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub comreset_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comreset.Click
 		' The mapping count is zeroed before the grid is rebuilt from the source columns.
 		mapping_items = 0
 		
 		Call load_xgsource_grid(num_source_cols, True)
 		Call source_setvalue_all()
 	End Sub
-	Private Sub comscript_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub comscript_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comscript.Click
 		Dim str As String
 		If scriptfile <> "" Then
 			' Up to 100000 is read, and the title notes the length when the text exceeds 49000

@@ -257,7 +257,7 @@ L0:
         set_warning()
     End Sub
 
-    Private Sub txtquery_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtquery_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtquery.Leave
         Try
             If load_options.querytext = txtquery.Text Then Exit Sub
             load_options.querytext = txtquery.Text
@@ -331,7 +331,7 @@ L0:
         set_warning()
     End Sub
 
-    Private Sub txtquery_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtquery_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtquery.TextChanged
         Try
             If load_options.querytext = txtquery.Text Then Exit Sub
             load_options.querytext = txtquery.Text
@@ -341,11 +341,11 @@ L0:
         End Try
     End Sub
 
-    Private Sub _comsel_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comsel_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comsel_1.Click
         comselClick(1)
     End Sub
 
-    Private Sub _comabove_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comabove_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comabove_0.Click
         'can only insert in source table - links to the NEXT row
         'hide the row number column -  drop down for mapping only so save effort
         'link to a cell on target
@@ -401,7 +401,7 @@ L0:
 L0:     err_msg_simple("comabove", Err.Description, "")
     End Sub
 
-    Private Sub _comabove_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comabove_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comabove_2.Click
         Try
             If xgSource.DataRows.Count < 1 Then Exit Sub
             If xgSource.CurrentRow Is Nothing Then Exit Sub
@@ -445,10 +445,10 @@ L0:     err_msg_simple("comabove", Err.Description, "")
 
     End Sub
 
-    Private Sub _comload_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comload_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comload_1.Click
         comload_Click(True)
     End Sub
-    Private Sub _comload_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comload_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comload_0.Click
         comload_Click(False)
     End Sub
 
@@ -548,7 +548,7 @@ L0:     err_msg_simple("comabove", Err.Description, "")
         redo_source_data = True
     End Sub
 
-    Private Sub _comssel_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comssel_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comssel_0.Click
         'select all rows click for selection level
         Dim r As DataRow
         Try
@@ -560,7 +560,7 @@ L0:     err_msg_simple("comabove", Err.Description, "")
         End Try
     End Sub
 
-    Private Sub _comssel_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub _comssel_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _comssel_1.Click
         'select all rows click for selection level
         Dim r As DataRow
         Try

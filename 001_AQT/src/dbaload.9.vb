@@ -132,7 +132,7 @@ Partial Friend Class dbaload
         End Try
     End Sub
 
-    Private Sub tvsource_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub tvsource_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvsource.AfterSelect
         'a node in the defined tree is clicked
         Call Set_tv_node_colors(e.Node, prevnode)
         Call nodeclick(e.Node.Name)
@@ -391,13 +391,13 @@ Partial Friend Class dbaload
         comseloutfile_Click(2)
     End Sub
 
-    Private Sub _optcommit_0_CheckedChanged(eventSender As System.Object, eventArgs As System.EventArgs)
+    Private Sub _optcommit_0_CheckedChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles _optcommit_0.CheckedChanged
         optcommit_CheckedChanged(_optcommit_0, 0)
     End Sub
-    Private Sub _optcommit_1_CheckedChanged(eventSender As System.Object, eventArgs As System.EventArgs)
+    Private Sub _optcommit_1_CheckedChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles _optcommit_1.CheckedChanged
         optcommit_CheckedChanged(_optcommit_1, 1)
     End Sub
-    Private Sub _optcommit_2_CheckedChanged(eventSender As System.Object, eventArgs As System.EventArgs)
+    Private Sub _optcommit_2_CheckedChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles _optcommit_2.CheckedChanged
         optcommit_CheckedChanged(_optcommit_2, 2)
     End Sub
     Private Sub _optdupstop_0_CheckedChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles _optdupstop_0.CheckedChanged
@@ -406,13 +406,13 @@ Partial Friend Class dbaload
     Private Sub _optdupstop_1_CheckedChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles _optdupstop_1.CheckedChanged
         optdupstop_CheckedChanged(_optdupstop_1, 1)
     End Sub
-    Private Sub _cmbdbs_0_TextChanged(eventSender As System.Object, eventArgs As System.EventArgs)
+    Private Sub _cmbdbs_0_TextChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles _cmbdbs_0.TextChanged
         cmbdbs_TextChanged(0)
     End Sub
-    Private Sub _cmbdbs_1_TextChanged(eventSender As System.Object, eventArgs As System.EventArgs)
+    Private Sub _cmbdbs_1_TextChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles _cmbdbs_1.TextChanged
         cmbdbs_TextChanged(1)
     End Sub
-    Private Sub _cmbdbs_2_TextChanged(eventSender As System.Object, eventArgs As System.EventArgs)
+    Private Sub _cmbdbs_2_TextChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles _cmbdbs_2.TextChanged
         cmbdbs_TextChanged(2)
     End Sub
 
@@ -486,7 +486,7 @@ Partial Friend Class dbaload
         ' when it is disabled.
         chktruncR.Enabled = chktrunc.Checked
     End Sub
-    Private Sub chkdrop_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkdrop_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkdrop.CheckedChanged
         Try
             ' Choosing drop always switches its warning on. Unchecking drop only disables the
             ' warning box and leaves its value as it was.

@@ -341,7 +341,7 @@ err_label:
             Call err_msg_simple("dbaload > nodeclick: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub dbaload_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub dbaload_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Call initialise_form(Me, False)
         mapping_items = 0
         Call window_setpos_simple(Me, 3, 20, "DataLoader", True, False, 0, 0, 0, 0, False)

@@ -394,7 +394,7 @@ ErrorHandler:
 		new_form.ShowDialog((Me))
 	End Sub
 	
-	Private Sub menpasteall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub menpasteall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpasteall.Click
 		'get the text from the clipboard
 		If Len(My.Computer.Clipboard.GetText) > 0 Then
 			' The editor is emptied first, so the paste replaces all the text.
@@ -434,13 +434,13 @@ ErrorHandler:
 		do_reconnect(db, statsql)
 	End Sub
 	
-	Private Sub menpastepos_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub menpastepos_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpastepos.Click
 		
 		ec.Paste()
 		
 	End Sub
 	
-	Private Sub mencut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mencut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencut.Click
 		ec.Cut()
 	End Sub
 	
@@ -705,7 +705,7 @@ ErrorHandler:
 		ec.WordWrap = wrapmode
 	End Sub
 	
-	Private Sub Picture1_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Picture1_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Picture1.Resize
 		resize_picture1()
 	End Sub
 End Class

@@ -178,7 +178,7 @@ L0:
         End If
         Exit Sub
     End Sub
-    Private Sub txttabid_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txttabid_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txttabid.DoubleClick
         txtdetail = txttabid.Text
         dbatxtdetail.ShowDialog()
         txttabid.Text = txtdetail
@@ -186,7 +186,7 @@ L0:
     End Sub
 
     'This was originally written for dbadnl instead of dbasql, but was not active, turn on here if get working.
-    Private Sub txttabid_MouseMove(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub txttabid_MouseMove(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txttabid.MouseMove
 
         ' This converts .NET flags to small numbers by integer division. MouseButtons.Left
         ' (&H100000) gives 1 and Right (&H200000) gives 2. Keys.Shift (&H10000) gives 1, Control

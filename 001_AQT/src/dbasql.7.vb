@@ -477,10 +477,10 @@ resize_ss_err:
     End Sub
 
 
-    Private Sub chkcomma_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub chkcomma_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chkcomma.MouseMove
         Label2.Text = "Add a comma after every column"
     End Sub
-    Private Sub chktabid_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub chktabid_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles chktabid.MouseMove
         Label2.Text = "Add table-id with column name"
     End Sub
     Private Sub comabort_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comabort.Click
@@ -492,7 +492,7 @@ resize_ss_err:
         lstvaltype = "C"
         build_constants_listbox(db, lstval, ctype_Renamed, False)
     End Sub
-    Private Sub comconsts_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub comconsts_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles comconsts.MouseMove
         If Not dbtrans Then Label2.Text = "Get constants of type " & ctype_Renamed
     End Sub
 
@@ -565,7 +565,7 @@ comret_click_err:
         End Try
     End Sub
 
-    Private Sub comrunnew_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub comrunnew_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles comrunnew.MouseMove
         If Not dbtrans Then Label2.Text = "You can also run your SQL by hitting F5"
     End Sub
 

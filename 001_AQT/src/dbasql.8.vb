@@ -725,7 +725,7 @@ err_set1:
         End If
 
     End Sub
-    Private Sub lstcol_MouseDown(eventSender As Object, eventArgs As MouseEventArgs)
+    Private Sub lstcol_MouseDown(eventSender As Object, eventArgs As MouseEventArgs) Handles lstcol.MouseDown
 
     End Sub
 
@@ -761,7 +761,7 @@ err_set1:
 
     End Sub
 
-    Private Sub lstcol_MouseMove(eventSender As Object, eventArgs As MouseEventArgs)
+    Private Sub lstcol_MouseMove(eventSender As Object, eventArgs As MouseEventArgs) Handles lstcol.MouseMove
 
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
         Dim keybstate As Short = CShort(System.Windows.Forms.Control.ModifierKeys \ &H10000)
@@ -808,14 +808,14 @@ err_set1:
         If Len(statsql.Text) = 0 Then statsql.Text = "Note: use File>Edit Keywords to edit the listbox entries"
 
     End Sub
-    Private Sub lstop_MouseDown(eventSender As Object, eventArgs As MouseEventArgs)
+    Private Sub lstop_MouseDown(eventSender As Object, eventArgs As MouseEventArgs) Handles lstop.MouseDown
 
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
         Dim keybstate As Short = CShort(System.Windows.Forms.Control.ModifierKeys \ &H10000)
 
 
     End Sub
-    Private Sub lstop_MouseMove(eventSender As Object, eventArgs As MouseEventArgs)
+    Private Sub lstop_MouseMove(eventSender As Object, eventArgs As MouseEventArgs) Handles lstop.MouseMove
 
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
         Dim keybstate As Short = CShort(System.Windows.Forms.Control.ModifierKeys \ &H10000)
@@ -845,7 +845,7 @@ err_set1:
 
     End Sub
 
-    Private Sub lstsql_MouseDown(eventSender As Object, eventArgs As MouseEventArgs)
+    Private Sub lstsql_MouseDown(eventSender As Object, eventArgs As MouseEventArgs) Handles lstsql.MouseDown
 
         Dim Button As Short = CShort(eventArgs.Button \ &H100000)
         Dim keybstate As Short = CShort(System.Windows.Forms.Control.ModifierKeys \ &H10000)

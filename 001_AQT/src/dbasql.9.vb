@@ -14,7 +14,7 @@ Partial Friend Class dbasql
 
 	' for grid
 
-	Private Sub lstsql_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub lstsql_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lstsql.MouseMove
 		Dim vbButton, vbShift As Short
 		vbButton = eventArgs.Button \ &H100000
 		vbShift = Control.ModifierKeys \ &H10000
@@ -97,7 +97,7 @@ Partial Friend Class dbasql
         ' lastinsert is cleared after each pasted value.
         lastinsert = ""
 	End Sub
-	Private Sub lstval_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub lstval_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lstval.MouseMove
 		If dbtrans = False Then
 			Label2.Text = "Click to add the value to your SQL"
 		End If
@@ -197,7 +197,7 @@ err_rtn:
 		dbaoptions.ShowDialog()
 	End Sub
 
-	Private Sub menclear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub menclear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menclear.Click
 		If check_file_save() Then
 			Exit Sub
 		End If
@@ -309,7 +309,7 @@ err_rtn:
 		err_msg_simple("Commit", Err.Description)
 	End Sub
 
-	Private Sub mencopysel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub mencopysel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencopysel.Click
         On Error GoTo err_rtn
         ' Where the copy comes from depends on focus: the grid if it last had focus, otherwise the
         ' editor.
