@@ -1,0 +1,2 @@
+Public Class AQTCfgOptions
+End Class

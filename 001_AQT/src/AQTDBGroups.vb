@@ -1,0 +1,2 @@
+Public Class AQTDBGroups
+End Class

@@ -1,0 +1,2 @@
+Public Class AQTDatabase
+End Class

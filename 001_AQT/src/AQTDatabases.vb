@@ -1,0 +1,2 @@
+Public Class AQTDatabases
+End Class

@@ -1,0 +1,2 @@
+Public Class AQTLoadOptionsMult
+End Class

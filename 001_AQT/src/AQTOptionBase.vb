@@ -1,0 +1,2 @@
+Public Class AQTOptionBase
+End Class

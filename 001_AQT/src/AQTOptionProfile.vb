@@ -1,0 +1,2 @@
+Public Class AQTOptionProfile
+End Class

@@ -1,0 +1,2 @@
+Public Class ddl_options
+End Class
