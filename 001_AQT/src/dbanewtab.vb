@@ -666,6 +666,28 @@ err_:
         End If
     End Sub
 
+    Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
+        'hands the selected table(s) back to the window that opened this one, through seltabs / seljoins and the dbanewtab_ values
+        get_selection_xg()
+        If seltabsnum = 0 And seljoins.Count = 0 Then
+            MsgBox("You have not selected a table")
+            Exit Sub
+        End If
+        sql_newtab_return = 1
+        If seltabsnum > 0 Then
+            dbanewtab_db = db
+            dbanewtab_dbname = newdbs
+            dbanewtab_schema = seltabs(1).Schema
+            dbanewtab_schema_id = seltabs(1).schema_id
+            dbanewtab_tname = seltabs(1).tabname
+            dbanewtab_tabname_id = seltabs(1).tabname_id
+            dbanewtab_tabname = seltabs(1).Name
+            dbanewtab_tabname_quoted = seltabs(1).tabname_quoted
+            dbanewtab_tablelist = get_tablelist()
+        End If
+        Me.Close()
+    End Sub
+
     Public Sub set_table_list(ByVal tablename As String)
         tables_already_in_query = New Collection
         tables_already_in_query.Add(tablename)
