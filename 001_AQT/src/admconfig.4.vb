@@ -204,7 +204,7 @@ L0:
         statmsg.Items(0).Text = "Flags are for: Properties,New,Alt,Redef"
     End Sub
 
-    Private Sub cmbotype_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbotype_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbotype.TextChanged
         On Error GoTo bad
         ' Pending edits are saved before objtype changes, while actionid still refers to the
         ' previous type's action.
@@ -245,14 +245,14 @@ bad:
         Module1.err_msg_simple("type_change", Err.Description, "")
     End Sub
 
-    Private Sub cmbotype_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbotype_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbotype.SelectedIndexChanged
         Try
             cmbotype_TextChanged(cmbotype, New System.EventArgs)
         Catch ex As Exception
             Module1.err_msg_simple("admconfig > cmbotype_SelectedIndexChanged: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub admconfig_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub admconfig_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
             initialise_form(Me, False)
             init_menubar(MainMenu1)
@@ -267,7 +267,7 @@ bad:
         End Try
     End Sub
 
-    Private Sub admconfig_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub admconfig_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             Dim Cancel As Boolean = eventArgs.Cancel
             Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
@@ -284,7 +284,7 @@ bad:
         End Try
     End Sub
 
-    Private Sub admconfig_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub admconfig_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' If somethingchanged is still set, the current action is written into the configuration
         ' here, even after No in the closing prompt.
         If somethingchanged Then

@@ -15,7 +15,7 @@ Partial Class admconfig
 
     Public WithEvents mencopy As System.Windows.Forms.ToolStripMenuItem
 
-    Private Sub mencopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mencopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencopy.Click
         'copy an action
         On Error GoTo errhandler
 
@@ -71,11 +71,11 @@ errhandler:
         Call err_msg_simple("mencopy", Err.Description, "")
     End Sub
 
-    Private Sub menexit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menexit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menexit.Click
         Me.Close()
     End Sub
 
-    Private Sub mengen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mengen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mengen.Click
         'save everything to admin file
         On Error GoTo errhandler
         ' Pending grid edits must be moved into the action objects before writing, or the files
@@ -97,7 +97,7 @@ errhandler:
         Call err_msg_simple("mengen", Err.Description, "")
     End Sub
 
-    Private Sub menreload_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub menreload_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menreload.Click
         Try
             ' Clearing the row raises CurrentRowChanged. display_action_details then saves pending
             ' edits and exits on the null row, so init starts with no current row.
@@ -110,7 +110,7 @@ errhandler:
         End Try
     End Sub
 
-    Private Sub mensaveas_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mensaveas_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensaveas.Click
         On Error GoTo errhandler
         Dim myfile As String
         If somethingchanged = True Then Call save_changes(actionid) 'clear pending changes
@@ -164,7 +164,7 @@ errhandler:
         'dont need to do anything here
     End Sub
 
-    Private Sub txtddl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtddl_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtddl.DoubleClick
         Try
             ' The text goes to the detail dialog through the shared txtdetail variable. ShowDialog
             ' is modal, so txtdetail holds the edited text when it returns.
@@ -176,7 +176,7 @@ errhandler:
         End Try
     End Sub
 
-    Private Sub txtddl_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtddl_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtddl.TextChanged
         Try
             Dim dr As Xceed.Grid.DataRow = xgddl.CurrentRow
             If dr Is Nothing = False Then
@@ -189,7 +189,7 @@ errhandler:
         End Try
     End Sub
 
-    Private Sub txtquery_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtquery_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtquery.DoubleClick
         Try
             txtdetail = txtquery.Text
             dbatxtdetail.ShowDialog()
@@ -199,7 +199,7 @@ errhandler:
         End Try
     End Sub
 
-    Private Sub txtquery_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtquery_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtquery.TextChanged
         Try
             Dim dr As Xceed.Grid.DataRow = xgquery.CurrentRow
             If dr Is Nothing = False Then
