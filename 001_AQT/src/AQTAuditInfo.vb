@@ -1,0 +1,2 @@
+Friend Class AQTAuditInfo
+End Class

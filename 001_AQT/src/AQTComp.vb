@@ -1,0 +1,4 @@
+Friend Class AQTComp
+End Class
+Friend Class AQTCompList
+End Class

@@ -1,0 +1,2 @@
+Friend Class AQTTimer
+End Class

@@ -1,0 +1,2 @@
+Friend Class AQTWindowInfo
+End Class

@@ -1,0 +1,2 @@
+Friend Class DiskCache
+End Class

@@ -1,0 +1,4 @@
+Friend Class ExSysQuery
+End Class
+Friend Class ExSysQueryCol
+End Class

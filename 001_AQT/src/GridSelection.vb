@@ -1,0 +1,2 @@
+Friend Class GridSelection
+End Class

@@ -1,0 +1,2 @@
+Friend Class ListViewColumnSorter
+End Class

@@ -1,0 +1,2 @@
+Friend Class SQLHANDLE
+End Class

@@ -1,0 +1,2 @@
+Friend Class aqt_batch_parms
+End Class

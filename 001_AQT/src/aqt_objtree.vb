@@ -1,0 +1,2 @@
+Friend Class aqt_objtree
+End Class

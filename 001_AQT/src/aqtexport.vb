@@ -1,0 +1,2 @@
+Friend Class aqtexport
+End Class

@@ -1,0 +1,4 @@
+Friend Class aqtline
+End Class
+Friend Class rowclass
+End Class

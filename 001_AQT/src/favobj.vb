@@ -1,0 +1,2 @@
+Friend Class favobj
+End Class

@@ -1,0 +1,4 @@
+Friend Class schemaobj
+End Class
+Friend Class schematab
+End Class
