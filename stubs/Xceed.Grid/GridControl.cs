@@ -1,0 +1,316 @@
+// Stand-in for the Xceed grid library: the grid control. It holds the columns and rows (the model the
+// program reads and writes) and shows them in a hosted DataGridView, where the user selects, sorts and edits.
+// Only the members the program calls.
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Windows.Forms;
+using Xceed.Grid.Collections;
+using Xceed.Grid.Editors;
+
+namespace Xceed.Grid
+{
+    public delegate void GroupAddedEventHandler(object sender, GroupAddedEventArgs e);
+
+    public partial class GridControl : UserControl, ISupportInitialize
+    {
+        readonly DataGridView view;
+        DataRow template;
+        Row currentRow;
+        Column currentColumn;
+        int initLevel;
+        bool dirty, posted, syncing, groupsDirty = true;
+        List<Row> shown = new List<Row>();
+        VisualGridElementStyleList rowStyles;
+        object firstShownRow;
+        int firstShownColumn = -1;
+
+        public GridControl()
+        {
+            Columns = new ColumnList(this);
+            DataRows = new DataRowList(this);
+            FixedHeaderRows = new RowList(this, null);
+            FixedFooterRows = new RowList(this, null);
+            HeaderRows = new RowList(this, null);
+            FooterRows = new RowList(this, null);
+            SortedColumns = new SortedColumnList(this);
+            SelectedRows = new SelectedRowList(this);
+            Groups = new GroupList();
+            GroupTemplates = new GroupList { grid = this };
+            RowSelectorPane = new RowSelectorPane { grid = this };
+            DataRowTemplate = new DataRow();
+            view = new DataGridView
+            {
+                Dock = DockStyle.Fill,
+                AllowUserToAddRows = false,
+                AllowUserToDeleteRows = false,
+                AllowUserToResizeRows = false,
+                AutoGenerateColumns = false,
+                SelectionMode = DataGridViewSelectionMode.FullRowSelect,
+                MultiSelect = true,
+                EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2,
+                BorderStyle = BorderStyle.None,
+                BackgroundColor = SystemColors.Window,
+                RowHeadersWidth = 20,
+                AllowDrop = true,
+            };
+            Controls.Add(view);
+            HookView();
+        }
+
+        // ---- the model ----
+        public ColumnList Columns { get; }
+        public DataRowList DataRows { get; }
+        public RowList FixedHeaderRows { get; }
+        public RowList FixedFooterRows { get; }
+        public RowList HeaderRows { get; }
+        public RowList FooterRows { get; }
+        public SortedColumnList SortedColumns { get; }
+        public SelectedRowList SelectedRows { get; }
+        public RowSelectorPane RowSelectorPane { get; }
+        public FixedColumnSplitter FixedColumnSplitter { get; } = new FixedColumnSplitter();
+        public GroupList GroupTemplates { get; }
+        GroupList groups;
+        public GroupList Groups { get { EnsureGroups(); return groups; } private set => groups = value; }
+
+        public DataRow DataRowTemplate
+        {
+            get => template;
+            set { template = value ?? new DataRow(); template.Attach(this); ElementChanged(true); }
+        }
+
+        public bool SingleClickEdit { get; set; }
+        public bool ReadOnly { get; set; }
+        public bool AllowCellNavigation { get; set; } = true;
+        public bool HideSelection { get; set; }
+        public bool OverrideUIStyle { get; set; }
+        public Xceed.UI.UIStyle UIStyle { get; set; }
+        public StringTrimming Trimming { get; set; }
+        public bool WordWrap { get; set; }
+        public HorizontalAlignment HorizontalAlignment { get; set; }
+        public VerticalAlignment VerticalAlignment { get; set; }
+        public ContentAlignment BackgroundImageAlignment { get; set; }
+        public System.Windows.Forms.SelectionMode SelectionMode { get; set; } = System.Windows.Forms.SelectionMode.MultiExtended;
+        public Color SelectionBackColor { get => view.DefaultCellStyle.SelectionBackColor; set => view.DefaultCellStyle.SelectionBackColor = value; }
+        public Color SelectionForeColor { get => view.DefaultCellStyle.SelectionForeColor; set => view.DefaultCellStyle.SelectionForeColor = value; }
+        public Color InactiveSelectionBackColor { get; set; }
+        public Color InactiveSelectionForeColor { get; set; }
+        public Color GridLineColor { get => view.GridColor; set => view.GridColor = value; }
+        GridScrollBars scrollBars = GridScrollBars.Both;
+        public GridScrollBars ScrollBars
+        {
+            get => scrollBars;
+            set
+            {
+                scrollBars = value;
+                var v = (int)value;
+                view.ScrollBars = v == 0 ? System.Windows.Forms.ScrollBars.None : (System.Windows.Forms.ScrollBars)(v >= 4 ? v - 3 : v);
+            }
+        }
+        public new bool Focused => base.Focused || view.Focused || (EditorControl != null && EditorControl.ContainsFocus);
+
+        public void BeginInit() => initLevel++;
+        public void EndInit() { if (--initLevel <= 0) { initLevel = 0; ElementChanged(true); } }
+
+        /// <summary>Empties the grid: its rows, columns, groups and selection.</summary>
+        public void Clear()
+        {
+            EndCellEdit(EditedCell, false);
+            DataRows.Clear();
+            Columns.Clear();
+            GroupTemplates.Clear();
+            SelectedRows.Clear();
+            SetCurrent(null, null);
+        }
+
+        /// <summary>The data rows in the order they are shown: grouped, then sorted on the sorted columns.</summary>
+        public ReadOnlyDataRowList GetSortedDataRows(bool recursive)
+        {
+            EnsureGroups();
+            if (groups.Count == 0) return new ReadOnlyDataRowList(SortedRows());
+            var l = new List<DataRow>();
+            foreach (Group g in groups) l.AddRange(g.GetSortedDataRows(true));
+            return new ReadOnlyDataRowList(l);
+        }
+
+        List<DataRow> SortedRows()
+        {
+            var l = new List<DataRow>(DataRows);
+            if (SortedColumns.Count == 0) return l;
+            var keys = new List<Column>(SortedColumns);
+            var pos = new Dictionary<DataRow, int>();
+            for (int i = 0; i < l.Count; i++) pos[l[i]] = i;
+            l.Sort((a, b) =>
+            {
+                foreach (var c in keys)
+                {
+                    int r = SummaryCell.Comparer.Compare(a.Cells[c]?.Value, b.Cells[c]?.Value);
+                    if (r != 0) return c.SortDirection == SortDirection.Descending ? -r : r;
+                }
+                return pos[a].CompareTo(pos[b]);
+            });
+            return l;
+        }
+
+        // Groups the rows on the group templates' columns; groups already made keep their rows, footers and state.
+        void EnsureGroups()
+        {
+            if (!groupsDirty) return;
+            groupsDirty = false;
+            var old = new Dictionary<string, Group>();
+            CollectGroups(groups, "", old);
+            var templates = new List<Group>(GroupTemplates);
+            var built = new List<Group>();
+            var added = new List<Group>();
+            if (templates.Count > 0) Partition(SortedRows(), templates, 0, null, "", old, built, added);
+            groups.items.Clear();
+            groups.items.AddRange(built);
+            foreach (var g in added) GroupAdded?.Invoke(this, new GroupAddedEventArgs(g));
+            if (templates.Count > 0 || old.Count > 0) GroupingUpdated?.Invoke(this, EventArgs.Empty);
+        }
+        static void CollectGroups(GroupList list, string path, Dictionary<string, Group> into)
+        {
+            foreach (Group g in list) { var p = path + "\u0001" + Convert.ToString(g.Key); into[p] = g; CollectGroups(g.groups, p, into); }
+        }
+        void Partition(List<DataRow> rows, List<Group> templates, int level, Group parent, string path, Dictionary<string, Group> old, List<Group> into, List<Group> added)
+        {
+            var t = templates[level];
+            var col = Columns[t.GroupBy];
+            var byKey = new Dictionary<string, List<DataRow>>();
+            var keys = new List<object>();
+            foreach (var r in rows)
+            {
+                var k = col == null ? null : r.Cells[col]?.Value;
+                var ks = Convert.ToString(k);
+                if (!byKey.TryGetValue(ks, out var l)) { byKey[ks] = l = new List<DataRow>(); keys.Add(k); }
+                l.Add(r);
+            }
+            keys.Sort(SummaryCell.Comparer.Compare);
+            if (col != null && col.SortDirection == SortDirection.Descending) keys.Reverse();
+            foreach (var k in keys)
+            {
+                var p = path + "\u0001" + Convert.ToString(k);
+                if (!old.TryGetValue(p, out var g))
+                {
+                    g = t.CloneTemplate();
+                    g.HeaderRows.Add(new GroupManagerRow());
+                    added.Add(g);
+                }
+                g.grid = this;
+                g.HeaderRows.Attach(this);
+                g.FooterRows.Attach(this);
+                g.groups.grid = null;
+                g.Key = k; g.Title = col?.Title ?? t.GroupBy; g.Level = level; g.parent = parent;
+                g.rows.Clear(); g.groups.items.Clear();
+                var members = byKey[Convert.ToString(k)];
+                if (level + 1 < templates.Count) Partition(members, templates, level + 1, g, p, old, g.groups.items, added);
+                else { g.rows.AddRange(members); foreach (var r in members) r.parentGroup = g; }
+                into.Add(g);
+            }
+        }
+
+        // ---- current row, cell and column ----
+        public Row CurrentRow { get => currentRow; set => SetCurrent(value, currentColumn); }
+        public Column CurrentColumn { get => currentColumn; set => SetCurrent(currentRow, value); }
+        public Cell CurrentCell
+        {
+            get => (currentRow as CellRow)?.Cells[currentColumn];
+            set { if (value == null) SetCurrent(currentRow, null); else SetCurrent(value.ParentRow, value.ParentColumn); }
+        }
+
+        internal void SetCurrent(Row row, Column col)
+        {
+            if (row != null && col == null && row is CellRow) col = Columns.GetColumnAtDisplayableIndex(0);
+            if (row == currentRow && col == currentColumn) return;
+            if (EditedCell != null) EndCellEdit(EditedCell, true);
+            bool rowChanged = row != currentRow, colChanged = col != currentColumn;
+            currentRow = row;
+            currentColumn = col;
+            if (!syncing) SyncCurrent();
+            if (rowChanged) CurrentRowChanged?.Invoke(this, EventArgs.Empty);
+            if (colChanged) CurrentColumnChanged?.Invoke(this, EventArgs.Empty);
+            CurrentCellChanged?.Invoke(this, EventArgs.Empty);
+        }
+
+        internal void RowRemoved(Row row)
+        {
+            if (EditedCell?.ParentRow == row) EndCellEdit(EditedCell, false);
+            SelectedRows.Remove(row);
+            if (currentRow == row) SetCurrent(null, currentColumn);
+        }
+
+        // ---- notifications from the model ----
+        internal void DataRowsChangedBy()
+        {
+            groupsDirty = true;
+            ElementChanged(true);
+            DataRowsChanged?.Invoke(this, EventArgs.Empty);
+        }
+        internal void SortingChanged()
+        {
+            groupsDirty = true;
+            ElementChanged(true);
+            SortedColumnsChanged?.Invoke(this, EventArgs.Empty);
+            Sorted?.Invoke(this, EventArgs.Empty);
+        }
+        internal void SelectionChangedBy()
+        {
+            if (!syncing) SyncSelection();
+            SelectedRowsChanged?.Invoke(this, EventArgs.Empty);
+        }
+        internal void ElementChanged(bool layout)
+        {
+            dirty = true;
+            if (posted || initLevel > 0 || !IsHandleCreated || syncing) return;
+            posted = true;
+            BeginInvoke((MethodInvoker)SyncNow);
+        }
+        internal void TemplatesChanged() { groupsDirty = true; ElementChanged(true); }
+
+        /// <summary>Applies the style sheet's data row styles to the data rows in turn.</summary>
+        public void ApplyStyleSheet(StyleSheet styleSheet)
+        {
+            rowStyles = styleSheet?.DataRows;
+            ElementChanged(false);
+        }
+
+        // ---- events ----
+        public event EventHandler CurrentRowChanged;
+        public event EventHandler CurrentCellChanged;
+        public event EventHandler CurrentColumnChanged;
+        public event EventHandler SelectedRowsChanged;
+        public event EventHandler SortedColumnsChanged;
+        public event EventHandler Sorted;
+        public event EventHandler DataRowsChanged;
+        public event EventHandler FirstVisibleRowChanged;
+        public event EventHandler FirstVisibleColumnChanged;
+        public event GroupAddedEventHandler GroupAdded;
+        public event EventHandler GroupingUpdated;
+    }
+
+    public class StyleSheet
+    {
+        public VisualGridElementStyleList DataRows { get; } = new VisualGridElementStyleList();
+        /// <summary>A style sheet saved by Save: one data row back color a line, as #AARRGGBB.</summary>
+        public static StyleSheet Load(string fileName)
+        {
+            var s = new StyleSheet();
+            foreach (var line in System.IO.File.ReadAllLines(fileName))
+                if (line.Trim().Length > 0) s.DataRows.Add(new VisualGridElementStyle { BackColor = ColorTranslator.FromHtml(line.Trim()) });
+            return s;
+        }
+    }
+
+    public class VisualGridElementStyle
+    {
+        public Color BackColor { get; set; }
+        public Color ForeColor { get; set; }
+        public Font Font { get; set; }
+    }
+
+    public static class Licenser
+    {
+        public static string LicenseKey { get; set; }
+    }
+}

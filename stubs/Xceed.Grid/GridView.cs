@@ -1,0 +1,488 @@
+// Stand-in for the Xceed grid library: how the GridControl shows its model in the hosted DataGridView,
+// and how the user's clicks, keys, sorting and edits there come back as the grid's events.
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Globalization;
+using System.Windows.Forms;
+using Xceed.Grid.Editors;
+
+namespace Xceed.Grid
+{
+    public partial class GridControl
+    {
+        internal Cell EditedCell { get; private set; }
+        internal Control EditorControl { get; private set; }
+        Cell hoverCell;
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            dirty = true;
+            SyncNow();
+        }
+
+        void SyncNow()
+        {
+            posted = false;
+            if (!dirty || syncing) return;
+            if (view.IsCurrentCellInEditMode || EditorControl != null) return;   // synced when the edit ends
+            dirty = false;
+            syncing = true;
+            try { Sync(); }
+            finally { syncing = false; }
+        }
+
+        // The whole model into the view: columns, then the rows in the order they are shown.
+        void Sync()
+        {
+            EnsureGroups();
+            // columns: one view column a model column, in the model's order, shown in its display order
+            var cols = new List<Column>(Columns);
+            bool same = view.Columns.Count == cols.Count;
+            for (int i = 0; same && i < cols.Count; i++) same = view.Columns[i].Tag == cols[i];
+            if (!same)
+            {
+                view.Rows.Clear();
+                view.Columns.Clear();
+                foreach (var c in cols)
+                    view.Columns.Add(new DataGridViewTextBoxColumn { Tag = c, SortMode = DataGridViewColumnSortMode.Programmatic });
+            }
+            var order = Columns.ShownOrder;
+            ColumnManagerRow header = null;
+            foreach (Row r in FixedHeaderRows) if (r is ColumnManagerRow cm && cm.Visible && header == null) header = cm;
+            foreach (Row r in HeaderRows) if (r is ColumnManagerRow cm && cm.Visible && header == null) header = cm;
+            for (int i = 0; i < cols.Count; i++)
+            {
+                var c = cols[i]; var vc = view.Columns[i];
+                vc.HeaderText = c.Title;
+                vc.Visible = c.Visible;
+                vc.Width = Math.Max(2, c.Width);
+                vc.DisplayIndex = Math.Max(0, order.IndexOf(c));
+                vc.Frozen = c.Fixed && FixedColumnSplitter.Visible;
+                vc.HeaderCell.SortGlyphDirection = c.SortDirection == SortDirection.Ascending ? SortOrder.Ascending : c.SortDirection == SortDirection.Descending ? SortOrder.Descending : SortOrder.None;
+                if (!c.OwnBackColor.IsEmpty) vc.DefaultCellStyle.BackColor = c.OwnBackColor;
+                if (!c.OwnForeColor.IsEmpty) vc.DefaultCellStyle.ForeColor = c.OwnForeColor;
+                if (c.OwnFont != null) vc.DefaultCellStyle.Font = c.OwnFont;
+            }
+            view.ColumnHeadersVisible = header != null;
+            if (header != null)
+            {
+                if (header.OwnFont != null) view.ColumnHeadersDefaultCellStyle.Font = header.OwnFont;
+                view.AllowUserToResizeColumns = header.AllowColumnResize;
+                view.AllowUserToOrderColumns = header.AllowColumnReorder;
+            }
+            view.RowHeadersVisible = RowSelectorPane.Visible;
+            view.RowHeadersWidth = Math.Max(4, RowSelectorPane.Width);
+            view.DefaultCellStyle.WrapMode = WordWrap ? DataGridViewTriState.True : DataGridViewTriState.False;
+
+            shown = ShownRows();
+            if (cols.Count == 0) shown.Clear();
+            if (view.Rows.Count != shown.Count)
+            {
+                view.Rows.Clear();
+                if (shown.Count > 0) view.Rows.Add(shown.Count);
+            }
+            int dataIndex = 0;
+            for (int i = 0; i < shown.Count; i++) FillRow(view.Rows[i], shown[i], cols, shown[i] is DataRow ? dataIndex++ : -1);
+            SyncCurrent();
+            SyncSelection();
+        }
+
+        // Fixed header rows, header rows, then the data rows (grouped under their group rows), footer rows, fixed footer rows.
+        List<Row> ShownRows()
+        {
+            var l = new List<Row>();
+            foreach (Row r in FixedHeaderRows) if (r.Visible && !(r is ColumnManagerRow) && !(r is GroupByRow && GroupTemplates.Count == 0)) l.Add(r);
+            foreach (Row r in HeaderRows) if (r.Visible && !(r is ColumnManagerRow)) l.Add(r);
+            if (groups.Count == 0)
+                foreach (var r in SortedRows()) { if (r.Visible) l.Add(r); }
+            else
+                foreach (Group g in groups) AddGroup(l, g);
+            foreach (Row r in FooterRows) if (r.Visible) l.Add(r);
+            foreach (Row r in FixedFooterRows) if (r.Visible) l.Add(r);
+            return l;
+        }
+        static void AddGroup(List<Row> l, Group g)
+        {
+            foreach (Row r in g.HeaderRows) if (r.Visible) l.Add(r);
+            if (!g.Collapsed)
+            {
+                foreach (var r in g.rows) if (r.Visible) l.Add(r);
+                foreach (Group s in g.groups) AddGroup(l, s);
+            }
+            foreach (Row r in g.FooterRows) if (r.Visible && (!g.Collapsed || r.VisibleWhenCollapsed)) l.Add(r);
+        }
+
+        void FillRow(DataGridViewRow vr, Row row, List<Column> cols, int dataIndex)
+        {
+            vr.Tag = row;
+            var rowBack = row.BackColor;
+            if (rowBack.IsEmpty && dataIndex >= 0 && rowStyles != null && rowStyles.Count > 0) rowBack = rowStyles[dataIndex % rowStyles.Count].BackColor;
+            if (row.Height > 0) vr.Height = Math.Max(2, row.Height);
+            var cellRow = row as CellRow;
+            bool editable = row is DataRow || row is InsertionRow || row is FilterRow;
+            string text = row.DisplayText;
+            var first = Columns.GetColumnAtDisplayableIndex(0);
+            for (int j = 0; j < cols.Count; j++)
+            {
+                var vc = vr.Cells[j];
+                Cell cell = cellRow != null && !(row is GroupManagerRow) ? cellRow.Cells[cols[j]] : null;
+                if (cell != null)
+                {
+                    vc.Value = cell.GetDisplayText();
+                    vc.ReadOnly = !editable || cell.ReadOnly;
+                    var b = cell.OwnBackColor.IsEmpty ? rowBack : cell.OwnBackColor;
+                    vc.Style.BackColor = b;
+                    vc.Style.ForeColor = cell.OwnForeColor.IsEmpty ? row.ForeColor : cell.OwnForeColor;
+                    vc.Style.Font = cell.OwnFont ?? row.OwnFont;
+                }
+                else
+                {
+                    vc.Value = cols[j] == first ? text ?? "" : "";
+                    vc.ReadOnly = true;
+                    vc.Style.BackColor = rowBack.IsEmpty && !(row is DataRow) ? SystemColors.Control : rowBack;
+                    vc.Style.ForeColor = row.ForeColor;
+                    vc.Style.Font = row.OwnFont;
+                }
+            }
+        }
+
+        void SyncCurrent()
+        {
+            if (!IsHandleCreated || dirty) return;
+            bool was = syncing; syncing = true;
+            try
+            {
+                int r = shown.IndexOf(currentRow);
+                int c = currentColumn != null ? Columns.IndexOf(currentColumn) : -1;
+                if (r < 0 || r >= view.Rows.Count) return;
+                if (c < 0 || !view.Columns[c].Visible) c = FirstVisibleViewColumn();
+                if (c >= 0 && (view.CurrentCell == null || view.CurrentCell.RowIndex != r || view.CurrentCell.ColumnIndex != c))
+                    view.CurrentCell = view.Rows[r].Cells[c];
+            }
+            catch (InvalidOperationException) { }
+            finally { syncing = was; }
+            SyncSelection();
+        }
+
+        int FirstVisibleViewColumn()
+        {
+            var c = Columns.GetColumnAtDisplayableIndex(0);
+            return c == null ? -1 : Columns.IndexOf(c);
+        }
+
+        void SyncSelection()
+        {
+            if (!IsHandleCreated || dirty) return;
+            bool was = syncing; syncing = true;
+            try
+            {
+                for (int i = 0; i < view.Rows.Count && i < shown.Count; i++)
+                {
+                    bool sel = SelectedRows.Contains(shown[i]);
+                    if (view.Rows[i].Selected != sel) view.Rows[i].Selected = sel;
+                }
+            }
+            finally { syncing = was; }
+        }
+
+        internal void BringIntoView(Row row, Cell cell)
+        {
+            if (dirty) SyncNow();
+            int r = shown.IndexOf(row);
+            if (r < 0 || !IsHandleCreated) return;
+            try
+            {
+                if (r < view.FirstDisplayedScrollingRowIndex || r >= view.FirstDisplayedScrollingRowIndex + view.DisplayedRowCount(false))
+                    view.FirstDisplayedScrollingRowIndex = r;
+            }
+            catch (InvalidOperationException) { }
+        }
+
+        // ---- what the view shows first ----
+        public Row FirstVisibleRow
+        {
+            get { if (dirty) SyncNow(); int i = view.FirstDisplayedScrollingRowIndex; return i >= 0 && i < shown.Count ? shown[i] : null; }
+            set { BringIntoView(value, null); int r = shown.IndexOf(value); if (r >= 0) try { view.FirstDisplayedScrollingRowIndex = r; } catch (InvalidOperationException) { } }
+        }
+        public Column FirstVisibleColumn
+        {
+            get { if (dirty) SyncNow(); int i = view.FirstDisplayedScrollingColumnIndex; return i >= 0 && i < Columns.Count ? Columns[i] : Columns.GetColumnAtDisplayableIndex(0); }
+            set { if (dirty) SyncNow(); int c = Columns.IndexOf(value); if (c >= 0 && c < view.Columns.Count && view.Columns[c].Visible) try { view.FirstDisplayedScrollingColumnIndex = c; } catch (InvalidOperationException) { } }
+        }
+
+        /// <summary>The element under a point of the grid: a cell, a row, a column header cell or the group-by row.</summary>
+        public VisualGridElement GetVisualGridElementAtPoint(Point point)
+        {
+            if (dirty) SyncNow();
+            var p = view.PointToClient(PointToScreen(point));
+            var hit = view.HitTest(p.X, p.Y);
+            return ElementAt(hit);
+        }
+        VisualGridElement ElementAt(DataGridView.HitTestInfo hit)
+        {
+            if (hit.Type == DataGridViewHitTestType.ColumnHeader && hit.ColumnIndex >= 0)
+            {
+                var cm = HeaderRow();
+                return (VisualGridElement)cm?.Cells[Columns[hit.ColumnIndex]] ?? cm;
+            }
+            if (hit.RowIndex < 0 || hit.RowIndex >= shown.Count) return null;
+            var row = shown[hit.RowIndex];
+            if (hit.Type == DataGridViewHitTestType.RowHeader) return row.RowSelector;
+            if (hit.ColumnIndex >= 0 && row is CellRow cr && !(row is GroupManagerRow)) return (VisualGridElement)cr.Cells[Columns[hit.ColumnIndex]] ?? row;
+            return row;
+        }
+        ColumnManagerRow HeaderRow()
+        {
+            foreach (Row r in FixedHeaderRows) if (r is ColumnManagerRow cm && cm.Visible) return cm;
+            foreach (Row r in HeaderRows) if (r is ColumnManagerRow cm && cm.Visible) return cm;
+            return null;
+        }
+
+        // ---- the view's events into the model and the grid's events ----
+        void HookView()
+        {
+            view.CurrentCellChanged += (s, e) =>
+            {
+                if (syncing || view.CurrentCell == null) return;
+                int r = view.CurrentCell.RowIndex, c = view.CurrentCell.ColumnIndex;
+                if (r < 0 || r >= shown.Count) return;
+                var row = shown[r];
+                if (!row.CanBeCurrent) return;
+                syncing = true;
+                try { SetCurrent(row, c >= 0 && c < Columns.Count ? Columns[c] : null); }
+                finally { syncing = false; }
+            };
+            view.SelectionChanged += (s, e) =>
+            {
+                if (syncing) return;
+                var l = new List<Row>();
+                foreach (DataGridViewRow vr in view.SelectedRows)
+                    if (vr.Tag is Row r && r.CanBeSelected && (r is DataRow || r is GroupManagerRow)) l.Insert(0, r);
+                syncing = true;
+                try { SelectedRows.Set(l); }
+                finally { syncing = false; }
+            };
+            view.ColumnHeaderMouseClick += (s, e) =>
+            {
+                if (e.Button != MouseButtons.Left || e.ColumnIndex < 0) return;
+                var cm = HeaderRow();
+                var col = Columns[e.ColumnIndex];
+                if (cm == null || !cm.AllowSort || !col.CanBeSorted) return;
+                var next = col.SortDirection == SortDirection.Ascending ? SortDirection.Descending : SortDirection.Ascending;
+                if ((ModifierKeys & Keys.Shift) == 0)
+                    foreach (var other in new List<Column>(SortedColumns)) if (other != col) SortedColumns.SetDirection(other, SortDirection.None);
+                SortedColumns.SetDirection(col, next);
+            };
+            view.ColumnWidthChanged += (s, e) => { if (!syncing && e.Column.Tag is Column c) c.Width = e.Column.Width; };
+            view.ColumnDisplayIndexChanged += (s, e) =>
+            {
+                if (syncing || !(e.Column.Tag is Column c)) return;
+                syncing = true;
+                try { Columns.MoveTo(c, e.Column.DisplayIndex); }
+                finally { syncing = false; }
+            };
+            view.Scroll += (s, e) =>
+            {
+                if (e.ScrollOrientation == ScrollOrientation.VerticalScroll)
+                {
+                    if (!Equals(firstShownRow, view.FirstDisplayedScrollingRowIndex)) { firstShownRow = view.FirstDisplayedScrollingRowIndex; FirstVisibleRowChanged?.Invoke(this, EventArgs.Empty); }
+                }
+                else if (firstShownColumn != view.FirstDisplayedScrollingColumnIndex) { firstShownColumn = view.FirstDisplayedScrollingColumnIndex; FirstVisibleColumnChanged?.Invoke(this, EventArgs.Empty); }
+            };
+            view.CellBeginEdit += (s, e) =>
+            {
+                if (syncing || e.RowIndex >= shown.Count) { e.Cancel = true; return; }
+                var cell = (shown[e.RowIndex] as CellRow)?.Cells[Columns[e.ColumnIndex]];
+                if (cell == null || cell.ReadOnly) { e.Cancel = true; return; }
+                if (cell.CellEditorManager != null && cell.CellEditorManager.TemplateControl != null)
+                {
+                    e.Cancel = true;
+                    BeginInvoke((MethodInvoker)(() => BeginCellEdit(cell)));
+                    return;
+                }
+                cell.ParentRow.BeginEdit();
+                if (!cell.ParentRow.IsBeingEdited) { e.Cancel = true; return; }
+                EditedCell = cell;
+            };
+            view.EditingControlShowing += (s, e) => EditorControl = null;
+            view.CellEndEdit += (s, e) =>
+            {
+                var cell = EditedCell;
+                EditedCell = null;
+                if (cell == null) return;
+                var text = Convert.ToString(view.Rows[e.RowIndex].Cells[e.ColumnIndex].Value);
+                Commit(cell, Parse(text, cell.ParentColumn));
+                BeginInvoke((MethodInvoker)SyncNow);
+            };
+            view.CellClick += (s, e) =>
+            {
+                if (e.RowIndex < 0 || e.RowIndex >= shown.Count) return;
+                var row = shown[e.RowIndex];
+                if (row is GroupManagerRow && row.ParentGroup != null) { row.ParentGroup.Collapsed = !row.ParentGroup.Collapsed; return; }
+                if (SingleClickEdit && e.ColumnIndex >= 0 && row is CellRow cr)
+                {
+                    var cell = cr.Cells[Columns[e.ColumnIndex]];
+                    if (cell != null && !cell.ReadOnly && (row is DataRow || row is InsertionRow)) BeginCellEdit(cell);
+                }
+            };
+            view.CellDoubleClick += (s, e) =>
+            {
+                if (e.RowIndex < 0 || e.RowIndex >= shown.Count || e.ColumnIndex < 0 || SingleClickEdit) return;
+                var cell = (shown[e.RowIndex] as CellRow)?.Cells[Columns[e.ColumnIndex]];
+                if (cell != null && !cell.ReadOnly && (cell.ParentRow is DataRow || cell.ParentRow is InsertionRow)) BeginCellEdit(cell);
+            };
+            view.RowPostPaint += (s, e) =>
+            {
+                if (e.RowIndex < 0 || e.RowIndex >= shown.Count || !view.RowHeadersVisible) return;
+                var row = shown[e.RowIndex];
+                var rect = new Rectangle(e.RowBounds.Left, e.RowBounds.Top, view.RowHeadersWidth, e.RowBounds.Height);
+                row.RowSelector.PaintForeground(new GridPaintEventArgs(e.Graphics, rect, row.RowSelector));
+            };
+
+            view.MouseDown += (s, e) => { Element(e.Location, "MouseDown", e, true); OnMouseDown(Translate(e)); };
+            view.MouseUp += (s, e) => { Element(e.Location, "MouseUp", e, true); OnMouseUp(Translate(e)); };
+            view.MouseMove += (s, e) =>
+            {
+                var el = ElementAt(view.HitTest(e.X, e.Y)) as Cell;
+                if (el != hoverCell)
+                {
+                    hoverCell?.Raise("MouseLeave", hoverCell, EventArgs.Empty);
+                    hoverCell = el;
+                    el?.Raise("MouseEnter", el, EventArgs.Empty);
+                    (el?.ParentRow)?.Raise("MouseEnter", el.ParentRow, EventArgs.Empty);
+                }
+                Element(e.Location, "MouseMove", e, false);
+                OnMouseMove(Translate(e));
+            };
+            view.MouseLeave += (s, e) => { hoverCell?.Raise("MouseLeave", hoverCell, EventArgs.Empty); hoverCell = null; OnMouseLeave(e); };
+            view.MouseEnter += (s, e) => OnMouseEnter(e);
+            view.MouseClick += (s, e) => { Element(e.Location, "Click", EventArgs.Empty, true); OnClick(e); OnMouseClick(Translate(e)); };
+            view.MouseDoubleClick += (s, e) => { Element(e.Location, "DoubleClick", EventArgs.Empty, true); OnDoubleClick(e); OnMouseDoubleClick(Translate(e)); };
+            view.KeyDown += (s, e) =>
+            {
+                currentRow?.Raise("KeyDown", currentRow, e);
+                if (!e.Handled) OnKeyDown(e);
+                if (!e.Handled && e.KeyCode == Keys.F2 && CurrentCell != null && CurrentCell.CellEditorManager?.TemplateControl != null) { BeginCellEdit(CurrentCell); e.Handled = true; }
+            };
+            view.KeyUp += (s, e) => OnKeyUp(e);
+            view.KeyPress += (s, e) => OnKeyPress(e);
+            view.GotFocus += (s, e) => OnGotFocus(e);
+            view.LostFocus += (s, e) => OnLostFocus(e);
+            view.DragEnter += (s, e) => OnDragEnter(e);
+            view.DragOver += (s, e) => OnDragOver(e);
+            view.DragDrop += (s, e) =>
+            {
+                var p = view.PointToClient(new Point(e.X, e.Y));
+                var el = ElementAt(view.HitTest(p.X, p.Y));
+                if (el is ColumnManagerCell cmc) cmc.ParentRow.Raise("DragDrop", cmc.ParentRow, e);
+                OnDragDrop(e);
+            };
+        }
+
+        MouseEventArgs Translate(MouseEventArgs e) => new MouseEventArgs(e.Button, e.Clicks, e.X + view.Left, e.Y + view.Top, e.Delta);
+
+        // Raises a mouse event on the cell under the point (sender the cell), then on its row (sender the row).
+        void Element(Point p, string name, EventArgs e, bool alsoRow)
+        {
+            var el = ElementAt(view.HitTest(p.X, p.Y));
+            if (el == null) return;
+            el.Raise(name, el, e);
+            if (!alsoRow) return;
+            Row row = (el as Cell)?.ParentRow ?? (el as RowSelector)?.Row;
+            if (el is ColumnManagerCell && row == null) row = HeaderRow();
+            row?.Raise(name, row, e);
+        }
+
+        static object Parse(string text, Column col)
+        {
+            var t = col?.DataType ?? typeof(string);
+            if (t == typeof(string) || t == typeof(object)) return text;
+            if (string.IsNullOrEmpty(text)) return null;
+            try { return Convert.ChangeType(text, Nullable.GetUnderlyingType(t) ?? t, CultureInfo.CurrentCulture); }
+            catch (FormatException) { return text; }
+            catch (InvalidCastException) { return text; }
+            catch (OverflowException) { return text; }
+        }
+
+        // Writes an edited value into its cell (after LeavingEdit) and ends the row's edit.
+        void Commit(Cell cell, object value)
+        {
+            if (cell.RaiseLeavingEdit(ref value))
+            {
+                var t = cell.ParentColumn?.DataType;
+                if (value is string s && s.Length > 0 && t != null && t != typeof(string) && t != typeof(object))
+                {
+                    value = Parse(s, cell.ParentColumn);
+                    if (value is string)
+                    {
+                        var ve = new RowValidationErrorEventArgs(new FormatException("'" + s + "' is not a valid " + t.Name));
+                        cell.ParentRow.Raise("ValidationError", cell.ParentRow, ve);
+                        if (ve.CancelEdit) { cell.ParentRow.CancelEdit(); return; }
+                    }
+                }
+                cell.Value = value;
+            }
+            cell.ParentRow.EndEdit();
+        }
+
+        // ---- editing with a cell's editor control (CellEditorManager) ----
+        internal void BeginCellEdit(Cell cell)
+        {
+            if (cell == null || cell.ReadOnly || EditedCell == cell) return;
+            if (EditedCell != null) EndCellEdit(EditedCell, true);
+            if (CurrentCell != cell) SetCurrent(cell.ParentRow, cell.ParentColumn);
+            var mgr = cell.CellEditorManager;
+            if (dirty) SyncNow();
+            int r = shown.IndexOf(cell.ParentRow), c = Columns.IndexOf(cell.ParentColumn);
+            if (mgr == null || mgr.TemplateControl == null)
+            {
+                if (r >= 0 && c >= 0 && IsHandleCreated)
+                {
+                    view.CurrentCell = view.Rows[r].Cells[c];
+                    view.BeginEdit(true);
+                }
+                return;
+            }
+            cell.ParentRow.BeginEdit();
+            if (!cell.ParentRow.IsBeingEdited) return;
+            var ctl = mgr.TemplateControl;
+            EditedCell = cell;
+            EditorControl = ctl;
+            mgr.SetControlValue(ctl, cell.Value);
+            if (r >= 0 && c >= 0 && IsHandleCreated)
+            {
+                var rect = view.GetCellDisplayRectangle(c, r, false);
+                rect.Offset(view.Location);
+                ctl.Bounds = rect;
+            }
+            if (ctl.Parent != this) Controls.Add(ctl);
+            mgr.RaiseActivating(cell, ctl);
+            ctl.Visible = true;
+            ctl.BringToFront();
+            ctl.Focus();
+            mgr.Hook(ctl, this);
+        }
+
+        internal void EndCellEdit(Cell cell, bool commit)
+        {
+            if (cell == null || EditedCell != cell) return;
+            if (EditorControl == null)
+            {
+                if (commit) view.EndEdit(); else view.CancelEdit();
+                if (view.IsCurrentCellInEditMode) view.EndEdit();
+                return;
+            }
+            var ctl = EditorControl;
+            var mgr = cell.CellEditorManager;
+            var value = mgr.GetControlValue(ctl);
+            EditorControl = null;
+            EditedCell = null;
+            mgr.RaiseDeactivating(cell, ctl);
+            ctl.Visible = false;
+            if (commit) Commit(cell, value); else cell.ParentRow.CancelEdit();
+            if (IsHandleCreated) { view.Focus(); BeginInvoke((MethodInvoker)SyncNow); }
+        }
+    }
+}

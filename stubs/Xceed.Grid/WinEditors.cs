@@ -1,0 +1,175 @@
+// Stand-in for the Xceed editors library (Xceed.Editors) and its look settings (Xceed.UI): a text box, a combo
+// box and a check box made of the standard Windows Forms controls. Only the members the program calls.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace Xceed.Editors
+{
+    public enum EnhancedBorderStyle { None, Flat, Raised, Sunken }
+
+    /// <summary>The text part of a WinTextBox or WinComboBox.</summary>
+    public class TextBoxArea : TextBox
+    {
+        public TextBoxArea() { BorderStyle = BorderStyle.None; }
+    }
+
+    public class WinTextBoxBase : UserControl
+    {
+        public WinTextBoxBase() { }
+    }
+
+    /// <summary>A text box: its TextBoxArea is its first child; controls the program adds sit at its right.</summary>
+    public class WinTextBox : WinTextBoxBase
+    {
+        readonly TextBoxArea area = new TextBoxArea { Dock = DockStyle.Fill };
+        ToolStripDropDown dropDown;
+
+        public WinTextBox() : this(EnhancedBorderStyle.Flat) { }
+        public WinTextBox(EnhancedBorderStyle borderStyle)
+        {
+            BorderStyle = borderStyle == EnhancedBorderStyle.None ? BorderStyle.None : BorderStyle.FixedSingle;
+            BackColor = SystemColors.Window;
+            Height = 20;
+            Controls.Add(area);
+            area.TextChanged += (s, e) => OnTextChanged(e);
+        }
+        public TextBoxArea TextBoxArea => area;
+        public override string Text { get => area.Text; set => area.Text = value; }
+
+        protected override void OnControlAdded(ControlEventArgs e)
+        {
+            base.OnControlAdded(e);
+            if (e.Control != area) e.Control.Dock = DockStyle.Right;
+        }
+
+        /// <summary>The control shown below the box by OpenDropDown.</summary>
+        public Control DropDownControl { get; set; }
+        public virtual void OpenDropDown()
+        {
+            if (DropDownControl == null || !IsHandleCreated) return;
+            if (dropDown == null)
+            {
+                dropDown = new ToolStripDropDown { AutoSize = false, Padding = Padding.Empty };
+                dropDown.Items.Add(new ToolStripControlHost(DropDownControl) { AutoSize = false, Margin = Padding.Empty, Padding = Padding.Empty });
+            }
+            var host = (ToolStripControlHost)dropDown.Items[0];
+            host.Size = new Size(Math.Max(Width, DropDownControl.Width), DropDownControl.Height);
+            dropDown.Size = host.Size;
+            dropDown.Show(this, new Point(0, Height));
+        }
+        public void CloseDropDown() => dropDown?.Close();
+    }
+
+    /// <summary>A WinTextBox with a list of items shown by its drop-down button.</summary>
+    public class WinComboBox : WinTextBox
+    {
+        readonly ListBox list = new ListBox { IntegralHeight = false, BorderStyle = BorderStyle.FixedSingle };
+        readonly Button button = new Button { Text = "▼", Width = 18, FlatStyle = FlatStyle.Flat, TabStop = false };
+        bool allowFreeText = true;
+        object selected;
+
+        public WinComboBox() : this(EnhancedBorderStyle.Flat) { }
+        public WinComboBox(EnhancedBorderStyle borderStyle) : base(borderStyle)
+        {
+            Items = new ItemList(this);
+            Controls.Add(button);
+            DropDownControl = list;
+            button.Click += (s, e) => OpenDropDown();
+            list.Click += (s, e) => Pick(list.SelectedIndex);
+            list.KeyDown += (s, e) => { if (e.KeyCode == Keys.Enter) Pick(list.SelectedIndex); };
+            TextBoxArea.KeyDown += (s, e) => { if (e.KeyCode == Keys.Down && e.Alt) OpenDropDown(); };
+        }
+
+        public ItemList Items { get; }
+        public bool AllowFreeText { get => allowFreeText; set { allowFreeText = value; TextBoxArea.ReadOnly = !value; } }
+        public object SelectedItem
+        {
+            get => selected;
+            set { int i = Items.IndexOf(value); SelectedIndex = i; }
+        }
+        public int SelectedIndex
+        {
+            get => Items.IndexOf(selected);
+            set
+            {
+                var item = value >= 0 && value < Items.Count ? Items[value] : null;
+                if (Equals(item, selected)) return;
+                selected = item;
+                if (item != null) Text = ItemList.Display(item);
+                OnSelectedValueChanged(EventArgs.Empty);
+            }
+        }
+        public event EventHandler SelectedValueChanged;
+        public event EventHandler SelectedIndexChanged;
+        internal event EventHandler ItemPicked;
+        protected virtual void OnSelectedValueChanged(EventArgs e) { SelectedValueChanged?.Invoke(this, e); SelectedIndexChanged?.Invoke(this, e); }
+
+        public override void OpenDropDown()
+        {
+            list.Items.Clear();
+            foreach (var i in Items) list.Items.Add(ItemList.Display(i));
+            list.SelectedIndex = SelectedIndex;
+            list.Width = Width;
+            list.Height = Math.Min(12, Math.Max(1, list.Items.Count)) * list.ItemHeight + 4;
+            base.OpenDropDown();
+            list.Focus();
+        }
+        void Pick(int index)
+        {
+            CloseDropDown();
+            if (index < 0) return;
+            SelectedIndex = index;
+            Text = ItemList.Display(Items[index]);
+            ItemPicked?.Invoke(this, EventArgs.Empty);
+        }
+
+        /// <summary>The items: a value, or an array of values of which the first is shown.</summary>
+        public class ItemList : IEnumerable
+        {
+            readonly List<object> items = new List<object>();
+            readonly WinComboBox owner;
+            internal ItemList(WinComboBox owner) { this.owner = owner; }
+            public int Count => items.Count;
+            public object this[int index] => items[index];
+            public int Add(object item) { items.Add(item); return items.Count - 1; }
+            public void AddRange(object[] values) { foreach (var v in values) Add(v); }
+            public void Insert(int index, object item) => items.Insert(index, item);
+            public void Remove(object item) => items.Remove(item);
+            public void RemoveAt(int index) => items.RemoveAt(index);
+            public bool Contains(object item) => IndexOf(item) >= 0;
+            public int IndexOf(object item)
+            {
+                if (item == null) return -1;
+                int i = items.IndexOf(item);
+                if (i >= 0) return i;
+                var d = Display(item);
+                return items.FindIndex(x => Display(x) == d);
+            }
+            public void Clear() { items.Clear(); owner.selected = null; }
+            internal static string Display(object item) => item is object[] a ? (a.Length > 0 ? Convert.ToString(a[0]) : "") : Convert.ToString(item);
+            public IEnumerator GetEnumerator() => items.GetEnumerator();
+        }
+    }
+
+    public class WinCheckBox : CheckBox
+    {
+        public WinCheckBox() { BackColor = SystemColors.Window; CheckAlign = ContentAlignment.MiddleCenter; }
+    }
+}
+
+namespace Xceed.UI
+{
+    public enum UIStyle { System, WindowsClassic, WindowsXP, ResourceXP }
+
+    /// <summary>A gradient's colors; the stand-in keeps what is set.</summary>
+    public class GradientMap
+    {
+        public GradientMap() { }
+        public GradientMap(Color start, Color end) { StartColor = start; EndColor = end; }
+        public Color StartColor { get; set; }
+        public Color EndColor { get; set; }
+    }
+}
