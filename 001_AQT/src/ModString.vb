@@ -29,6 +29,20 @@ Module ModString
         End Function
     End Class
 
+    '--The folder of a file name, with its closing "\" ("" when it names none).
+    Public Function file_dir(ByVal f As String) As String
+        If f Is Nothing Then Return ""
+        Return Left(f, Math.Max(InStrRev(f, "\"), InStrRev(f, "/")))
+    End Function
+
+    '--A file name without its extension ("a\b.txt" gives "a\b").
+    Public Function file_name(ByVal f As String) As String
+        If f Is Nothing Then Return ""
+        Dim p As Integer = InStrRev(f, ".")
+        If p = 0 Or p < Math.Max(InStrRev(f, "\"), InStrRev(f, "/")) Then Return f
+        Return Left(f, p - 1)
+    End Function
+
     '--Yes/no settings are kept as "Y"/"N"; anything starting with Y (or "true", "1") is yes.
     Public Function is_yes(ByVal s As Object) As Boolean
         If s Is Nothing OrElse IsDBNull(s) Then Return False
