@@ -42,6 +42,8 @@ namespace Xceed.Grid
             set => readOnly = value;
         }
         public string ErrorDescription { get; set; } = "";
+        public System.Drawing.Image BackgroundImage { get; set; }
+        public System.Drawing.ContentAlignment BackgroundImageAlignment { get; set; } = System.Drawing.ContentAlignment.MiddleLeft;
         public void ResetErrorDescription() => ErrorDescription = "";
 
         public CellEditorManager CellEditorManager { get => editor ?? column?.CellEditorManager; set => editor = value; }

@@ -26,6 +26,7 @@ namespace Xceed.Grid
         public int Width { get => width; set { width = Math.Max(MinWidth, value); Changed(); } }
         public int MinWidth { get; set; }
         public string FormatSpecifier { get; set; } = "";
+        public void ResetFormatSpecifier() { FormatSpecifier = ""; Changed(); }
         public IFormatProvider FormatProvider { get; set; }
         public string NullText { get; set; } = "";
         public bool ReadOnly { get; set; }

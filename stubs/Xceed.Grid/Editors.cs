@@ -65,6 +65,7 @@ namespace Xceed.Grid.Editors
         {
             templateControl.ItemPicked += (s, e) => End(true);
         }
+        public WinComboBox.ItemList Items => ((WinComboBox)TemplateControl).Items;
         protected internal override object GetControlValue(Control control)
         {
             var c = (WinComboBox)control;

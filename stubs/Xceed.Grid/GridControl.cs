@@ -271,8 +271,39 @@ namespace Xceed.Grid
         /// <summary>Applies the style sheet's data row styles to the data rows in turn.</summary>
         public void ApplyStyleSheet(StyleSheet styleSheet)
         {
-            rowStyles = styleSheet?.DataRows;
+            if (styleSheet == null) return;
+            rowStyles = styleSheet.DataRows;
+            var g = styleSheet.Grid;
+            if (g.Font != null) Font = g.Font;
+            if (!g.BackColor.IsEmpty) view.BackgroundColor = g.BackColor;
+            if (!g.GridLineColor.IsEmpty) GridLineColor = g.GridLineColor;
+            var h = styleSheet.ColumnManagerRow;
+            if (h.Font != null) view.ColumnHeadersDefaultCellStyle.Font = h.Font;
+            if (!h.BackColor.IsEmpty) view.ColumnHeadersDefaultCellStyle.BackColor = h.BackColor;
+            if (!h.ForeColor.IsEmpty) view.ColumnHeadersDefaultCellStyle.ForeColor = h.ForeColor;
+            if (!styleSheet.RowSelectorPane.BackColor.IsEmpty) RowSelectorPane.BackColor = styleSheet.RowSelectorPane.BackColor;
+            insertionStyle = styleSheet.InsertionRow;
+            groupStyle = styleSheet.GroupManagerRow;
+            view.EnableHeadersVisualStyles = false;
             ElementChanged(false);
+        }
+        VisualGridElementStyle insertionStyle, groupStyle;
+
+        /// <summary>Scrolls the view all the way in a direction.</summary>
+        public void Scroll(ScrollDirection direction)
+        {
+            if (dirty) SyncNow();
+            try
+            {
+                switch (direction)
+                {
+                    case ScrollDirection.Left: { var c = FirstVisibleViewColumn(); if (c >= 0) view.FirstDisplayedScrollingColumnIndex = c; break; }
+                    case ScrollDirection.Up: if (view.Rows.Count > 0) view.FirstDisplayedScrollingRowIndex = 0; break;
+                    case ScrollDirection.Down: if (view.Rows.Count > 0) view.FirstDisplayedScrollingRowIndex = view.Rows.Count - 1; break;
+                    case ScrollDirection.Right: for (int i = view.Columns.Count - 1; i >= 0; i--) if (view.Columns[i].Visible) { view.FirstDisplayedScrollingColumnIndex = i; break; } break;
+                }
+            }
+            catch (InvalidOperationException) { }
         }
 
         // ---- events ----
@@ -287,26 +318,6 @@ namespace Xceed.Grid
         public event EventHandler FirstVisibleColumnChanged;
         public event GroupAddedEventHandler GroupAdded;
         public event EventHandler GroupingUpdated;
-    }
-
-    public class StyleSheet
-    {
-        public VisualGridElementStyleList DataRows { get; } = new VisualGridElementStyleList();
-        /// <summary>A style sheet saved by Save: one data row back color a line, as #AARRGGBB.</summary>
-        public static StyleSheet Load(string fileName)
-        {
-            var s = new StyleSheet();
-            foreach (var line in System.IO.File.ReadAllLines(fileName))
-                if (line.Trim().Length > 0) s.DataRows.Add(new VisualGridElementStyle { BackColor = ColorTranslator.FromHtml(line.Trim()) });
-            return s;
-        }
-    }
-
-    public class VisualGridElementStyle
-    {
-        public Color BackColor { get; set; }
-        public Color ForeColor { get; set; }
-        public Font Font { get; set; }
     }
 
     public static class Licenser

@@ -119,6 +119,8 @@ namespace Xceed.Grid
             vr.Tag = row;
             var rowBack = row.BackColor;
             if (rowBack.IsEmpty && dataIndex >= 0 && rowStyles != null && rowStyles.Count > 0) rowBack = rowStyles[dataIndex % rowStyles.Count].BackColor;
+            var sheet = row is InsertionRow ? insertionStyle : row is GroupManagerRow ? groupStyle : null;
+            if (rowBack.IsEmpty && sheet != null) rowBack = sheet.BackColor;
             if (row.Height > 0) vr.Height = Math.Max(2, row.Height);
             var cellRow = row as CellRow;
             bool editable = row is DataRow || row is InsertionRow || row is FilterRow;
@@ -332,6 +334,21 @@ namespace Xceed.Grid
                 if (e.RowIndex < 0 || e.RowIndex >= shown.Count || e.ColumnIndex < 0 || SingleClickEdit) return;
                 var cell = (shown[e.RowIndex] as CellRow)?.Cells[Columns[e.ColumnIndex]];
                 if (cell != null && !cell.ReadOnly && (cell.ParentRow is DataRow || cell.ParentRow is InsertionRow)) BeginCellEdit(cell);
+            };
+            // A cell's image is drawn at its alignment, and its text after it.
+            view.CellPainting += (s, e) =>
+            {
+                if (e.RowIndex < 0 || e.RowIndex >= shown.Count || e.ColumnIndex < 0) return;
+                var img = ((shown[e.RowIndex] as CellRow)?.Cells[Columns[e.ColumnIndex]])?.BackgroundImage;
+                if (img == null) return;
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.Background | DataGridViewPaintParts.Border | DataGridViewPaintParts.SelectionBackground);
+                var b = e.CellBounds;
+                int h = Math.Min(img.Height, b.Height - 2), w = img.Height > 0 ? img.Width * h / img.Height : 0;
+                e.Graphics.DrawImage(img, new Rectangle(b.Left + 2, b.Top + (b.Height - h) / 2, w, h));
+                var selected = (e.State & DataGridViewElementStates.Selected) != 0;
+                TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, new Rectangle(b.Left + w + 4, b.Top, b.Width - w - 4, b.Height),
+                    selected ? e.CellStyle.SelectionForeColor : e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter | TextFormatFlags.Left | TextFormatFlags.EndEllipsis);
+                e.Handled = true;
             };
             view.RowPostPaint += (s, e) =>
             {

@@ -18,13 +18,14 @@ namespace Xceed.Editors
 
     public class WinTextBoxBase : UserControl
     {
+        internal readonly TextBoxArea area = new TextBoxArea { Dock = DockStyle.Fill };
         public WinTextBoxBase() { }
+        public TextBoxArea TextBoxArea => area;
     }
 
     /// <summary>A text box: its TextBoxArea is its first child; controls the program adds sit at its right.</summary>
     public class WinTextBox : WinTextBoxBase
     {
-        readonly TextBoxArea area = new TextBoxArea { Dock = DockStyle.Fill };
         ToolStripDropDown dropDown;
 
         public WinTextBox() : this(EnhancedBorderStyle.Flat) { }
@@ -36,7 +37,6 @@ namespace Xceed.Editors
             Controls.Add(area);
             area.TextChanged += (s, e) => OnTextChanged(e);
         }
-        public TextBoxArea TextBoxArea => area;
         public override string Text { get => area.Text; set => area.Text = value; }
 
         protected override void OnControlAdded(ControlEventArgs e)
@@ -47,6 +47,7 @@ namespace Xceed.Editors
 
         /// <summary>The control shown below the box by OpenDropDown.</summary>
         public Control DropDownControl { get; set; }
+        public Size DropDownSize { get; set; }
         public virtual void OpenDropDown()
         {
             if (DropDownControl == null || !IsHandleCreated) return;
@@ -56,7 +57,7 @@ namespace Xceed.Editors
                 dropDown.Items.Add(new ToolStripControlHost(DropDownControl) { AutoSize = false, Margin = Padding.Empty, Padding = Padding.Empty });
             }
             var host = (ToolStripControlHost)dropDown.Items[0];
-            host.Size = new Size(Math.Max(Width, DropDownControl.Width), DropDownControl.Height);
+            host.Size = new Size(Math.Max(Math.Max(Width, DropDownSize.Width), DropDownControl.Width), Math.Max(DropDownSize.Height, DropDownControl.Height));
             dropDown.Size = host.Size;
             dropDown.Show(this, new Point(0, Height));
         }
@@ -162,14 +163,21 @@ namespace Xceed.Editors
 
 namespace Xceed.UI
 {
+    using System.Collections.Generic;
     public enum UIStyle { System, WindowsClassic, WindowsXP, ResourceXP }
 
-    /// <summary>A gradient's colors; the stand-in keeps what is set.</summary>
+    public enum GradientMode { Horizontal, Vertical }
+
+    /// <summary>A gradient's colors and direction; the stand-in keeps what is set.</summary>
     public class GradientMap
     {
-        public GradientMap() { }
-        public GradientMap(Color start, Color end) { StartColor = start; EndColor = end; }
-        public Color StartColor { get; set; }
-        public Color EndColor { get; set; }
+        public GradientMode GradientMode { get; set; }
+        public List<GradientStop> GradientStops { get; } = new List<GradientStop>();
+    }
+
+    public class GradientStop
+    {
+        public Color Color { get; set; }
+        public double Offset { get; set; }
     }
 }
