@@ -47,10 +47,20 @@ namespace Xceed.Chart
         public ImageExport ImageExport { get; }
         public PrintManager PrintManager { get; }
 
-        internal HitTestResult LastLayoutHit(int x, int y) => renderer.HitTest(x, y);
         private readonly ChartRenderer renderer = new ChartRenderer();
 
         public HitTestResult HitTest(int x, int y) => renderer.HitTest(x, y);
+
+        /// <summary>Shows the first chart's settings in a property grid, then redraws.</summary>
+        public void ShowEditor()
+        {
+            using (var f = new Form { Text = "Chart Editor", Width = 500, Height = 600, StartPosition = FormStartPosition.CenterParent })
+            {
+                f.Controls.Add(new PropertyGrid { Dock = DockStyle.Fill, SelectedObject = Charts.Count > 0 ? (object)Charts[0] : this });
+                f.ShowDialog(FindForm());
+            }
+            Invalidate();
+        }
 
         internal void Draw(Graphics g, Rectangle bounds) => renderer.Draw(this, g, bounds);
 

@@ -70,6 +70,11 @@ namespace Xceed.Chart
             if (chart == null) return;
             if (c.Legends.Count > 0 && c.Legends[0].Mode != LegendMode.None)
                 area = DrawLegend(g, c.Legends[0], chart, area);
+            if (chart.Width > 0 && chart.Width < 100 || chart.Height > 0 && chart.Height < 100)
+            {
+                float w = area.Width * Math.Max(10, Math.Min(100, chart.Width)) / 100, h = area.Height * Math.Max(10, Math.Min(100, chart.Height)) / 100;
+                area = new RectangleF(area.Left + (area.Width - w) / 2, area.Top + (area.Height - h) / 2, w, h);
+            }
             if (area.Width < 20 || area.Height < 20) return;
 
             PieSeries pie = chart.Series.OfType<PieSeries>().FirstOrDefault(s => s.Visible);
@@ -142,7 +147,8 @@ namespace Xceed.Chart
             double total = 0;
             for (int k = 0; k < s.Values.Count; k++) total += Math.Abs(s.Values.Number(k));
             string f = string.IsNullOrEmpty(format) ? "<value>" : format;
-            return f.Replace("<label>", label).Replace("<value>", v.ToString("G6"))
+            string size = s is BubbleSeries b && i < b.Sizes.Count ? b.Sizes.Number(i).ToString("G6") : "";
+            return f.Replace("<label>", label).Replace("<value>", v.ToString("G6")).Replace("<size>", size)
                     .Replace("<percent>", total == 0 ? "0%" : (Math.Abs(v) / total).ToString("P1"));
         }
 
@@ -153,7 +159,7 @@ namespace Xceed.Chart
             double total = 0;
             for (int i = 0; i < pie.Values.Count; i++) total += Math.Abs(pie.Values.Number(i));
             if (total <= 0) return;
-            float start = -90f;
+            float start = pie.BeginAngle - 90f;
             using (Pen border = pie.PieBorder.CreatePen())
             using (Brush tb = new SolidBrush(pie.DataLabels.Text.Color))
                 for (int i = 0; i < pie.Values.Count; i++)

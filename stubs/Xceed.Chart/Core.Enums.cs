@@ -3,8 +3,12 @@ namespace Xceed.Chart.Core
 {
     public enum StandardAxis { PrimaryY = 0, SecondaryY = 1, PrimaryX = 2, SecondaryX = 3, Depth = 4 }
     public enum SeriesType { Bar, Line, Area, Pie, Point, Bubble }
-    public enum AxisScaleMode { Dimension, Numeric, DateTime, Logarithmic, Linear }
-    public enum PredefinedTextLayout { Horizontal = 1, Vertical = 2, Rotated45 = 3, Rotated315 = 4, Stagger2T = 5, Stagger3T = 6 }
+    public enum AxisScaleMode { Dimension, Numeric, DateTime, Logarithmic, Linear, Automatic }
+    public enum AxisPredefinedPosition { Left = 0, Right = 1, Bottom = 2, Top = 3 }
+    public enum PieStyle { Pie, Torus, SmoothEdgePie }
+    public enum PieLabelMode { OutsideExtended, Outside, Inside }
+    public enum LightScheme { None, SoftTopLeft, SoftFrontal, SoftTopRight, ShinyTopLeft, ShinyFrontal, ShinyTopRight, MetallicLustre, NorthernLights }
+    public enum PredefinedTextLayout { Horizontal = 0, Vertical = 1, Rotated45 = 2, Rotated315 = 3, Stagger2T = 4, Stagger3T = 5, Normal = 6, Slanted = 7 }
     public enum ChartWallType { Floor = 0, Back = 1, SideLeft = 2, SideRight = 3, BackLeft = 4 }
     public enum MultiBarMode { Series, Clustered, Stacked, StackedPercent }
     public enum MultiAreaMode { Series, Stacked, StackedPercent }

@@ -84,20 +84,6 @@ namespace Xceed.Chart.Core
     /// <summary>Base of every series: its name, values, labels and how it is shown.</summary>
     public abstract class SeriesBase
     {
-        public string Name { get; set; } = "";
-        public bool Visible { get; set; } = true;
-        public DataLabels DataLabels { get; set; } = new DataLabels();
-        public SeriesLegend Legend { get; set; } = new SeriesLegend();
-    }
-
-    public abstract class Series : SeriesBase
-    {
-        public DataSeries Values { get; set; } = new DataSeries(DataSeriesType.Numbers, "values", DataSeriesMask.Values);
-        public DataSeries Labels { get; set; } = new DataSeries(DataSeriesType.Strings, "labels", DataSeriesMask.Labels);
-        public SeriesInteractivity Interactivity { get; set; } = new SeriesInteractivity();
-        public Markers Markers { get; set; } = new Markers();
-        public Appearance Appearance { get; set; } = new Appearance();
-        public bool Shadow { get; set; }
         public bool OnPrimaryY { get; set; } = true;
         public bool OnSecondaryY { get; set; }
 
@@ -113,6 +99,21 @@ namespace Xceed.Chart.Core
             if (axis == StandardAxis.SecondaryY) return OnSecondaryY;
             return true;
         }
+
+        public string Name { get; set; } = "";
+        public bool Visible { get; set; } = true;
+        public DataLabels DataLabels { get; set; } = new DataLabels();
+        public SeriesLegend Legend { get; set; } = new SeriesLegend();
+    }
+
+    public abstract class Series : SeriesBase
+    {
+        public DataSeries Values { get; set; } = new DataSeries(DataSeriesType.Numbers, "values", DataSeriesMask.Values);
+        public DataSeries Labels { get; set; } = new DataSeries(DataSeriesType.Strings, "labels", DataSeriesMask.Labels);
+        public SeriesInteractivity Interactivity { get; set; } = new SeriesInteractivity();
+        public Markers Markers { get; set; } = new Markers();
+        public Appearance Appearance { get; set; } = new Appearance();
+        public bool Shadow { get; set; }
 
         /// <summary>The fill used when a series is drawn.</summary>
         internal virtual FillEffect MainFill => null;
@@ -185,6 +186,9 @@ namespace Xceed.Chart.Core
 
     public class PieSeries : Series
     {
+        public PieStyle PieStyle { get; set; } = PieStyle.Pie;
+        public float BeginAngle { get; set; }
+        public PieLabelMode LabelMode { get; set; } = PieLabelMode.Outside;
         public DataSeries Detachments { get; set; } = new DataSeries(DataSeriesType.Numbers, "detach", DataSeriesMask.Detach);
         public FillEffect PieFillEffect { get; set; } = new FillEffect(Color.SteelBlue);
         public LineProperties PieBorder { get; set; } = new LineProperties(1, Color.Black);
@@ -212,7 +216,12 @@ namespace Xceed.Chart.Core
     }
 
     /// <summary>Minimum, maximum and tick count of a numeric, logarithmic or date scale.</summary>
-    public class AxisScaleValue
+    public class AxisScale
+    {
+        public bool AutoLabels { get; set; } = true;
+    }
+
+    public class AxisScaleValue : AxisScale
     {
         public bool AutoMin { get; set; } = true;
         public bool AutoMax { get; set; } = true;
@@ -238,47 +247,64 @@ namespace Xceed.Chart.Core
         public int MonthsStep { get; set; } = 1;
     }
 
-    public class DimensionAxisScale
+    public class DimensionAxisScale : AxisScale
     {
-        public bool AutoLabels { get; set; } = true;
         public int NumberOfDataPointsBetweenLabels { get; set; } = 1;
     }
 
-    public class AxisScale { }
-
     public class AxisValueFormatting
     {
-        public ValueFormat Format { get; set; } = ValueFormat.Numeric;
+        public ValueFormat Format { get; set; } = ValueFormat.Number;
         public string CustomFormat { get; set; } = "";
 
+        /// <summary>A value as the axis shows it; date formats, and any format on a date axis, read it as an OLE date.</summary>
         internal string FormatValue(double v, AxisScaleMode mode)
         {
-            if (mode == AxisScaleMode.DateTime)
+            bool date = mode == AxisScaleMode.DateTime || Format >= ValueFormat.ShortDate;
+            try
             {
-                DateTime d;
-                try { d = DateTime.FromOADate(v); } catch (ArgumentException) { return v.ToString(); }
+                if (date)
+                {
+                    DateTime d = DateTime.FromOADate(v);
+                    switch (Format)
+                    {
+                        case ValueFormat.Custom: case ValueFormat.NumericFormat: return d.ToString(string.IsNullOrEmpty(CustomFormat) ? "d" : CustomFormat);
+                        case ValueFormat.LongDate: return d.ToString("D");
+                        case ValueFormat.LongTime: return d.ToString("T");
+                        case ValueFormat.ShortTime: return d.ToString("t");
+                        case ValueFormat.DateTime: return d.ToString("g");
+                        default: return d.ToString("d");
+                    }
+                }
                 switch (Format)
                 {
-                    case ValueFormat.Custom: return d.ToString(string.IsNullOrEmpty(CustomFormat) ? "d" : CustomFormat);
-                    case ValueFormat.LongTime: return d.ToLongTimeString();
-                    default: return d.ToShortDateString();
+                    case ValueFormat.Custom: case ValueFormat.NumericFormat: return v.ToString(string.IsNullOrEmpty(CustomFormat) ? "G6" : CustomFormat);
+                    case ValueFormat.Currency: return v.ToString("C");
+                    case ValueFormat.Scientific: return v.ToString("0.###E+0");
+                    case ValueFormat.Percentage: return v.ToString("P0");
+                    default: return v.ToString("#,##0.##");
                 }
             }
-            if (Format == ValueFormat.Custom && CustomFormat != "") return v.ToString(CustomFormat);
-            return v.ToString("G6");
+            catch (ArgumentException) { return v.ToString(); }
+            catch (FormatException) { return v.ToString(); }
         }
     }
 
     public class AxisTitleText : TextProperties
     {
         public Point Offset { get; set; }
-        public bool ShowEditor() => false;
     }
 
     public class Axis
     {
         internal Axis() { }
-        internal Axis(StandardAxis id) { Id = id; }
+        internal Axis(StandardAxis id)
+        {
+            Id = id;
+            PredefinedPosition = id == StandardAxis.PrimaryY ? AxisPredefinedPosition.Left : id == StandardAxis.SecondaryY ? AxisPredefinedPosition.Right
+                : id == StandardAxis.SecondaryX ? AxisPredefinedPosition.Top : AxisPredefinedPosition.Bottom;
+        }
+        public AxisPredefinedPosition PredefinedPosition { get; set; }
         public StandardAxis Id { get; set; }
         public bool Visible { get; set; } = true;
         public string Title { get; set; } = "";
@@ -311,6 +337,7 @@ namespace Xceed.Chart.Core
             {
                 case PredefinedTextLayout.Vertical: Text.Orientation = 90f; break;
                 case PredefinedTextLayout.Rotated45: Text.Orientation = 45f; break;
+                case PredefinedTextLayout.Slanted: Text.Orientation = 0f; break;
                 case PredefinedTextLayout.Rotated315: Text.Orientation = 315f; break;
                 case PredefinedTextLayout.Stagger2T: Text.Orientation = 0f; StaggerTexts = true; StaggerLevels = 2; break;
                 case PredefinedTextLayout.Stagger3T: Text.Orientation = 0f; StaggerTexts = true; StaggerLevels = 3; break;
@@ -319,10 +346,7 @@ namespace Xceed.Chart.Core
         }
     }
 
-    public class AxisLabelText : TextProperties
-    {
-        public bool ShowEditor() => false;
-    }
+    public class AxisLabelText : TextProperties { }
 
     public class AxisCollection : List<Axis>
     {
@@ -354,7 +378,10 @@ namespace Xceed.Chart.Core
         public List<ChartWall> Walls { get; set; } = new List<ChartWall>();
         public bool Visible { get; set; } = true;
         public PredefinedChartStyle PredefinedChartStyle { get; set; } = PredefinedChartStyle.Vertical;
-        public RectangleF Margins { get; set; } = new RectangleF(10, 12, 80, 72);
+        /// <summary>Width and height of the chart area in percent of the control.</summary>
+        public float Width { get; set; } = 100f;
+        public float Height { get; set; } = 100f;
+        public LightModel LightModel { get; set; } = new LightModel();
 
         public Axis Axis(StandardAxis id) => Axes[id];
 
@@ -365,6 +392,12 @@ namespace Xceed.Chart.Core
             Walls.Add(n);
             return n;
         }
+    }
+
+    public class LightModel
+    {
+        public LightScheme PredefinedScheme { get; set; } = LightScheme.None;
+        public void SetPredefinedScheme(LightScheme scheme) { PredefinedScheme = scheme; }
     }
 
     public class ChartCollection : List<Chart>
@@ -381,6 +414,7 @@ namespace Xceed.Chart.Core
     public class LegendData
     {
         public LegendExpandMode ExpandMode { get; set; } = LegendExpandMode.RowsOnly;
+        public int RowCount { get; set; } = 1;
     }
 
     public class Legend
@@ -389,6 +423,25 @@ namespace Xceed.Chart.Core
         public HorzAlign HorzAlign { get; set; } = HorzAlign.Right;
         public VertAlign VertAlign { get; set; } = VertAlign.Center;
         public LegendData Data { get; set; } = new LegendData();
+        public float HorizontalMargin { get; set; } = 97f;
+        public float VerticalMargin { get; set; } = 50f;
+        public ChartLabel Header { get; set; } = new ChartLabel();
+        public ChartLabel Footer { get; set; } = new ChartLabel();
+        public Backplane Backplane { get; set; } = new Backplane();
+
+        /// <summary>Places the legend: 0 top, 1 bottom, 2 left, 3 right, 4 top right, 5 top left.</summary>
+        public void SetPredefinedLegendStyle(int style)
+        {
+            switch (style)
+            {
+                case 0: HorzAlign = HorzAlign.Center; VertAlign = VertAlign.Top; break;
+                case 1: HorzAlign = HorzAlign.Center; VertAlign = VertAlign.Bottom; break;
+                case 2: HorzAlign = HorzAlign.Left; VertAlign = VertAlign.Center; break;
+                case 4: HorzAlign = HorzAlign.Right; VertAlign = VertAlign.Top; break;
+                case 5: HorzAlign = HorzAlign.Left; VertAlign = VertAlign.Top; break;
+                default: HorzAlign = HorzAlign.Right; VertAlign = VertAlign.Center; break;
+            }
+        }
         public TextProperties Text { get; set; } = new TextProperties();
         public FillEffect FillEffect { get; set; } = new FillEffect(Color.White);
         public LineProperties Border { get; set; } = new LineProperties(1, Color.Gray);

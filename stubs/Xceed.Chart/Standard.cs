@@ -17,6 +17,12 @@ namespace Xceed.Chart.Standard
         public Color Color { get; set; } = Color.SteelBlue;
         public Color EndColor { get; set; } = Color.White;
         public void SetSolidColor(Color color) { Type = FillEffectType.Solid; Color = color; }
+        public void SetTransparencyPercent(int percent)
+        {
+            int a = 255 - (int)(Math.Max(0, Math.Min(100, percent)) * 2.55);
+            Color = Color.FromArgb(a, Color);
+            EndColor = Color.FromArgb(a, EndColor);
+        }
 
         public Brush CreateBrush(RectangleF r)
         {
@@ -78,7 +84,18 @@ namespace Xceed.Chart.Standard
         public int TabSizeInSpaces { get; set; } = 4;
         public Backplane Backplane { get; set; } = new Backplane();
         public FillEffect FillEffect { get; set; } = new FillEffect(Color.Black);
-        public Color EffectiveColor => FillEffect != null ? FillEffect.Color : Color;
+
+        /// <summary>Lets the user pick the font and colour; true when one was chosen.</summary>
+        public bool ShowEditor()
+        {
+            using (var d = new FontDialog { Font = Font, Color = Color, ShowColor = true })
+            {
+                if (d.ShowDialog() != DialogResult.OK) return false;
+                Font = d.Font;
+                Color = d.Color;
+                return true;
+            }
+        }
     }
 
     /// <summary>A header or footer text of the chart.</summary>
