@@ -20,6 +20,390 @@ Partial Class dbaoptions
         MyBase.Dispose(disposing)
     End Sub
 
+    ' Each control that shows an option, as control=option (the option's saved name). A control
+    ' name ending in "_" is a control array (_name_0, _name_1, ...) of radio buttons: the checked
+    ' one's index is the option's value, or 0 for No and 1 for Yes. "!" before the option turns
+    ' a Yes/No around.
+    Private Const option_controls As String = _
+        "chksyscolors=UseSystemColors,chkrememberparms=RememberParms,chkenabledl=DLEnableInterface,txtnumtabsearches=NumberTabSearchCols," & _
+        "chkencrypt=UseAlternateEncryption,chkservername=use_server_name,chkdbname=show_user_in_dbname,txtdbtitle=DBTitle," & _
+        "chkqual=qualify_unqual_tabname,txteditor=EditorProgram,chkgridsel=grid_sel,chksaveopt=Save_Session_On_Close," & _
+        "chkprompt=prompt_to_close,chkclose=close_when_all_windows_closed," & _
+        "_chkwin_0=newdatawindow,_chkwin_1=newsqlwindow,_chkwin_2=newguiwindow,chksqlclear=sqlclear,chklink=linkdatawindow," & _
+        "chkaltcfg=AltCfgFileSearch,chksavefilters=RememberSchemaFilters,chkcacheO=use_disk_cache_objects,chkcache=use_disk_cache_schemas," & _
+        "chkoradba=UseOracleDBATables,chkfilter=DoNotUseFilter,chksysnaming=as400_sys_naming_convention,txtcache=num_hist_entries," & _
+        "chkfav=showfav,_optcat_=use_odbc_functions," & _
+        "chkunioracle=unicode_oracle,chkunisql=unicode_sqlserver,chkunisybase=unicode_sybase,chksybaseASA=unicode_sybaseASA," & _
+        "chkunicode=do_unicode,chkunicols=unicode_cols," & _
+        "chkalwayssave=SQLAlwaysPromptForSave,txtsqlrecent=SQLNumRecentEntries,chkshowsaved=showsaved,chkautosave=autosave," & _
+        "chkdialog=dialog,chkquery=prompt_query,chksafer=safemode_remembered,chksafe=safemode,_optsafeo_=enforce_safemode," & _
+        "txtsafe=safenum,chkdefaultsql=DefaultQueryUseAllCols,chkparsesql=sql_parse_on_open_query,chkcomm2=sql_retain_comments_at_top," & _
+        "chksqlerr=MsgOnError,chkdisplaybutt=SQLShowDisplayButton,chkcomm=remove_comments,chktran=prompt_tran," & _
+        "_chkmorerows_0=allow_more_rows,chkmultb=mult_blank,_chkmult_0=mult_same_window,_chkmult_1=mult_same_window2,cmbdelim=semidelim," & _
+        "txtcolg=SQL_ColumnGuides,txttabstop=SQL_TabStops,chksynttab=SQL_UseTabs,txtsynts=SQL_TabSize,chksynti=SQL_AutoIndent," & _
+        "chksyntcol=SQL_HighlightTableCols," & _
+        "chkhistexport=exporthist_diffname,txthistexport=export_history_fname,chkhistproc=prochist_diffname,txthistproc=prochist_fname," & _
+        "txthistsql=hist_sql_length,_chkhistsql_0=hist_inc_script,_chkhistsql_1=hist_inc_gui,_chkhistsql_2=hist_inc_edit," & _
+        "_chkhistsql_3=hist_inc_find,_chkhistsql_5=hist_inc_search,_chkhistsql_6=hist_inc_linked,txthistname=hist_fname,chkhistdiff=hist_diffname," & _
+        "_optcan_=asyncmode," & _
+        "chkoraclefix=OracleNumberFix,chkuseschemas=UseSchemasInTableNames,chkteradatatop=add_top_clause," & _
+        "chkteradatasample=teradata_add_sample_clause,txtcult=ApplicationCulture,cmbrecon=AutoReconnect,txttimeout=QueryTimeOut," & _
+        "chkcomquery=CommitAfterEachQuery,chkquote=quotenames,chkparms=useparms,chkoracrlf=oracle_replace_crlf,chkpostlimit=postgres_setlimit," & _
+        "chkfetch=add_fetch_rows_for_db2,chkferr=cont_on_fetch_err,chkrowcount=rowcount,chkdefprep=deferred_prepare,txtdisc=discint," & _
+        "chkautocommit=autocommit,chklock=uncommitted_read," & _
+        "cmbbitoption=BitDisplayOption,chkdouble=DisplayNumericAsDouble,chkgridformatD=grid_format_date,chkzerotime=showzerotime," & _
+        "chkoratstamp=oracle_tochar_tstamp,chknames4=as400_show_headers,chkgridformat=grid_format,chklen=showlen,chkshowrowid=showrowid," & _
+        "chkrtrim=right_trim,cmbcols=maxcol,cmbrows=maxrows," & _
+        "chkhex0=replace_hex00,_chklay_1=apply_layout_to_table,_chklay_0=apply_layout_to_query,chkunprint=replace_nonprintable," & _
+        "chkhexblank=HexDisplayAddSpace,chkebcdic=ebcdic,_opt_bin_=binary_display,_opt_num_=numjust,lstnull=null_display," & _
+        "_txtdateformat_0=date_format,_txttimeformat_0=time_format,_txtdateformat_1=date_format_informix,_txttimeformat_1=time_format_informix," & _
+        "txtloblength=LOBSizeLimit,chkxblobs=exclude_blob,chklobs=blob_showblob,_chkblobs_0=blob_blob,_chkblobs_1=blob_clob,_chkblobs_2=blob_char," & _
+        "chkedcheck=edit_check_number,_optenline_=!edit_newline_top,_chkepupd_0=edit_prompt_update,_chkepupd_1=edit_prompt_delete," & _
+        "_chkepupd_2=edit_prompt_insert,chkedel=edit_allow_delete," & _
+        "chkaudd=audit_date,chkaudq=audit_results,txtaudrow=audit_rows,txtaudcols=audit_Width,chkauds=audit_sels,chkaudon=audit_on," & _
+        "txtauddir=audit_dir,txtaduf=audit_file," & _
+        "chkdisableexport=DisableExport,chkshowpwd=HideShowPassword,cmbsharedqueries=AllowChangeSharedQueries,chkmon=disable_sysmon," & _
+        "chkodbc=disable_odbc_admin,chkallows=readonlymode,chkadmin=adm_hide_adm,chksavepw=disable_save_pwd," & _
+        "txtexqno=db2explain_queryno,txtexs=db2explain_schema,txtidmscode=idms_access_code_name,txtidmsplan=idms_access_plan_name," & _
+        "txtdefdir=DefDir,txtcfgdir=CfgDir,txtquerydir=QueryDir,txthistdir=histdir,txtlayoutdir=LayoutDirectory," & _
+        "txtstyledir=report_styles_directory,txtshareddir=SharedQueryDirectory,txtjobdir=job_directory," & _
+        "chkdebug=dbug_mode,txtdbug=DebugFileName," & _
+        "chkintkey=Intellisense_ShowKeywordsOnTab,chkintvals=Intellisense_ShowVals,txtintmax=Intellisense_MaxItems," & _
+        "chkintcol=Intellisense_ShowColumns,chkinttab=Intellisense_ShowTables," & _
+        "txtcaplen=taskbar_cap_width,chksqlcaption=dbasql_use_queryname_in_toolbar,chkwingroup=GroupWindowList," & _
+        "cmbstyleXR=stylesheet_name_dbexplorerR,cmbstyleX=stylesheet_name_dbexplorerM,txtheader=dbexplorer_header_backcolor," & _
+        "txtdbheight=db_rowheight,txtdbfsize=db_fontsize,txtdbfont=db_fontname,txtdbscript=db_fontscript," & _
+        "txtfont=dbadata_fontname,txtfontS=dbadata_fontsize,txtfontscript=dbadata_fontscript,txtcolorh=grid_highlighted_row_color," & _
+        "txtcolorf=grid_fixedcols_back,cmbstyle=stylesheet_name,chkfixedsplit=grid_show_splitter,txtmaxcolwidth=maxwidth," & _
+        "txtmaxrowheight=maxheight,txtminrowheight=minheight,chkdragsel=enable_drag_select,chkrowid=showrownum,chkgrp=showgby,chkshowv=showrowvar," & _
+        "chkmultresult=mult_result_sets,chknoparms=use_brak_for_noparm_proc,chkbindts=bind_to_char_timestamp,chkuint=support_unsigned_integers," & _
+        "chkmultenab=EnableMultResults,chkgetall=use_getdata_all,chkexecdirect=execdirect,chknative=bind_as_char," & _
+        "txtdlprof=DLProfileName"
+
+    ' The caption of each page of the tree, by the Tag of its panel.
+    Private Const page_captions As String = _
+        "gen=General,win=Windows,tabinfo=Database Explorer,unicode=Unicode,sql=Run SQL,synt=Syntax Highlighting,hist=History," & _
+        "can=Cancel Mode,stmt=Technical,disp=Data Display,lim=Limits,data=Data Format,lob=LOB Options,edit=Editing,aud=Audit," & _
+        "user=User Rights,explain=Explain,loc=File Locations,config=Config Files,diag=Diagnostics,prof=Option Profiles," & _
+        "profopt=Profile Options,int=Intellisense,winlist=Window List,expdisp=Explorer Display,assoc=File Associations," & _
+        "dispa=Grid Appearance,techadv=Advanced,rowupdate=Row Update,dl=Document Locator"
+
+    ''' <summary>
+    ''' Each time the window opens, its controls show the options and the page start_tab names is
+    ''' selected. The first time, the pages of the hidden tab control become the nodes of the tree.
+    ''' </summary>
+    Private Sub dbaoptions_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        Try
+            If Not Me.Visible Then Exit Sub
+            If tvopt.Nodes.Count = 0 Then
+                For Each tp As TabPage In tc.TabPages
+                    If tp.Controls.Count > 0 Then
+                        Dim page As Control = tp.Controls(0)
+                        Dim caption As String = find_entry(page_captions, CStr(page.Tag))
+                        If caption = "" Then caption = tp.Text
+                        page.Visible = False
+                        page.Location = tc.Location
+                        Me.Controls.Add(page)
+                        tvopt.Nodes.Add(caption).Tag = page
+                    End If
+                Next
+                lstnull.Items.AddRange(New Object() {AQTNULLB, "", AQTNULL})
+                cmbsharedqueries.DropDownStyle = ComboBoxStyle.DropDownList
+                cmbsharedqueries.Items.AddRange(New Object() {"No", "Yes, with prompt", "Yes"})
+                cmbdelim.Items.AddRange(New Object() {";", "/", AQTGO})
+            End If
+            show_options("show")
+
+            ' In the evaluation version the limits and all but the first window option stay as they are.
+            Dim evaluation As Boolean = regtype <> "R" And regtype <> "X"
+            lblunreg.Visible = evaluation
+            lblunreg2.Visible = evaluation
+            If evaluation Then
+                fprows.Enabled = False
+                fpcols.Enabled = False
+                _chkwin_1.Enabled = False
+                _chkwin_2.Enabled = False
+                chksqlclear.Enabled = False
+                chklink.Enabled = False
+            End If
+
+            For Each n As TreeNode In tvopt.Nodes
+                If CStr(CType(n.Tag, Control).Tag) = start_tab Or tvopt.SelectedNode Is Nothing Then tvopt.SelectedNode = n
+            Next
+        Catch ex As Exception
+            err_msg_simple("dbaoptions > VisibleChanged: ", ex.Message, "")
+        End Try
+    End Sub
+
+    ''' <summary>The value after key= in a list of key=value entries separated by commas, or "".</summary>
+    Private Function find_entry(ByVal list As String, ByVal key As String) As String
+        For Each entry As String In Split(list, ",")
+            If StrComp(Split(entry, "=")(0), key, CompareMethod.Text) = 0 Then Return Split(entry, "=")(1)
+        Next
+        Return ""
+    End Function
+
+    Private Sub tvopt_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvopt.AfterSelect
+        For Each n As TreeNode In tvopt.Nodes
+            CType(n.Tag, Control).Visible = n Is e.Node
+        Next
+        lblcaption.Text = e.Node.Text
+    End Sub
+
+    ''' <summary>
+    ''' mode "show" puts each option's value into its control, "default" its default value, and
+    ''' "save" sets each option that is not locked from its control.
+    ''' </summary>
+    Private Sub show_options(ByVal mode As String)
+        For Each entry As String In Split(option_controls, ",")
+            Dim cname As String = Split(entry, "=")(0)
+            Dim oname As String = Split(entry, "=")(1)
+            Dim turn As Boolean = oname.StartsWith("!")
+            If turn Then oname = Mid(oname, 2)
+            Dim o As AQTOptionBase = opt.get_option_from_name(oname)
+            If mode = "save" And o.locked Then Continue For
+            Dim v As Object = IIf(mode = "default", o.defaultval, o.value)
+            If o.OptionType = "boolean" Then v = CBool(v) Xor turn
+
+            If cname.EndsWith("_") Then
+                ' a control array of radio buttons; a Yes/No option is index 1 for Yes
+                Dim i As Integer = 0
+                Dim found() As Control = Me.Controls.Find(cname & i, True)
+                Do While found.Length > 0
+                    Dim rb As RadioButton = found(0)
+                    If mode = "save" Then
+                        If rb.Checked Then o.value = IIf(o.OptionType = "boolean", (i = 1) Xor turn, i)
+                    Else
+                        rb.Checked = (i = IIf(o.OptionType = "boolean", IIf(v, 1, 0), v))
+                        rb.Enabled = Not o.locked
+                    End If
+                    i += 1
+                    found = Me.Controls.Find(cname & i, True)
+                Loop
+                Continue For
+            End If
+
+            Dim ctl As Control = Me.Controls.Find(cname, True)(0)
+            If mode <> "save" Then ctl.Enabled = Not o.locked
+            If TypeOf ctl Is CheckBox Then
+                Dim chk As CheckBox = ctl
+                If mode = "save" Then
+                    o.value = IIf(o.OptionType = "boolean", chk.Checked Xor turn, IIf(chk.Checked, 1, 0))
+                Else
+                    chk.Checked = (v <> 0)
+                End If
+            ElseIf o.OptionType = "color" Then
+                If mode = "save" Then o.value = ctl.BackColor Else ctl.BackColor = v
+            ElseIf TypeOf ctl Is ListControl AndAlso o.OptionType = "number" AndAlso CType(ctl, Object).Items.Count > 0 Then
+                ' a list of choices whose position is the value
+                Dim lst As Object = ctl
+                If mode = "save" Then
+                    If lst.SelectedIndex >= 0 Then o.value = lst.SelectedIndex
+                ElseIf v >= 0 And v < lst.Items.Count Then
+                    lst.SelectedIndex = v
+                End If
+            ElseIf TypeOf ctl Is ListBox Then
+                Dim lb As ListBox = ctl
+                If mode = "save" Then
+                    If lb.SelectedIndex >= 0 Then o.value = lb.SelectedItem
+                Else
+                    lb.SelectedIndex = lb.Items.IndexOf(v)
+                End If
+            ElseIf mode = "save" Then
+                o.valueS = ctl.Text
+            ElseIf o.OptionType = "number" Then
+                ctl.Text = Trim(Str(v))
+            Else
+                ctl.Text = v
+            End If
+        Next
+        ' the header's text colour shares its sample box with the header colour
+        If mode = "save" Then
+            opt.dbexplorer_header_forecolor.value = txtheader.ForeColor
+        Else
+            txtheader.ForeColor = IIf(mode = "default", opt.dbexplorer_header_forecolor.defaultval, opt.dbexplorer_header_forecolor.value)
+        End If
+    End Sub
+
+    ''' <summary>OK: the changed options are saved and take effect.</summary>
+    Private Sub comsave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comsave.Click
+        If save_options() Then Me.Close()
+    End Sub
+
+    Private Sub mensave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mensave.Click
+        save_options()
+    End Sub
+
+    Private Function save_options() As Boolean
+        Try
+            show_options("save")
+            opt.SaveOptions()
+            ' what the program keeps apart from opt is set again from the saved options
+            dbug = opt.dbug_mode.value
+            set_debug_file()
+            get_options_hist()
+            dbamdi.save_dbamdi_options()
+            If db IsNot Nothing Then set_db_options(db)
+            Return True
+        Catch ex As Exception
+            err_msg_simple("dbaoptions > save_options: ", ex.Message, "")
+            Return False
+        End Try
+    End Function
+
+    Private Sub comcancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comcancel.Click, CloseToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>The controls show the default values; they are saved only with OK.</summary>
+    Private Sub mendefault_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mendefault.Click, Comdef.Click
+        show_options("default")
+    End Sub
+
+    ''' <summary>Reads a file of name=value lines into the options and shows them.</summary>
+    Private Sub menimp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menimp.Click
+        Try
+            Dim dlg As New OpenFileDialog
+            dlg.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
+            If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+            MsgBox(opt.LoadOptionsFromFile(dlg.FileName) & " options imported")
+            show_options("show")
+        Catch ex As Exception
+            err_msg_simple("dbaoptions > menimp_Click: ", ex.Message, "")
+        End Try
+    End Sub
+
+    ''' <summary>The options as name=value lines: all of them, or those that differ from their default.</summary>
+    Private Function options_text(ByVal all As Boolean) As String
+        Dim s As String = ""
+        For Each line As String In Split(opt.ExportOptions(), vbCrLf)
+            If line = "" Then Continue For
+            Dim o As AQTOptionBase = opt.get_option_from_name(Split(line, "=")(0))
+            If all Or o.valueS <> New AQTOptionBase(o.name, o.defaultval).valueS Then s &= line & vbCrLf
+        Next
+        Return s
+    End Function
+
+    Private Sub menexp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menexp.Click, menexpall.Click
+        Try
+            dlgSave.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
+            dlgSave.FileName = "aqtoptions.txt"
+            If dlgSave.ShowDialog() <> DialogResult.OK Then Exit Sub
+            System.IO.File.WriteAllText(dlgSave.FileName, options_text(sender Is menexpall))
+        Catch ex As Exception
+            err_msg_simple("dbaoptions > menexp_Click: ", ex.Message, "")
+        End Try
+    End Sub
+
+    Private Sub menexpoptV_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menexpoptV.Click
+        MsgBox(options_text(False), MsgBoxStyle.OkOnly, "Non-default options")
+    End Sub
+
+    ''' <summary>The folder text box of each Change, Default and Go to button.</summary>
+    Private Function folder_box(ByVal button As Control) As TextBox
+        Select Case button.Name
+            Case "comdirc0", "comdefdir0", "btngodef" : Return txtdefdir
+            Case "comdirc1", "comdefdir1" : Return txtcfgdir
+            Case "comdirc2", "comdefdir2", "btngosaved" : Return txtquerydir
+            Case "comdirc3", "comdefdir3", "btngohist" : Return txthistdir
+            Case "comdirc4", "comdefdir4", "btngotolayout" : Return txtlayoutdir
+            Case "comdirc5", "comdefdir5", "btngotostyle" : Return txtstyledir
+            Case "comdirc6", "comdefdir6" : Return txtcachedir
+            Case "comdirc7", "btngoshared" : Return txtshareddir
+            Case "comdirc8", "comdefdir8", "btngotojob" : Return txtjobdir
+            Case Else : Return txtauddir
+        End Select
+    End Function
+
+    ''' <summary>Change: picks a folder.</summary>
+    Private Sub comdirc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comdirc0.Click, comdirc1.Click, comdirc2.Click, _
+        comdirc3.Click, comdirc4.Click, comdirc5.Click, comdirc6.Click, comdirc7.Click, comdirc8.Click, comaud.Click
+        Dim txt As TextBox = folder_box(sender)
+        Dim dlg As New FolderBrowserDialog
+        dlg.SelectedPath = txt.Text
+        If dlg.ShowDialog() = DialogResult.OK Then txt.Text = dlg.SelectedPath
+    End Sub
+
+    ''' <summary>Default: the default, config and query folders have their own; for the others a blank value means the default.</summary>
+    Private Sub comdefdir_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comdefdir0.Click, comdefdir1.Click, _
+        comdefdir2.Click, comdefdir3.Click, comdefdir4.Click, comdefdir5.Click, comdefdir6.Click, comdefdir8.Click
+        Select Case CType(sender, Control).Name
+            Case "comdefdir0" : txtdefdir.Text = get_default_directory("d")
+            Case "comdefdir1" : txtcfgdir.Text = get_default_directory("c")
+            Case "comdefdir2" : txtquerydir.Text = get_default_directory("q")
+            Case Else : folder_box(sender).Text = ""
+        End Select
+    End Sub
+
+    ''' <summary>Go to: opens the folder.</summary>
+    Private Sub btngo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btngodef.Click, btngosaved.Click, btngohist.Click, _
+        btngotolayout.Click, btngotostyle.Click, btngoshared.Click, btngotojob.Click, comaudview.Click
+        Try
+            Dim folder As String = folder_box(sender).Text
+            If folder = "" Then folder = txtdefdir.Text
+            System.Diagnostics.Process.Start(folder)
+        Catch ex As Exception
+            err_msg_simple("dbaoptions > btngo_Click: ", ex.Message, "")
+        End Try
+    End Sub
+
+    ''' <summary>Picks a colour for the sample box beside the button.</summary>
+    Private Sub color_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btncolorh.Click, btncfback.Click, comheader.Click, comheaderF.Click
+        Dim txt As TextBox = IIf(sender Is btncolorh, txtcolorh, IIf(sender Is btncfback, txtcolorf, txtheader))
+        dlgColor.Color = IIf(sender Is comheaderF, txt.ForeColor, txt.BackColor)
+        If dlgColor.ShowDialog() <> DialogResult.OK Then Exit Sub
+        If sender Is comheaderF Then txt.ForeColor = dlgColor.Color Else txt.BackColor = dlgColor.Color
+    End Sub
+
+    Private Sub color_default_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btndefh.Click, btncfdef.Click
+        If sender Is btndefh Then
+            txtcolorh.BackColor = opt.grid_highlighted_row_color.defaultval
+        Else
+            txtcolorf.BackColor = opt.grid_fixedcols_back.defaultval
+        End If
+    End Sub
+
+    ''' <summary>Picks a font for the grids (btnfont) or for the Database Explorer (_comdbfont_2).</summary>
+    Private Sub font_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnfont.Click, _comdbfont_2.Click
+        Dim grid As Boolean = sender Is btnfont
+        Dim txtname As TextBox = IIf(grid, txtfont, txtdbfont), txtsize As TextBox = IIf(grid, txtfontS, txtdbfsize)
+        Dim txtscript As TextBox = IIf(grid, txtfontscript, txtdbscript)
+        dlgFont.Font = New Font(txtname.Text, CSng(Val(txtsize.Text)), FontStyle.Regular, GraphicsUnit.Point, CByte(Val(txtscript.Text)))
+        If dlgFont.ShowDialog() <> DialogResult.OK Then Exit Sub
+        txtname.Text = dlgFont.Font.Name
+        txtsize.Text = Trim(Str(dlgFont.Font.SizeInPoints))
+        txtscript.Text = Trim(Str(dlgFont.Font.GdiCharSet))
+    End Sub
+
+    Private Sub btnfontdef_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnfontdef.Click
+        txtfont.Text = opt.dbadata_fontname.defaultval
+        txtfontS.Text = Trim(Str(opt.dbadata_fontsize.defaultval))
+        txtfontscript.Text = Trim(Str(opt.dbadata_fontscript.defaultval))
+    End Sub
+
+    ''' <summary>The Database Explorer's font, row height and header colours go back to their defaults.</summary>
+    Private Sub comdbdef_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comdbdef.Click
+        txtdbfont.Text = opt.db_fontname.defaultval
+        txtdbfsize.Text = Trim(Str(opt.db_fontsize.defaultval))
+        txtdbscript.Text = Trim(Str(opt.db_fontscript.defaultval))
+        txtdbheight.Text = Trim(Str(opt.db_rowheight.defaultval))
+        txtheader.BackColor = opt.dbexplorer_header_backcolor.defaultval
+        txtheader.ForeColor = opt.dbexplorer_header_forecolor.defaultval
+    End Sub
+
+    ''' <summary>Picks the external editor program or the debug file.</summary>
+    Private Sub comeditor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comeditor.Click, btndebug.Click
+        Dim txt As TextBox = IIf(sender Is comeditor, txteditor, txtdbug)
+        Dim dlg As New OpenFileDialog
+        dlg.FileName = txt.Text
+        dlg.CheckFileExists = sender Is comeditor
+        If dlg.ShowDialog() = DialogResult.OK Then txt.Text = dlg.FileName
+    End Sub
+
+    Private Sub ComEditor2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComEditor2.Click
+        txteditor.Text = opt.EditorProgram.defaultval
+    End Sub
+
     Private components As System.ComponentModel.IContainer
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents comcancel As System.Windows.Forms.Button
