@@ -49,6 +49,8 @@ namespace aqtdbinterface
         public const int SQL_ATTR_QUERY_TIMEOUT = 0;
         public const int SQL_ATTR_MAX_ROWS = 1;
         public const int SQL_ATTR_ASYNC_ENABLE = 4;
+        public const int SQL_ATTR_CURSOR_TYPE = 6;
+        public const int SQL_ATTR_CONCURRENCY = 7;
 
         // Transactions
         public const short SQL_COMMIT = 0;

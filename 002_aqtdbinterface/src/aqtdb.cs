@@ -49,7 +49,9 @@ namespace aqtdbinterface
         public enum TransactionIsolation : short
         {
             Committed_Read = 0,
-            Uncommitted_Read = 1
+            Uncommitted_Read = 1,
+            ReadCommitted = Committed_Read,
+            ReadUncommitted = Uncommitted_Read
         }
 
         // Object Model first:

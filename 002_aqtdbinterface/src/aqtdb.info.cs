@@ -62,7 +62,7 @@ namespace aqtdbinterface
             var types = new Collection();
             errmsg = "";
             foreach (string[] row in CatalogRows((s) => ODBC.SQLTables(s, "", 0, "", 0, "", 0, "%", ODBC.SQL_NTS), ref errmsg))
-                if (!string.IsNullOrEmpty(row[4]) && !types.Contains(row[4])) types.Add(row[4], row[4]);
+                if (!string.IsNullOrEmpty(row[3]) && !types.Contains(row[3])) types.Add(row[3], row[3]);
             return types;
         }
 

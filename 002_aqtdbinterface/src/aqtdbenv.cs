@@ -15,7 +15,7 @@ namespace aqtdbinterface
         private string dbugfile = "";
         private bool batchmode;
         private bool licensed;
-        private int connections;
+        private readonly System.Collections.Generic.List<aqtdb> connections = new System.Collections.Generic.List<aqtdb>();
         private string errmsg = "";
 
         public aqtdbenv()
@@ -30,9 +30,28 @@ namespace aqtdbinterface
             ODBC.SQLSetEnvAttr(envHandle, ODBC.SQL_ATTR_ODBC_VERSION, (IntPtr)ODBC.SQL_OV_ODBC3, 0);
         }
 
-        ~aqtdbenv()
+        /// <summary>Disconnects every connection made here and frees the environment (at the end of the program).</summary>
+        public void CloseHandle()
         {
-            if (envHandle != IntPtr.Zero) ODBC.SQLFreeHandle(ODBC.SQL_HANDLE_ENV, envHandle);
+            if (envHandle == IntPtr.Zero) return;
+            foreach (aqtdb db in connections)
+                if (db.Connected) db.Disconnect();
+            connections.Clear();
+            ODBC.SQLFreeHandle(ODBC.SQL_HANDLE_ENV, envHandle);
+            envHandle = IntPtr.Zero;
+        }
+
+        /// <summary>The open query with this key (aqtquery.GetKey), or Nothing.</summary>
+        public aqtquery GetQuery(string key)
+        {
+            string k = key ?? "";
+            int colon = k.IndexOf(':');
+            if (colon < 0) return null;
+            string conn = k.Substring(0, colon), q = k.Substring(colon + 1);
+            foreach (aqtdb db in connections)
+                if (db.connection_id == conn && db.Queries.Contains(q))
+                    return (aqtquery)db.Queries[q];
+            return null;
         }
 
         internal IntPtr Handle { get { return envHandle; } }
@@ -75,12 +94,12 @@ namespace aqtdbinterface
         public aqtdb CreateConnection()
         {
             var db = new aqtdb();
-            connections++;
+            connections.Add(db);
             db.dbenv = this;
             db.EnvHandle = envHandle;
             db.Options = new aqtoptions();
             db.batchmode = batchmode;
-            db.connection_id = connections.ToString();
+            db.connection_id = connections.Count.ToString();
             db.Registered = licensed;
             bool d = dbug;
             db.SetDebug(ref d);
