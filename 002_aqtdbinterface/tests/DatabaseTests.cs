@@ -1,0 +1,220 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using aqtdbinterface;
+using Microsoft.VisualBasic;
+using Xunit;
+
+namespace aqtdbinterface.tests
+{
+    /// <summary>
+    /// The ODBC layer against the MariaDB and PostgreSQL data sources that .ci/run sets up (user aqt,
+    /// password aqtpw), called the way the program calls it: aqtdbenv.CreateConnection, aqtdb.Connect,
+    /// then queries and catalog calls on the connection.
+    /// </summary>
+    public class DatabaseTests
+    {
+        public static IEnumerable<object[]> Dsns => new[] { new object[] { "AQT_MARIADB" }, new object[] { "AQT_POSTGRES" } };
+
+        private static readonly aqtdbenv Env = MakeEnv();
+
+        private static aqtdbenv MakeEnv()
+        {
+            var env = new aqtdbenv();
+            env.SetBatchMode(); // messages go to the trace, never to a window
+            return env;
+        }
+
+        private static aqtdb Connect(string dsn, string password = "aqtpw")
+        {
+            aqtdb db = Env.CreateConnection();
+            string connect = "DSN=" + dsn + ";UID=aqt;PWD=" + password + ";";
+            int prompt = 0;
+            int rc = db.Connect(ref connect, ref prompt);
+            if (password == "aqtpw") Assert.True(rc == 0 || rc == 1, dsn + ": Connect returned " + rc + ": " + db.GetError());
+            return db;
+        }
+
+        private static string NewTableName()
+        {
+            return "aqt_t" + Guid.NewGuid().ToString("N").Substring(0, 10);
+        }
+
+        private static string Run(aqtdb db, string sql)
+        {
+            int rows = 0;
+            return db.Execute(sql, ref rows);
+        }
+
+        /// <summary>FetchOne with the flags the program's grid display passes (C# cannot leave out optional ByRef arguments).</summary>
+        private static int Fetch(aqtquery q, ref string[] row)
+        {
+            int maxcol = 100;
+            bool f = false, t = true, rtrim = true;
+            string s1 = "", s2 = "", s3 = "";
+            return q.FetchOne(ref row, ref maxcol, null, ref f, ref f, ref t, ref f, ref f, ref rtrim, ref s1, ref s2, ref s3, ref f, ref f);
+        }
+
+        [Theory]
+        [MemberData(nameof(Dsns))]
+        public void A_query_returns_its_rows_and_column_names(string dsn)
+        {
+            aqtdb db = Connect(dsn);
+            try
+            {
+                Assert.True(db.Connected);
+                Assert.Equal(dsn, db.Properties.Datasource);
+
+                string errmsg = "";
+                Collection cols = null;
+                Collection rows = db.GetData("select 42 as answer, 'forty two' as words union all select 7, 'seven' order by 1", ref errmsg, ref cols);
+                Assert.Equal("", errmsg);
+                Assert.Equal(new[] { "answer", "words" }, cols.Cast<aqtcolinfo>().Select(c => c.colname).ToArray());
+                Assert.Equal(2, rows.Count);
+                Assert.Equal(new object[] { "7", "seven" }, ((Collection)rows[1]).Cast<object>().ToArray());
+                Assert.Equal(new object[] { "42", "forty two" }, ((Collection)rows[2]).Cast<object>().ToArray());
+
+                // The program's own way: prepare, execute, describe, fetch until 100.
+                aqtquery q = db.CreateQuery();
+                string sql = "select 'a' as letter, null as nothing";
+                Assert.Equal(0, q.Prepare(ref sql));
+                bool nowait = false;
+                Assert.Equal(0, q.Execute(ref nowait));
+                short numcols = 0;
+                Assert.Equal(0, q.GetColInfo(ref numcols));
+                Assert.Equal(2, numcols);
+                Assert.Equal("nothing", ((aqtcolinfo)q.Columns[2]).colname);
+                string[] row = null;
+                Assert.Equal(0, Fetch(q, ref row));
+                Assert.Equal("a", row[1]);
+                Assert.Null(row[2]);
+                Assert.Equal(100, Fetch(q, ref row));
+                Assert.Equal(1, q.GetNumFetches());
+                string place = "test";
+                bool remove = true;
+                q.CloseQuery(ref place, ref remove);
+                Assert.Equal(0, db.Queries.Count);
+            }
+            finally
+            {
+                db.Disconnect();
+            }
+        }
+
+        [Theory]
+        [MemberData(nameof(Dsns))]
+        public void The_catalog_lists_a_table_the_test_made(string dsn)
+        {
+            aqtdb db = Connect(dsn);
+            string table = NewTableName();
+            try
+            {
+                Assert.Equal("", Run(db, "create table " + table + " (id integer not null primary key, label varchar(30))"));
+
+                string errmsg = "";
+                Collection tables = db.GetTables("", "TABLE", true, ref errmsg);
+                Assert.Equal("", errmsg);
+                aqtdb_Table found = tables.Cast<aqtdb_Table>().SingleOrDefault(t => t.TableName == table);
+                Assert.NotNull(found);
+                Assert.Equal("TABLE", found.TableType);
+
+                Collection cols = db.GetColumns("", found.SchemaName, table, true, ref errmsg);
+                Assert.Equal("", errmsg);
+                Assert.Equal(new[] { "id", "label" }, cols.Cast<aqtdb_Column>().Select(c => c.ColName).ToArray());
+                Assert.True(((aqtdb_Column)cols[1]).ColNull, "id is NOT NULL");
+                Assert.Equal(30, ((aqtdb_Column)cols[2]).ColPrec);
+
+                Collection pk = db.GetPrimaryKey("", found.SchemaName, table, ref errmsg);
+                Assert.Equal(new[] { "id" }, pk.Cast<aqtdb_PrimaryKey>().Select(k => k.IndColName).ToArray());
+            }
+            finally
+            {
+                Run(db, "drop table " + table);
+                db.Disconnect();
+            }
+        }
+
+        [Theory]
+        [MemberData(nameof(Dsns))]
+        public void A_failing_statement_returns_the_drivers_message(string dsn)
+        {
+            aqtdb db = Connect(dsn);
+            try
+            {
+                string message = Run(db, "select * from no_such_table_here");
+                Assert.Contains("no_such_table_here", message);
+
+                aqtquery q = db.CreateQuery();
+                string sql = "select * from no_such_table_here";
+                int rc = q.ExecDirect(ref sql);
+                Assert.Equal(-1, rc);
+                Assert.Contains("no_such_table_here", q.GetError());
+                Assert.StartsWith("42", q.GetSQLState()); // syntax error or access rule violation
+                string place = "test";
+                bool remove = true;
+                q.CloseQuery(ref place, ref remove);
+            }
+            finally
+            {
+                db.Disconnect();
+            }
+        }
+
+        [Theory]
+        [MemberData(nameof(Dsns))]
+        public void A_rolled_back_insert_leaves_no_row(string dsn)
+        {
+            aqtdb db = Connect(dsn);
+            string table = NewTableName();
+            try
+            {
+                Assert.Equal("", Run(db, "create table " + table + " (id integer)"));
+                bool on = true;
+                Assert.Equal(0, db.SetTransMode(ref on));
+                Assert.True(db.InTransaction());
+
+                // The insert goes through a prepared statement with a parameter, as the program's do_sql_new does.
+                aqtquery q = db.CreateQuery();
+                string sql = "insert into " + table + " (id) values (?)";
+                Assert.Equal(0, q.Prepare(ref sql));
+                Assert.Equal(0, q.GetParmInfo());
+                Assert.Equal(1, q.numparms);
+                Assert.Equal(0, q.SetParmValue(1, "5"));
+                Assert.Equal(0, q.BindParms(true));
+                bool nowait = false;
+                Assert.Equal(0, q.Execute(ref nowait));
+                Assert.Equal(1, q.GetNumRows());
+                string place = "test";
+                bool remove = true;
+                q.CloseQuery(ref place, ref remove);
+
+                string errmsg = "";
+                Assert.Equal("1", db.GetDataOneVal("select count(*) from " + table, ref errmsg));
+                Assert.Equal(0, db.Rollback());
+                on = false;
+                db.SetTransMode(ref on);
+                Assert.Equal("0", db.GetDataOneVal("select count(*) from " + table, ref errmsg));
+                Assert.Equal("", errmsg);
+            }
+            finally
+            {
+                Run(db, "drop table " + table);
+                db.Disconnect();
+            }
+        }
+
+        [Theory]
+        [MemberData(nameof(Dsns))]
+        public void A_wrong_password_fails_with_the_drivers_message(string dsn)
+        {
+            aqtdb db = Connect(dsn, "not-the-password");
+            Assert.False(db.Connected);
+            string message = db.GetError();
+            // MariaDB: "Access denied for user 'aqt'@'localhost' (using password: YES)";
+            // PostgreSQL: "password authentication failed for user \"aqt\"".
+            Assert.Contains("aqt", message);
+            Assert.True(message.IndexOf("denied", StringComparison.OrdinalIgnoreCase) >= 0 || message.IndexOf("password", StringComparison.OrdinalIgnoreCase) >= 0, message);
+            Assert.NotEqual("", db.sqlstate);
+        }
+    }
+}
