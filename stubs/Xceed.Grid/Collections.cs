@@ -234,13 +234,13 @@ namespace Xceed.Grid.Collections
             items.Clear();
             grid.SortingChanged();
         }
-        internal void SetDirection(Column column, SortDirection direction)
+        internal void SetDirection(Column column, SortDirection direction, bool notify = true)
         {
             if (column == null) return;
             if (direction == SortDirection.None) items.Remove(column);
             else if (!items.Contains(column)) items.Add(column);
             column.SetSort(direction);
-            grid.SortingChanged();
+            if (notify) grid.SortingChanged();
         }
         public IEnumerator<Column> GetEnumerator() => items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => items.GetEnumerator();

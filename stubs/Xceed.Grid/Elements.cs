@@ -119,7 +119,7 @@ namespace Xceed.Grid
         public bool ReadOnly { get; set; }
         public ShowFixedColumnSplitter ShowFixedColumnSplitter { get; set; }
         public Group ParentGroup => parentGroup;
-        public RowSelector RowSelector { get => rowSelector ?? (rowSelector = new RowSelector { row = this }); set { rowSelector = value; if (value != null) value.row = this; } }
+        public RowSelector RowSelector { get => rowSelector ?? (rowSelector = new RowSelector { row = this, grid = grid }); set { rowSelector = value; if (value != null) { value.row = this; value.grid = grid; } } }
         public bool IsCurrent => grid != null && grid.CurrentRow == this;
         public bool IsSelected => grid != null && grid.SelectedRows.Contains(this);
         public virtual int Index => owner?.IndexOf(this) ?? -1;
@@ -241,9 +241,9 @@ namespace Xceed.Grid
             r.HorizontalAlignment = HorizontalAlignment; r.VerticalAlignment = VerticalAlignment;
             r.WordWrap = WordWrap; r.Trimming = Trimming; r.ReadOnly = ReadOnly; r.Visible = Visible;
             r.MinHeight = MinHeight; r.MaxHeight = MaxHeight; r.AutoHeightMode = AutoHeightMode; r.FitHeightToEditors = FitHeightToEditors;
-            r.RowSelector.CopyHandlersFrom(RowSelector);
-            if (RowSelector.GetType() != typeof(RowSelector))
-                try { r.RowSelector = (RowSelector)Activator.CreateInstance(RowSelector.GetType()); r.RowSelector.CopyHandlersFrom(RowSelector); } catch (MissingMethodException) { r.RowSelector = RowSelector; }
+            if (RowSelector.GetType() == typeof(RowSelector)) r.RowSelector.CopyHandlersFrom(RowSelector);
+            else
+                r.RowSelector = RowSelector;
             return r;
         }
 

@@ -231,7 +231,7 @@ namespace Xceed.Grid
             }
             if (hit.RowIndex < 0 || hit.RowIndex >= shown.Count) return null;
             var row = shown[hit.RowIndex];
-            if (hit.Type == DataGridViewHitTestType.RowHeader) return row.RowSelector;
+            if (hit.Type == DataGridViewHitTestType.RowHeader) { row.RowSelector.row = row; return row.RowSelector; }
             if (hit.ColumnIndex >= 0 && row is CellRow cr && !(row is GroupManagerRow)) return (VisualGridElement)cr.Cells[Columns[hit.ColumnIndex]] ?? row;
             return row;
         }
@@ -274,7 +274,7 @@ namespace Xceed.Grid
                 if (cm == null || !cm.AllowSort || !col.CanBeSorted) return;
                 var next = col.SortDirection == SortDirection.Ascending ? SortDirection.Descending : SortDirection.Ascending;
                 if ((ModifierKeys & Keys.Shift) == 0)
-                    foreach (var other in new List<Column>(SortedColumns)) if (other != col) SortedColumns.SetDirection(other, SortDirection.None);
+                    foreach (var other in new List<Column>(SortedColumns)) if (other != col) SortedColumns.SetDirection(other, SortDirection.None, false);
                 SortedColumns.SetDirection(col, next);
             };
             view.ColumnWidthChanged += (s, e) => { if (!syncing && e.Column.Tag is Column c) c.Width = e.Column.Width; };
@@ -355,7 +355,9 @@ namespace Xceed.Grid
                 if (e.RowIndex < 0 || e.RowIndex >= shown.Count || !view.RowHeadersVisible) return;
                 var row = shown[e.RowIndex];
                 var rect = new Rectangle(e.RowBounds.Left, e.RowBounds.Top, view.RowHeadersWidth, e.RowBounds.Height);
-                row.RowSelector.PaintForeground(new GridPaintEventArgs(e.Graphics, rect, row.RowSelector));
+                var selector = row.RowSelector;
+                selector.row = row;   // a selector shared by rows paints for the row at hand
+                selector.PaintForeground(new GridPaintEventArgs(e.Graphics, rect, selector));
             };
 
             view.MouseDown += (s, e) => { Element(e.Location, "MouseDown", e, true); OnMouseDown(Translate(e)); };

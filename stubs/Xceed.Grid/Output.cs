@@ -113,30 +113,30 @@ namespace Xceed.Grid.Exporting
             using (var w = XmlWriter.Create(fileName, new XmlWriterSettings { Indent = true }))
             {
                 w.WriteProcessingInstruction("mso-application", "progid=\"Excel.Sheet\"");
-                w.WriteStartElement("Workbook", ss);
+                w.WriteStartElement("", "Workbook", ss);
                 w.WriteAttributeString("xmlns", "ss", null, ss);
                 if (IncludeGridStyles)
                 {
-                    w.WriteStartElement("Styles", ss);
-                    w.WriteStartElement("Style", ss); w.WriteAttributeString("ID", ss, "header");
-                    w.WriteStartElement("Font", ss); w.WriteAttributeString("Bold", ss, "1"); w.WriteEndElement();
+                    w.WriteStartElement("", "Styles", ss);
+                    w.WriteStartElement("", "Style", ss); w.WriteAttributeString("ss", "ID", ss, "header");
+                    w.WriteStartElement("", "Font", ss); w.WriteAttributeString("ss", "Bold", ss, "1"); w.WriteEndElement();
                     w.WriteEndElement();
                     w.WriteEndElement();
                 }
-                w.WriteStartElement("Worksheet", ss);
-                w.WriteAttributeString("Name", ss, "Sheet1");
-                w.WriteStartElement("Table", ss);
-                foreach (var c in cols) { w.WriteStartElement("Column", ss); w.WriteAttributeString("Width", ss, (c.Width * 0.75).ToString(System.Globalization.CultureInfo.InvariantCulture)); w.WriteEndElement(); }
+                w.WriteStartElement("", "Worksheet", ss);
+                w.WriteAttributeString("ss", "Name", ss, "Sheet1");
+                w.WriteStartElement("", "Table", ss);
+                foreach (var c in cols) { w.WriteStartElement("", "Column", ss); w.WriteAttributeString("ss", "Width", ss, (c.Width * 0.75).ToString(System.Globalization.CultureInfo.InvariantCulture)); w.WriteEndElement(); }
                 if (IncludeColumnHeaders)
                 {
-                    w.WriteStartElement("Row", ss);
+                    w.WriteStartElement("", "Row", ss);
                     foreach (var c in cols) WriteCell(w, ss, c.Title, IncludeGridStyles ? "header" : null);
                     w.WriteEndElement();
                 }
                 foreach (DataRow r in grid.GetSortedDataRows(true))
                 {
                     if (!r.Visible) continue;
-                    w.WriteStartElement("Row", ss);
+                    w.WriteStartElement("", "Row", ss);
                     foreach (var c in cols) WriteCell(w, ss, r.Cells[c]?.Value, null);
                     w.WriteEndElement();
                 }
@@ -148,11 +148,11 @@ namespace Xceed.Grid.Exporting
 
         static void WriteCell(XmlWriter w, string ss, object v, string style)
         {
-            w.WriteStartElement("Cell", ss);
-            if (style != null) w.WriteAttributeString("StyleID", ss, style);
+            w.WriteStartElement("", "Cell", ss);
+            if (style != null) w.WriteAttributeString("ss", "StyleID", ss, style);
             if (v != null && !(v is DBNull))
             {
-                w.WriteStartElement("Data", ss);
+                w.WriteStartElement("", "Data", ss);
                 string type = "String", text;
                 var inv = System.Globalization.CultureInfo.InvariantCulture;
                 switch (v)
@@ -163,7 +163,7 @@ namespace Xceed.Grid.Exporting
                         type = "Number"; text = Convert.ToString(v, inv); break;
                     default: text = Convert.ToString(v); break;
                 }
-                w.WriteAttributeString("Type", ss, type);
+                w.WriteAttributeString("ss", "Type", ss, type);
                 w.WriteString(text);
                 w.WriteEndElement();
             }

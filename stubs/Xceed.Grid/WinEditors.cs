@@ -68,7 +68,7 @@ namespace Xceed.Editors
     public class WinComboBox : WinTextBox
     {
         readonly ListBox list = new ListBox { IntegralHeight = false, BorderStyle = BorderStyle.FixedSingle };
-        readonly Button button = new Button { Text = "▼", Width = 18, FlatStyle = FlatStyle.Flat, TabStop = false };
+        readonly Button button = new Button { Width = 18, FlatStyle = FlatStyle.Flat, TabStop = false };
         bool allowFreeText = true;
         object selected;
 
@@ -79,6 +79,11 @@ namespace Xceed.Editors
             Controls.Add(button);
             DropDownControl = list;
             button.Click += (s, e) => OpenDropDown();
+            button.Paint += (s, e) =>
+            {
+                int cx = button.Width / 2, cy = button.Height / 2;
+                e.Graphics.FillPolygon(SystemBrushes.ControlText, new[] { new Point(cx - 4, cy - 2), new Point(cx + 4, cy - 2), new Point(cx, cy + 2) });
+            };
             list.Click += (s, e) => Pick(list.SelectedIndex);
             list.KeyDown += (s, e) => { if (e.KeyCode == Keys.Enter) Pick(list.SelectedIndex); };
             TextBoxArea.KeyDown += (s, e) => { if (e.KeyCode == Keys.Down && e.Alt) OpenDropDown(); };
