@@ -96,6 +96,7 @@ Partial Class dbaoptions
         Try
             If Not Me.Visible Then Exit Sub
             If tvopt.Nodes.Count = 0 Then
+                Dim width As Integer = Me.ClientSize.Width
                 For Each tp As TabPage In tc.TabPages
                     If tp.Controls.Count > 0 Then
                         Dim page As Control = tp.Controls(0)
@@ -105,8 +106,11 @@ Partial Class dbaoptions
                         page.Location = tc.Location
                         Me.Controls.Add(page)
                         tvopt.Nodes.Add(caption).Tag = page
+                        width = Math.Max(width, tc.Left + page.Width + 8)
                     End If
                 Next
+                ' the window is widened to the widest page
+                Me.ClientSize = New Size(width, Me.ClientSize.Height)
                 lstnull.Items.AddRange(New Object() {AQTNULLB, "", AQTNULL})
                 cmbsharedqueries.DropDownStyle = ComboBoxStyle.DropDownList
                 cmbsharedqueries.Items.AddRange(New Object() {"No", "Yes, with prompt", "Yes"})
