@@ -372,12 +372,16 @@ Module ModFile
         End Try
     End Function
 
-    Public Function FileTime(ByVal f As String) As Date
-        Try
-            Return File.GetLastWriteTime(format_filename(f))
-        Catch ex As Exception
-            Return Nothing
-        End Try
+    '--The time a file was last written, as text ("" when there is no such file).
+    Public Function FileTime(ByVal f As String) As String
+        f = format_filename(f)
+        If Not File.Exists(f) Then Return ""
+        Return File.GetLastWriteTime(f).ToString("yyyy-MM-dd HH:mm:ss")
+    End Function
+
+    '--True when a file still has the time it was read at.
+    Public Function SameTime(ByVal f As String, ByVal t As String) As Boolean
+        Return FileTime(f) = t
     End Function
 
     '--The full names of the files of a folder that match pattern.
