@@ -220,6 +220,18 @@ namespace aqtdbinterface
         // ---- Installer (odbcinst) ----
         [DllImport(InstLib, EntryPoint = "SQLConfigDataSourceW", CharSet = CharSet.Unicode)]
         private static extern bool SQLConfigDataSourceW(IntPtr hwndParent, ushort fRequest, string lpszDriver, string lpszAttributes);
+        [DllImport(InstLib, EntryPoint = "SQLWriteDSNToIniW", CharSet = CharSet.Unicode)]
+        private static extern bool SQLWriteDSNToIniW(string lpszDSN, string lpszDriver);
+        [DllImport(InstLib, EntryPoint = "SQLRemoveDSNFromIniW", CharSet = CharSet.Unicode)]
+        private static extern bool SQLRemoveDSNFromIniW(string lpszDSN);
+        [DllImport(InstLib, EntryPoint = "SQLWritePrivateProfileStringW", CharSet = CharSet.Unicode)]
+        private static extern bool SQLWritePrivateProfileStringW(string lpszSection, string lpszEntry, string lpszString, string lpszFilename);
+        [DllImport(InstLib, EntryPoint = "SQLGetInstalledDriversW", CharSet = CharSet.Unicode)]
+        private static extern bool SQLGetInstalledDriversW([Out] char[] lpszBuf, ushort cbBufMax, out ushort pcbBufOut);
+        [DllImport(InstLib)]
+        private static extern bool SQLSetConfigMode(ushort wConfigMode);
+        [DllImport(InstLib, EntryPoint = "SQLPostInstallerErrorW", CharSet = CharSet.Unicode)]
+        private static extern short SQLPostInstallerErrorW(int fErrorCode, string szErrorMsg);
         [DllImport(InstLib, EntryPoint = "SQLInstallerErrorW", CharSet = CharSet.Unicode)]
         private static extern short SQLInstallerErrorW(ushort iError, out int pfErrorCode, StringBuilder lpszErrorMsg, ushort cbErrorMsgMax, out ushort pcbErrorMsg);
 
@@ -373,14 +385,76 @@ namespace aqtdbinterface
 
         // ---- Installer calls the program makes (ODBC.SQLConfigDataSource) ----
 
-        /// <summary>Adds, changes or removes a DSN. attributes: "key=value" pairs separated by NULs (or ";"), ending with NUL.</summary>
+        // SQLConfigDataSource requests
+        public const int ODBC_ADD_DSN = 1;
+        public const int ODBC_CONFIG_DSN = 2;
+        public const int ODBC_REMOVE_DSN = 3;
+        public const int ODBC_ADD_SYS_DSN = 4;
+        public const int ODBC_CONFIG_SYS_DSN = 5;
+        public const int ODBC_REMOVE_SYS_DSN = 6;
+
+        /// <summary>
+        /// Adds, changes or removes a DSN (request ODBC_ADD_DSN ... ODBC_REMOVE_SYS_DSN) for a driver
+        /// named as in odbcinst.ini. attributes: "key=value" pairs separated by NULs (or ";"). Returns 1
+        /// when done, 0 when not (the reason in SQLInstallerError). The driver's setup library does the
+        /// work where it has one; for a driver without one (most under unixODBC) the pairs are written
+        /// to odbc.ini directly. There is no window for a setup dialog under Mono.
+        /// </summary>
         public static int SQLConfigDataSource(IntPtr hwndParent, int request, string driver, string attributes)
         {
             string a = attributes ?? "";
             if (a.IndexOf('\0') < 0) a = a.Replace(';', '\0');
-            if (!a.EndsWith("\0\0")) a = a.TrimEnd('\0') + "\0\0";
-            // There is no window to show a setup dialog in under Mono.
-            return SQLConfigDataSourceW(IntPtr.Zero, (ushort)request, driver, a) ? 1 : 0;
+            a = a.TrimEnd('\0') + "\0\0";
+            if (SQLConfigDataSourceW(IntPtr.Zero, (ushort)request, driver, a)) return 1;
+            return WriteDataSource(request, driver, a) ? 1 : 0;
+        }
+
+        private static bool WriteDataSource(int request, string driver, string attributes)
+        {
+            string dsn = null;
+            var pairs = new System.Collections.Generic.List<string[]>();
+            foreach (string pair in attributes.Split(new[] { '\0' }, StringSplitOptions.RemoveEmptyEntries))
+            {
+                int eq = pair.IndexOf('=');
+                if (eq <= 0) continue;
+                string key = pair.Substring(0, eq).Trim(), value = pair.Substring(eq + 1).Trim();
+                if (key.Equals("DSN", StringComparison.OrdinalIgnoreCase)) dsn = value;
+                else pairs.Add(new[] { key, value });
+            }
+            if (request < ODBC_ADD_DSN || request > ODBC_REMOVE_SYS_DSN) return false;
+            if (string.IsNullOrEmpty(dsn)) return PostError(8, "The attributes name no DSN"); // ODBC_ERROR_INVALID_KEYWORD_VALUE
+            if (!DriverInstalled(driver)) return PostError(6, "The driver '" + driver + "' is not installed"); // ODBC_ERROR_COMPONENT_NOT_FOUND
+            bool system = request >= ODBC_ADD_SYS_DSN;
+            int action = system ? request - 3 : request;
+            SQLSetConfigMode((ushort)(system ? 2 : 1)); // ODBC_SYSTEM_DSN : ODBC_USER_DSN
+            try
+            {
+                if (action == ODBC_REMOVE_DSN) return SQLRemoveDSNFromIniW(dsn);
+                if (action == ODBC_ADD_DSN && !SQLWriteDSNToIniW(dsn, driver)) return false;
+                foreach (string[] kv in pairs)
+                    if (!SQLWritePrivateProfileStringW(dsn, kv[0], kv[1], "ODBC.INI")) return false;
+                return true;
+            }
+            finally
+            {
+                SQLSetConfigMode(0); // ODBC_BOTH_DSN
+            }
+        }
+
+        private static bool PostError(int code, string message)
+        {
+            SQLPostInstallerErrorW(code, message);
+            return false;
+        }
+
+        private static bool DriverInstalled(string driver)
+        {
+            var buf = new char[16384];
+            ushort len;
+            if (!SQLGetInstalledDriversW(buf, (ushort)buf.Length, out len)) return false;
+            foreach (string d in new string(buf, 0, Math.Min((int)len, buf.Length)).Split('\0'))
+                if (d.Length > 0 && string.Equals(d, driver, StringComparison.OrdinalIgnoreCase)) return true;
+            return false;
         }
 
         public static int SQLConfigDataSource(int hwndParent, int request, string driver, string attributes)

@@ -216,5 +216,33 @@ namespace aqtdbinterface.tests
             Assert.True(message.IndexOf("denied", StringComparison.OrdinalIgnoreCase) >= 0 || message.IndexOf("password", StringComparison.OrdinalIgnoreCase) >= 0, message);
             Assert.NotEqual("", db.sqlstate);
         }
-    }
+    
+        [Theory]
+        [InlineData("PostgreSQL Unicode", "Servername=localhost;Database=aqttest;Port=5432")]
+        [InlineData("MariaDB Unicode", "Server=localhost;Database=aqttest;Port=3306")]
+        public void A_data_source_made_with_SQLConfigDataSource_connects_and_goes_again(string driver, string attributes)
+        {
+            string dsn = "AQT_T" + Guid.NewGuid().ToString("N").Substring(0, 8);
+            Assert.Equal(1, ODBC.SQLConfigDataSource(0, ODBC.ODBC_ADD_DSN, driver, "DSN=" + dsn + ";" + attributes));
+            try
+            {
+                Assert.Contains(dsn, Env.GetDataSources().Cast<aqtdb_DataSource>().Select(d => d.DataSourceName));
+                aqtdb db = Connect(dsn);
+                string errmsg = "";
+                Assert.Equal("aqttest", db.GetDataOneVal(driver.StartsWith("Maria") ? "select database()" : "select current_database()", ref errmsg));
+                db.Disconnect();
+            }
+            finally
+            {
+                Assert.Equal(1, ODBC.SQLConfigDataSource(IntPtr.Zero, ODBC.ODBC_REMOVE_DSN, driver, "DSN=" + dsn));
+            }
+            Assert.DoesNotContain(dsn, Env.GetDataSources().Cast<aqtdb_DataSource>().Select(d => d.DataSourceName));
+
+            Assert.Equal(0, ODBC.SQLConfigDataSource(0, ODBC.ODBC_ADD_DSN, "No Such Driver", "DSN=" + dsn));
+            int code = 0, length = 0;
+            string message = "";
+            Assert.Equal(0, ODBC.SQLInstallerError(1, ref code, ref message, 255, ref length));
+            Assert.Contains("No Such Driver", message);
+        }
+}
 }

@@ -1,2 +1,0 @@
-Friend Class SQLHANDLE
-End Class

@@ -1,2 +1,0 @@
-Friend Class aqtexport
-End Class
