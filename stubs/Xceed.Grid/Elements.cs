@@ -185,13 +185,11 @@ namespace Xceed.Grid
         }
         public void EndEdit()
         {
-            if (editing)
-            {
-                var ce = new CancelEventArgs();
-                Raise("EndingEdit", this, ce);
-                if (ce.Cancel) return;
-                editing = false;
-            }
+            if (!editing) return;
+            var ce = new CancelEventArgs();
+            Raise("EndingEdit", this, ce);
+            if (ce.Cancel) return;
+            editing = false;
             OnEditEnded();
             Raise("EditEnded", this, EventArgs.Empty);
             grid?.ElementChanged(true);

@@ -225,6 +225,7 @@ namespace Xceed.Grid
             if (row == currentRow && col == currentColumn) return;
             if (EditedCell != null) EndCellEdit(EditedCell, true);
             bool rowChanged = row != currentRow, colChanged = col != currentColumn;
+            if (rowChanged && currentRow is InsertionRow ir && ir.IsBeingEdited) ir.EndEdit();
             currentRow = row;
             currentColumn = col;
             if (!syncing) SyncCurrent();

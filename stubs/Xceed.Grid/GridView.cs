@@ -15,6 +15,12 @@ namespace Xceed.Grid
         internal Control EditorControl { get; private set; }
         Cell hoverCell;
 
+        protected override void OnContextMenuStripChanged(EventArgs e)
+        {
+            base.OnContextMenuStripChanged(e);
+            view.ContextMenuStrip = ContextMenuStrip;
+        }
+
         protected override void OnHandleCreated(EventArgs e)
         {
             base.OnHandleCreated(e);
@@ -73,6 +79,7 @@ namespace Xceed.Grid
                 view.AllowUserToOrderColumns = header.AllowColumnReorder;
             }
             view.RowHeadersVisible = RowSelectorPane.Visible;
+            if (!RowSelectorPane.OwnBackColor.IsEmpty) { view.EnableHeadersVisualStyles = false; view.RowHeadersDefaultCellStyle.BackColor = RowSelectorPane.OwnBackColor; }
             view.RowHeadersWidth = Math.Max(4, RowSelectorPane.Width);
             view.DefaultCellStyle.WrapMode = WordWrap ? DataGridViewTriState.True : DataGridViewTriState.False;
 
@@ -385,6 +392,7 @@ namespace Xceed.Grid
                 if (!e.Handled) OnKeyDown(e);
                 if (!e.Handled && e.KeyCode == Keys.F2 && CurrentCell != null && CurrentCell.CellEditorManager?.TemplateControl != null) { BeginCellEdit(CurrentCell); e.Handled = true; }
             };
+            view.Leave += (s, e) => { if (EditorControl == null && currentRow is InsertionRow ir) ir.EndEdit(); };
             view.KeyUp += (s, e) => OnKeyUp(e);
             view.KeyPress += (s, e) => OnKeyPress(e);
             view.GotFocus += (s, e) => OnGotFocus(e);
@@ -443,7 +451,8 @@ namespace Xceed.Grid
                 }
                 cell.Value = value;
             }
-            cell.ParentRow.EndEdit();
+            // The insertion row is added when the user leaves it; other rows end their edit with the cell.
+            if (!(cell.ParentRow is InsertionRow)) cell.ParentRow.EndEdit();
         }
 
         // ---- editing with a cell's editor control (CellEditorManager) ----
