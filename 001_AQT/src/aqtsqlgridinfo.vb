@@ -21,6 +21,3 @@ Friend Class aqtsqlgridinfo
     Public grid_dbname As String = ""
     Public hidden_cols As Collection ' the columns the user hid
 End Class
-
-Friend Class AQTGridStack
-End Class

@@ -75,9 +75,3 @@ Friend Class AQTQueryReq
     Public haslobfiles As Boolean
     Public lobfileseq As Short
 End Class
-
-Friend Class QueryResults
-End Class
-
-Friend Class AQTResult
-End Class

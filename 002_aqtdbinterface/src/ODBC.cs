@@ -314,9 +314,12 @@ namespace aqtdbinterface
         {
             var sb = new StringBuilder(bufferLength + 1);
             short outlen;
-            // Without a window there is nothing a driver could prompt in.
-            ushort mode = hwnd == 0 ? (ushort)SQL_DRIVER_NOPROMPT : (ushort)completion;
-            short rc = SQLDriverConnectW(dbc, (IntPtr)hwnd, connectString, SQL_NTS, sb, bufferLength, out outlen, mode);
+            // Without a window there is nothing a driver could prompt in. unixODBC takes a window
+            // handle for a pointer to its own prompt structure, so outside Windows it never gets one:
+            // missing details then fail with the driver's message.
+            bool prompt = hwnd != 0 && Environment.OSVersion.Platform != PlatformID.Unix && Environment.OSVersion.Platform != PlatformID.MacOSX;
+            short rc = SQLDriverConnectW(dbc, prompt ? (IntPtr)hwnd : IntPtr.Zero, connectString, SQL_NTS, sb, bufferLength, out outlen,
+                prompt ? (ushort)completion : (ushort)SQL_DRIVER_NOPROMPT);
             outString = sb.ToString();
             outLength = (short)Math.Min((int)outlen, outString.Length);
             return rc;

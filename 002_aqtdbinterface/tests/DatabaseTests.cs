@@ -244,5 +244,28 @@ namespace aqtdbinterface.tests
             Assert.Equal(0, ODBC.SQLInstallerError(1, ref code, ref message, 255, ref length));
             Assert.Contains("No Such Driver", message);
         }
+
+        [Theory]
+        [MemberData(nameof(Dsns))]
+        public void Connect_with_the_calling_window_and_a_prompt_type_as_the_program_does(string dsn)
+        {
+            using (var form = new System.Windows.Forms.Form())
+            {
+                aqtdb db = Env.CreateConnection();
+                string connect = "DSN=" + dsn + ";UID=aqt;PWD=aqtpw;";
+                int prompt = ODBC.SQL_DRIVER_COMPLETE;
+                int rc = db.Connect(ref connect, ref prompt, form);
+                Assert.True(rc == 0 || rc == 1, db.GetError());
+                Assert.Contains("UID=aqt", db.ConnectInfo);
+                Assert.Equal(0, db.Disconnect());
+                Assert.False(db.Connected);
+
+                // Missing details are not prompted for under Mono: the driver says what is missing.
+                connect = "DSN=" + dsn + ";UID=aqt;";
+                rc = db.Connect(ref connect, ref prompt, form);
+                Assert.Equal(-1, rc);
+                Assert.NotEqual("", db.GetError());
+            }
+        }
 }
 }

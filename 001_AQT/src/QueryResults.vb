@@ -1,0 +1,19 @@
+' Types that disp_colinfo_xg (module1.24.vb) declares locals of and never uses.
+
+Friend Class QueryResults
+End Class
+
+Friend Class AQTResult
+End Class
+
+Friend Class AQTGridStack
+End Class
+
+Friend Class AQTObjref
+End Class
+
+Friend Class aqtexport
+End Class
+
+Friend Class SQLHANDLE
+End Class
