@@ -87,7 +87,7 @@ namespace Xceed.Chart
 
         internal static Color SeriesColor(Series s, int index)
         {
-            FillEffect f = s.MainFill;
+            FillEffect f = s?.MainFill;
             return f != null ? f.Color : Palette[index % Palette.Length];
         }
 
@@ -154,7 +154,7 @@ namespace Xceed.Chart
 
         private void DrawPie(Graphics g, Core.Chart chart, PieSeries pie, RectangleF area)
         {
-            float d = Math.Min(area.Width, area.Height) * 0.8f;
+            float d = Math.Min(area.Width, area.Height) * 0.65f;
             var rect = new RectangleF(area.Left + (area.Width - d) / 2, area.Top + (area.Height - d) / 2, d, d);
             double total = 0;
             for (int i = 0; i < pie.Values.Count; i++) total += Math.Abs(pie.Values.Number(i));
@@ -190,10 +190,12 @@ namespace Xceed.Chart
         /// <summary>The range of a value axis: the data's, widened to take in 0, or the scale's fixed ends.</summary>
         private static void Range(Axis axis, IEnumerable<double> values, out double min, out double max)
         {
-            min = double.MaxValue; max = double.MinValue;
-            foreach (double v in values) { min = Math.Min(min, v); max = Math.Max(max, v); }
-            if (min == double.MaxValue) { min = 0; max = 1; }
             bool log = axis.ScaleMode == AxisScaleMode.Logarithmic;
+            min = double.MaxValue; max = double.MinValue;
+            foreach (double v in values)
+                if (!log || v > 0) { min = Math.Min(min, v); max = Math.Max(max, v); }
+            if (min == double.MaxValue) { min = log ? 1 : 0; max = log ? 10 : 1; }
+            if (log) { min = Math.Pow(10, Math.Floor(Math.Log10(min))); max = Math.Pow(10, Math.Ceiling(Math.Log10(max))); }
             if (!log) { min = Math.Min(min, 0); max = Math.Max(max, 0); }
             AxisScaleValue sc = log ? axis.LogarithmicScale : (AxisScaleValue)axis.NumericScale;
             if (!sc.AutoMin) min = sc.Min;
@@ -216,15 +218,17 @@ namespace Xceed.Chart
             List<Series> series = chart.Series.Where(s => s.Visible).ToList();
             int n = Math.Max(ax.Labels.Count, series.Count == 0 ? 0 : series.Max(s => s.Values.Count));
 
-            // Stacking: bars and areas in a stacked mode add up per category.
-            var stackPos = new Dictionary<int, double>();
-            var stackNeg = new Dictionary<int, double>();
+            // Stacking: a bar or area series in a stacked mode sits on the series of its kind drawn before it.
+            var stacks = new Dictionary<Type, Dictionary<int, double>[]>();
             var baseOf = new Dictionary<Series, double[]>();
             var valueOf = new Dictionary<Series, double[]>();
+            Func<Series, bool> isPercent = o => (o is BarSeries pb && pb.MultiBarMode == MultiBarMode.StackedPercent) || (o is AreaSeries pa && pa.MultiAreaMode == MultiAreaMode.StackedPercent);
             foreach (Series s in series)
             {
                 bool stacked = (s is BarSeries b && b.MultiBarMode >= MultiBarMode.Stacked) || (s is AreaSeries a && a.MultiAreaMode != MultiAreaMode.Series);
-                bool percent = (s is BarSeries b2 && b2.MultiBarMode == MultiBarMode.StackedPercent) || (s is AreaSeries a2 && a2.MultiAreaMode == MultiAreaMode.StackedPercent);
+                bool percent = series.Any(o => o.GetType() == s.GetType() && isPercent(o));
+                Dictionary<int, double>[] st;
+                if (!stacks.TryGetValue(s.GetType(), out st)) stacks[s.GetType()] = st = new[] { new Dictionary<int, double>(), new Dictionary<int, double>() };
                 var bases = new double[s.Values.Count];
                 var vals = new double[s.Values.Count];
                 for (int i = 0; i < s.Values.Count; i++)
@@ -237,9 +241,15 @@ namespace Xceed.Chart
                     }
                     if (stacked)
                     {
-                        Dictionary<int, double> st = v >= 0 ? stackPos : stackNeg;
-                        double b0; st.TryGetValue(i, out b0);
-                        bases[i] = b0; st[i] = b0 + v;
+                        double b0;
+                        st[v >= 0 ? 0 : 1].TryGetValue(i, out b0);
+                        bases[i] = b0;
+                        st[v >= 0 ? 0 : 1][i] = b0 + v;
+                    }
+                    else
+                    {
+                        st[0][i] = Math.Max(v, 0);
+                        st[1][i] = Math.Min(v, 0);
                     }
                     vals[i] = bases[i] + v;
                 }
@@ -269,8 +279,9 @@ namespace Xceed.Chart
             float leftPad = 60 + (ay.Title != "" ? th + 4 : 0);
             float rightPad = series.Any(s => s.OnSecondaryY) ? 60 + (ay2.Title != "" ? th + 4 : 0) : 12;
             float bottomPad = th * (ax.StaggerTexts ? ax.StaggerLevels : 1) + 10 + (ax.Title != "" ? th + 4 : 0);
-            if (ax.Text.Orientation != 0 && n > 0)
-                bottomPad += Math.Min(area.Height / 3, ax.Labels.Concat(new[] { "" }).Max(l => g.MeasureString(l, ax.Text.Font).Width)) * (float)Math.Abs(Math.Sin(ax.Text.Orientation * Math.PI / 180));
+            if (ax.Text.Orientation != 0)
+                bottomPad += Math.Min(area.Height / 3, ax.Labels.Concat(new[] { scaled ? ax.ValueFormatting.FormatValue(xmax, ax.ScaleMode) : "" })
+                    .Max(l => g.MeasureString(l, ax.Text.Font).Width)) * (float)Math.Abs(Math.Sin(ax.Text.Orientation * Math.PI / 180));
             if (horizontal) { float t = leftPad; leftPad = Math.Max(bottomPad, 60); bottomPad = th + 20; }
             var plot = RectangleF.FromLTRB(area.Left + leftPad, area.Top + 6, area.Right - rightPad, area.Bottom - bottomPad);
             if (plot.Width < 10 || plot.Height < 10) return;
@@ -361,9 +372,11 @@ namespace Xceed.Chart
                 }
 
                 // Series. Bars of non-stacked series stand side by side in each category.
-                List<BarSeries> sideBars = series.OfType<BarSeries>().Where(b => b.MultiBarMode < MultiBarMode.Stacked).ToList();
-                int stackedBars = series.OfType<BarSeries>().Any(b => b.MultiBarMode >= MultiBarMode.Stacked) ? 1 : 0;
-                int slots = Math.Max(1, sideBars.Count + stackedBars);
+                var slotOf = new Dictionary<BarSeries, int>();
+                int slots = 0;
+                foreach (BarSeries b in series.OfType<BarSeries>())
+                    slotOf[b] = b.MultiBarMode >= MultiBarMode.Stacked && slots > 0 ? slots - 1 : slots++;
+                slots = Math.Max(1, slots);
                 int si = -1;
                 foreach (Series s in series)
                 {
@@ -381,7 +394,7 @@ namespace Xceed.Chart
 
                     if (s is BarSeries bar)
                     {
-                        int slot = bar.MultiBarMode >= MultiBarMode.Stacked ? sideBars.Count : sideBars.IndexOf(bar);
+                        int slot = slotOf[bar];
                         double cw = 1.0 / Math.Max(1, n) * bar.WidthPercent / 100.0;
                         for (int i = 0; i < vals.Length; i++)
                         {
@@ -395,6 +408,7 @@ namespace Xceed.Chart
                             using (Brush br = s.Appearance.FillMode == AppearanceFillMode.LeaveUnchanged ? new SolidBrush(PointColor(s, si, i)) : bar.BarFillEffect.CreateBrush(r)) g.FillPath(br, path);
                             if (bar.BarBorder.Width > 0) using (Pen bp = bar.BarBorder.CreatePen()) g.DrawPath(bp, path);
                             hits.Add(new Hit { Path = path, Chart = chart, Series = s, Index = i });
+                            pts[i] = horizontal ? new PointF(b.X, r.Top + r.Height / 2) : new PointF(r.Left + r.Width / 2, b.Y);
                         }
                     }
                     else if (s is AreaSeries area2 && pts.Length > 0)

@@ -210,6 +210,10 @@ namespace Xceed.Chart.Core
                 case SeriesType.Point: s = new PointSeries(); break;
                 default: s = new BubbleSeries(); break;
             }
+            // A new series takes the next colour of the palette.
+            Color c = ChartRenderer.SeriesColor(null, Count);
+            if (s.MainFill != null) s.MainFill.Color = c;
+            if (s is LineSeries l) l.LineBorder.Color = c;
             Add(s);
             return s;
         }
