@@ -110,7 +110,9 @@ namespace Xceed.Grid
     public class FilterCell : Cell
     {
         public FilterCell(Column parentColumn) : base(parentColumn) { }
+        public const string All = "(All)";
         public List<object> FilterList { get; } = new List<object>();
+        /// <summary>Fills the list of the column's values, which the cell's drop-down offers.</summary>
         public void FillFilterList()
         {
             FilterList.Clear();
@@ -121,6 +123,16 @@ namespace Xceed.Grid
                 var v = r.Cells[column].Value;
                 if (seen.Add(Convert.ToString(v))) FilterList.Add(v);
             }
+            FilterList.Sort(SummaryCell.Comparer.Compare);
+            var combo = new Xceed.Editors.WinComboBox();
+            combo.Items.Add(All);
+            foreach (var v in FilterList) combo.Items.Add(Convert.ToString(v));
+            CellEditorManager = new ComboBoxEditor(combo);
+        }
+        internal bool Matches(object value)
+        {
+            var f = Convert.ToString(Value);
+            return f.Length == 0 || f == All || f == Convert.ToString(value);
         }
     }
 

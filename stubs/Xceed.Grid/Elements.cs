@@ -316,10 +316,11 @@ namespace Xceed.Grid
             {
                 bool show = true;
                 foreach (FilterCell f in CellItems)
-                    if (f.Value != null && !(f.Value is string s && s.Length == 0) && !Equals(Convert.ToString(r.Cells[f.ParentColumn].Value), Convert.ToString(f.Value))) show = false;
+                    if (!f.Matches(r.Cells[f.ParentColumn].Value)) show = false;
                 r.Visible = show;
             }
         }
+        internal override void OnEditEnded() => ApplyFilters();
         public void FillFilters() { foreach (FilterCell f in CellItems) f.FillFilterList(); }
     }
 

@@ -322,7 +322,7 @@ namespace Xceed.Grid
                 EditedCell = null;
                 if (cell == null) return;
                 var text = Convert.ToString(view.Rows[e.RowIndex].Cells[e.ColumnIndex].Value);
-                Commit(cell, Parse(text, cell.ParentColumn));
+                Commit(cell, cell is FilterCell ? text : Parse(text, cell.ParentColumn));
                 BeginInvoke((MethodInvoker)SyncNow);
             };
             view.CellClick += (s, e) =>
@@ -439,7 +439,7 @@ namespace Xceed.Grid
             if (cell.RaiseLeavingEdit(ref value))
             {
                 var t = cell.ParentColumn?.DataType;
-                if (value is string s && s.Length > 0 && t != null && t != typeof(string) && t != typeof(object))
+                if (!(cell is FilterCell) && value is string s && s.Length > 0 && t != null && t != typeof(string) && t != typeof(object))
                 {
                     value = Parse(s, cell.ParentColumn);
                     if (value is string)
