@@ -66,6 +66,7 @@ namespace Syncfusion.Windows.Forms.Edit
 
         readonly EditBox box = new EditBox();
         readonly ListBox choiceList = new ListBox();
+        readonly Panel margin = new Panel { Dock = DockStyle.Left, Visible = false };
         readonly ContextChoiceController controller = new ContextChoiceController();
         readonly List<KeyValuePair<string, int>> undo = new List<KeyValuePair<string, int>>();
         readonly List<KeyValuePair<string, int>> redo = new List<KeyValuePair<string, int>>();
@@ -100,10 +101,15 @@ namespace Syncfusion.Windows.Forms.Edit
             choiceList.Visible = false;
             choiceList.DrawMode = DrawMode.OwnerDrawFixed;
             choiceList.IntegralHeight = false;
+            choiceList.BackColor = SystemColors.Window;
             choiceList.DrawItem += ChoiceList_DrawItem;
             choiceList.DoubleClick += (s, e) => AcceptChoice();
+            box.MouseWheel += (s, e) => margin.Invalidate();
+            margin.Paint += Margin_Paint;
             Controls.Add(choiceList);
+            Controls.Add(margin);
             Controls.Add(box);
+            box.BringToFront();
             FindControl = new FindControl(this);
             ReplaceControl = new FindControl(this);
             Language = new ConfigLanguage(KnownLanguages.Text);
@@ -116,7 +122,7 @@ namespace Syncfusion.Windows.Forms.Edit
         public Size CodeSnipptSize { get; set; }
         public Color IndicatorMarginBackColor { get; set; }
         public Font LineNumbersFont { get; set; }
-        public bool ShowLineNumbers { get; set; }
+        public bool ShowLineNumbers { get => margin.Visible; set => margin.Visible = value; }
         public new bool RenderRightToLeft { get; set; }
         public bool EnableRTL { get; set; }
         public Point ScrollPosition { get; set; }
@@ -429,6 +435,26 @@ namespace Syncfusion.Windows.Forms.Edit
             CheckCaret();
         }
 
+        /// <summary>The line numbers of the lines in view, beside the text.</summary>
+        void Margin_Paint(object sender, PaintEventArgs e)
+        {
+            var font = LineNumbersFont ?? Font;
+            string t = box.Text;
+            margin.Width = TextRenderer.MeasureText(Lines.Length.ToString(), font).Width + 6;
+            try
+            {
+                // Mono gives positions shifted down by the scrolled height rather than up: taken back twice.
+                int shift = 2 * Math.Max(0, box.GetPositionFromCharIndex(0).Y - 1);
+                for (int line = 1, start = 0; start >= 0; line++, start = t.IndexOf('\n', start) is int nl && nl >= 0 ? nl + 1 : -1)
+                {
+                    int y = box.GetPositionFromCharIndex(Math.Min(start, Math.Max(0, t.Length - 1))).Y - shift;
+                    if (y > margin.Height) break;
+                    if (y > -font.Height) e.Graphics.DrawString(line.ToString(), font, Brushes.Gray, 2, y + 1);
+                }
+            }
+            catch (Exception) { }
+        }
+
         // ---- caret events ----
         public event EventHandler CursorPositionChanged;
         public event EventHandler SelectionChanged;
@@ -440,6 +466,7 @@ namespace Syncfusion.Windows.Forms.Edit
             bool moved = caret + len != lastCaret + lastSelLength || lastCaret < 0;
             bool selChanged = len != lastSelLength || (len > 0 && caret != lastCaret);
             lastCaret = caret; lastSelLength = len;
+            margin.Invalidate();
             if (moved) CursorPositionChanged?.Invoke(this, EventArgs.Empty);
             if (selChanged) SelectionChanged?.Invoke(this, EventArgs.Empty);
         }
@@ -644,7 +671,7 @@ namespace Syncfusion.Windows.Forms.Edit
             try { p = box.GetPositionFromCharIndex(Math.Max(0, Math.Min(dropStart, box.Text.Length - 1))); }
             catch (Exception) { p = Point.Empty; }
             p.Y += Font.Height + 2;
-            var size = ContextChoiceSize;
+            var size = new Size(ContextChoiceSize.Width, Math.Min(ContextChoiceSize.Height, controller.Items.Count * choiceList.ItemHeight + 4));
             p.X = Math.Max(0, Math.Min(p.X, ClientSize.Width - size.Width));
             p.Y = Math.Max(0, Math.Min(p.Y, ClientSize.Height - size.Height));
             choiceList.Bounds = new Rectangle(p, size);
@@ -673,10 +700,10 @@ namespace Syncfusion.Windows.Forms.Edit
         void SelectTyped()
         {
             string typed = Typed() ?? "";
-            int found = 0;
+            int found = -1;
             for (int i = 0; i < choiceList.Items.Count; i++)
                 if (((IContextChoiceItem)choiceList.Items[i]).Text.StartsWith(typed, StringComparison.OrdinalIgnoreCase)) { found = i; break; }
-            if (choiceList.Items.Count > 0) choiceList.SelectedIndex = found;
+            choiceList.SelectedIndex = found;
         }
 
         void UpdateContextChoice()
@@ -709,7 +736,10 @@ namespace Syncfusion.Windows.Forms.Edit
             {
                 case Keys.Escape: CloseContextChoice(); return true;
                 case Keys.Enter:
-                case Keys.Tab: AcceptChoice(); return true;
+                case Keys.Tab:
+                    // With no item matching what was typed, the key goes on to the text.
+                    if (choiceList.SelectedIndex < 0) { CloseContextChoice(); return false; }
+                    AcceptChoice(); return true;
                 case Keys.Down: choiceList.SelectedIndex = Math.Min(n - 1, i + 1); return true;
                 case Keys.Up: choiceList.SelectedIndex = Math.Max(0, i - 1); return true;
                 case Keys.PageDown: choiceList.SelectedIndex = Math.Min(n - 1, i + 8); return true;
@@ -731,7 +761,8 @@ namespace Syncfusion.Windows.Forms.Edit
                 e.Graphics.DrawImage(item.Image, new Rectangle(x, e.Bounds.Top + 1, 16, 16));
                 x += 20;
             }
-            TextRenderer.DrawText(e.Graphics, item.Text, Font, new Point(x, e.Bounds.Top + 1), selected ? SystemColors.HighlightText : SystemColors.WindowText);
+            using (var fore = new SolidBrush(selected ? SystemColors.HighlightText : SystemColors.WindowText))
+                e.Graphics.DrawString(item.Text, Font, fore, x, e.Bounds.Top + 1);
         }
     }
 
