@@ -46,10 +46,10 @@ Public Class userlabel
 
     Public Overrides Property ForeColor() As Color
         Get
-            Return m_forecolor
+            Return MyBase.ForeColor
         End Get
         Set(ByVal value As Color)
-            m_forecolor = value
+            m_forecolor = value ' the colour when neither checked nor under the mouse
             MyBase.ForeColor = value
         End Set
     End Property
