@@ -122,9 +122,9 @@ Partial Class dbaoptions
             Dim evaluation As Boolean = regtype <> "R" And regtype <> "X"
             lblunreg.Visible = evaluation
             lblunreg2.Visible = evaluation
+            fprows.Enabled = Not evaluation
+            fpcols.Enabled = Not evaluation
             If evaluation Then
-                fprows.Enabled = False
-                fpcols.Enabled = False
                 _chkwin_1.Enabled = False
                 _chkwin_2.Enabled = False
                 chksqlclear.Enabled = False
@@ -156,7 +156,7 @@ Partial Class dbaoptions
 
     ''' <summary>
     ''' mode "show" puts each option's value into its control, "default" its default value, and
-    ''' "save" sets each option that is not locked from its control.
+    ''' "save" sets each option that is not locked from its control, when the control is enabled.
     ''' </summary>
     Private Sub show_options(ByVal mode As String)
         For Each entry As String In Split(option_controls, ",")
@@ -176,7 +176,7 @@ Partial Class dbaoptions
                 Do While found.Length > 0
                     Dim rb As RadioButton = found(0)
                     If mode = "save" Then
-                        If rb.Checked Then o.value = IIf(o.OptionType = "boolean", (i = 1) Xor turn, i)
+                        If rb.Checked And rb.Enabled Then o.value = IIf(o.OptionType = "boolean", (i = 1) Xor turn, i)
                     Else
                         rb.Checked = (i = IIf(o.OptionType = "boolean", IIf(v, 1, 0), v))
                         rb.Enabled = Not o.locked
@@ -189,6 +189,8 @@ Partial Class dbaoptions
 
             Dim ctl As Control = Me.Controls.Find(cname, True)(0)
             If mode <> "save" Then ctl.Enabled = Not o.locked
+            ' a control the evaluation version keeps from changing is not saved either
+            If mode = "save" And Not ctl.Enabled Then Continue For
             If TypeOf ctl Is CheckBox Then
                 Dim chk As CheckBox = ctl
                 If mode = "save" Then
@@ -402,6 +404,24 @@ Partial Class dbaoptions
         dlg.FileName = txt.Text
         dlg.CheckFileExists = sender Is comeditor
         If dlg.ShowDialog() = DialogResult.OK Then txt.Text = dlg.FileName
+    End Sub
+
+    ''' <summary>Views or clears the debug file.</summary>
+    Private Sub comtrace_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comtrace.Click
+        view_file(dbugfile, Me)
+    End Sub
+
+    Private Sub comdbugc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comdbugc.Click
+        DeleteFile(dbugfile)
+    End Sub
+
+    ''' <summary>Each control's tooltip names the option it shows.</summary>
+    Private Sub mennames_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mennames.Click
+        For Each entry As String In Split(option_controls, ",")
+            Dim cname As String = Split(entry, "=")(0)
+            If cname.EndsWith("_") Then cname &= "0"
+            ToolTip1.SetToolTip(Me.Controls.Find(cname, True)(0), Replace(Split(entry, "=")(1), "!", ""))
+        Next
     End Sub
 
     Private Sub ComEditor2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComEditor2.Click
