@@ -114,18 +114,26 @@ namespace Xceed.Chart
                 si++;
             }
             if (entries.Count == 0) return area;
-            Font f = legend.Text.Font;
+            Font f = legend.Header.TextProps.Font;
             float lh = f.GetHeight(g) + 4;
+            var lines = new List<string>();
+            if (legend.Header.Text != "") lines.Add(legend.Header.Text);
             float w = entries.Max(e => g.MeasureString(e.Key, f).Width) + lh + 12;
-            w = Math.Min(w, area.Width / 3);
-            float h = Math.Min(lh * entries.Count + 8, area.Height);
-            float x = legend.HorzAlign == HorzAlign.Left ? area.Left : legend.HorzAlign == HorzAlign.Center ? area.Left + (area.Width - w) / 2 : area.Right - w;
-            float y = legend.VertAlign == VertAlign.Top ? area.Top : legend.VertAlign == VertAlign.Center ? area.Top + (area.Height - h) / 2 : area.Bottom - h;
+            w = Math.Min(Math.Max(w, lines.Concat(new[] { legend.Footer.Text }).Max(t => g.MeasureString(t, f).Width) + 8), area.Width / 3);
+            float h = Math.Min(lh * (entries.Count + lines.Count + (legend.Footer.Text != "" ? 1 : 0)) + 8, area.Height);
+            // The margins place the legend in percent of the area; the alignment says which side of the box sits there.
+            float px = area.Left + area.Width * legend.HorizontalMargin / 100f, py = area.Top + area.Height * legend.VerticalMargin / 100f;
+            float x = legend.HorzAlign == HorzAlign.Left ? px : legend.HorzAlign == HorzAlign.Center ? px - w / 2 : px - w;
+            float y = legend.VertAlign == VertAlign.Top ? py : legend.VertAlign == VertAlign.Center ? py - h / 2 : py - h;
+            x = Math.Max(area.Left, Math.Min(x, area.Right - w));
+            y = Math.Max(area.Top, Math.Min(y, area.Bottom - h));
             var box = new RectangleF(x, y, w, h);
-            using (Brush b = legend.FillEffect.CreateBrush(box)) g.FillRectangle(b, box);
-            using (Pen p = legend.Border.CreatePen()) g.DrawRectangle(p, box.X, box.Y, box.Width, box.Height);
+            using (Brush b = legend.Backplane.FillEffect.CreateBrush(box)) g.FillRectangle(b, box);
+            g.DrawRectangle(Pens.Gray, box.X, box.Y, box.Width, box.Height);
             float ey = y + 4;
-            using (Brush tb = new SolidBrush(legend.Text.Color))
+            using (Brush tb = new SolidBrush(legend.Header.TextProps.Color))
+            {
+                foreach (string t in lines) { g.DrawString(t, f, tb, new RectangleF(x + 4, ey, w - 8, lh)); ey += lh; }
                 foreach (var e in entries)
                 {
                     if (ey + lh > box.Bottom) break;
@@ -133,11 +141,14 @@ namespace Xceed.Chart
                     g.DrawString(e.Key, f, tb, new RectangleF(x + lh + 2, ey, w - lh - 4, lh));
                     ey += lh;
                 }
-            if (legend.HorzAlign == HorzAlign.Left) return RectangleF.FromLTRB(box.Right + 6, area.Top, area.Right, area.Bottom);
-            if (legend.HorzAlign == HorzAlign.Right) return RectangleF.FromLTRB(area.Left, area.Top, box.Left - 6, area.Bottom);
-            if (legend.VertAlign == VertAlign.Top) return RectangleF.FromLTRB(area.Left, box.Bottom + 6, area.Right, area.Bottom);
-            if (legend.VertAlign == VertAlign.Bottom) return RectangleF.FromLTRB(area.Left, area.Top, area.Right, box.Top - 6);
-            return area;
+                if (legend.Footer.Text != "" && ey + lh <= box.Bottom + 4) g.DrawString(legend.Footer.Text, f, tb, new RectangleF(x + 4, ey, w - 8, lh));
+            }
+            // The chart gives up the side of the area that the legend stands on.
+            float cx = (box.Left + box.Width / 2 - area.Left) / area.Width, cy = (box.Top + box.Height / 2 - area.Top) / area.Height;
+            if (cx >= 0.66f) return RectangleF.FromLTRB(area.Left, area.Top, box.Left - 6, area.Bottom);
+            if (cx <= 0.34f) return RectangleF.FromLTRB(box.Right + 6, area.Top, area.Right, area.Bottom);
+            if (cy <= 0.5f) return RectangleF.FromLTRB(area.Left, box.Bottom + 6, area.Right, area.Bottom);
+            return RectangleF.FromLTRB(area.Left, area.Top, area.Right, box.Top - 6);
         }
 
         private static string FormatText(string format, Series s, int i)
@@ -261,11 +272,11 @@ namespace Xceed.Chart
 
             // X values: numeric when the x axis is scaled and the series carry X values.
             bool scaled = ax.ScaleMode != AxisScaleMode.Dimension &&
-                          series.OfType<XYScatterSeries>().Any(s => s.UseXValues && s.XValues.Count > 0);
+                          series.OfType<XYScatterSeries>().Any(s => s.XValues.Count > 0);
             double xmin = 0, xmax = 1;
             if (scaled)
             {
-                var xs = series.OfType<XYScatterSeries>().Where(s => s.UseXValues).SelectMany(s => s.XValues.Items.Select((o, i) => s.XValues.Number(i))).ToList();
+                var xs = series.OfType<XYScatterSeries>().SelectMany(s => s.XValues.Items.Select((o, i) => s.XValues.Number(i))).ToList();
                 xmin = xs.Min(); xmax = xs.Max();
                 AxisScaleValue sc = ax.ScaleMode == AxisScaleMode.DateTime ? ax.DateTimeScale : ax.ScaleMode == AxisScaleMode.Logarithmic ? (AxisScaleValue)ax.LogarithmicScale : ax.NumericScale;
                 if (!sc.AutoMin) xmin = sc.Min;
@@ -336,7 +347,7 @@ namespace Xceed.Chart
 
                 // Category axis labels.
                 Func<int, double> catFrac = i => n == 0 ? 0.5 : (i + 0.5) / n;
-                Func<XYScatterSeries, int, double> xFrac = (s, i) => scaled && s != null && s.UseXValues && i < s.XValues.Count
+                Func<XYScatterSeries, int, double> xFrac = (s, i) => scaled && s != null && i < s.XValues.Count
                     ? Frac(ax, s.XValues.Number(i), xmin, xmax) : catFrac(i);
                 if (ax.Visible)
                 {

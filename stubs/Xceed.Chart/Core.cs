@@ -427,7 +427,8 @@ namespace Xceed.Chart.Core
         public HorzAlign HorzAlign { get; set; } = HorzAlign.Right;
         public VertAlign VertAlign { get; set; } = VertAlign.Center;
         public LegendData Data { get; set; } = new LegendData();
-        public float HorizontalMargin { get; set; } = 97f;
+        /// <summary>Where the legend stands, in percent of the chart's width and height.</summary>
+        public float HorizontalMargin { get; set; } = 98f;
         public float VerticalMargin { get; set; } = 50f;
         public ChartLabel Header { get; set; } = new ChartLabel();
         public ChartLabel Footer { get; set; } = new ChartLabel();
@@ -438,17 +439,19 @@ namespace Xceed.Chart.Core
         {
             switch (style)
             {
-                case 0: HorzAlign = HorzAlign.Center; VertAlign = VertAlign.Top; break;
-                case 1: HorzAlign = HorzAlign.Center; VertAlign = VertAlign.Bottom; break;
-                case 2: HorzAlign = HorzAlign.Left; VertAlign = VertAlign.Center; break;
-                case 4: HorzAlign = HorzAlign.Right; VertAlign = VertAlign.Top; break;
-                case 5: HorzAlign = HorzAlign.Left; VertAlign = VertAlign.Top; break;
-                default: HorzAlign = HorzAlign.Right; VertAlign = VertAlign.Center; break;
+                case 0: Place(HorzAlign.Center, VertAlign.Top, 50, 2); break;
+                case 1: Place(HorzAlign.Center, VertAlign.Bottom, 50, 98); break;
+                case 2: Place(HorzAlign.Left, VertAlign.Center, 2, 50); break;
+                case 4: Place(HorzAlign.Right, VertAlign.Top, 98, 2); break;
+                case 5: Place(HorzAlign.Left, VertAlign.Top, 2, 2); break;
+                default: Place(HorzAlign.Right, VertAlign.Center, 98, 50); break;
             }
         }
-        public TextProperties Text { get; set; } = new TextProperties();
-        public FillEffect FillEffect { get; set; } = new FillEffect(Color.White);
-        public LineProperties Border { get; set; } = new LineProperties(1, Color.Gray);
+
+        private void Place(HorzAlign h, VertAlign v, float hm, float vm)
+        {
+            HorzAlign = h; VertAlign = v; HorizontalMargin = hm; VerticalMargin = vm;
+        }
     }
 
     public class LegendCollection : List<Legend>
