@@ -2806,7 +2806,7 @@ err_handler:
             abort = False
             rc = 0
 
-            ModFile.Create_Dir_If_Doesnt_Exist(file_ext(loadmult.report_filename))
+            ModFile.Create_Dir_If_Doesnt_Exist(file_dir(loadmult.report_filename))
             initmsg = loadmult.InitializeReport()
             If initmsg <> "" Then
                 Return initmsg

@@ -475,9 +475,9 @@ exit_sub:
             ' list. When it exists, user profiles are ignored entirely and every profile is loaded
             ' as locked.
             subkey = "Profiles" 'if Options.Profile is locked, it overrides =current user= profile list
-            Dim myKey As RegistryKey = Registry.LocalMachine.OpenSubKey(LocalMachineRegName & "\" & subkey)
+            Dim myKey As RegistryKey = Registry.LocalMachine.OpenSubKey(LocalMachineRegName & subkey)
             If myKey Is Nothing Then
-                myKey = Registry.CurrentUser.OpenSubKey(CurrentUserRegName & "\" & subkey) 'subkey name is profile name
+                myKey = Registry.CurrentUser.OpenSubKey(CurrentUserRegName & subkey) 'subkey name is profile name
                 If myKey Is Nothing Then Exit Sub
                 OptionProfiles_Locked = False
             Else
@@ -511,7 +511,7 @@ exit_sub:
             ' Only the current user's profiles are removed; admin-locked profiles under the local
             ' machine hive are not touched. CreateSubKey opens the key writable and creates it
             ' when it is missing.
-            Dim myKey As RegistryKey = Registry.CurrentUser.CreateSubKey(CurrentUserRegName & "\Profiles") 'subkey name is profile name
+            Dim myKey As RegistryKey = Registry.CurrentUser.CreateSubKey(CurrentUserRegName & "Profiles") 'subkey name is profile name
             If myKey Is Nothing Then Exit Sub
             Dim ss As Short = myKey.ValueCount
             If ss > 0 Then

@@ -543,7 +543,7 @@ skip_a_file:
         sortcol = Get_Setting("Settings", "OpenSortCol", "0", False, False)
         sortorder = IIf(Get_Setting("Settings", "OpenSortOrder", "+", False, False) = "+", SortDirection.Ascending, SortDirection.Descending)
         ' This guarantees savedirs(1) exists below. savedirs is a 1-based Collection.
-        If savedirs.Count = 0 Then savedirs.Add(opt.querydir)
+        If savedirs.Count = 0 Then savedirs.Add(opt.querydir.value)
         txtdirname.Items.Clear()
         For Each strvar As String In savedirs
             txtdirname.Items.Add(strvar)
