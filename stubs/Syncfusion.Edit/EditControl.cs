@@ -435,6 +435,15 @@ namespace Syncfusion.Windows.Forms.Edit
             CheckCaret();
         }
 
+        /// <summary>Where a character is drawn in the text box.</summary>
+        Point CharPosition(int index)
+        {
+            // Mono gives positions shifted down by the scrolled height rather than up: taken back twice.
+            int shift = 2 * Math.Max(0, box.GetPositionFromCharIndex(0).Y - 1);
+            var p = box.GetPositionFromCharIndex(Math.Max(0, Math.Min(index, box.Text.Length - 1)));
+            return new Point(p.X, p.Y - shift);
+        }
+
         /// <summary>The line numbers of the lines in view, beside the text.</summary>
         void Margin_Paint(object sender, PaintEventArgs e)
         {
@@ -443,11 +452,9 @@ namespace Syncfusion.Windows.Forms.Edit
             margin.Width = TextRenderer.MeasureText(Lines.Length.ToString(), font).Width + 6;
             try
             {
-                // Mono gives positions shifted down by the scrolled height rather than up: taken back twice.
-                int shift = 2 * Math.Max(0, box.GetPositionFromCharIndex(0).Y - 1);
                 for (int line = 1, start = 0; start >= 0; line++, start = t.IndexOf('\n', start) is int nl && nl >= 0 ? nl + 1 : -1)
                 {
-                    int y = box.GetPositionFromCharIndex(Math.Min(start, Math.Max(0, t.Length - 1))).Y - shift;
+                    int y = CharPosition(start).Y;
                     if (y > margin.Height) break;
                     if (y > -font.Height) e.Graphics.DrawString(line.ToString(), font, Brushes.Gray, 2, y + 1);
                 }
@@ -668,10 +675,11 @@ namespace Syncfusion.Windows.Forms.Edit
             dropStart = box.SelectionStart;
             FillChoiceList();
             Point p;
-            try { p = box.GetPositionFromCharIndex(Math.Max(0, Math.Min(dropStart, box.Text.Length - 1))); }
+            try { p = CharPosition(dropStart); p.X += box.Left; }
             catch (Exception) { p = Point.Empty; }
-            p.Y += Font.Height + 2;
             var size = new Size(ContextChoiceSize.Width, Math.Min(ContextChoiceSize.Height, controller.Items.Count * choiceList.ItemHeight + 4));
+            // Below the line where it fits, else above it.
+            p.Y = p.Y + Font.Height + 2 + size.Height <= ClientSize.Height ? p.Y + Font.Height + 2 : p.Y - size.Height;
             p.X = Math.Max(0, Math.Min(p.X, ClientSize.Width - size.Width));
             p.Y = Math.Max(0, Math.Min(p.Y, ClientSize.Height - size.Height));
             choiceList.Bounds = new Rectangle(p, size);
