@@ -229,6 +229,19 @@ Partial Class dbaoptions
         Else
             txtheader.ForeColor = IIf(mode = "default", opt.dbexplorer_header_forecolor.defaultval, opt.dbexplorer_header_forecolor.value)
         End If
+        ' the SQL editor's font is kept apart from opt, in the Fonts settings
+        If mode = "save" Then
+            sql_fontname = txtsynfont.Text
+            sql_fontsize = Val(txtsynfs.Text)
+            sql_fontbold = chksynmbold.Checked
+            Save_Setting(FONTS, "sqlname", sql_fontname)
+            Save_Setting(FONTS, "sqlsize", Trim(Str(sql_fontsize)))
+            Save_Setting(FONTS, "sqlbold", IIf(sql_fontbold, "1", "0"))
+        ElseIf mode = "show" Then
+            txtsynfont.Text = sql_fontname
+            txtsynfs.Text = Trim(Str(sql_fontsize))
+            chksynmbold.Checked = sql_fontbold
+        End If
     End Sub
 
     ''' <summary>OK: the changed options are saved and take effect.</summary>
@@ -369,16 +382,19 @@ Partial Class dbaoptions
         End If
     End Sub
 
-    ''' <summary>Picks a font for the grids (btnfont) or for the Database Explorer (_comdbfont_2).</summary>
-    Private Sub font_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnfont.Click, _comdbfont_2.Click
-        Dim grid As Boolean = sender Is btnfont
-        Dim txtname As TextBox = IIf(grid, txtfont, txtdbfont), txtsize As TextBox = IIf(grid, txtfontS, txtdbfsize)
-        Dim txtscript As TextBox = IIf(grid, txtfontscript, txtdbscript)
-        dlgFont.Font = New Font(txtname.Text, CSng(Val(txtsize.Text)), FontStyle.Regular, GraphicsUnit.Point, CByte(Val(txtscript.Text)))
+    ''' <summary>Picks a font for the grids (btnfont), the Database Explorer (_comdbfont_2) or the SQL editor (comsyntf).</summary>
+    Private Sub font_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnfont.Click, _comdbfont_2.Click, comsyntf.Click
+        Dim txtname As TextBox = txtsynfont, txtsize As TextBox = txtsynfs, txtscript As TextBox = Nothing
+        If sender Is btnfont Then
+            txtname = txtfont : txtsize = txtfontS : txtscript = txtfontscript
+        ElseIf sender Is _comdbfont_2 Then
+            txtname = txtdbfont : txtsize = txtdbfsize : txtscript = txtdbscript
+        End If
+        dlgFont.Font = New Font(txtname.Text, CSng(Val(txtsize.Text)))
         If dlgFont.ShowDialog() <> DialogResult.OK Then Exit Sub
         txtname.Text = dlgFont.Font.Name
         txtsize.Text = Trim(Str(dlgFont.Font.SizeInPoints))
-        txtscript.Text = Trim(Str(dlgFont.Font.GdiCharSet))
+        If txtscript IsNot Nothing Then txtscript.Text = Trim(Str(dlgFont.Font.GdiCharSet))
     End Sub
 
     Private Sub btnfontdef_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnfontdef.Click
