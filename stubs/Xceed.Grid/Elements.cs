@@ -358,26 +358,29 @@ namespace Xceed.Grid
     /// <summary>The row that shows which columns the rows are grouped by.</summary>
     public class GroupByRow : Row
     {
+        internal const string Prefix = "Grouped by: ", Separator = "  |  ";
         public GroupByRow() { CanBeCurrent = false; }
         public class GroupByCell : VisualGridElement
         {
             internal GroupByCell(string title, Rectangle r) { Title = title; DisplayRectangle = r; }
             public string Title { get; }
+            /// <summary>Where the title is shown, in the grid's coordinates.</summary>
             public Rectangle DisplayRectangle { get; }
+        }
+        List<string> Titles()
+        {
+            var titles = new List<string>();
+            if (grid != null) foreach (Group g in grid.GroupTemplates) titles.Add(grid.Columns[g.GroupBy]?.Title ?? g.GroupBy);
+            return titles;
         }
         public GroupByCell[] GetCells()
         {
+            var titles = Titles();
             var list = new List<GroupByCell>();
             if (grid != null)
             {
-                int x = 0;
-                foreach (Group g in grid.GroupTemplates)
-                {
-                    string t = grid.Columns[g.GroupBy]?.Title ?? g.GroupBy;
-                    int w = TextRenderer.MeasureText(t, Font).Width + 10;
-                    list.Add(new GroupByCell(t, new Rectangle(x, 0, w, Height)));
-                    x += w;
-                }
+                var rects = grid.GroupByTitleRectangles(this, titles);
+                for (int i = 0; i < titles.Count; i++) list.Add(new GroupByCell(titles[i], rects[i]));
             }
             return list.ToArray();
         }
@@ -385,10 +388,8 @@ namespace Xceed.Grid
         {
             get
             {
-                if (grid == null || grid.GroupTemplates.Count == 0) return "(no grouping)";
-                var titles = new List<string>();
-                foreach (Group g in grid.GroupTemplates) titles.Add(grid.Columns[g.GroupBy]?.Title ?? g.GroupBy);
-                return "Grouped by: " + string.Join(", ", titles);
+                var titles = Titles();
+                return titles.Count == 0 ? "Drag a column header here to group by that column." : Prefix + string.Join(Separator, titles);
             }
         }
     }

@@ -291,7 +291,7 @@ namespace Xceed.Grid
         VisualGridElementStyle insertionStyle, groupStyle;
 
         /// <summary>Scrolls the view all the way in a direction.</summary>
-        public void Scroll(ScrollDirection direction)
+        public new void Scroll(ScrollDirection direction)
         {
             if (dirty) SyncNow();
             try

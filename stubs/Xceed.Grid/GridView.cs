@@ -100,7 +100,7 @@ namespace Xceed.Grid
         List<Row> ShownRows()
         {
             var l = new List<Row>();
-            foreach (Row r in FixedHeaderRows) if (r.Visible && !(r is ColumnManagerRow) && !(r is GroupByRow && GroupTemplates.Count == 0)) l.Add(r);
+            foreach (Row r in FixedHeaderRows) if (r.Visible && !(r is ColumnManagerRow)) l.Add(r);
             foreach (Row r in HeaderRows) if (r.Visible && !(r is ColumnManagerRow)) l.Add(r);
             if (groups.Count == 0)
                 foreach (var r in SortedRows()) { if (r.Visible) l.Add(r); }
@@ -131,8 +131,6 @@ namespace Xceed.Grid
             if (row.Height > 0) vr.Height = Math.Max(2, row.Height);
             var cellRow = row as CellRow;
             bool editable = row is DataRow || row is InsertionRow || row is FilterRow;
-            string text = row.DisplayText;
-            var first = Columns.GetColumnAtDisplayableIndex(0);
             for (int j = 0; j < cols.Count; j++)
             {
                 var vc = vr.Cells[j];
@@ -148,7 +146,7 @@ namespace Xceed.Grid
                 }
                 else
                 {
-                    vc.Value = cols[j] == first ? text ?? "" : "";
+                    vc.Value = "";   // the row's text is drawn across the row by RowPostPaint
                     vc.ReadOnly = true;
                     vc.Style.BackColor = rowBack.IsEmpty && !(row is DataRow) ? SystemColors.Control : rowBack;
                     vc.Style.ForeColor = row.ForeColor;
@@ -346,6 +344,14 @@ namespace Xceed.Grid
             view.CellPainting += (s, e) =>
             {
                 if (e.RowIndex < 0 || e.RowIndex >= shown.Count || e.ColumnIndex < 0) return;
+                if (shown[e.RowIndex].DisplayText != null)
+                {
+                    // a row without cells: one band, its text drawn by RowPostPaint
+                    using (var back = new SolidBrush(e.CellStyle.BackColor)) e.Graphics.FillRectangle(back, e.CellBounds);
+                    using (var line = new Pen(view.GridColor)) e.Graphics.DrawLine(line, e.CellBounds.Left, e.CellBounds.Bottom - 1, e.CellBounds.Right, e.CellBounds.Bottom - 1);
+                    e.Handled = true;
+                    return;
+                }
                 var img = ((shown[e.RowIndex] as CellRow)?.Cells[Columns[e.ColumnIndex]])?.BackgroundImage;
                 if (img == null) return;
                 e.Paint(e.ClipBounds, DataGridViewPaintParts.Background | DataGridViewPaintParts.Border | DataGridViewPaintParts.SelectionBackground);
@@ -359,16 +365,25 @@ namespace Xceed.Grid
             };
             view.RowPostPaint += (s, e) =>
             {
-                if (e.RowIndex < 0 || e.RowIndex >= shown.Count || !view.RowHeadersVisible) return;
+                if (e.RowIndex < 0 || e.RowIndex >= shown.Count) return;
                 var row = shown[e.RowIndex];
+                var text = row.DisplayText;
+                if (text != null)
+                {
+                    var area = TextArea(e.RowIndex);
+                    var font = row.OwnFont ?? view.DefaultCellStyle.Font ?? Font;
+                    TextRenderer.DrawText(e.Graphics, text, font, area, row.ForeColor.IsEmpty ? SystemColors.ControlText : row.ForeColor,
+                        TextFormatFlags.VerticalCenter | TextFormatFlags.Left | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPadding);
+                }
+                if (!view.RowHeadersVisible) return;
                 var rect = new Rectangle(e.RowBounds.Left, e.RowBounds.Top, view.RowHeadersWidth, e.RowBounds.Height);
                 var selector = row.RowSelector;
                 selector.row = row;   // a selector shared by rows paints for the row at hand
                 selector.PaintForeground(new GridPaintEventArgs(e.Graphics, rect, selector));
             };
 
-            view.MouseDown += (s, e) => { Element(e.Location, "MouseDown", e, true); OnMouseDown(Translate(e)); };
-            view.MouseUp += (s, e) => { Element(e.Location, "MouseUp", e, true); OnMouseUp(Translate(e)); };
+            view.MouseDown += (s, e) => { if (e.Button == MouseButtons.Left) DragStart(e.Location); Element(e.Location, "MouseDown", e, true); OnMouseDown(Translate(e)); };
+            view.MouseUp += (s, e) => { if (e.Button == MouseButtons.Left) DragEnd(e.Location); Element(e.Location, "MouseUp", e, true); OnMouseUp(Translate(e)); };
             view.MouseMove += (s, e) =>
             {
                 var el = ElementAt(view.HitTest(e.X, e.Y)) as Cell;
@@ -406,6 +421,61 @@ namespace Xceed.Grid
                 if (el is ColumnManagerCell cmc) cmc.ParentRow.Raise("DragDrop", cmc.ParentRow, e);
                 OnDragDrop(e);
             };
+        }
+
+        // Where a row without cells draws its text: from its first shown cell to the end of the row.
+        Rectangle TextArea(int rowIndex)
+        {
+            var r = view.GetRowDisplayRectangle(rowIndex, false);
+            int left = view.RowHeadersVisible ? r.Left + view.RowHeadersWidth : r.Left;
+            return new Rectangle(left + 3, r.Top, Math.Max(0, r.Right - left - 3), r.Height);
+        }
+
+        /// <summary>Where the group-by row shows each grouped column's title, in grid coordinates.</summary>
+        internal List<Rectangle> GroupByTitleRectangles(GroupByRow row, List<string> titles)
+        {
+            var l = new List<Rectangle>();
+            int i = shown.IndexOf(row);
+            var area = i >= 0 && IsHandleCreated ? TextArea(i) : Rectangle.Empty;
+            area.Offset(view.Location);
+            int x = area.Left + TextRenderer.MeasureText(GroupByRow.Prefix, row.Font, Size.Empty, TextFormatFlags.NoPadding).Width;
+            foreach (var t in titles)
+            {
+                int w = TextRenderer.MeasureText(t, row.Font, Size.Empty, TextFormatFlags.NoPadding).Width;
+                l.Add(new Rectangle(x, area.Top, w, area.Height));
+                x += w + TextRenderer.MeasureText(GroupByRow.Separator, row.Font, Size.Empty, TextFormatFlags.NoPadding).Width;
+            }
+            return l;
+        }
+
+        // A column header dragged onto the group-by row groups the rows by it; a group-by title dragged
+        // back onto the column headers ungroups.
+        Column dragColumn;
+        Group dragGroup;
+        void DragStart(Point p)
+        {
+            dragColumn = null; dragGroup = null;
+            var hit = view.HitTest(p.X, p.Y);
+            if (hit.Type == DataGridViewHitTestType.ColumnHeader && hit.ColumnIndex >= 0) { dragColumn = Columns[hit.ColumnIndex]; return; }
+            if (hit.RowIndex >= 0 && hit.RowIndex < shown.Count && shown[hit.RowIndex] is GroupByRow gb)
+            {
+                var cells = gb.GetCells();
+                var gp = new Point(p.X + view.Left, p.Y + view.Top);
+                for (int i = 0; i < cells.Length; i++) if (cells[i].DisplayRectangle.Contains(gp)) dragGroup = GroupTemplates[i];
+            }
+        }
+        void DragEnd(Point p)
+        {
+            var hit = view.HitTest(p.X, p.Y);
+            if (dragColumn != null && hit.RowIndex >= 0 && hit.RowIndex < shown.Count && shown[hit.RowIndex] is GroupByRow)
+            {
+                bool grouped = false;
+                foreach (Group g in GroupTemplates) if (g.GroupBy == dragColumn.FieldName) grouped = true;
+                if (!grouped) GroupTemplates.Add(new Group { GroupBy = dragColumn.FieldName });
+            }
+            else if (dragGroup != null && hit.Type == DataGridViewHitTestType.ColumnHeader)
+                GroupTemplates.Remove(dragGroup);
+            dragColumn = null; dragGroup = null;
         }
 
         MouseEventArgs Translate(MouseEventArgs e) => new MouseEventArgs(e.Button, e.Clicks, e.X + view.Left, e.Y + view.Top, e.Delta);
