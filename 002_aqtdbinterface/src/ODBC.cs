@@ -169,7 +169,7 @@ namespace aqtdbinterface
             out short NameLength1, StringBuilder Description, short BufferLength2, out short NameLength2);
         [DllImport(Lib, EntryPoint = "SQLDriversW", CharSet = CharSet.Unicode)]
         private static extern short SQLDriversW(IntPtr env, ushort Direction, StringBuilder DriverDescription, short BufferLength1,
-            out short DescriptionLength, StringBuilder DriverAttributes, short BufferLength2, out short AttributesLength);
+            out short DescriptionLength, [Out] char[] DriverAttributes, short BufferLength2, out short AttributesLength);
 
         // ---- Statements ----
         [DllImport(Lib, EntryPoint = "SQLPrepareW", CharSet = CharSet.Unicode)] public static extern short SQLPrepare(IntPtr stmt, string StatementText, int TextLength);
@@ -377,10 +377,10 @@ namespace aqtdbinterface
             while (true)
             {
                 var name = new StringBuilder(256);
-                var attrs = new StringBuilder(4096);
+                var attrs = new char[4096]; // "key=value" pairs separated by NULs: no StringBuilder
                 short l1, l2;
-                if (!Succeeded(SQLDriversW(env, dir, name, (short)name.Capacity, out l1, attrs, (short)attrs.Capacity, out l2))) break;
-                list.Add(new[] { name.ToString(), attrs.ToString() });
+                if (!Succeeded(SQLDriversW(env, dir, name, (short)name.Capacity, out l1, attrs, (short)attrs.Length, out l2))) break;
+                list.Add(new[] { name.ToString(), new string(attrs, 0, Math.Max(0, Math.Min((int)l2, attrs.Length))) });
                 dir = (ushort)SQL_FETCH_NEXT;
             }
             return list;

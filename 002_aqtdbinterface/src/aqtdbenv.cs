@@ -121,7 +121,7 @@ namespace aqtdbinterface
         {
             var coll = new Collection();
             foreach (string[] d in ODBC.ListDrivers(envHandle))
-                coll.Add(new aqtdb_Driver { DriverName = d[0], DriverDesc = d[0], DriverAttributes = d[1].Replace('\0', ';').TrimEnd(';') });
+                coll.Add(new aqtdb_Driver { DriverName = d[0], DriverDesc = d[1].TrimEnd('\0') });
             return coll;
         }
 

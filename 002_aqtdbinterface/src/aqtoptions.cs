@@ -12,7 +12,7 @@ namespace aqtdbinterface
         public short AsyncMode;
         /// <summary>The longest value (in characters) a fetch returns when the caller gives no limit.</summary>
         public int maxcol = 200;
-        /// <summary>Binary values: 0 as a hex literal (aqtdb.format_binstart + hex + format_binend), 1 as text.</summary>
+        /// <summary>Binary values: 0 as a hex literal (aqtdb.format_binstart + hex + format_binend), 1 as text (the bytes read as UTF-8).</summary>
         public short optbin;
         /// <summary>A space between the hex digits of each byte of a binary value.</summary>
         public bool BinaryData_AddSpace;

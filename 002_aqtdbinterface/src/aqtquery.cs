@@ -504,11 +504,14 @@ namespace aqtdbinterface
         {
             value = null;
             var ci = (aqtcolinfo)mvarColumns[col];
-            bool binary = IsBinary(ci.coltype) && (Options == null || Options.optbin != 1);
-            if (binary && lobsToFiles && ci.coltype == ODBC.SQL_LONGVARBINARY) return GetLobFile(col, out value);
+            bool binary = IsBinary(ci.coltype);
+            bool asText = binary && Options != null && Options.optbin == 1;
+            if (binary && !asText && lobsToFiles && ci.coltype == ODBC.SQL_LONGVARBINARY) return GetLobFile(col, out value);
             var sb = new StringBuilder();
             var raw = binary ? new MemoryStream() : null;
-            int rc = ReadData(col, binary ? ODBC.SQL_C_BINARY : ODBC.SQL_C_WCHAR, binary ? (limit > 0 ? (limit + 1) / 2 : 0) : limit,
+            // A hex digit pair per byte, so half the limit in bytes.
+            int units = !binary || asText ? limit : limit > 0 ? (limit + 1) / 2 : 0;
+            int rc = ReadData(col, binary ? ODBC.SQL_C_BINARY : ODBC.SQL_C_WCHAR, units,
                 (buf, len) =>
                 {
                     if (binary) { var b = new byte[len]; Marshal.Copy(buf, b, 0, len); raw.Write(b, 0, len); }
@@ -516,7 +519,8 @@ namespace aqtdbinterface
                 });
             if (rc == ODBC.SQL_NULL_DATA) return ODBC.SQL_SUCCESS;
             if (rc < 0) return rc;
-            value = binary ? BinaryText(raw.ToArray()) : TextValue(sb.ToString(), ci.coltype);
+            if (asText) value = TextValue(Encoding.UTF8.GetString(raw.ToArray()).TrimEnd('\0'), ci.coltype);
+            else value = binary ? BinaryText(raw.ToArray()) : TextValue(sb.ToString(), ci.coltype);
             if (limit > 0 && value.Length > limit) value = value.Substring(0, limit);
             return ODBC.SQL_SUCCESS;
         }

@@ -8,6 +8,7 @@ namespace aqtdbinterface
     public class aqtdb_DataSource
     {
         public string DataSourceName = "";
+        /// <summary>The data source's driver, as named in odbcinst.ini.</summary>
         public string DataSourceDesc = "";
     }
 
@@ -15,9 +16,8 @@ namespace aqtdbinterface
     public class aqtdb_Driver
     {
         public string DriverName = "";
+        /// <summary>The driver's "key=value" attributes from odbcinst.ini, separated by NULs.</summary>
         public string DriverDesc = "";
-        /// <summary>The driver's "key=value" attributes, separated by ";".</summary>
-        public string DriverAttributes = "";
     }
 
     /// <summary>A table, view or other object from aqtdb.GetTables (SQLTables).</summary>

@@ -267,5 +267,51 @@ namespace aqtdbinterface.tests
                 Assert.NotEqual("", db.GetError());
             }
         }
+
+        [Theory]
+        [MemberData(nameof(Dsns))]
+        public void Binary_values_come_back_as_hex_as_text_or_as_LOB_files(string dsn)
+        {
+            aqtdb db = Connect(dsn);
+            string table = NewTableName();
+            bool postgres = dsn == "AQT_POSTGRES";
+            try
+            {
+                Assert.Equal("", Run(db, "create table " + table + " (b " + (postgres ? "bytea" : "longblob") + ")"));
+                Assert.Equal("", Run(db, "insert into " + table + " values (" + (postgres ? "'\\x414243'::bytea" : "x'414243'") + ")"));
+                string errmsg = "";
+                Assert.Equal("0x414243", db.GetDataOneVal("select b from " + table, ref errmsg));
+                db.Options.optbin = 1;
+                Assert.Equal("ABC", db.GetDataOneVal("select b from " + table, ref errmsg));
+                db.Options.optbin = 0;
+
+                // As do_sql_new asks for them: BLOBs written to files aqtNN_row_col.dat in lobfiledir.
+                db.Options.lobfiledir = System.IO.Path.Combine(System.IO.Path.GetTempPath(), table);
+                aqtquery q = db.CreateQuery();
+                string sql = "select b from " + table;
+                Assert.Equal(0, q.ExecDirect(ref sql));
+                short numcols = 0;
+                Assert.Equal(0, q.GetColInfo(ref numcols));
+                string caller = "test";
+                int maxlen = 100;
+                bool asFiles = true, lobInfo = false, always = false, forFile = false;
+                Assert.Equal(0, q.BindCols(ref caller, ref maxlen, ref asFiles, ref lobInfo, ref always, ref forFile));
+                Assert.True(lobInfo);
+                q.SetLobFileSeq(7);
+                string[] row = null;
+                Assert.Equal(0, Fetch(q, ref row));
+                Assert.Equal(System.IO.Path.Combine(db.Options.lobfiledir, "aqt07_1_1.dat"), row[1]);
+                Assert.Equal(new byte[] { 0x41, 0x42, 0x43 }, System.IO.File.ReadAllBytes(row[1]));
+                string place = "test";
+                bool remove = true;
+                q.CloseQuery(ref place, ref remove);
+                System.IO.Directory.Delete(db.Options.lobfiledir, true);
+            }
+            finally
+            {
+                Run(db, "drop table " + table);
+                db.Disconnect();
+            }
+        }
 }
 }
