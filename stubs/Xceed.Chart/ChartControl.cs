@@ -83,7 +83,7 @@ namespace Xceed.Chart
 
         public string SaveStateToXml() => StateSerializer.Save(owner);
 
-        public void LoadStateFromXml(string xml)
+        internal void LoadStateFromXml(string xml)
         {
             StateSerializer.Load(owner, xml);
             owner.Invalidate();
@@ -102,7 +102,7 @@ namespace Xceed.Chart
         private readonly ChartControl owner;
         internal PrintManager(ChartControl owner) { this.owner = owner; }
 
-        public PrintDocument CreateDocument()
+        internal PrintDocument CreateDocument()
         {
             var doc = new PrintDocument { DocumentName = "Chart" };
             doc.PrintPage += (s, e) =>
@@ -116,8 +116,6 @@ namespace Xceed.Chart
             };
             return doc;
         }
-
-        public void Print() { CreateDocument().Print(); }
 
         /// <summary>Asks for a printer, then prints.</summary>
         public void ShowDialog()

@@ -22,6 +22,7 @@ namespace Xceed.Chart
             public int Index;
         }
 
+        private static readonly Font LabelFont = new Font(FontFamily.GenericSansSerif, 8f);
         private readonly List<Hit> hits = new List<Hit>();
         private readonly List<KeyValuePair<RectangleF, Axis>> axisHits = new List<KeyValuePair<RectangleF, Axis>>();
 
@@ -45,8 +46,6 @@ namespace Xceed.Chart
             if (bounds.Width < 4 || bounds.Height < 4) return;
 
             using (Brush b = c.Background.FillEffect.CreateBrush(bounds)) g.FillRectangle(b, bounds);
-            if (c.Background.Border.Width > 0)
-                using (Pen p = c.Background.Border.CreatePen()) g.DrawRectangle(p, bounds.X, bounds.Y, bounds.Width - 1, bounds.Height - 1);
 
             RectangleF area = bounds;
             area.Inflate(-8, -8);
@@ -171,8 +170,8 @@ namespace Xceed.Chart
             for (int i = 0; i < pie.Values.Count; i++) total += Math.Abs(pie.Values.Number(i));
             if (total <= 0) return;
             float start = pie.BeginAngle - 90f;
-            using (Pen border = pie.PieBorder.CreatePen())
-            using (Brush tb = new SolidBrush(pie.DataLabels.Text.Color))
+            using (Pen border = new Pen(Color.Black))
+            using (Brush tb = new SolidBrush(Color.Black))
                 for (int i = 0; i < pie.Values.Count; i++)
                 {
                     float sweep = (float)(Math.Abs(pie.Values.Number(i)) / total * 360.0);
@@ -188,11 +187,11 @@ namespace Xceed.Chart
                     if (pie.DataLabels.Mode != DataLabelsMode.None && i % Math.Max(1, pie.DataLabels.DrawEvery) == 0)
                     {
                         string t = FormatText(pie.DataLabels.Format, pie, i);
-                        SizeF sz = g.MeasureString(t, pie.DataLabels.Text.Font);
+                        SizeF sz = g.MeasureString(t, LabelFont);
                         float rr = d / 2 * 1.1f + det;
                         float cx = r.X + r.Width / 2 - det * (float)Math.Cos(mid) + (float)Math.Cos(mid) * rr;
                         float cy = r.Y + r.Height / 2 - det * (float)Math.Sin(mid) + (float)Math.Sin(mid) * rr;
-                        g.DrawString(t, pie.DataLabels.Text.Font, tb, cx - (Math.Cos(mid) < 0 ? sz.Width : 0), cy - sz.Height / 2);
+                        g.DrawString(t, LabelFont, tb, cx - (Math.Cos(mid) < 0 ? sz.Width : 0), cy - sz.Height / 2);
                     }
                     start += sweep;
                 }
@@ -322,7 +321,7 @@ namespace Xceed.Chart
                         double vf = (double)k / ticks;
                         PointF p0 = P(pair.Item4 ? 1 : 0, vf);
                         if (a.MajorGridWalls.Count > 0)
-                            using (Pen gp = a.MajorGridLine.CreatePen()) { PointF p1 = P(pair.Item4 ? 0 : 1, vf); g.DrawLine(gp, p0, p1); }
+                            using (Pen gp = new Pen(Color.LightGray)) { PointF p1 = P(pair.Item4 ? 0 : 1, vf); g.DrawLine(gp, p0, p1); }
                         string s = a.ValueFormatting.FormatValue(v, AxisScaleMode.Numeric);
                         SizeF sz = g.MeasureString(s, a.Text.Font);
                         if (horizontal) g.DrawString(s, a.Text.Font, tb, p0.X - sz.Width / 2, pair.Item4 ? plot.Top - sz.Height - 2 : plot.Bottom + 2);
@@ -473,13 +472,13 @@ namespace Xceed.Chart
                     if (s.DataLabels.Mode != DataLabelsMode.None)
                     {
                         int every = Math.Max(1, s.DataLabels.DrawEvery);
-                        using (Brush lb = new SolidBrush(s.DataLabels.Text.Color))
+                        using (Brush lb = new SolidBrush(Color.Black))
                             for (int i = 0; i < pts.Length; i += every)
                             {
                                 string t = FormatText(s.DataLabels.Format, s, i);
-                                SizeF sz = g.MeasureString(t, s.DataLabels.Text.Font);
+                                SizeF sz = g.MeasureString(t, LabelFont);
                                 float y = s.DataLabels.VertAlign == VertAlign.Top ? pts[i].Y - sz.Height - 2 : s.DataLabels.VertAlign == VertAlign.Bottom ? pts[i].Y + 2 : pts[i].Y - sz.Height / 2;
-                                g.DrawString(t, s.DataLabels.Text.Font, lb, pts[i].X - sz.Width / 2, y);
+                                g.DrawString(t, LabelFont, lb, pts[i].X - sz.Width / 2, y);
                             }
                     }
                 }

@@ -45,7 +45,6 @@ namespace Xceed.Chart.Core
         public string Format { get; set; } = "<value>";
         public int DrawEvery { get; set; } = 1;
         public VertAlign VertAlign { get; set; } = VertAlign.Top;
-        public TextProperties Text { get; set; } = new TextProperties();
     }
 
     public class SeriesLegend
@@ -191,9 +190,7 @@ namespace Xceed.Chart.Core
         public PieLabelMode LabelMode { get; set; } = PieLabelMode.Outside;
         public DataSeries Detachments { get; set; } = new DataSeries(DataSeriesType.Numbers, "detach", DataSeriesMask.Detach);
         public FillEffect PieFillEffect { get; set; } = new FillEffect(Color.SteelBlue);
-        public LineProperties PieBorder { get; set; } = new LineProperties(1, Color.Black);
         internal override FillEffect MainFill => PieFillEffect;
-        internal override LineProperties MainBorder => PieBorder;
     }
 
     public class SeriesCollection : List<Series>
@@ -324,7 +321,6 @@ namespace Xceed.Chart.Core
         public bool StaggerTexts { get; set; }
         public int StaggerLevels { get; set; } = 2;
         public List<ChartWallType> MajorGridWalls { get; set; } = new List<ChartWallType>();
-        public LineProperties MajorGridLine { get; set; } = new LineProperties(1, Color.LightGray);
 
         public void SetMajorShowAtWall(ChartWallType wall, bool show)
         {

@@ -11,7 +11,7 @@ namespace Xceed.Chart.Core
         private readonly ChartControl owner;
         internal ImageExport(ChartControl owner) { this.owner = owner; }
 
-        public Bitmap CreateBitmap(Size size)
+        internal Bitmap CreateBitmap(Size size)
         {
             var bmp = new Bitmap(Math.Max(1, size.Width), Math.Max(1, size.Height), PixelFormat.Format32bppArgb);
             using (Graphics g = Graphics.FromImage(bmp))

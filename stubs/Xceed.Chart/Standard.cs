@@ -6,30 +6,19 @@ using System.Windows.Forms;
 
 namespace Xceed.Chart.Standard
 {
-    public enum FillEffectType { Solid, Gradient }
-
-    /// <summary>A fill: a colour, or a gradient between two colours.</summary>
+    /// <summary>A fill colour.</summary>
     public class FillEffect
     {
         public FillEffect() { }
         public FillEffect(Color color) { Color = color; }
-        public FillEffectType Type { get; set; } = FillEffectType.Solid;
         public Color Color { get; set; } = Color.SteelBlue;
-        public Color EndColor { get; set; } = Color.White;
-        public void SetSolidColor(Color color) { Type = FillEffectType.Solid; Color = color; }
+
         public void SetTransparencyPercent(int percent)
         {
-            int a = 255 - (int)(Math.Max(0, Math.Min(100, percent)) * 2.55);
-            Color = Color.FromArgb(a, Color);
-            EndColor = Color.FromArgb(a, EndColor);
+            Color = Color.FromArgb(255 - (int)(Math.Max(0, Math.Min(100, percent)) * 2.55), Color);
         }
 
-        public Brush CreateBrush(RectangleF r)
-        {
-            if (Type == FillEffectType.Gradient && r.Width > 0 && r.Height > 0)
-                return new System.Drawing.Drawing2D.LinearGradientBrush(r, Color, EndColor, 90f);
-            return new SolidBrush(Color);
-        }
+        internal Brush CreateBrush(RectangleF r) => new SolidBrush(Color);
 
         /// <summary>Lets the user pick the fill colour; true when a colour was chosen.</summary>
         public bool ShowEditor()
@@ -37,7 +26,7 @@ namespace Xceed.Chart.Standard
             using (var d = new ColorDialog { Color = Color })
             {
                 if (d.ShowDialog() != DialogResult.OK) return false;
-                SetSolidColor(d.Color);
+                Color = d.Color;
                 return true;
             }
         }
@@ -50,12 +39,8 @@ namespace Xceed.Chart.Standard
         public LineProperties(int width, Color color) { Width = width; Color = color; }
         public int Width { get; set; } = 1;
         public Color Color { get; set; } = Color.Black;
-        public System.Drawing.Drawing2D.DashStyle Pattern { get; set; } = System.Drawing.Drawing2D.DashStyle.Solid;
 
-        public Pen CreatePen()
-        {
-            return new Pen(Color, Math.Max(1, Width)) { DashStyle = Pattern };
-        }
+        internal Pen CreatePen() => new Pen(Color, Math.Max(1, Width));
 
         /// <summary>Lets the user pick the line colour; true when a colour was chosen.</summary>
         public bool ShowEditor()
@@ -83,7 +68,6 @@ namespace Xceed.Chart.Standard
         public float Orientation { get; set; }
         public int TabSizeInSpaces { get; set; } = 4;
         public Backplane Backplane { get; set; } = new Backplane();
-        public FillEffect FillEffect { get; set; } = new FillEffect(Color.Black);
 
         /// <summary>Lets the user pick the font and colour; true when one was chosen.</summary>
         public bool ShowEditor()
@@ -134,7 +118,6 @@ namespace Xceed.Chart.Standard
     public class Background
     {
         public FillEffect FillEffect { get; set; } = new FillEffect(Color.White);
-        public LineProperties Border { get; set; } = new LineProperties(0, Color.Gray);
     }
 
     /// <summary>A text or picture drawn over the chart.</summary>
