@@ -21,12 +21,10 @@ namespace aqtdbinterface
         private string errmsg = "";
         private string mvarSQLState = "";
         private string diaginfo = "";
-        private int nativeError;
         private int errorCount;
         private bool executing;
         private bool aborted;
         private bool paused;
-        private short asyncMode;
         private int maxcollen;
         private int numFetches;
         private int preparedParms;
@@ -76,10 +74,13 @@ namespace aqtdbinterface
             dbug = DebugMode;
         }
 
-        /// <summary>Remembers the mode; statements run synchronously, which every driver supports.</summary>
+        /// <summary>
+        /// Accepts the mode; statements always run synchronously here (the unixODBC drivers offer no
+        /// asynchronous execution, Properties.Supports_async), and AbortQuery cancels them from the
+        /// window's events between fetches.
+        /// </summary>
         public int SetAsyncMode(short mode)
         {
-            asyncMode = mode;
             return ODBC.SQL_SUCCESS;
         }
 
@@ -712,6 +713,7 @@ namespace aqtdbinterface
         {
             if (rc == ODBC.SQL_SUCCESS || rc == ODBC.SQL_NO_DATA) return rc;
             string state;
+            int nativeError;
             string diag = ODBC.GetDiagnostics(ODBC.SQL_HANDLE_STMT, stmt, out state, out nativeError);
             if (diag == "" && rc == ODBC.SQL_SUCCESS_WITH_INFO) return rc;
             mvarSQLState = state;
