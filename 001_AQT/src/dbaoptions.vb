@@ -160,72 +160,18 @@ Partial Class dbaoptions
     ''' </summary>
     Private Sub show_options(ByVal mode As String)
         For Each entry As String In Split(option_controls, ",")
-            Dim cname As String = Split(entry, "=")(0)
             Dim oname As String = Split(entry, "=")(1)
-            Dim turn As Boolean = oname.StartsWith("!")
-            If turn Then oname = Mid(oname, 2)
-            Dim o As AQTOptionBase = opt.get_option_from_name(oname)
-            If mode = "save" And o.locked Then Continue For
-            Dim v As Object = IIf(mode = "default", o.defaultval, o.value)
-            If o.OptionType = "boolean" Then v = CBool(v) Xor turn
-
-            If cname.EndsWith("_") Then
-                ' a control array of radio buttons; a Yes/No option is index 1 for Yes
-                Dim i As Integer = 0
-                Dim found() As Control = Me.Controls.Find(cname & i, True)
-                Do While found.Length > 0
-                    Dim rb As RadioButton = found(0)
-                    If mode = "save" Then
-                        If rb.Checked And rb.Enabled Then o.value = IIf(o.OptionType = "boolean", (i = 1) Xor turn, i)
-                    Else
-                        rb.Checked = (i = IIf(o.OptionType = "boolean", IIf(v, 1, 0), v))
-                        rb.Enabled = Not o.locked
-                    End If
-                    i += 1
-                    found = Me.Controls.Find(cname & i, True)
-                Loop
-                Continue For
-            End If
-
-            Dim ctl As Control = Me.Controls.Find(cname, True)(0)
-            If mode <> "save" Then ctl.Enabled = Not o.locked
-            ' a control the evaluation version keeps from changing is not saved either
-            If mode = "save" And Not ctl.Enabled Then Continue For
-            If TypeOf ctl Is CheckBox Then
-                Dim chk As CheckBox = ctl
-                If mode = "save" Then
-                    o.value = IIf(o.OptionType = "boolean", chk.Checked Xor turn, IIf(chk.Checked, 1, 0))
-                Else
-                    chk.Checked = (v <> 0)
-                End If
-            ElseIf o.OptionType = "color" Then
-                If mode = "save" Then o.value = ctl.BackColor Else ctl.BackColor = v
-            ElseIf TypeOf ctl Is ListControl AndAlso o.OptionType = "number" AndAlso CType(ctl, Object).Items.Count > 0 Then
-                ' a list of choices whose position is the value
-                Dim lst As Object = ctl
-                If mode = "save" Then
-                    If lst.SelectedIndex >= 0 Then o.value = lst.SelectedIndex
-                ElseIf v >= 0 And v < lst.Items.Count Then
-                    lst.SelectedIndex = v
-                End If
-            ElseIf TypeOf ctl Is ListBox Then
-                Dim lb As ListBox = ctl
-                If mode = "save" Then
-                    If lb.SelectedIndex >= 0 Then o.value = lb.SelectedItem
-                Else
-                    lb.SelectedIndex = lb.Items.IndexOf(v)
-                End If
-            ElseIf mode = "save" Then
-                o.valueS = ctl.Text
-            ElseIf o.OptionType = "number" Then
-                ctl.Text = Trim(Str(v))
-            Else
-                ctl.Text = v
-            End If
+            Dim o As AQTOptionBase = opt.get_option_from_name(Replace(oname, "!", ""))
+            Dim before As String = o.valueS
+            If mode <> "save" Or Not o.locked Then show_option(Split(entry, "=")(0), o, oname.StartsWith("!"), mode)
+            ' only the options that changed are saved
+            If o.valueS <> before Then o.SaveValue(OPTIONS)
         Next
         ' the header's text colour shares its sample box with the header colour
         If mode = "save" Then
+            Dim before As String = opt.dbexplorer_header_forecolor.valueS
             opt.dbexplorer_header_forecolor.value = txtheader.ForeColor
+            If opt.dbexplorer_header_forecolor.valueS <> before Then opt.dbexplorer_header_forecolor.SaveValue(OPTIONS)
         Else
             txtheader.ForeColor = IIf(mode = "default", opt.dbexplorer_header_forecolor.defaultval, opt.dbexplorer_header_forecolor.value)
         End If
@@ -244,6 +190,65 @@ Partial Class dbaoptions
         End If
     End Sub
 
+    Private Sub show_option(ByVal cname As String, ByVal o As AQTOptionBase, ByVal turn As Boolean, ByVal mode As String)
+        Dim v As Object = IIf(mode = "default", o.defaultval, o.value)
+        If o.OptionType = "boolean" Then v = CBool(v) Xor turn
+
+        If cname.EndsWith("_") Then
+            ' a control array of radio buttons; a Yes/No option is index 1 for Yes
+            Dim i As Integer = 0
+            Dim found() As Control = Me.Controls.Find(cname & i, True)
+            Do While found.Length > 0
+                Dim rb As RadioButton = found(0)
+                If mode = "save" Then
+                    If rb.Checked And rb.Enabled Then o.value = IIf(o.OptionType = "boolean", (i = 1) Xor turn, i)
+                Else
+                    rb.Checked = (i = IIf(o.OptionType = "boolean", IIf(v, 1, 0), v))
+                    rb.Enabled = Not o.locked
+                End If
+                i += 1
+                found = Me.Controls.Find(cname & i, True)
+            Loop
+            Exit Sub
+        End If
+
+        Dim ctl As Control = Me.Controls.Find(cname, True)(0)
+        If mode <> "save" Then ctl.Enabled = Not o.locked
+        ' a control the evaluation version keeps from changing is not saved either
+        If mode = "save" And Not ctl.Enabled Then Exit Sub
+        If TypeOf ctl Is CheckBox Then
+            Dim chk As CheckBox = ctl
+            If mode = "save" Then
+                o.value = IIf(o.OptionType = "boolean", chk.Checked Xor turn, IIf(chk.Checked, 1, 0))
+            Else
+                chk.Checked = (v <> 0)
+            End If
+        ElseIf o.OptionType = "color" Then
+            If mode = "save" Then o.value = ctl.BackColor Else ctl.BackColor = v
+        ElseIf TypeOf ctl Is ListControl AndAlso o.OptionType = "number" AndAlso CType(ctl, Object).Items.Count > 0 Then
+            ' a list of choices whose position is the value
+            Dim lst As Object = ctl
+            If mode = "save" Then
+                If lst.SelectedIndex >= 0 Then o.value = lst.SelectedIndex
+            ElseIf v >= 0 And v < lst.Items.Count Then
+                lst.SelectedIndex = v
+            End If
+        ElseIf TypeOf ctl Is ListBox Then
+            Dim lb As ListBox = ctl
+            If mode = "save" Then
+                If lb.SelectedIndex >= 0 Then o.value = lb.SelectedItem
+            Else
+                lb.SelectedIndex = lb.Items.IndexOf(v)
+            End If
+        ElseIf mode = "save" Then
+            o.valueS = ctl.Text
+        ElseIf o.OptionType = "number" Then
+            ctl.Text = Trim(Str(v))
+        Else
+            ctl.Text = v
+        End If
+    End Sub
+
     ''' <summary>OK: the changed options are saved and take effect.</summary>
     Private Sub comsave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comsave.Click
         If save_options() Then Me.Close()
@@ -256,7 +261,6 @@ Partial Class dbaoptions
     Private Function save_options() As Boolean
         Try
             show_options("save")
-            opt.SaveOptions()
             ' what the program keeps apart from opt is set again from the saved options
             dbug = opt.dbug_mode.value
             set_debug_file()
