@@ -122,7 +122,8 @@ namespace Syncfusion.Windows.Forms.Edit
         public Size CodeSnipptSize { get; set; }
         public Color IndicatorMarginBackColor { get; set; }
         public Font LineNumbersFont { get; set; }
-        public bool ShowLineNumbers { get => margin.Visible; set => margin.Visible = value; }
+        bool showLineNumbers;
+        public bool ShowLineNumbers { get => showLineNumbers; set => margin.Visible = showLineNumbers = value; }
         public new bool RenderRightToLeft { get; set; }
         public bool EnableRTL { get; set; }
         public Point ScrollPosition { get; set; }
@@ -490,7 +491,6 @@ namespace Syncfusion.Windows.Forms.Edit
                 case Keys.Control | Keys.H: ShowReplaceDialog(); return true;
                 case Keys.Control | Keys.G: ShowGoToDialog(); return true;
                 case Keys.F3: FindNext(); return true;
-                case Keys.Control | Keys.Space: ShowContextChoice(); return true;
             }
             return false;
         }
