@@ -17,9 +17,9 @@ namespace Xceed.Chart.Core
     public enum SeriesTooltipMode { None, AttachedData }
     public enum LegendMode { None, Default, Automatic }
     public enum DataLabelsMode { None, Default, Every }
-    public enum LineSeriesStyle { Plain, Tape, Tube, Steps }
+    public enum LineSeriesStyle { Plain, Tape, Tube, Ellipsoid, Steps }
     public enum LegendExpandMode { RowsOnly, ColsOnly, RowsFixed, ColsFixed }
-    public enum PredefinedChartStyle { Vertical, HorizontalLeft, HorizontalRight, PredefinedHorizontalBar }
+    public enum PredefinedChartStyle { Vertical, HorizontalLeft, HorizontalRight, PredefinedHorizontalBar = HorizontalLeft }
     public enum MajorTickModeNumeric { Auto, CustomStep, NumberOfTicks }
     public enum MajorTickModeLogarithmic { Auto, CustomStep, NumberOfTicks }
     public enum MajorTickModeDateTime { Auto, CustomStep, DaysStep, WeeksStep, MonthsStep, YearsStep }
