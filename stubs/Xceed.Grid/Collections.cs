@@ -64,8 +64,10 @@ namespace Xceed.Grid.Collections
         public void Clear()
         {
             if (items.Count == 0) return;
-            foreach (var r in items) { r.owner = null; grid.RowRemoved(r); }
+            var removed = new HashSet<Row>(items);
+            foreach (var r in items) r.owner = null;
             items.Clear();
+            grid.RowsRemoved(removed);
             added.Clear();
             grid.DataRowsChangedBy();
         }
@@ -260,6 +262,7 @@ namespace Xceed.Grid.Collections
         public void Add(Row row) { if (row == null || items.Contains(row)) return; items.Add(row); grid.SelectionChangedBy(); }
         public void Remove(Row row) { if (items.Remove(row)) grid.SelectionChangedBy(); }
         public void Clear() { if (items.Count == 0) return; items.Clear(); grid.SelectionChangedBy(); }
+        internal void RemoveAll(HashSet<Row> rows) { if (items.RemoveAll(rows.Contains) > 0) grid.SelectionChangedBy(); }
         internal void Set(List<Row> rows)
         {
             if (rows.Count == items.Count && rows.TrueForAll(items.Contains)) return;

@@ -234,6 +234,13 @@ namespace Xceed.Grid
             CurrentCellChanged?.Invoke(this, EventArgs.Empty);
         }
 
+        internal void RowsRemoved(HashSet<Row> rows)
+        {
+            if (EditedCell != null && rows.Contains(EditedCell.ParentRow)) EndCellEdit(EditedCell, false);
+            SelectedRows.RemoveAll(rows);
+            if (currentRow != null && rows.Contains(currentRow)) SetCurrent(null, currentColumn);
+        }
+
         internal void RowRemoved(Row row)
         {
             if (EditedCell?.ParentRow == row) EndCellEdit(EditedCell, false);

@@ -31,7 +31,7 @@ namespace Xceed.Grid
         void SyncNow()
         {
             posted = false;
-            if (!dirty || syncing) return;
+            if (!dirty || syncing || IsDisposed) return;
             if (view.IsCurrentCellInEditMode || EditorControl != null) return;   // synced when the edit ends
             dirty = false;
             syncing = true;
@@ -266,7 +266,7 @@ namespace Xceed.Grid
                 if (syncing) return;
                 var l = new List<Row>();
                 foreach (DataGridViewRow vr in view.SelectedRows)
-                    if (vr.Tag is Row r && r.CanBeSelected && (r is DataRow || r is GroupManagerRow)) l.Insert(0, r);
+                    if (vr.Tag is DataRow r && r.CanBeSelected) l.Insert(0, r);
                 syncing = true;
                 try { SelectedRows.Set(l); }
                 finally { syncing = false; }
@@ -382,8 +382,8 @@ namespace Xceed.Grid
                 selector.PaintForeground(new GridPaintEventArgs(e.Graphics, rect, selector));
             };
 
-            view.MouseDown += (s, e) => { if (e.Button == MouseButtons.Left) DragStart(e.Location); Element(e.Location, "MouseDown", e, true); OnMouseDown(Translate(e)); };
-            view.MouseUp += (s, e) => { if (e.Button == MouseButtons.Left) DragEnd(e.Location); Element(e.Location, "MouseUp", e, true); OnMouseUp(Translate(e)); };
+            view.MouseDown += (s, e) => { if (e.Button == MouseButtons.Left) DragStart(e.Location); Element(e.Location, "MouseDown", Translate(e), true); OnMouseDown(Translate(e)); };
+            view.MouseUp += (s, e) => { if (e.Button == MouseButtons.Left) DragEnd(e.Location); Element(e.Location, "MouseUp", Translate(e), true); OnMouseUp(Translate(e)); };
             view.MouseMove += (s, e) =>
             {
                 var el = ElementAt(view.HitTest(e.X, e.Y)) as Cell;
@@ -394,7 +394,7 @@ namespace Xceed.Grid
                     el?.Raise("MouseEnter", el, EventArgs.Empty);
                     (el?.ParentRow)?.Raise("MouseEnter", el.ParentRow, EventArgs.Empty);
                 }
-                Element(e.Location, "MouseMove", e, false);
+                Element(e.Location, "MouseMove", Translate(e), false);
                 OnMouseMove(Translate(e));
             };
             view.MouseLeave += (s, e) => { hoverCell?.Raise("MouseLeave", hoverCell, EventArgs.Empty); hoverCell = null; OnMouseLeave(e); };
