@@ -499,9 +499,9 @@ load_recent_err:
 		Select Case btnnum
 			Case 0, 2 ' Add to list of Databases
 				If is_sys_dsn(aqt_dbs) Then
-					num = ODBC.SQLConfigDataSource(Me.Handle, 5, aqt_driver, aqt_attr) '   ODBC_CONFIG_SYS_DSN = 5
+					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, 5, aqt_driver, aqt_attr) '   ODBC_CONFIG_SYS_DSN = 5
 				Else
-					num = ODBC.SQLConfigDataSource(Me.Handle, 2, aqt_driver, aqt_attr) '   ODBC_CONFIG_DSN = 2
+					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, 2, aqt_driver, aqt_attr) '   ODBC_CONFIG_DSN = 2
 				End If
 			Case 1 ' Remove from the list of databases 
 				' added confirm to assure the correct datasource is being removed
@@ -510,9 +510,9 @@ load_recent_err:
 					Exit Sub
 				End If
 				If do_dsn Then
-					num = ODBC.SQLConfigDataSource(Me.Handle, 6, aqt_driver, aqt_attr) '   ODBC_REMOVE_SYS_DSN = 6
+					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, 6, aqt_driver, aqt_attr) '   ODBC_REMOVE_SYS_DSN = 6
 				Else
-					num = ODBC.SQLConfigDataSource(Me.Handle, 3, aqt_driver, aqt_attr) '   ODBC_REMOVE_DSN = 3
+					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, 3, aqt_driver, aqt_attr) '   ODBC_REMOVE_DSN = 3
 				End If
 				' The data source list is reloaded so the deleted name disappears.
 				menref_Click()
