@@ -117,6 +117,9 @@ Partial Class dbaoptions
                 cmbdelim.Items.AddRange(New Object() {";", "/", AQTGO})
             End If
             show_options("show")
+            ' the database the window was opened for: the name its DBMS gives itself, and its option profile
+            If db IsNot Nothing Then txtdbscurr.Text = db.dbms_name
+            txtprof1.Text = GetProfileName(db)
 
             ' In the evaluation version the limits and all but the first window option stay as they are.
             Dim evaluation As Boolean = regtype <> "R" And regtype <> "X"
