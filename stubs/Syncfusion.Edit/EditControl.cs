@@ -199,6 +199,7 @@ namespace Syncfusion.Windows.Forms.Edit
         // ---- text ----
         static string Norm(string s) => (s ?? "").Replace("\r\n", "\n").Replace('\r', '\n');
 
+        /// <summary>Setting it loads a text: the editor then counts as unmodified (the change can be undone).</summary>
         [Browsable(true), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
         public override string Text
         {
@@ -217,7 +218,7 @@ namespace Syncfusion.Windows.Forms.Edit
         public string[] Lines
         {
             get => box.Text.Split('\n');
-            set => Text = string.Join("\n", value ?? new string[0]);
+            set => ReplaceRange(0, box.TextLength, string.Join("\n", value ?? new string[0]));
         }
 
         public bool IsModified { get; private set; }
