@@ -1,7 +1,7 @@
 Partial Class dbaoptions
     Inherits System.Windows.Forms.Form
 
-    'the tab shown first: "gen", "explain", "int", "synt", "sql", "tabinfo", "hist", "edit"
+    'the page shown first, by the Tag of its panel: "gen", "explain", "int", "synt", "sql", "tabinfo", "hist", "edit", "disp"
     Public start_tab As String
     'the database the window was opened for (Nothing when opened without one)
     Public db As AQTDatabase
