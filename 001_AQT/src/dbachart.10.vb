@@ -166,7 +166,7 @@ Partial Friend Class dbachart
                         MsgBox("3D Charts are not available in 64-bit AQT", MsgBoxStyle.Information)
                         Exit Sub
                     End If
-                    Chart3d(Not chart.Chart3d)
+                    Chart3d(Not chart.Chart3d(xc))
                 Case "charthor"
                     ' The horizontal toggle reads the current style of the first chart, so each
                     ' click switches between horizontal and vertical bars.
