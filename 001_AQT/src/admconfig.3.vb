@@ -379,7 +379,7 @@ err_handler:
         Dim xg As DataRow
         For Each xg In Me.xgcols.DataRows
             ' Rows with a blank object name, including the trailing blank rows, are skipped.
-            If Trim(CType(xg, CellRow).Cells(0).Value) = "" Then Continue For
+            If Strings.Trim(CType(xg, CellRow).Cells(0).Value) = "" Then Continue For
             Dim obj_name As String = CType(xg, CellRow).Cells(0).Value
             Dim xcaption As String = CType(xg, CellRow).Cells(1).Value
             Dim parm_name As String = CType(xg, CellRow).Cells(2).Value

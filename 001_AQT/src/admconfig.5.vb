@@ -148,7 +148,7 @@ errhandler:
             ' The grid is cleared first so repeated loads don't stack rows. Each parameter string
             ' becomes one row in column 0.
             xgparm.DataRows.Clear()
-            For Each e In admact.ActionParms
+            For Each e As Object In admact.ActionParms
                 s = e
                 Dim xr As Xceed.Grid.DataRow = xgparm.DataRows.AddNew
                 xr.Cells(0).Value = s
