@@ -6,8 +6,12 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
+using System.Runtime.CompilerServices;
 using ClosedXML.Excel;
 using Syncfusion.XlsIO.Implementation;
+
+// The Excel automation stand-in hands on to this one and reads and writes cells through RangeImpl.TypedValue.
+[assembly: InternalsVisibleTo("Microsoft.Office.Interop.Excel")]
 
 namespace Syncfusion.XlsIO
 {
@@ -189,12 +193,44 @@ namespace Syncfusion.XlsIO.Implementation
         /// <summary>The value as text (the cached result for a formula); setting it stores a number, date or text.</summary>
         public string Value
         {
-            get => AsText(CellValue);
+            get
+            {
+                var v = TypedValue;
+                return v is bool b ? (b ? "TRUE" : "FALSE") : v is IFormattable f ? f.ToString(null, CultureInfo.CurrentCulture) : v?.ToString() ?? "";
+            }
             set
             {
                 if (double.TryParse(value, NumberStyles.Float, CultureInfo.CurrentCulture, out var d)) Cell.SetValue(d);
                 else if (DateTime.TryParse(value, CultureInfo.CurrentCulture, DateTimeStyles.None, out var t)) Cell.SetValue(t);
                 else Cell.SetValue(value ?? "");
+            }
+        }
+
+        /// <summary>The value as a number, text, boolean or date (null when empty), the cached result for a formula.</summary>
+        internal object TypedValue
+        {
+            get
+            {
+                var v = CellValue;
+                if (v.IsBlank) return null;
+                if (v.IsNumber) return v.GetNumber();
+                if (v.IsBoolean) return v.GetBoolean();
+                if (v.IsDateTime) return v.GetDateTime();
+                if (v.IsTimeSpan) return v.GetTimeSpan();
+                if (v.IsError) return v.GetError().ToString();
+                return v.GetText();
+            }
+            set
+            {
+                switch (value)
+                {
+                    case null: Cell.Clear(XLClearOptions.Contents); break;
+                    case DateTime d: Cell.SetValue(d); break;
+                    case bool b: Cell.SetValue(b); break;
+                    case string text: Cell.SetValue(text); break;
+                    case IConvertible c when !(value is char): Cell.SetValue(c.ToDouble(CultureInfo.InvariantCulture)); break;
+                    default: Cell.SetValue(value.ToString()); break;
+                }
             }
         }
 
@@ -223,16 +259,5 @@ namespace Syncfusion.XlsIO.Implementation
         public DateTime FormulaDateTime => DateTime;
         public bool HasFormulaBoolValue => HasFormula && CellValue.IsBoolean;
         public bool FormulaBoolValue => CellValue.IsBoolean && CellValue.GetBoolean();
-
-        static string AsText(XLCellValue v)
-        {
-            if (v.IsBlank) return "";
-            if (v.IsBoolean) return v.GetBoolean() ? "TRUE" : "FALSE";
-            if (v.IsNumber) return v.GetNumber().ToString(CultureInfo.CurrentCulture);
-            if (v.IsDateTime) return v.GetDateTime().ToString(CultureInfo.CurrentCulture);
-            if (v.IsTimeSpan) return v.GetTimeSpan().ToString();
-            if (v.IsError) return v.GetError().ToString();
-            return v.GetText();
-        }
     }
 }
