@@ -205,6 +205,14 @@ namespace Xceed.Grid.Collections
             grid.ElementChanged(true);
             foreach (var x in items) x.RaiseVisibleIndexChanged();
         }
+        internal void SetOrder(List<Column> shown)
+        {
+            if (shown.Count != order.Count) return;
+            order.Clear();
+            order.AddRange(shown);
+            grid.ElementChanged(true);
+            foreach (var x in items) x.RaiseVisibleIndexChanged();
+        }
         public int DisplayableColumnCount => Displayable.Count;
         public Column GetColumnAtDisplayableIndex(int index) { var l = Displayable; return index >= 0 && index < l.Count ? l[index] : null; }
         public Column GetColumnAtVisibleIndex(int index) { var l = ShownOrder; return index >= 0 && index < l.Count ? l[index] : null; }

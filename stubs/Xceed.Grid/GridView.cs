@@ -43,8 +43,8 @@ namespace Xceed.Grid
         void Sync()
         {
             EnsureGroups();
-            // columns: one view column a model column, in the model's order, shown in its display order
-            var cols = new List<Column>(Columns);
+            // columns: one view column a model column, in the order they are shown (fixed ones first)
+            var cols = Columns.ShownOrder;
             bool same = view.Columns.Count == cols.Count;
             for (int i = 0; same && i < cols.Count; i++) same = view.Columns[i].Tag == cols[i];
             if (!same)
@@ -54,23 +54,20 @@ namespace Xceed.Grid
                 foreach (var c in cols)
                     view.Columns.Add(new DataGridViewTextBoxColumn { Tag = c, SortMode = DataGridViewColumnSortMode.Programmatic });
             }
-            var order = Columns.ShownOrder;
-            ColumnManagerRow header = null;
-            foreach (Row r in FixedHeaderRows) if (r is ColumnManagerRow cm && cm.Visible && header == null) header = cm;
-            foreach (Row r in HeaderRows) if (r is ColumnManagerRow cm && cm.Visible && header == null) header = cm;
+            ColumnManagerRow header = HeaderRow();
             for (int i = 0; i < cols.Count; i++)
             {
                 var c = cols[i]; var vc = view.Columns[i];
                 vc.HeaderText = c.Title;
                 vc.Visible = c.Visible;
                 vc.Width = Math.Max(2, c.Width);
-                vc.DisplayIndex = Math.Max(0, order.IndexOf(c));
-                vc.Frozen = c.Fixed && FixedColumnSplitter.Visible;
                 vc.HeaderCell.SortGlyphDirection = c.SortDirection == SortDirection.Ascending ? SortOrder.Ascending : c.SortDirection == SortDirection.Descending ? SortOrder.Descending : SortOrder.None;
                 if (!c.OwnBackColor.IsEmpty) vc.DefaultCellStyle.BackColor = c.OwnBackColor;
                 if (!c.OwnForeColor.IsEmpty) vc.DefaultCellStyle.ForeColor = c.OwnForeColor;
                 if (c.OwnFont != null) vc.DefaultCellStyle.Font = c.OwnFont;
             }
+            for (int i = cols.Count - 1; i >= 0; i--) if (!cols[i].Fixed) view.Columns[i].Frozen = false;
+            for (int i = 0; i < cols.Count; i++) if (cols[i].Fixed) view.Columns[i].Frozen = true;
             view.ColumnHeadersVisible = header != null;
             if (header != null)
             {
@@ -162,7 +159,7 @@ namespace Xceed.Grid
             try
             {
                 int r = shown.IndexOf(currentRow);
-                int c = currentColumn != null ? Columns.IndexOf(currentColumn) : -1;
+                int c = ViewIndex(currentColumn);
                 if (r < 0 || r >= view.Rows.Count) return;
                 if (c < 0 || !view.Columns[c].Visible) c = FirstVisibleViewColumn();
                 if (c >= 0 && (view.CurrentCell == null || view.CurrentCell.RowIndex != r || view.CurrentCell.ColumnIndex != c))
@@ -175,9 +172,14 @@ namespace Xceed.Grid
 
         int FirstVisibleViewColumn()
         {
-            var c = Columns.GetColumnAtDisplayableIndex(0);
-            return c == null ? -1 : Columns.IndexOf(c);
+            return ViewIndex(Columns.GetColumnAtDisplayableIndex(0));
         }
+        int ViewIndex(Column c)
+        {
+            for (int i = 0; c != null && i < view.Columns.Count; i++) if (view.Columns[i].Tag == c) return i;
+            return -1;
+        }
+        Column ModelColumn(int viewIndex) => viewIndex >= 0 && viewIndex < view.Columns.Count ? view.Columns[viewIndex].Tag as Column : null;
 
         void SyncSelection()
         {
@@ -215,8 +217,8 @@ namespace Xceed.Grid
         }
         public Column FirstVisibleColumn
         {
-            get { if (dirty) SyncNow(); int i = view.FirstDisplayedScrollingColumnIndex; return i >= 0 && i < Columns.Count ? Columns[i] : Columns.GetColumnAtDisplayableIndex(0); }
-            set { if (dirty) SyncNow(); int c = Columns.IndexOf(value); if (c >= 0 && c < view.Columns.Count && view.Columns[c].Visible) try { view.FirstDisplayedScrollingColumnIndex = c; } catch (InvalidOperationException) { } }
+            get { if (dirty) SyncNow(); return ModelColumn(view.FirstDisplayedScrollingColumnIndex) ?? Columns.GetColumnAtDisplayableIndex(0); }
+            set { if (dirty) SyncNow(); int c = ViewIndex(value); if (c >= 0 && view.Columns[c].Visible) try { view.FirstDisplayedScrollingColumnIndex = c; } catch (InvalidOperationException) { } }
         }
 
         /// <summary>The element under a point of the grid: a cell, a row, a column header cell or the group-by row.</summary>
@@ -232,12 +234,12 @@ namespace Xceed.Grid
             if (hit.Type == DataGridViewHitTestType.ColumnHeader && hit.ColumnIndex >= 0)
             {
                 var cm = HeaderRow();
-                return (VisualGridElement)cm?.Cells[Columns[hit.ColumnIndex]] ?? cm;
+                return (VisualGridElement)cm?.Cells[ModelColumn(hit.ColumnIndex)] ?? cm;
             }
             if (hit.RowIndex < 0 || hit.RowIndex >= shown.Count) return null;
             var row = shown[hit.RowIndex];
             if (hit.Type == DataGridViewHitTestType.RowHeader) { row.RowSelector.row = row; return row.RowSelector; }
-            if (hit.ColumnIndex >= 0 && row is CellRow cr && !(row is GroupManagerRow)) return (VisualGridElement)cr.Cells[Columns[hit.ColumnIndex]] ?? row;
+            if (hit.ColumnIndex >= 0 && row is CellRow cr && !(row is GroupManagerRow)) return (VisualGridElement)cr.Cells[ModelColumn(hit.ColumnIndex)] ?? row;
             return row;
         }
         ColumnManagerRow HeaderRow()
@@ -258,7 +260,7 @@ namespace Xceed.Grid
                 var row = shown[r];
                 if (!row.CanBeCurrent) return;
                 syncing = true;
-                try { SetCurrent(row, c >= 0 && c < Columns.Count ? Columns[c] : null); }
+                try { SetCurrent(row, ModelColumn(c)); }
                 finally { syncing = false; }
             };
             view.SelectionChanged += (s, e) =>
@@ -275,7 +277,7 @@ namespace Xceed.Grid
             {
                 if (e.Button != MouseButtons.Left || e.ColumnIndex < 0) return;
                 var cm = HeaderRow();
-                var col = Columns[e.ColumnIndex];
+                var col = ModelColumn(e.ColumnIndex);
                 if (cm == null || !cm.AllowSort || !col.CanBeSorted) return;
                 var next = col.SortDirection == SortDirection.Ascending ? SortDirection.Descending : SortDirection.Ascending;
                 if ((ModifierKeys & Keys.Shift) == 0)
@@ -283,12 +285,19 @@ namespace Xceed.Grid
                 SortedColumns.SetDirection(col, next);
             };
             view.ColumnWidthChanged += (s, e) => { if (!syncing && e.Column.Tag is Column c) c.Width = e.Column.Width; };
+            // The user moved a column: once the view has settled, the model takes the view's order.
             view.ColumnDisplayIndexChanged += (s, e) =>
             {
-                if (syncing || !(e.Column.Tag is Column c)) return;
-                syncing = true;
-                try { Columns.MoveTo(c, e.Column.DisplayIndex); }
-                finally { syncing = false; }
+                if (syncing || reorderPosted || !IsHandleCreated) return;
+                reorderPosted = true;
+                BeginInvoke((MethodInvoker)(() =>
+                {
+                    reorderPosted = false;
+                    var l = new List<DataGridViewColumn>();
+                    foreach (DataGridViewColumn vc in view.Columns) l.Add(vc);
+                    l.Sort((a, b) => a.DisplayIndex.CompareTo(b.DisplayIndex));
+                    Columns.SetOrder(l.ConvertAll(vc => (Column)vc.Tag));
+                }));
             };
             view.Scroll += (s, e) =>
             {
@@ -301,7 +310,7 @@ namespace Xceed.Grid
             view.CellBeginEdit += (s, e) =>
             {
                 if (syncing || e.RowIndex >= shown.Count) { e.Cancel = true; return; }
-                var cell = (shown[e.RowIndex] as CellRow)?.Cells[Columns[e.ColumnIndex]];
+                var cell = (shown[e.RowIndex] as CellRow)?.Cells[ModelColumn(e.ColumnIndex)];
                 if (cell == null || cell.ReadOnly) { e.Cancel = true; return; }
                 if (cell.CellEditorManager != null && cell.CellEditorManager.TemplateControl != null)
                 {
@@ -330,14 +339,14 @@ namespace Xceed.Grid
                 if (row is GroupManagerRow && row.ParentGroup != null) { row.ParentGroup.Collapsed = !row.ParentGroup.Collapsed; return; }
                 if (SingleClickEdit && e.ColumnIndex >= 0 && row is CellRow cr)
                 {
-                    var cell = cr.Cells[Columns[e.ColumnIndex]];
+                    var cell = cr.Cells[ModelColumn(e.ColumnIndex)];
                     if (cell != null && !cell.ReadOnly && (row is DataRow || row is InsertionRow)) BeginCellEdit(cell);
                 }
             };
             view.CellDoubleClick += (s, e) =>
             {
                 if (e.RowIndex < 0 || e.RowIndex >= shown.Count || e.ColumnIndex < 0 || SingleClickEdit) return;
-                var cell = (shown[e.RowIndex] as CellRow)?.Cells[Columns[e.ColumnIndex]];
+                var cell = (shown[e.RowIndex] as CellRow)?.Cells[ModelColumn(e.ColumnIndex)];
                 if (cell != null && !cell.ReadOnly && (cell.ParentRow is DataRow || cell.ParentRow is InsertionRow)) BeginCellEdit(cell);
             };
             // A cell's image is drawn at its alignment, and its text after it.
@@ -352,7 +361,7 @@ namespace Xceed.Grid
                     e.Handled = true;
                     return;
                 }
-                var img = ((shown[e.RowIndex] as CellRow)?.Cells[Columns[e.ColumnIndex]])?.BackgroundImage;
+                var img = ((shown[e.RowIndex] as CellRow)?.Cells[ModelColumn(e.ColumnIndex)])?.BackgroundImage;
                 if (img == null) return;
                 e.Paint(e.ClipBounds, DataGridViewPaintParts.Background | DataGridViewPaintParts.Border | DataGridViewPaintParts.SelectionBackground);
                 var b = e.CellBounds;
@@ -450,13 +459,14 @@ namespace Xceed.Grid
 
         // A column header dragged onto the group-by row groups the rows by it; a group-by title dragged
         // back onto the column headers ungroups.
+        bool reorderPosted;
         Column dragColumn;
         Group dragGroup;
         void DragStart(Point p)
         {
             dragColumn = null; dragGroup = null;
             var hit = view.HitTest(p.X, p.Y);
-            if (hit.Type == DataGridViewHitTestType.ColumnHeader && hit.ColumnIndex >= 0) { dragColumn = Columns[hit.ColumnIndex]; return; }
+            if (hit.Type == DataGridViewHitTestType.ColumnHeader && hit.ColumnIndex >= 0) { dragColumn = ModelColumn(hit.ColumnIndex); return; }
             if (hit.RowIndex >= 0 && hit.RowIndex < shown.Count && shown[hit.RowIndex] is GroupByRow gb)
             {
                 var cells = gb.GetCells();
@@ -533,7 +543,7 @@ namespace Xceed.Grid
             if (CurrentCell != cell) SetCurrent(cell.ParentRow, cell.ParentColumn);
             var mgr = cell.CellEditorManager;
             if (dirty) SyncNow();
-            int r = shown.IndexOf(cell.ParentRow), c = Columns.IndexOf(cell.ParentColumn);
+            int r = shown.IndexOf(cell.ParentRow), c = ViewIndex(cell.ParentColumn);
             if (mgr == null || mgr.TemplateControl == null)
             {
                 if (r >= 0 && c >= 0 && IsHandleCreated)
