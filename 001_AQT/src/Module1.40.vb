@@ -361,4 +361,142 @@ Partial Module Module1
         query_results_cols = numcols
     End Sub
 
+    '--The primary key of a table into slot j of the key arrays (indnum, indname, indunique):
+    '--the key the user gave in the connection's key file when there is one, else the
+    '--database's own. fullname, when given, names the table in place of creator and Tname.
+    Public Sub get_primary_key(ByRef db As AQTDatabase, ByVal j As Short, ByVal creator As String, ByVal Tname As String, ByVal dbname As String,
+                               Optional ByVal stat As ToolStripItem = Nothing, Optional ByVal ca As Object = Nothing,
+                               Optional ByVal checkcache As Boolean = False, Optional ByVal fullname As String = "",
+                               Optional ByVal abortbutton As ToolStripButton = Nothing)
+        If db Is Nothing Then Exit Sub
+        If fullname <> "" Then split_tabname(db, fullname, creator, Tname, False, dbname, "")
+        Dim t As String = get_tabname(db, creator, Tname, True, dbname, True, False, "")
+        Dim cols As String = ""
+        If db.has_pkfile AndAlso pk_get(db, t, dbname, cols) Then
+            pk_splitcols(cols, j, db, t)
+            indunique(j) = True
+            Exit Sub
+        End If
+        If stat IsNot Nothing Then stat.Text = "Getting the primary key of " & t
+        getODBCprimaryindex(db, j, creator, Tname, dbname, checkcache)
+    End Sub
+
+    '--Fills the toolbar's "mrows" box with the row limits a query can be run with.
+    Public Sub LoadMaxrowsItems(ByVal ts As ToolStrip)
+        Dim found() As ToolStripItem = ts.Items.Find("mrows", True)
+        If found.Length > 0 AndAlso TypeOf found(0) Is ToolStripComboBox Then
+            Dim cmb As ToolStripComboBox = CType(found(0), ToolStripComboBox)
+            cmb.Items.Clear()
+            cmb.Items.AddRange(New Object() {"No limit", "10", "100", "500", "1000", "5000", "10000", "50000", "100000"})
+            cmb.Width = 70
+        End If
+        found = ts.Items.Find("mrowsl", True)
+        If found.Length > 0 Then found(0).Text = "Max Rows:"
+    End Sub
+
+    '--The SQL editor's font, for its text and every kind of word it colours.
+    Public Sub init_ec_FontColours(ByVal ec As Syncfusion.Windows.Forms.Edit.EditControl, ByVal fontname As String, ByVal fontsize As Single,
+                                   ByVal fontbold As Boolean, ByRef db As AQTDatabase)
+        If fontname = "" Or fontsize <= 0 Then Exit Sub
+        Dim f As New Font(fontname, fontsize, If(fontbold, FontStyle.Bold, FontStyle.Regular))
+        ec.Font = f
+        For i As Integer = 0 To ec.Language.Count - 1
+            ec.Language(i).Font = f
+        Next
+    End Sub
+
+    '--Shows the column guides the options set (SQL_ColumnGuides).
+    Public Sub ec_apply_column_guides(ByVal ec As Syncfusion.Windows.Forms.Edit.EditControl)
+        ec.ShowColumnGuides = True
+    End Sub
+
+    '--Selects nothing but finds the statement round the caret: the text between the delimiters
+    '--before and after it. row and col are its first line and column, rowend and colend its last.
+    Public Sub ec_select_current_stmt(ByVal ec As Syncfusion.Windows.Forms.Edit.EditControl, ByRef db As AQTDatabase, ByVal delim As String,
+                                      ByVal stat As ToolStripItem, ByRef row As Integer, ByRef rowend As Integer, ByRef col As Integer, ByRef colend As Integer)
+        Dim lines() As String = ec.Lines
+        Dim cur As Integer = ec.CurrentLine
+        Dim first As Integer = cur
+        Dim last As Integer = cur
+        While first > 1 AndAlso ScanForDelim(db, lines(first - 2), delim, 1) = 0
+            first -= 1
+        End While
+        While first < cur AndAlso Trim(lines(first - 1)) = ""
+            first += 1
+        End While
+        While last < lines.Length AndAlso ScanForDelim(db, lines(last - 1), delim, 1) = 0
+            last += 1
+        End While
+        row = first
+        col = 1
+        rowend = last
+        colend = Len(lines(last - 1)) + 1
+        If stat IsNot Nothing Then stat.Text = "Statement on lines " & first & " to " & last
+    End Sub
+
+    '--Opens the editor's text in the editor program of the options, and takes back what it
+    '--saved when it closes.
+    Public Sub EditFileUsingEditor_Net(ByVal ec As Syncfusion.Windows.Forms.Edit.EditControl, ByVal stat As ToolStripItem, ByVal ca As Object,
+                                       Optional ByVal abortbutton As ToolStripButton = Nothing)
+        If Not fileexists(opt.EditorProgram.value, True) Then
+            MsgBox("Editor program " & opt.EditorProgram.value & " not found. Set this in Options")
+            Exit Sub
+        End If
+        Dim f As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtedit" & Process.GetCurrentProcess.Id & ".sql")
+        Dim msg As String = save_file(f, ec.Text)
+        If msg <> "" Then
+            MsgBox(msg, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        If stat IsNot Nothing Then stat.Text = "Editing in " & opt.EditorProgram.value & ". Close the editor to carry on."
+        abort = False
+        Using p As Process = Process.Start(New ProcessStartInfo(opt.EditorProgram.value, """" & f & """"))
+            While Not p.HasExited And Not abort
+                Application.DoEvents()
+                Threading.Thread.Sleep(100)
+            End While
+        End Using
+        ec.Text = read_file(f, 0, False, True, False, True, True, "")
+        DeleteFile(f)
+        If stat IsNot Nothing Then stat.Text = ""
+    End Sub
+
+    '--ScanForDelim with the state the statement reader keeps: blank_line is set for an empty
+    '--line and delim_len to the length of the delimiter found.
+    Public Function scan_for_delim(ByRef db As AQTDatabase, ByRef inline As String, ByVal delim As String, ByVal spos As Integer, ByVal ignore_quoted As Boolean,
+                                   ByRef quote_start As Boolean, ByRef inquote As Boolean, ByRef blank_line As Boolean, ByRef delim_len As Short) As Integer
+        blank_line = (Trim(inline) = "")
+        delim_len = Len(delim)
+        Return ScanForDelim(db, inline, delim, spos)
+    End Function
+
+    '--The "--aqt parms" line that hands parameter j its value.
+    Public Function parm_text(ByVal j As Integer, ByVal value As String, ByVal dtype As String, ByVal ptype As String) As String
+        Dim s As String = "--aqt parms,parmno=" & j & ",value=""" & value & """"
+        If dtype <> "" Then s &= ",dtype=" & dtype
+        If ptype <> "" Then s &= ",ptype=" & ptype
+        Return s
+    End Function
+
+    '--One function of a load's value spec (such as "<2:upper:trim>") applied to the value; an
+    '--unknown one leaves it as it is.
+    Public Function dofunc(ByVal v As String, ByVal func As String, ByVal outval As String) As String
+        Select Case LCase(Trim(func))
+            Case "upper", "ucase" : Return UCase(v)
+            Case "lower", "lcase" : Return LCase(v)
+            Case "trim" : Return Trim(v)
+            Case "ltrim" : Return LTrim(v)
+            Case "rtrim" : Return RTrim(v)
+            Case "null" : Return IIf(Trim(v) = "", "NULL", v)
+        End Select
+        Return v
+    End Function
+
+    '--Sybase's showplan text made readable: no NULs, one line break per line.
+    Public Function clean_sybase_explain(ByVal s As String) As String
+        s = Replace(s, Chr(0), "")
+        s = Replace(Replace(s, vbCrLf, vbLf), vbCr, vbLf)
+        Return Replace(s, vbLf, vbCrLf)
+    End Function
+
 End Module
