@@ -130,8 +130,14 @@ namespace Syncfusion.Windows.Forms.Edit.Implementation.Config
         /// <summary>The lexem marked DropContextChoiceList whose text is this typed character.</summary>
         internal bool IsDropper(string typed)
         {
-            foreach (IConfigLexem lex in SubLexems)
-                if (lex is ConfigLexem c && c.DropContextChoiceList && c.IsEqualToBegin(typed)) return true;
+            // The program fills the lexems from a thread of its own: a copy is read, and a copy taken
+            // while the list grows counts as no match.
+            try
+            {
+                foreach (IConfigLexem lex in new ArrayList(SubLexems))
+                    if (lex is ConfigLexem c && c.DropContextChoiceList && c.IsEqualToBegin(typed)) return true;
+            }
+            catch (ArgumentException) { }
             return false;
         }
     }

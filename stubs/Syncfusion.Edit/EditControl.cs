@@ -180,10 +180,10 @@ namespace Syncfusion.Windows.Forms.Edit
             }
         }
 
-        /// <summary>Sets up the language: its formats, and "--" line comments for SQL.</summary>
+        /// <summary>Sets up the language: its formats, and "--" line comments for SQL. The language already set stays as it is.</summary>
         public void ApplyConfiguration(KnownLanguages language)
         {
-            Language = new ConfigLanguage(language);
+            if (Language.Language != language) Language = new ConfigLanguage(language);
         }
 
         public void ShowFormatsCustomizationDialog()
