@@ -45,7 +45,8 @@ namespace Xceed.Grid
         public void ResetBackColor() { backColor = Color.Empty; Changed(); }
         public void ResetForeColor() { foreColor = Color.Empty; Changed(); }
         public void ResetFont() { font = null; Changed(); }
-        public HorizontalAlignment HorizontalAlignment { get; set; }
+        HorizontalAlignment horizontalAlignment;
+        public HorizontalAlignment HorizontalAlignment { get => horizontalAlignment; set { horizontalAlignment = value; Changed(); } }
         public VerticalAlignment VerticalAlignment { get; set; }
         public bool WordWrap { get; set; }
         public StringTrimming Trimming { get; set; }
@@ -327,15 +328,19 @@ namespace Xceed.Grid
     public class GroupManagerRow : CellRow
     {
         public GroupManagerRow() { CanBeCurrent = true; }
-        public string TitleFormat { get; set; } = "%GroupTitle%: %GroupKey%";
+        /// <summary>The group's title: %GROUPTITLE%, %GROUPKEY% and %DATAROWCOUNT% stand for the group's values.</summary>
+        public string TitleFormat { get; set; } = "%GROUPTITLE%: %GROUPKEY% (%DATAROWCOUNT%)";
         internal override string DisplayText
         {
             get
             {
                 var g = ParentGroup;
                 if (g == null) return TitleFormat;
-                return TitleFormat.Replace("%GroupTitle%", g.Title).Replace("%GroupKey%", Convert.ToString(g.Key))
-                    .Replace("%DataRowCount%", g.GetSortedDataRows(true).Count.ToString()) + (g.Collapsed ? "  [+]" : "  [-]");
+                var o = System.Text.RegularExpressions.RegexOptions.IgnoreCase;
+                var t = System.Text.RegularExpressions.Regex.Replace(TitleFormat, "%GROUPTITLE%", m => g.Title ?? "", o);
+                t = System.Text.RegularExpressions.Regex.Replace(t, "%GROUPKEY%", m => Convert.ToString(g.Key), o);
+                t = System.Text.RegularExpressions.Regex.Replace(t, "%DATAROWCOUNT%", m => g.GetSortedDataRows(true).Count.ToString(), o);
+                return (g.Collapsed ? "[+] " : "[-] ") + t;
             }
         }
     }

@@ -65,6 +65,9 @@ namespace Xceed.Grid
                 if (!c.OwnBackColor.IsEmpty) vc.DefaultCellStyle.BackColor = c.OwnBackColor;
                 if (!c.OwnForeColor.IsEmpty) vc.DefaultCellStyle.ForeColor = c.OwnForeColor;
                 if (c.OwnFont != null) vc.DefaultCellStyle.Font = c.OwnFont;
+                var align = c.HorizontalAlignment != HorizontalAlignment.Default ? c.HorizontalAlignment : HorizontalAlignment;
+                vc.DefaultCellStyle.Alignment = align == HorizontalAlignment.Right ? DataGridViewContentAlignment.MiddleRight
+                    : align == HorizontalAlignment.Center ? DataGridViewContentAlignment.MiddleCenter : DataGridViewContentAlignment.MiddleLeft;
             }
             for (int i = cols.Count - 1; i >= 0; i--) if (!cols[i].Fixed) view.Columns[i].Frozen = false;
             for (int i = 0; i < cols.Count; i++) if (cols[i].Fixed) view.Columns[i].Frozen = true;
@@ -382,7 +385,8 @@ namespace Xceed.Grid
                     var area = TextArea(e.RowIndex);
                     var font = row.OwnFont ?? view.DefaultCellStyle.Font ?? Font;
                     TextRenderer.DrawText(e.Graphics, text, font, area, row.ForeColor.IsEmpty ? SystemColors.ControlText : row.ForeColor,
-                        TextFormatFlags.VerticalCenter | TextFormatFlags.Left | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPadding);
+                        TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPadding
+                        | (row.HorizontalAlignment == HorizontalAlignment.Center ? TextFormatFlags.HorizontalCenter : row.HorizontalAlignment == HorizontalAlignment.Right ? TextFormatFlags.Right : TextFormatFlags.Left));
                 }
                 if (!view.RowHeadersVisible) return;
                 var rect = new Rectangle(e.RowBounds.Left, e.RowBounds.Top, view.RowHeadersWidth, e.RowBounds.Height);
