@@ -128,6 +128,25 @@ Module ModFile
         Return c
     End Function
 
+    '--Column colno of each row of a sheet of a workbook, down to its first empty cell.
+    Public Function read_file_lines_onecol_xl(ByVal f As String, ByVal sheet As String, ByVal colno As Integer, ByRef emsg As String) As Collection
+        Dim c As New Collection
+        Dim xa As Microsoft.Office.Interop.Excel.Application = Nothing
+        Dim xw As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        emsg = ""
+        Dim xs As Microsoft.Office.Interop.Excel.Worksheet = excel_open_file(f, sheet, xa, xw, emsg, False, False, True)
+        If xs Is Nothing Or emsg <> "" Then Return c
+        Dim r As Integer = 1
+        Do
+            Dim v As Object = CType(xs.Cells(r, colno), Microsoft.Office.Interop.Excel.Range).Value
+            If v Is Nothing OrElse IsDBNull(v) OrElse CStr(v) = "" Then Exit Do
+            c.Add(CStr(v))
+            r += 1
+        Loop
+        excel_close_file(xa, xw, True, True)
+        Return c
+    End Function
+
     '--Writes text to a file, or appends it; unicode writes UTF-16 and with no_mark the byte-order
     '--mark is left out (as when adding to a file already written). create_dir makes its folder.
     '--Returns "" when saved, else the error.
