@@ -171,7 +171,7 @@ L0:
         On Error GoTo L0
         ' On an empty grid there is no current cell, so the row menu is shown at the mouse
         ' position directly.
-        If xgData.DataRows.Count = 0 And e.Button = Windows.Forms.MouseButtons.Right Then
+        If xgData.DataRows.Count = 0 And e.Button = System.Windows.Forms.MouseButtons.Right Then
             xgData.ContextMenuStrip = conrowopt
             conrowopt.Show(sender, e.Location)
             Exit Sub
@@ -267,7 +267,7 @@ L0:
     End Sub
 
     Private Sub ts_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ts.MouseDown
-        If e.Button = Windows.Forms.MouseButtons.Right Then
+        If e.Button = System.Windows.Forms.MouseButtons.Right Then
             ' we probably should have a related table context menu or even allow all context menus.
             ' but TreeView does not have it 
         End If
