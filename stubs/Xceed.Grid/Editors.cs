@@ -69,7 +69,7 @@ namespace Xceed.Grid.Editors
         protected internal override object GetControlValue(Control control)
         {
             var c = (WinComboBox)control;
-            return c.SelectedItem is object[] a && a.Length > 0 && c.TextBoxArea.Text == Convert.ToString(a[0]) ? a[0] : c.TextBoxArea.Text;
+            return c.SelectedItem is ComboBoxItem i && i.Values.Length > 0 && c.TextBoxArea.Text == i.ToString() ? i.Values[0] : c.TextBoxArea.Text;
         }
     }
 

@@ -132,32 +132,37 @@ namespace Xceed.Editors
             ItemPicked?.Invoke(this, EventArgs.Empty);
         }
 
-        /// <summary>The items: a value, or an array of values of which the first is shown.</summary>
+        /// <summary>The items; each holds values, of which the first is shown.</summary>
         public class ItemList : IEnumerable
         {
-            readonly List<object> items = new List<object>();
+            readonly List<ComboBoxItem> items = new List<ComboBoxItem>();
             readonly WinComboBox owner;
             internal ItemList(WinComboBox owner) { this.owner = owner; }
             public int Count => items.Count;
-            public object this[int index] => items[index];
-            public int Add(object item) { items.Add(item); return items.Count - 1; }
+            public ComboBoxItem this[int index] => items[index];
+            /// <summary>Adds an item of one value, or of the values of an array.</summary>
+            public int Add(object value) { items.Add(value as ComboBoxItem ?? new ComboBoxItem(value as object[] ?? new[] { value })); return items.Count - 1; }
             public void AddRange(object[] values) { foreach (var v in values) Add(v); }
-            public void Insert(int index, object item) => items.Insert(index, item);
-            public void Remove(object item) => items.Remove(item);
             public void RemoveAt(int index) => items.RemoveAt(index);
             public bool Contains(object item) => IndexOf(item) >= 0;
             public int IndexOf(object item)
             {
                 if (item == null) return -1;
-                int i = items.IndexOf(item);
-                if (i >= 0) return i;
                 var d = Display(item);
-                return items.FindIndex(x => Display(x) == d);
+                return items.FindIndex(x => x == item || Display(x) == d);
             }
             public void Clear() { items.Clear(); owner.selected = null; }
-            internal static string Display(object item) => item is object[] a ? (a.Length > 0 ? Convert.ToString(a[0]) : "") : Convert.ToString(item);
+            internal static string Display(object item) => item is ComboBoxItem c ? c.ToString() : item is object[] a ? (a.Length > 0 ? Convert.ToString(a[0]) : "") : Convert.ToString(item);
             public IEnumerator GetEnumerator() => items.GetEnumerator();
         }
+    }
+
+    public class ComboBoxItem
+    {
+        public ComboBoxItem(object[] values) { Values = values; }
+        public object[] Values { get; }
+        public object this[int index] => Values[index];
+        public override string ToString() => Values.Length > 0 ? Convert.ToString(Values[0]) : "";
     }
 
     public class WinCheckBox : CheckBox
