@@ -147,17 +147,28 @@ Module ModFile
         Return c
     End Function
 
-    '--Writes text to a file, or appends it; unicode writes UTF-16 and with no_mark the byte-order
-    '--mark is left out (as when adding to a file already written). create_dir makes its folder.
-    '--Returns "" when saved, else the error.
+    '--Writes text to a file, or appends it (after a line break when the file doesn't end in
+    '--one). Without text_as_is the text is written as a line, a line break after it. unicode
+    '--writes UTF-16, with no_mark leaving out the byte-order mark (as when adding to a file
+    '--already written). create_dir makes its folder. Returns "" when saved, else the error.
     Public Function save_file(ByVal f As String, ByVal text As String, Optional ByVal append As Boolean = False,
-                              Optional ByVal overwrite As Boolean = True, Optional ByVal reserved As Boolean = False,
+                              Optional ByVal text_as_is As Boolean = True, Optional ByVal reserved As Boolean = False,
                               Optional ByVal unicode As Boolean = False, Optional ByVal no_mark As Boolean = False,
                               Optional ByVal create_dir As Boolean = False) As String
         Try
             f = format_filename(f)
             If create_dir AndAlso file_dir(f) <> "" Then Directory.CreateDirectory(file_dir(f))
-            If Not append And Not overwrite AndAlso File.Exists(f) Then Return "File " & f & " already exists"
+            If Not text_as_is Then text &= vbCrLf
+            If append AndAlso File.Exists(f) Then
+                Using fs As New FileStream(f, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                    If fs.Length > 0 Then
+                        fs.Seek(-Math.Min(2, fs.Length), SeekOrigin.End)
+                        Dim b1 As Integer = fs.ReadByte()
+                        Dim b2 As Integer = fs.ReadByte()
+                        If Not (b2 = 10 Or (b2 = 0 And b1 = 10) Or (b2 = -1 And b1 = 10)) Then text = vbCrLf & text
+                    End If
+                End Using
+            End If
             Dim enc As System.Text.Encoding
             If unicode Then
                 enc = New System.Text.UnicodeEncoding(False, Not no_mark)
