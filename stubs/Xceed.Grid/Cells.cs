@@ -111,7 +111,7 @@ namespace Xceed.Grid
     {
         public FilterCell(Column parentColumn) : base(parentColumn) { }
         public const string All = "(All)";
-        public List<object> FilterList { get; } = new List<object>();
+        internal List<object> FilterList { get; } = new List<object>();
         /// <summary>Fills the list of the column's values, which the cell's drop-down offers.</summary>
         public void FillFilterList()
         {

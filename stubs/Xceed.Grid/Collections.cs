@@ -20,7 +20,6 @@ namespace Xceed.Grid.Collections
         public int Count => items.Count;
         public DataRow this[int index] => items[index];
         public int IndexOf(Row row) => row is DataRow d ? items.IndexOf(d) : -1;
-        public bool Contains(Row row) => IndexOf(row) >= 0;
         public IEnumerator<DataRow> GetEnumerator() => items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => items.GetEnumerator();
     }
@@ -42,7 +41,6 @@ namespace Xceed.Grid.Collections
             return r;
         }
         public void Add(DataRow row) => Insert(row, items.Count);
-        public void Insert(int index, DataRow row) => Insert(row, index);
         void Insert(DataRow row, int index)
         {
             row.owner = this;
@@ -60,7 +58,6 @@ namespace Xceed.Grid.Collections
             grid.RowRemoved(row);
             grid.DataRowsChangedBy();
         }
-        public void RemoveAt(int index) => Remove(items[index]);
         public void Clear()
         {
             if (items.Count == 0) return;
@@ -94,7 +91,6 @@ namespace Xceed.Grid.Collections
             grid?.ElementChanged(true);
         }
         public int IndexOf(Row row) => items.IndexOf(row);
-        public bool Contains(Row row) => items.Contains(row);
         public void Remove(Row row)
         {
             if (!items.Remove(row)) return;
@@ -128,7 +124,6 @@ namespace Xceed.Grid.Collections
             }
         }
         public Cell this[Column column] { get { foreach (var c in row.CellItems) if (c.ParentColumn == column) return c; return null; } }
-        public int IndexOf(Cell cell) => row.CellItems.IndexOf(cell);
         public IEnumerator<Cell> GetEnumerator() => row.CellItems.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => row.CellItems.GetEnumerator();
     }
@@ -165,7 +160,7 @@ namespace Xceed.Grid.Collections
             if (column.SortDirection != SortDirection.None) grid.SortedColumns.Add(column, column.SortDirection == SortDirection.Ascending);
         }
         public void AddRange(Column[] columns) { foreach (var c in columns) Add(c); }
-        public void Remove(Column column)
+        internal void Remove(Column column)
         {
             if (!items.Remove(column)) return;
             order.Remove(column);
@@ -183,7 +178,6 @@ namespace Xceed.Grid.Collections
         }
         public int IndexOf(Column column) => items.IndexOf(column);
         public int IndexOf(string fieldName) => items.IndexOf(this[fieldName]);
-        public bool Contains(Column column) => items.Contains(column);
 
         internal List<Column> ShownOrder
         {
@@ -235,8 +229,7 @@ namespace Xceed.Grid.Collections
         public void Add(Column column, bool ascending) => SetDirection(column, ascending ? SortDirection.Ascending : SortDirection.Descending);
         public void Add(string fieldName) => Add(grid.Columns[fieldName], true);
         public void Add(string fieldName, bool ascending) => Add(grid.Columns[fieldName], ascending);
-        public void Remove(Column column) { if (column != null && items.Contains(column)) SetDirection(column, SortDirection.None); }
-        public int IndexOf(Column column) => items.IndexOf(column);
+        internal void Remove(Column column) { if (column != null && items.Contains(column)) SetDirection(column, SortDirection.None); }
         public void Clear()
         {
             if (items.Count == 0) return;
@@ -265,10 +258,9 @@ namespace Xceed.Grid.Collections
 
         public int Count => items.Count;
         public Row this[int index] => items[index];
-        public bool Contains(Row row) => items.Contains(row);
-        public int IndexOf(Row row) => items.IndexOf(row);
+        internal bool Contains(Row row) => items.Contains(row);
         public void Add(Row row) { if (row == null || items.Contains(row)) return; items.Add(row); grid.SelectionChangedBy(); }
-        public void Remove(Row row) { if (items.Remove(row)) grid.SelectionChangedBy(); }
+        internal void Remove(Row row) { if (items.Remove(row)) grid.SelectionChangedBy(); }
         public void Clear() { if (items.Count == 0) return; items.Clear(); grid.SelectionChangedBy(); }
         internal void RemoveAll(HashSet<Row> rows) { if (items.RemoveAll(rows.Contains) > 0) grid.SelectionChangedBy(); }
         internal void Set(List<Row> rows)
@@ -289,7 +281,6 @@ namespace Xceed.Grid.Collections
         public int Count => items.Count;
         public Group this[int index] => items[index];
         public void Add(Group group) { items.Add(group); grid?.TemplatesChanged(); }
-        public void Insert(int index, Group group) { items.Insert(index, group); grid?.TemplatesChanged(); }
         public void Remove(Group group) { if (items.Remove(group)) grid?.TemplatesChanged(); }
         public void Clear() { if (items.Count == 0) return; items.Clear(); grid?.TemplatesChanged(); }
         public int IndexOf(Group group) => items.IndexOf(group);

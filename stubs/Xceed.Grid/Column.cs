@@ -93,11 +93,11 @@ namespace Xceed.Grid
     }
 
     public enum HorizontalAlignment { Default, Left, Center, Right }
-    public enum VerticalAlignment { Default, Top, Center, Bottom }
+    public enum VerticalAlignment { Default, Center, Bottom }
     public enum SortDirection { None, Ascending, Descending }
-    public enum ShowFixedColumnSplitter { Default, Never, AppendToColumnHeaders, Always }
+    public enum ShowFixedColumnSplitter { Never, AppendToColumnHeaders }
     public enum StatFunction { None, Count, Sum, Average, Minimum, Maximum }
-    public enum GridScrollBars { None, Horizontal, Vertical, Both, ForcedVertical, ForcedHorizontal, ForcedBoth }
+    public enum GridScrollBars { None, Horizontal, Vertical, Both }
     public enum AutoHeightMode { None, Minimum, CurrentCell, AllContent }
-    public enum ScrollDirection { Left, Right, Up, Down }
+    public enum ScrollDirection { Left }
 }

@@ -44,7 +44,6 @@ namespace Xceed.Grid
         internal Font OwnFont => font;
         public void ResetBackColor() { backColor = Color.Empty; Changed(); }
         public void ResetForeColor() { foreColor = Color.Empty; Changed(); }
-        public void ResetFont() { font = null; Changed(); }
         HorizontalAlignment horizontalAlignment;
         public HorizontalAlignment HorizontalAlignment { get => horizontalAlignment; set { horizontalAlignment = value; Changed(); } }
         public VerticalAlignment VerticalAlignment { get; set; }
@@ -73,10 +72,9 @@ namespace Xceed.Grid
 
     public class GridPaintEventArgs : EventArgs
     {
-        public GridPaintEventArgs(Graphics graphics, Rectangle displayRectangle, GridElement element) { Graphics = graphics; DisplayRectangle = displayRectangle; ClipRectangle = displayRectangle; Element = element; }
+        public GridPaintEventArgs(Graphics graphics, Rectangle displayRectangle, GridElement element) { Graphics = graphics; DisplayRectangle = displayRectangle; Element = element; }
         public Graphics Graphics { get; }
         public Rectangle DisplayRectangle { get; }
-        public Rectangle ClipRectangle { get; }
         public GridElement Element { get; }
     }
 
@@ -119,7 +117,7 @@ namespace Xceed.Grid
         public bool CanBeSelected { get; set; } = true;
         public bool ReadOnly { get; set; }
         public ShowFixedColumnSplitter ShowFixedColumnSplitter { get; set; }
-        public Group ParentGroup => parentGroup;
+        internal Group ParentGroup => parentGroup;
         public RowSelector RowSelector { get => rowSelector ?? (rowSelector = new RowSelector { row = this, grid = grid }); set { rowSelector = value; if (value != null) { value.row = this; value.grid = grid; } } }
         public bool IsCurrent => grid != null && grid.CurrentRow == this;
         public bool IsSelected => grid != null && grid.SelectedRows.Contains(this);
@@ -416,7 +414,6 @@ namespace Xceed.Grid
         public RowList HeaderRows { get; }
         public RowList FooterRows { get; }
         public GroupList Groups => groups;
-        public Group ParentGroup => parent;
         public bool Collapsed { get => collapsed; set { collapsed = value; grid?.ElementChanged(true); } }
         public void Collapse() => Collapsed = true;
         public void Expand() => Collapsed = false;

@@ -105,7 +105,7 @@ namespace Xceed.Grid
             {
                 scrollBars = value;
                 var v = (int)value;
-                view.ScrollBars = v == 0 ? System.Windows.Forms.ScrollBars.None : (System.Windows.Forms.ScrollBars)(v >= 4 ? v - 3 : v);
+                view.ScrollBars = (System.Windows.Forms.ScrollBars)v;
             }
         }
         public new bool Focused => base.Focused || view.Focused || (EditorControl != null && EditorControl.ContainsFocus);
@@ -297,21 +297,12 @@ namespace Xceed.Grid
         }
         VisualGridElementStyle insertionStyle, groupStyle;
 
-        /// <summary>Scrolls the view all the way in a direction.</summary>
+        /// <summary>Scrolls the view all the way to the left.</summary>
         public new void Scroll(ScrollDirection direction)
         {
             if (dirty) SyncNow();
-            try
-            {
-                switch (direction)
-                {
-                    case ScrollDirection.Left: { var c = FirstVisibleViewColumn(); if (c >= 0) view.FirstDisplayedScrollingColumnIndex = c; break; }
-                    case ScrollDirection.Up: if (view.Rows.Count > 0) view.FirstDisplayedScrollingRowIndex = 0; break;
-                    case ScrollDirection.Down: if (view.Rows.Count > 0) view.FirstDisplayedScrollingRowIndex = view.Rows.Count - 1; break;
-                    case ScrollDirection.Right: for (int i = view.Columns.Count - 1; i >= 0; i--) if (view.Columns[i].Visible) { view.FirstDisplayedScrollingColumnIndex = i; break; } break;
-                }
-            }
-            catch (InvalidOperationException) { }
+            var c = FirstVisibleViewColumn();
+            if (c >= 0) try { view.FirstDisplayedScrollingColumnIndex = c; } catch (InvalidOperationException) { }
         }
 
         // ---- events ----

@@ -8,7 +8,7 @@ using System.Windows.Forms;
 
 namespace Xceed.Editors
 {
-    public enum EnhancedBorderStyle { None, Flat, Raised, Sunken }
+    public enum EnhancedBorderStyle { None, Flat }
 
     /// <summary>The text part of a WinTextBox or WinComboBox.</summary>
     public class TextBoxArea : TextBox
@@ -46,7 +46,7 @@ namespace Xceed.Editors
         }
 
         /// <summary>The control shown below the box by OpenDropDown.</summary>
-        public Control DropDownControl { get; set; }
+        internal Control DropDownControl { get; set; }
         public Size DropDownSize { get; set; }
         public virtual void OpenDropDown()
         {
@@ -61,7 +61,7 @@ namespace Xceed.Editors
             dropDown.Size = host.Size;
             dropDown.Show(this, new Point(0, Height));
         }
-        public void CloseDropDown() => dropDown?.Close();
+        internal void CloseDropDown() => dropDown?.Close();
     }
 
     /// <summary>A WinTextBox with a list of items shown by its drop-down button.</summary>
@@ -109,9 +109,8 @@ namespace Xceed.Editors
             }
         }
         public event EventHandler SelectedValueChanged;
-        public event EventHandler SelectedIndexChanged;
         internal event EventHandler ItemPicked;
-        protected virtual void OnSelectedValueChanged(EventArgs e) { SelectedValueChanged?.Invoke(this, e); SelectedIndexChanged?.Invoke(this, e); }
+        protected virtual void OnSelectedValueChanged(EventArgs e) { SelectedValueChanged?.Invoke(this, e); }
 
         public override void OpenDropDown()
         {
@@ -174,7 +173,7 @@ namespace Xceed.Editors
 namespace Xceed.UI
 {
     using System.Collections.Generic;
-    public enum UIStyle { System, WindowsClassic, WindowsXP, ResourceXP }
+    public enum UIStyle { System, WindowsClassic, WindowsXP }
 
     public enum GradientMode { Horizontal, Vertical }
 
