@@ -70,6 +70,16 @@ Module ModString
         Return Left(s, n)
     End Function
 
+    '--s cut to at most n characters.
+    Public Function trunc(ByVal s As String, ByVal n As Integer) As String
+        Return strLeft(s, n)
+    End Function
+
+    '--A new, empty entry of the admin SQL list (sysadmin.adm_sql).
+    Public Sub init_adm_sql_type(Of T As New)(ByRef entry As T)
+        entry = New T
+    End Sub
+
     Public Function strRight(ByVal s As String, ByVal n As Integer) As String
         If n <= 0 Then Return ""
         Return Right(s, n)
