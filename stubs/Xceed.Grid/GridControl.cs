@@ -91,7 +91,12 @@ namespace Xceed.Grid
         public HorizontalAlignment HorizontalAlignment { get; set; }
         public VerticalAlignment VerticalAlignment { get; set; }
         public ContentAlignment BackgroundImageAlignment { get; set; }
-        public System.Windows.Forms.SelectionMode SelectionMode { get; set; } = System.Windows.Forms.SelectionMode.MultiExtended;
+        System.Windows.Forms.SelectionMode selectionMode = System.Windows.Forms.SelectionMode.MultiExtended;
+        public System.Windows.Forms.SelectionMode SelectionMode
+        {
+            get => selectionMode;
+            set { selectionMode = value; view.MultiSelect = value == System.Windows.Forms.SelectionMode.MultiSimple || value == System.Windows.Forms.SelectionMode.MultiExtended; }
+        }
         public Color SelectionBackColor { get => view.DefaultCellStyle.SelectionBackColor; set => view.DefaultCellStyle.SelectionBackColor = value; }
         public Color SelectionForeColor { get => view.DefaultCellStyle.SelectionForeColor; set => view.DefaultCellStyle.SelectionForeColor = value; }
         public Color InactiveSelectionBackColor { get; set; }

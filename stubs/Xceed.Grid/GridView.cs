@@ -271,11 +271,13 @@ namespace Xceed.Grid
             {
                 if (syncing) return;
                 var l = new List<Row>();
-                foreach (DataGridViewRow vr in view.SelectedRows)
-                    if (vr.Tag is DataRow r && r.CanBeSelected) l.Insert(0, r);
+                if (SelectionMode != System.Windows.Forms.SelectionMode.None)
+                    foreach (DataGridViewRow vr in view.SelectedRows)
+                        if (vr.Tag is DataRow r && r.CanBeSelected) l.Insert(0, r);
                 syncing = true;
                 try { SelectedRows.Set(l); }
                 finally { syncing = false; }
+                if (SelectionMode == System.Windows.Forms.SelectionMode.None) SyncSelection();
             };
             view.ColumnHeaderMouseClick += (s, e) =>
             {
