@@ -275,7 +275,7 @@ namespace Xceed.Grid
         internal void ElementChanged(bool layout)
         {
             dirty = true;
-            if (posted || initLevel > 0 || !IsHandleCreated || syncing) return;
+            if (posted || initLevel > 0 || !IsHandleCreated) return;
             posted = true;
             BeginInvoke((MethodInvoker)SyncNow);
         }

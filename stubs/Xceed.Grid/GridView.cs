@@ -37,7 +37,6 @@ namespace Xceed.Grid
             syncing = true;
             try { Sync(); }
             finally { syncing = false; }
-            if (dirty) ElementChanged(false);   // changed by the grid's event handlers during the sync
         }
 
         // The whole model into the view: columns, then the rows in the order they are shown.
