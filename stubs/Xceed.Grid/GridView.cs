@@ -92,6 +92,11 @@ namespace Xceed.Grid
             }
             int dataIndex = 0;
             for (int i = 0; i < shown.Count; i++) FillRow(view.Rows[i], shown[i], cols, shown[i] is DataRow ? dataIndex++ : -1);
+            // the fixed header rows stay at the top while the rest scrolls
+            int fixedCount = 0;
+            foreach (Row r in FixedHeaderRows) if (shown.Contains(r)) fixedCount++;
+            if (fixedCount < shown.Count) view.Rows[fixedCount].Frozen = false;
+            if (fixedCount > 0 && fixedCount <= shown.Count) view.Rows[fixedCount - 1].Frozen = true;
             SyncCurrent();
             SyncSelection();
         }
