@@ -1,0 +1,1085 @@
+''' <summary>
+''' The administration actions of the Database Explorer (the Create / Administer / DDL menus and the
+''' admin toolbar): the actions, queries and DDL statements of a database's adm cfg file and of the
+''' user's own file beside it, the SQL an action builds from its parameters, and the windows that
+''' carry an action out.
+''' An adm cfg file is read line by line; a line starting with a quote is a comment:
+'''   action;id;object types (comma-separated);menu group;title;screen type;showif;image
+'''   parm;text                 (a parameter of the action above, as admconfig writes it)
+'''   query;number;SQL
+'''   ddl;number;SQL
+''' Line breaks and tabs inside SQL are kept as &lt;crlf&gt; and &lt;tab&gt;.
+''' </summary>
+Module sysadmin
+    ''' <summary>A generated statement and the result of running it.</summary>
+    Public Structure adm_sql_type
+        Public sql As String
+        Public result As String
+        Public source_num1 As Integer ' the grid row (1-based) the statement came from
+        Public source_num2 As Integer ' the grid column (1-based) the statement came from
+    End Structure
+
+    ''' <summary>Where generated DDL goes (ddl_options.output_type).</summary>
+    Public Enum ddl_output_type
+        window = 0
+        singlefile = 1
+        multfiles = 2
+        disabled = 3
+    End Enum
+
+    ''' <summary>One entry of the list of things an object compare covers: the object, its
+    ''' sub-objects ("sub") and its related objects ("rel").</summary>
+    Public Class compare_obj_type
+        Public title As String = ""
+        Public type As String = ""
+        Public obj As admobj
+        Public Do_Compare As Boolean
+        Public Compare_Result As String = ""
+        Public Compare_OK As Boolean
+    End Class
+
+    Public adm_sql() As adm_sql_type
+    Public adm_sql_size As Integer
+    Public adm_sql_count As Integer
+    Public abortddl As Boolean
+    Public admmoncust_changed As Boolean
+    Public passparm_db As AQTDatabase
+    Public passparm_dbg As AQTDBGroup
+    Public passparm_adm As admobj
+    ' The compare result images (blank placeholders).
+    Public BMnormal, BMnotok, BMnotcomp As System.Drawing.Bitmap
+
+    Private Const CRLF_TOKEN As String = "<crlf>"
+    Private Const TAB_TOKEN As String = "<tab>"
+
+    Public Sub init_admin()
+        BMnormal = New System.Drawing.Bitmap(16, 16)
+        BMnotok = New System.Drawing.Bitmap(16, 16)
+        BMnotcomp = New System.Drawing.Bitmap(16, 16)
+        adm_sql_count = 0
+        If adm_sql Is Nothing Then ReDim adm_sql(adm_sql_size)
+    End Sub
+
+#Region "cfg file"
+    ''' <summary>
+    ''' Reads an adm cfg file into the group's actions. The system file replaces what was there; the
+    ''' user's file (is_user) adds its entries, an action or query of the same number taking the
+    ''' place of the system one (which the action keeps as system_entry).
+    ''' </summary>
+    Public Sub load_admin_info(ByVal dbg As AQTDBGroup, ByVal fname As String, ByVal db As AQTDatabase, ByVal is_user As Boolean)
+        Dim acts As AQTAdminActions = dbg.actions
+        Dim lineno As Integer = 0
+        Try
+            If Not is_user Then
+                acts.admactions.Clear()
+                acts.admqueries.Clear()
+                acts.admddls.Clear()
+                acts.has_monitor = False
+                acts.default_cfg = InStr(LCase(file_name(fname)), "default") > 0
+            End If
+            acts.loaded_cfg = True
+            If fname = "" OrElse Not fileexists(fname, False) Then Exit Sub
+            Dim act As admactionobj = Nothing
+            For Each l As String In read_file_lines(fname)
+                lineno += 1
+                If Trim(l) = "" Or Left(l, 1) = "'" Then Continue For
+                Dim kw As String = "", rest As String = ""
+                split_two(l, ";", kw, rest, False)
+                Select Case LCase(Trim(kw))
+                    Case "action"
+                        Dim w() As String = Split(rest, ";")
+                        ReDim Preserve w(6)
+                        act = New admactionobj
+                        act.actionno = CShort(Val(w(0)))
+                        For Each t As String In Split(w(1), ",")
+                            If Trim(t) <> "" Then act.objtypes.Add(Trim(t))
+                        Next
+                        act.menu_group = Trim(w(2))
+                        act.title = w(3)
+                        act.actiontype = Trim(w(4))
+                        act.ShowIf = Trim(w(5))
+                        act.image = Trim(w(6))
+                        act.user_entry = is_user
+                        If act.menu_group = "mon" Or act.actiontype = "mon" Then acts.has_monitor = True
+                        Dim old As admactionobj = adm_get_action(dbg, act.actionno)
+                        If old IsNot Nothing Then
+                            act.system_entry = IIf(old.user_entry, old.system_entry, old)
+                            acts.RemoveAction(old)
+                        End If
+                        acts.admactions.Add(act)
+                    Case "parm"
+                        If act IsNot Nothing Then act.ActionParms.Add(adm_unreplace_ctl_chars(rest))
+                    Case "query"
+                        Dim no As String = "", sql As String = ""
+                        split_two(rest, ";", no, sql, True)
+                        Dim q As New admqueryobj
+                        q.queryno = CShort(Val(no))
+                        q.sql = adm_unreplace_ctl_chars(sql)
+                        q.numparms = count_char(q.sql, "?")
+                        q.userentry = is_user
+                        Dim oldq As admqueryobj = adm_get_query(dbg, q.queryno, is_user)
+                        If oldq IsNot Nothing Then acts.RemoveQuery(oldq)
+                        acts.admqueries.Add(q)
+                    Case "ddl"
+                        Dim no As String = "", sql As String = ""
+                        split_two(rest, ";", no, sql, True)
+                        Dim d As New admddlobj
+                        d.ddlno = CShort(Val(no))
+                        d.sql = adm_unreplace_ctl_chars(sql)
+                        acts.admddls.Add(d)
+                End Select
+            Next
+        Catch ex As Exception
+            err_msg("Error while loading admin info in file " & fname & " (line number " & lineno & "): " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Writes the actions to an adm cfg file: the user's entries (user_only) or the system ones,
+    ''' with the queries and DDL statements when asked.
+    ''' </summary>
+    Public Sub write_admin_info(ByVal acts As AQTAdminActions, ByVal fname As String, ByVal user_only As Boolean, ByVal with_queries As Boolean, ByVal with_ddl As Boolean)
+        Dim sb As New System.Text.StringBuilder
+        sb.AppendLine("' " & IIf(user_only, "User", "System") & " administration configuration written " & Now)
+        For Each a As admactionobj In acts.admactions
+            If a.user_entry <> user_only Then Continue For
+            sb.AppendLine("action;" & a.actionno & ";" & delimited_list_obj(a.objtypes, ",", False) & ";" & a.menu_group & ";" & a.title & ";" & a.actiontype & ";" & a.ShowIf & ";" & a.image)
+            For Each p As String In a.ActionParms
+                sb.AppendLine("parm;" & adm_replace_ctl_chars(p))
+            Next
+        Next
+        If with_queries Then
+            For Each q As admqueryobj In acts.admqueries
+                If q.userentry = user_only And q.sql <> "" Then sb.AppendLine("query;" & q.queryno & ";" & adm_replace_ctl_chars(q.sql))
+            Next
+        End If
+        If with_ddl And Not user_only Then
+            For Each d As admddlobj In acts.admddls
+                sb.AppendLine("ddl;" & d.ddlno & ";" & adm_replace_ctl_chars(d.sql))
+            Next
+        End If
+        Dim msg As String = save_file(fname, sb.ToString, False)
+        If msg <> "" Then err_msg(msg)
+    End Sub
+
+    Private Function adm_replace_ctl_chars(ByVal s As String) As String
+        If s Is Nothing Then Return ""
+        Return Replace(Replace(Replace(s, vbCrLf, CRLF_TOKEN), vbLf, CRLF_TOKEN), vbTab, TAB_TOKEN)
+    End Function
+
+    ''' <summary>Turns the line break and tab tokens of cfg text back into the characters.</summary>
+    Public Function adm_unreplace_ctl_chars(ByVal s As String) As String
+        If s Is Nothing Then Return ""
+        Return Replace(Replace(s, CRLF_TOKEN, vbCrLf, 1, -1, CompareMethod.Text), TAB_TOKEN, vbTab, 1, -1, CompareMethod.Text)
+    End Function
+
+    ''' <summary>Text from the licence service or a cfg file, ready to show.</summary>
+    Public Function replace_adm_strings(ByVal s As String) As String
+        Return adm_unreplace_ctl_chars(Replace(s, "\n", vbCrLf))
+    End Function
+#End Region
+
+#Region "actions"
+    Public Function adm_get_action(ByVal dbg As AQTDBGroup, ByVal actionno As Integer) As admactionobj
+        If dbg Is Nothing OrElse dbg.actions Is Nothing Then Return Nothing
+        For Each a As admactionobj In dbg.actions.admactions
+            If a.actionno = actionno Then Return a
+        Next
+        Return Nothing
+    End Function
+
+    Public Function adm_get_new_action_no(ByVal dbg As AQTDBGroup) As Short
+        Dim n As Short = 0
+        For Each a As admactionobj In dbg.actions.admactions
+            If a.actionno > n Then n = a.actionno
+        Next
+        Return n + 1
+    End Function
+
+    ''' <summary>The value of an action parameter "name=value" ("" when absent), without brackets.</summary>
+    Public Function adm_get_one_parm_obj(ByVal act As admactionobj, ByVal name As String) As String
+        If act Is Nothing Then Return ""
+        For Each p As String In act.ActionParms
+            Dim n As String = "", v As String = ""
+            split_two(p, "=", n, v, True)
+            If StrComp(n, name, CompareMethod.Text) = 0 Then Return removebrak(v)
+        Next
+        Return ""
+    End Function
+
+    Private Function adm_action_has_type(ByVal act As admactionobj, ByVal objtype As String) As Boolean
+        For Each t As String In act.objtypes
+            If StrComp(t, objtype, CompareMethod.Text) = 0 Or t = "*" Then Return True
+        Next
+        Return False
+    End Function
+
+    ''' <summary>The number of the action that defines an object type (0 when there is none).</summary>
+    Public Function adm_get_action_for_obj(ByVal db As AQTDatabase, ByVal dbg As AQTDBGroup, ByVal objname As String) As Short
+        Dim found As admactionobj = Nothing
+        ' The object's own entry (objname=), a user's before the cfg's; else an action on it.
+        For Each a As admactionobj In dbg.actions.admactions
+            If StrComp(adm_get_one_parm_obj(a, "objname"), objname, CompareMethod.Text) = 0 Then
+                If found Is Nothing OrElse a.user_entry Then found = a
+            End If
+        Next
+        If found IsNot Nothing Then Return found.actionno
+        For Each a As admactionobj In dbg.actions.admactions
+            If StrComp(adm_get_one_parm_obj(a, "obj"), objname, CompareMethod.Text) = 0 Then Return a.actionno
+            If found Is Nothing AndAlso adm_action_has_type(a, objname) AndAlso (a.menu_group = "prop" Or a.menu_group = "comp") Then found = a
+        Next
+        If found IsNot Nothing Then Return found.actionno
+        Return 0
+    End Function
+
+    ''' <summary>The titled actions of an object type whose ShowIf holds for the database.</summary>
+    Public Sub get_actions_for_obj(ByVal db As AQTDatabase, ByVal objtype As String, ByRef acts As Collection)
+        If acts Is Nothing Then acts = New Collection
+        For Each a As admactionobj In db.db_group.actions.admactions
+            If a.title <> "" AndAlso adm_action_has_type(a, objtype) AndAlso adm_showif(db, a.ShowIf) Then acts.Add(a)
+        Next
+    End Sub
+
+    ''' <summary>The actions of the "new" menu group, for every object type.</summary>
+    Public Sub get_actions_new(ByVal db As AQTDatabase, ByRef acts As Collection)
+        If acts Is Nothing Then acts = New Collection
+        For Each a As admactionobj In db.db_group.actions.admactions
+            If a.title <> "" And a.menu_group = "new" Then acts.Add(a)
+        Next
+    End Sub
+
+    ''' <summary>The actions that generate the DDL of every object of a kind.</summary>
+    Public Function get_actions_ddl_all(ByVal db As AQTDatabase) As Collection
+        Dim acts As New Collection
+        For Each a As admactionobj In db.db_group.actions.admactions
+            If a.title <> "" And a.menu_group = "ddl_all" And adm_showif(db, a.ShowIf) Then acts.Add(a)
+        Next
+        Return acts
+    End Function
+
+    ''' <summary>The image key of an action: its own, else one for its menu group.</summary>
+    Public Function admin_get_image(ByVal act As admactionobj) As String
+        If act.image <> "" Then Return act.image
+        Select Case act.menu_group
+            Case "new" : Return "new"
+            Case "drop" : Return "delete"
+            Case "ddl", "ddl_all" : Return "ddl"
+            Case "auth" : Return "auth"
+            Case "comp" : Return "compare"
+            Case Else : Return "properties"
+        End Select
+    End Function
+
+    ''' <summary>Sets the object types of an action from a comma-separated list.</summary>
+    Public Sub set_admin_action_objtype(ByVal acts As AQTAdminActions, ByVal act As admactionobj, ByVal types As String)
+        act.objtypes.Clear()
+        For Each t As String In Split(types, ",")
+            If Trim(t) <> "" Then act.objtypes.Add(Trim(t))
+        Next
+    End Sub
+
+    Public Sub adm_copy_action_obj(ByVal fromact As admactionobj, ByVal toact As admactionobj)
+        toact.objtypes = New Collection
+        For Each t As String In fromact.objtypes
+            toact.objtypes.Add(t)
+        Next
+        toact.title = fromact.title
+        toact.actiontype = fromact.actiontype
+        toact.menu_group = fromact.menu_group
+        toact.ShowIf = fromact.ShowIf
+        toact.image = fromact.image
+        toact.ActionParms = New Collection
+        For Each p As String In fromact.ActionParms
+            toact.ActionParms.Add(p)
+        Next
+    End Sub
+
+    ''' <summary>True when two actions are the same (with compare_number, their numbers too).</summary>
+    Public Function adm_compare_action_obj(ByVal a As admactionobj, ByVal b As admactionobj, ByVal compare_number As Boolean) As Boolean
+        If a Is Nothing Or b Is Nothing Then Return a Is b
+        If compare_number And a.actionno <> b.actionno Then Return False
+        If a.title <> b.title Or a.actiontype <> b.actiontype Or a.menu_group <> b.menu_group Or a.ShowIf <> b.ShowIf Or a.image <> b.image Then Return False
+        If delimited_list_obj(a.objtypes, ",", False) <> delimited_list_obj(b.objtypes, ",", False) Then Return False
+        If a.ActionParms.Count <> b.ActionParms.Count Then Return False
+        For i As Integer = 1 To a.ActionParms.Count
+            If a.ActionParms(i) <> b.ActionParms(i) Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' A parameter as an action entry: its 22 fields in brackets, in the order of admconfig's
+    ''' column grid; a field holding a comma or a bracket is put in double quotes.
+    ''' </summary>
+    Public Function adm_save_parm(ByVal parmname As String, ByVal id As String, ByVal source As String, ByVal parmtype As String, ByVal datavals As String, ByVal defaultval As String,
+                                  ByVal mand As Boolean, ByVal readonly_parm As Boolean, ByVal datatype As String, ByVal sectionno As String, ByVal desc As String, ByVal format_parm As String,
+                                  ByVal alter_sql As String, ByVal showparm As String, ByVal special_type As String, ByVal showif As String, ByVal enabled As String, ByVal alt_enabled As String,
+                                  ByVal do_compare As String, ByVal warn As String, ByVal crit As String, ByVal saveparm As Boolean) As String
+        Dim f() As Object = {parmname, id, source, parmtype, datavals, defaultval, set_yn(mand), set_yn(readonly_parm), datatype, sectionno, desc, format_parm,
+                             alter_sql, showparm, special_type, showif, enabled, alt_enabled, do_compare, warn, crit, set_yn(saveparm)}
+        Dim s As String = ""
+        For i As Integer = 0 To f.Length - 1
+            Dim v As String = IIf(f(i) Is Nothing, "", CStr(f(i)))
+            If v.IndexOfAny(",()".ToCharArray()) >= 0 Then v = """" & v & """"
+            s &= IIf(i > 0, ",", "") & v
+        Next
+        Return "(" & s & ")"
+    End Function
+#End Region
+
+#Region "queries"
+    ''' <summary>The query of a number: the user's own entry (user) or the system one.</summary>
+    Public Function adm_get_query(ByVal dbg As AQTDBGroup, ByVal queryno As Integer, ByVal user As Boolean) As admqueryobj
+        For Each q As admqueryobj In dbg.actions.admqueries
+            If q.queryno = queryno And q.userentry = user Then Return q
+        Next
+        Return Nothing
+    End Function
+
+    Public Function adm_get_query_text(ByVal dbg As AQTDBGroup, ByVal queryno As Integer, ByVal user As Boolean) As String
+        Dim q As admqueryobj = adm_get_query(dbg, queryno, user)
+        If q Is Nothing Then Return ""
+        Return q.sql
+    End Function
+
+    ''' <summary>
+    ''' The SQL of a query reference: a number gives that query's text (the user's version when it
+    ''' has one), anything else is taken as SQL.
+    ''' </summary>
+    Public Function adm_get_sql2(ByVal db As AQTDatabase, ByVal query As String) As String
+        If Not IsNumeric(Trim(query)) Then Return query
+        Dim s As String = adm_get_query_text(db.db_group, CInt(query), True)
+        If s = "" Then s = adm_get_query_text(db.db_group, CInt(query), False)
+        Return s
+    End Function
+
+    ''' <summary>
+    ''' The skeleton SQL of an action: a number refers to a DDL statement of the cfg file, anything
+    ''' else is the skeleton itself.
+    ''' </summary>
+    Public Function adm_get_sql_obj(ByVal dbg As AQTDBGroup, ByVal sql As String, ByVal adm As admobj) As String
+        If Not IsNumeric(Trim(sql)) Then Return adm_unreplace_ctl_chars(sql)
+        For Each d As admddlobj In dbg.actions.admddls
+            If d.ddlno = CInt(sql) Then Return adm_unreplace_ctl_chars(d.sql)
+        Next
+        Return ""
+    End Function
+#End Region
+
+#Region "SQL generation"
+    ''' <summary>
+    ''' Fills a skeleton: each &lt;name&gt; becomes the value of the parameter of that name, or, when
+    ''' a result row is given, the value of its column of that name (or number). A name that nothing
+    ''' matches is left as it is. missing is set when a parameter named has no value; anyvalue when
+    ''' one has.
+    ''' </summary>
+    Public Function adm_gen_sql_obj(ByVal db As AQTDatabase, ByVal skel As String, ByVal adm As admobj, ByRef missing As Boolean, ByRef anyvalue As Boolean,
+                                    Optional ByVal flags As Integer = 0, Optional ByVal unused1 As Object = Nothing, Optional ByVal unused2 As Object = Nothing,
+                                    Optional ByVal quote_values As Boolean = False, Optional ByVal unused3 As Boolean = False, Optional ByVal startrow As Integer = 1,
+                                    Optional ByVal row_values() As String = Nothing, Optional ByVal columns() As String = Nothing, Optional ByVal result_columns As Integer = 0) As String
+        If skel Is Nothing Then Return ""
+        Dim res As New System.Text.StringBuilder
+        Dim pos As Integer = 1
+        Do
+            Dim p1 As Integer = InStr(pos, skel, "<")
+            Dim p2 As Integer = IIf(p1 > 0, InStr(p1 + 1, skel, ">"), 0)
+            If p1 = 0 Or p2 = 0 Then res.Append(Mid(skel, pos)) : Exit Do
+            res.Append(Mid(skel, pos, p1 - pos))
+            Dim name As String = Mid(skel, p1 + 1, p2 - p1 - 1)
+            Dim found As Boolean = False
+            Dim v As String = adm_lookup_value(name, adm, row_values, columns, result_columns, found)
+            If found Then
+                If v = "" Then missing = True Else anyvalue = True
+                If quote_values Then v = "'" & Replace(v, "'", "''") & "'"
+                res.Append(v)
+            Else
+                res.Append("<" & name & ">")
+            End If
+            pos = p2 + 1
+        Loop
+        Return res.ToString
+    End Function
+
+    Private Function adm_lookup_value(ByVal name As String, ByVal adm As admobj, ByVal row_values() As String, ByVal columns() As String, ByVal result_columns As Integer, ByRef found As Boolean) As String
+        found = True
+        If row_values IsNot Nothing Then
+            If IsNumeric(name) AndAlso CInt(name) >= 1 AndAlso CInt(name) <= UBound(row_values) Then Return row_values(CInt(name))
+            If columns IsNot Nothing Then
+                For i As Integer = 1 To Math.Min(result_columns, UBound(columns))
+                    If StrComp(columns(i), name, CompareMethod.Text) = 0 Then Return row_values(i)
+                Next
+            End If
+        End If
+        If adm IsNot Nothing Then
+            For Each p As admparm In adm.Parameters
+                If StrComp(p.parmname, name, CompareMethod.Text) = 0 Then Return IIf(p.Value Is Nothing, "", CStr(p.Value))
+            Next
+            Select Case LCase(name)
+                Case "schema", "creator" : Return adm.Schema
+                Case "name", "tname" : Return adm.Tname
+                Case "fullname" : Return adm.fullname
+            End Select
+        End If
+        found = False
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' True when a ShowIf condition holds for the database. Empty holds; "!" negates; "Vn" holds
+    ''' from major version n on; eq/ne/gt/ge/lt/le(a,b) and in(a,b,c...) compare their arguments
+    ''' after &lt;name&gt; substitution (parameters of adm, and version, dbms, user, type of the
+    ''' database); "a|b" holds when either does; any other word holds when the DBMS name or the
+    ''' database type contains it.
+    ''' </summary>
+    Public Function adm_showif(ByVal db As AQTDatabase, ByVal cond As String, Optional ByVal adm As admobj = Nothing) As Boolean
+        cond = Trim(cond)
+        If cond = "" Then Return True
+        If db Is Nothing Then Return False
+        If InStr(cond, "|") > 0 And InStr(cond, "(") = 0 Then
+            For Each c As String In Split(cond, "|")
+                If adm_showif(db, c, adm) Then Return True
+            Next
+            Return False
+        End If
+        If Left(cond, 1) = "!" Then Return Not adm_showif(db, Mid(cond, 2), adm)
+        Dim p As Integer = InStr(cond, "(")
+        If p > 1 And Right(cond, 1) = ")" Then
+            Dim fn As String = LCase(Trim(Left(cond, p - 1)))
+            Dim args As New List(Of String)
+            For Each a As String In splitup_line_coll(Mid(cond, p + 1, Len(cond) - p - 1), ",", True, True, True)
+                args.Add(adm_showif_value(db, a, adm))
+            Next
+            If args.Count < 2 Then Return False
+            Dim c As Integer
+            If IsNumeric(args(0)) And IsNumeric(args(1)) Then
+                c = Math.Sign(Val(args(0)) - Val(args(1)))
+            Else
+                c = Math.Sign(StrComp(args(0), args(1), CompareMethod.Text))
+            End If
+            Select Case fn
+                Case "eq" : Return c = 0
+                Case "ne" : Return c <> 0
+                Case "gt" : Return c > 0
+                Case "ge" : Return c >= 0
+                Case "lt" : Return c < 0
+                Case "le" : Return c <= 0
+                Case "in" : Return args.Skip(1).Any(Function(x) StrComp(x, args(0), CompareMethod.Text) = 0)
+                Case Else : Return False
+            End Select
+        End If
+        If cond Like "[Vv]#*" AndAlso IsNumeric(Mid(cond, 2)) Then Return Val(db.dbms_ver) >= Val(Mid(cond, 2))
+        Return InStr(db.dbms_name, cond, CompareMethod.Text) > 0 Or StrComp(db.aqt_type, cond, CompareMethod.Text) = 0
+    End Function
+
+    Private Function adm_showif_value(ByVal db As AQTDatabase, ByVal a As String, ByVal adm As admobj) As String
+        a = removechar(Trim(a), """")
+        If Left(a, 1) <> "<" Or Right(a, 1) <> ">" Then Return a
+        Dim name As String = LCase(Mid(a, 2, Len(a) - 2))
+        Select Case name
+            Case "version", "ver" : Return CStr(Val(db.dbms_ver))
+            Case "dbms" : Return db.dbms_name
+            Case "user" : Return db.dbms_user
+            Case "type" : Return db.aqt_type
+        End Select
+        Dim found As Boolean
+        Dim v As String = adm_lookup_value(name, adm, Nothing, Nothing, 0, found)
+        Return v
+    End Function
+
+    ''' <summary>A value in a parameter's format: "upper", "lower", "trim" or "quote".</summary>
+    Public Function adm_format_value_obj(ByVal db As AQTDatabase, ByVal value As String, ByVal fmt As String, ByVal adm As admobj) As String
+        Select Case LCase(Trim(fmt))
+            Case "upper", "u" : Return UCase(value)
+            Case "lower", "l" : Return LCase(value)
+            Case "trim" : Return Trim(value)
+            Case "quote", "q" : Return "'" & Replace(value, "'", "''") & "'"
+            Case Else : Return value
+        End Select
+    End Function
+
+    Private Sub adm_add_sql(ByVal sql As String, ByVal n1 As Integer, ByVal n2 As Integer)
+        adm_sql_count += 1
+        If adm_sql Is Nothing OrElse adm_sql_count > UBound(adm_sql) Then ReDim Preserve adm_sql(adm_sql_count + 50)
+        adm_sql(adm_sql_count).sql = sql
+        adm_sql(adm_sql_count).result = ""
+        adm_sql(adm_sql_count).source_num1 = n1
+        adm_sql(adm_sql_count).source_num2 = n2
+    End Sub
+
+    ''' <summary>The generated statements as a script, up to the first failed one with stop_at_error.</summary>
+    Public Function adm_sql_from_array(ByVal db As AQTDatabase, ByVal stop_at_error As Boolean) As String
+        Dim semi As String = opt.semidelim(db)
+        Dim s As New System.Text.StringBuilder
+        For i As Integer = 1 To adm_sql_count
+            If stop_at_error And adm_sql(i).result <> "" And adm_sql(i).result <> "OK" Then Exit For
+            s.Append(adm_sql(i).sql).Append(semi).Append(vbCrLf)
+        Next
+        Return s.ToString
+    End Function
+#End Region
+
+#Region "passed parameters and object parameters"
+    ''' <summary>The object an action is started on, in the slots adm_get_passparms reads.</summary>
+    Public Sub adm_set_passparms(ByRef parms() As String, Optional ByVal creator As String = "", Optional ByVal tname As String = "", Optional ByVal fullname As String = "",
+                                 Optional ByVal creator_id As String = "", Optional ByVal tname_id As String = "", Optional ByVal sql As String = "",
+                                 Optional ByVal switchdb As String = "", Optional ByVal tname_id2 As String = "")
+        If parms Is Nothing OrElse UBound(parms) < 8 Then ReDim Preserve parms(10)
+        parms(1) = creator : parms(2) = tname : parms(3) = fullname
+        parms(4) = creator_id : parms(5) = tname_id : parms(6) = sql
+        parms(7) = switchdb : parms(8) = tname_id2
+    End Sub
+
+    ''' <summary>Puts the passed object into the object's parameters.</summary>
+    Public Sub adm_get_passparms(ByVal adm As admobj, ByVal parms() As String, ByVal right_grid As Object)
+        If parms Is Nothing OrElse UBound(parms) < 8 Then Exit Sub
+        adm_set_object_parms_obj(adm, parms(1), parms(2), parms(3), parms(4), parms(5), parms(6), parms(7), parms(8))
+    End Sub
+
+    ''' <summary>
+    ''' Sets the schema, name and full name of the object an action works on, and the values of its
+    ''' parameters of special type schema ("s"), name ("n") and parent ("p").
+    ''' </summary>
+    Public Sub adm_set_object_parms_obj(ByVal adm As admobj, ByVal creator As String, ByVal tname As String, ByVal fullname As String, ByVal creator_id As String,
+                                        ByVal tname_id As String, ByVal sql As String, ByVal switchdb As String, ByVal tname_id2 As String)
+        If adm Is Nothing Then Exit Sub
+        adm.Schema = creator
+        adm.Tname = tname
+        adm.fullname = fullname
+        For Each p As admparm In adm.Parameters
+            Select Case p.Special_Type
+                Case "s" : p.Value = creator
+                Case "n" : p.Value = tname
+                Case "p" : p.Value = fullname
+            End Select
+        Next
+    End Sub
+
+    ''' <summary>The number of the parameter of an object with the name of another's parameter id.</summary>
+    Public Function adm_get_parm_from_name_obj(ByVal adm As admobj, ByVal id As String, ByVal defaultno As Integer) As Integer
+        Dim i As Integer = 0
+        For Each p As admparm In adm.Parameters
+            i += 1
+            If StrComp(CStr(p.id), CStr(id), CompareMethod.Text) = 0 Then Return i
+        Next
+        Return 0
+    End Function
+
+    ''' <summary>"Tables" for "table", "Indexes" for "index".</summary>
+    Public Function adm_get_object_title_plural(ByVal s As String) As String
+        If s = "" Then Return s
+        Select Case LCase(Right(s, 1))
+            Case "s", "x", "h" : Return s & "es"
+            Case "y" : If InStr("aeiou", LCase(Mid(s, Len(s) - 1, 1))) = 0 Then Return Left(s, Len(s) - 1) & "ies"
+        End Select
+        Return s & "s"
+    End Function
+#End Region
+
+#Region "windows"
+    ''' <summary>Opens the window of an action's mode on the passed object.</summary>
+    Public Sub admin_show_object(ByVal dbg As AQTDBGroup, ByVal db As AQTDatabase, ByVal parms() As String, ByVal actno As Short, ByVal mode As String,
+                                 Optional ByVal obtype As String = "", Optional ByVal selected_item As Collection = Nothing, Optional ByVal auth_mode As Boolean = False,
+                                 Optional ByVal f As dbatab = Nothing, Optional ByVal rightgrid As Boolean = False)
+        Try
+            Select Case LCase(mode)
+                Case "auth"
+                    Dim frm As New admauth
+                    frm.setvars(db, actno, parms, f, obtype, rightgrid)
+                Case "mult", "index", "pk", "fk"
+                    Dim frm As New admmult
+                    frm.setvars(db, actno, parms, obtype, auth_mode, Nothing, "", "False", "False", selected_item, rightgrid)
+                    frm.Show()
+                Case "comp"
+                    Dim frm As New admcompare
+                    If frm.setvars(db, actno, parms, "", rightgrid) Then frm.Show()
+                Case "mon"
+                    Dim frm As New admmon
+                    frm.setvars(db, actno, parms)
+                    frm.Show()
+                Case "tab"
+                    Dim frm As New admtab
+                    frm.setvars(db, actno, parms, obtype, rightgrid)
+                Case Else
+                    Dim frm As New admsing
+                    frm.setvars(db, actno, parms, obtype, mode, rightgrid)
+            End Select
+        Catch ex As Exception
+            err_msg_simple("admin_show_object", ex.Message, "")
+        End Try
+    End Sub
+#End Region
+
+#Region "grids"
+    ''' <summary>
+    ''' One column per parameter of the object (parameter i in column i-1): check parameters as
+    ''' check boxes, the rest as text, read-only unless the mode edits them.
+    ''' </summary>
+    Public Sub adm_setup_grid_mult_xg(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByVal adm As admobj, ByVal modeindex As Integer,
+                                      ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal editable As Boolean, ByVal showall As Boolean,
+                                      Optional ByVal unused1 As Object = Nothing, Optional ByVal unused2 As Boolean = False, Optional ByVal unused3 As Boolean = False)
+        xg.DataRows.Clear()
+        xg.Columns.Clear()
+        Dim i As Integer = 0
+        For Each p As admparm In adm.Parameters
+            i += 1
+            Dim t As Type = IIf(p.ParmType = "c" Or i = 1, GetType(Boolean), GetType(String))
+            Dim col As New Xceed.Grid.Column("p" & i, t)
+            col.Title = IIf(p.Desc <> "", p.Desc, p.parmname)
+            col.Visible = showall Or adm_showif(db, p.showif, adm)
+            col.ReadOnly = Not editable Or (i > 1 And p.ReadOnly_Renamed)
+            xg.Columns.Add(col)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Fills the grid from the object's first query: one row per result row, each column the value
+    ''' of its parameter's source for that row. Rows of the selected items are ticked.
+    ''' </summary>
+    Public Sub adm_populate_grid_mult_xg(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByVal adm As admobj, ByVal selected_items As Collection,
+                                         ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal append As Boolean, ByVal filter As String, ByVal query As String,
+                                         Optional ByVal b1 As Boolean = False, Optional ByVal b2 As Boolean = True, Optional ByVal s1 As String = "", Optional ByVal b3 As Boolean = False,
+                                         Optional ByVal o1 As Object = Nothing, Optional ByVal b4 As Boolean = True, Optional ByVal o2 As Object = Nothing, Optional ByVal b5 As Boolean = False)
+        If Not append Then xg.DataRows.Clear()
+        Dim sql As String = query
+        If sql = "" And adm.queries.Count > 0 Then sql = adm.queries.Item(1).get_sql(db, db.db_group)
+        If sql = "" Then Exit Sub
+        adm_fill_rows(db, xg, adm, sql, stat, ca, filter, selected_items, 0)
+    End Sub
+
+    Private Sub adm_fill_rows(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByVal adm As admobj, ByVal sql As String, ByVal stat As ToolStripStatusLabel,
+                              ByVal ca As Button, ByVal filter As String, ByVal selected_items As Collection, ByVal firstcol As Integer)
+        Dim numrows As Integer, numcols As Short, procok As Boolean, qcols As Collection = Nothing, emsg As String = ""
+        Dim rows As Collection = disp_colinfo_collection(db, sql, stat, ca, numrows, numcols, procok, True, qcols, emsg)
+        If Not procok Then
+            If stat IsNot Nothing Then stat.Text = emsg
+            Exit Sub
+        End If
+        Dim colnames(numcols) As String
+        For c As Integer = 1 To numcols
+            colnames(c) = CType(qcols(c), aqtdbinterface.aqtcolinfo).colname
+        Next
+        Dim m1, m2 As Boolean
+        For Each r As Collection In rows
+            Dim vals(numcols) As String
+            For c As Integer = 1 To numcols
+                vals(c) = If(r(c), "")
+            Next
+            If filter <> "" AndAlso Not matches_filter(filter, vals(1)) Then Continue For
+            Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew()
+            Dim i As Integer = 0
+            For Each p As admparm In adm.Parameters
+                i += 1
+                If i - 1 < firstcol Or i - 1 >= dr.Cells.Count Then Continue For
+                If i = 1 And firstcol = 0 Then
+                    dr.Cells(0).Value = selected_items IsNot Nothing AndAlso collection_contains_value(selected_items, vals(1))
+                Else
+                    Dim v As String = adm_gen_sql_obj(db, p.source, adm, m1, m2, 0, Nothing, Nothing, False, False, 1, vals, colnames, numcols)
+                    If dr.Cells(i - 1).ParentColumn.DataType Is GetType(Boolean) Then dr.Cells(i - 1).Value = is_yes(v) Else dr.Cells(i - 1).Value = v
+                End If
+            Next
+            dr.EndEdit()
+        Next
+        If stat IsNot Nothing Then stat.Text = format_word("row", xg.DataRows.Count, True) & " loaded"
+    End Sub
+
+    ''' <summary>The authorities grid: the object query's rows with the parameters' values.</summary>
+    Public Sub adm_populate_grid_auth_xg(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByRef sqlstring As String, ByVal adm As admobj,
+                                         ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal append As Boolean, ByVal filter As String)
+        If adm.queries.Count = 0 Then Exit Sub
+        sqlstring = adm.queries.Item(1).get_sql(db, db.db_group)
+        If Not append Then xg.DataRows.Clear()
+        adm_fill_rows(db, xg, adm, sqlstring, stat, ca, filter, Nothing, 1)
+    End Sub
+
+    ''' <summary>Adds a row for each user or group the query lists, its name in the first column.</summary>
+    Public Sub adm_populate_users_xg(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByVal sql As String, ByVal adm As admobj,
+                                     ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal append As Boolean)
+        If Not append Then xg.DataRows.Clear()
+        Dim procok As Boolean
+        For Each u As String In get_data_into_collection(db, sql, 0, stat, ca, procok)
+            Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew()
+            dr.Cells(0).Value = u
+            dr.EndEdit()
+        Next
+    End Sub
+
+    ''' <summary>Adds a row for each table of a schema (the list given, else all of them).</summary>
+    Public Sub adm_populate_tables_xg(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByVal schema As String, ByVal tablelist As Collection, ByVal adm As admobj,
+                                      ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal append As Boolean, ByVal filter As String)
+        If Not append Then xg.DataRows.Clear()
+        Dim tabs As Collection = tablelist
+        If tabs Is Nothing OrElse tabs.Count = 0 Then tabs = GetTableCollection2(db, schema, False, False)
+        For Each t As String In tabs
+            If filter <> "" AndAlso Not matches_filter(filter, t) Then Continue For
+            Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew()
+            dr.Cells(0).Value = get_tabname(db, schema, t)
+            dr.EndEdit()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The GRANT and REVOKE statements for the authorities grid: each check box column whose value
+    ''' differs from what was read gives the grant (checked) or revoke skeleton of its parameter,
+    ''' filled with the row's object, the column's authority and the grantee.
+    ''' </summary>
+    Public Sub adm_gen_auth_fromgrid_xg(ByVal db As AQTDatabase, ByVal dbg As AQTDBGroup, ByVal xg As Xceed.Grid.GridControl, ByVal adm As admobj, ByVal gen_mode As Integer,
+                                        ByVal user_mode As Boolean, ByVal unused As String, ByVal username As String, ByVal usertype As String, ByVal grantee As String,
+                                        ByVal skel_grant As String, ByVal skel_revoke As String, ByVal stat As ToolStripStatusLabel)
+        adm_sql_count = 0
+        Dim m1, m2 As Boolean
+        For r As Integer = 0 To xg.DataRows.Count - 1
+            Dim dr As Xceed.Grid.DataRow = xg.DataRows(r)
+            For c As Integer = 1 To dr.Cells.Count - 1
+                If c + 1 > adm.Parameters.Count Then Exit For
+                Dim p As admparm = adm.Parameters.Item(c + 1)
+                If xg.Columns(c).DataType IsNot GetType(Boolean) Then Continue For
+                Dim now_on As Boolean = CBool(If(dr.Cells(c).Value, False))
+                Dim was_on As Boolean = is_yes(dr.Cells(c).Tag)
+                If now_on = was_on And gen_mode = 0 Then Continue For
+                Dim skel As String = IIf(now_on, skel_grant, skel_revoke)
+                Dim vals() As String = {"", CStr(If(dr.Cells(0).Value, "")), IIf(p.Alter_SQL <> "", p.Alter_SQL, p.parmname), IIf(grantee <> "", grantee, username), usertype}
+                Dim cols() As String = {"", "object", "auth", "grantee", "usertype"}
+                adm_add_sql(adm_gen_sql_obj(db, skel, adm, m1, m2, 0, Nothing, Nothing, False, False, 1, vals, cols, 4), r + 1, c + 1)
+            Next
+        Next
+        If stat IsNot Nothing Then stat.Text = format_word("statement", adm_sql_count, True) & " generated"
+    End Sub
+#End Region
+
+#Region "DDL"
+    ''' <summary>
+    ''' The DDL of one object: its parameters are read with the object's query for the object named
+    ''' by the parameter values given (schema, name ...), then each SQL skeleton of the action (its
+    ''' DDL form when it has one) is filled with them. Related objects' DDL is kept in each related
+    ''' object for admddl_get_parent_ddl and admddl_get_child_ddl.
+    ''' </summary>
+    Public Function adm_gen_ddl_obj(ByVal db As AQTDatabase, ByVal dbg As AQTDBGroup, ByVal cname As String, ByVal actno As Short, ByVal adm As admobj, ByVal source As String,
+                                    ByVal ddlopt As ddl_options, ByVal gen_comments As Boolean, ByVal gen_auth As Boolean, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String,
+                                    ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal gen_main As Boolean, ByVal level As Integer, ByVal status As String, ByVal genddldb As AQTDatabase,
+                                    Optional ByVal b1 As Boolean = True, Optional ByVal b2 As Boolean = False, Optional ByVal b3 As Boolean = True) As String
+        adm_set_object_parms_obj(adm, v1, v2, IIf(v1 <> "", v1 & "." & v2, v2), v3, v4, "", "", "")
+        adm_load_values(db, adm, stat, ca)
+        Dim res As New System.Text.StringBuilder
+        Dim delim As String = IIf(ddlopt Is Nothing, ";", ddlopt.delim)
+        If gen_comments Then res.Append("-- " & cname & " " & adm.fullname & vbCrLf)
+        Dim m1, m2 As Boolean
+        If gen_main Then
+            For Each s As admsql In adm.sql
+                If s.GenIf <> "" AndAlso Not adm_showif(db, s.GenIf, adm) Then Continue For
+                Dim skel As String = adm_get_sql_obj(dbg, IIf(s.sqlddl <> "", s.sqlddl, s.sql), adm)
+                Dim stmt As String = adm_gen_sql_obj(db, skel, adm, m1, m2)
+                If Trim(stmt) <> "" Then res.Append(stmt).Append(delim).Append(vbCrLf)
+            Next
+        End If
+        If stat IsNot Nothing Then stat.Text = status & adm.fullname
+        Return res.ToString
+    End Function
+
+    ''' <summary>Reads the object's parameter values from the first row of its query.</summary>
+    Private Sub adm_load_values(ByVal db As AQTDatabase, ByVal adm As admobj, ByVal stat As ToolStripStatusLabel, ByVal ca As Button)
+        If adm.queries.Count = 0 Then Exit Sub
+        Dim q As admquery = adm.queries.Item(1)
+        Dim sql As String = q.get_sql(db, db.db_group)
+        If sql = "" Then Exit Sub
+        Dim m1, m2 As Boolean
+        For i As Integer = 1 To 4
+            If q(i) <> "" Then sql_parms_value(i) = adm_gen_sql_obj(db, q(i), adm, m1, m2)
+        Next
+        Dim numrows As Integer, numcols As Short, procok As Boolean, qcols As Collection = Nothing, emsg As String = ""
+        Dim rows As Collection = disp_colinfo_collection(db, sql, stat, ca, numrows, numcols, procok, True, qcols, emsg)
+        If Not procok OrElse rows.Count = 0 Then Exit Sub
+        Dim vals(numcols) As String, names(numcols) As String
+        For c As Integer = 1 To numcols
+            vals(c) = If(rows(1)(c), "")
+            names(c) = CType(qcols(c), aqtdbinterface.aqtcolinfo).colname
+        Next
+        For Each p As admparm In adm.Parameters
+            If p.source <> "" And p.Special_Type <> "s" And p.Special_Type <> "n" Then p.Value = adm_gen_sql_obj(db, p.source, adm, m1, m2, 0, Nothing, Nothing, False, False, 1, vals, names, numcols)
+        Next
+    End Sub
+
+    Public Function admddl_get_parent_ddl(ByVal rel As admrelobj) As String
+        Return rel.genned_sql
+    End Function
+
+    Public Function admddl_get_child_ddl(ByVal rel As admrelobj) As String
+        Dim s As String = rel.genned_sql
+        rel.genned_sql = ""
+        Return s
+    End Function
+
+    ''' <summary>
+    ''' Writes one object's DDL where the options send it: kept for the window, appended to the
+    ''' single file, or to the object's own file. False when the write failed.
+    ''' </summary>
+    Public Function admddl_write_one(ByVal ddlopt As ddl_options, ByVal ddl As String, ByVal objname As String) As Boolean
+        ddlopt.genned_ddl &= ddl & vbCrLf
+        Select Case ddlopt.output_type
+            Case ddl_output_type.singlefile
+                ddlopt.GetActualFileName()
+                Dim append As Boolean = ddlopt.donefilewrite Or ddlopt.appendmode
+                ddlopt.donefilewrite = True
+                Return save_file(ddlopt.actual_filename, ddl & vbCrLf, append) = ""
+            Case ddl_output_type.multfiles
+                Dim f As String = load_data_replace_tname(IIf(ddlopt.mask <> "", ddlopt.mask, "<tname>.sql"), objname, ddlopt.schema, ddlopt.dbname)
+                If ddlopt.fdir <> "" And InStr(f, "\") = 0 Then f = ddlopt.fdir & "\" & f
+                ddlopt.actual_filename = f
+                Return save_file(f, ddl & vbCrLf, ddlopt.appendmode) = ""
+        End Select
+        Return True
+    End Function
+
+    ''' <summary>Tells where the DDL of the objects went, and shows it when it stayed in the window.</summary>
+    Public Sub adm_gen_ddl_message(ByVal cname As String, ByVal stat As ToolStripStatusLabel, ByVal frm As Form, ByVal ctr As Integer, ByVal ddlopt As ddl_options, ByVal genddldb As AQTDatabase)
+        Dim msg As String = "DDL generated for " & format_word(LCase(cname), ctr, True)
+        Select Case ddlopt.output_type
+            Case ddl_output_type.singlefile, ddl_output_type.multfiles
+                msg &= " and written to " & IIf(ddlopt.output_type = ddl_output_type.singlefile, ddlopt.actual_filename, ddlopt.fdir)
+            Case Else
+                msg_box(ddlopt.genned_ddl, frm, "Generated DDL", False, True, False, False, Nothing, True, genddldb, True, 0, False)
+        End Select
+        If stat IsNot Nothing Then stat.Text = msg
+    End Sub
+
+    ''' <summary>
+    ''' "--aqt genddl": the DDL of every object of the type in the schema that the filter lets through.
+    ''' </summary>
+    Public Function adm_gen_ddl_batch(ByVal ddlopt As ddl_options, ByVal ca As Button, ByVal stat As ToolStripStatusLabel, ByRef errmsg As String) As String
+        Try
+            Dim db As AQTDatabase = Databases.GetDBWithName(ddlopt.dbname)
+            If db Is Nothing Then Return "You are not signed onto database " & ddlopt.dbname
+            If Not db.db_group.actions.loaded_cfg Then
+                load_admin_info(db.db_group, db.adm_inifile, db, False)
+                load_admin_info(db.db_group, db.adm_inifile_usr, db, True)
+            End If
+            Dim actno As Short = 0
+            For Each a As admactionobj In db.db_group.actions.admactions
+                If (a.menu_group = "ddl" Or a.menu_group = "ddl_all") AndAlso adm_action_has_type(a, ddlopt.objname) Then actno = a.actionno : Exit For
+            Next
+            If actno = 0 Then actno = adm_get_action_for_obj(db, db.db_group, ddlopt.objname)
+            If actno = 0 Then Return "No DDL definition for object type " & ddlopt.objname
+            Dim adm As New admobj
+            If Not adm.get_parms(db.db_group, db, actno, True, False, True, True, 0, True) Then Return "AQT admin component cannot find the definition of object " & ddlopt.objname
+            ddlopt.genned_ddl = ""
+            ddlopt.donefilewrite = False
+            Dim n As Integer = 0
+            abortddl = False
+            For Each t As String In GetTableCollection2(db, ddlopt.schema, False, False)
+                If abortddl Then Exit For
+                If Not matches_filter(ddlopt.filter, t) Then Continue For
+                Dim ddl As String = adm_unreplace_ctl_chars(adm_gen_ddl_obj(db, db.db_group, adm.title, actno, adm, "dbs", ddlopt, ddlopt.gen_comments, adm.Auth_Gen_DDL, ddlopt.schema, t, "", "", stat, ca, True, 0, "", db))
+                If ddl <> "" Then
+                    If Not admddl_write_one(ddlopt, ddl, t) Then Return "Error writing the DDL of " & t
+                    n += 1
+                End If
+            Next
+            If ddlopt.output_type = ddl_output_type.window Then
+                ddlopt.output_type = ddl_output_type.singlefile
+                admddl_write_one(ddlopt, "", "")
+            End If
+            errmsg = "DDL generated for " & format_word("object", n, True)
+            Return ""
+        Catch ex As Exception
+            Return "Processing error: " & ex.Message
+        End Try
+    End Function
+
+    ''' <summary>The explain output of a DB2 package (schema, name, version) from the package query.</summary>
+    Public Function adm_explain_db2_package(ByVal db As AQTDatabase, ByVal schema As String, ByVal pkg As String, ByVal version As String) As String
+        Dim sql As String = Get_System_Query_Text(db, db.db_group.explainpackage)
+        If sql = "" Then Return "No explain package query is defined for this database"
+        sql_parms_value(1) = schema : sql_parms_value(2) = pkg : sql_parms_value(3) = version
+        Dim procok As Boolean
+        Dim res As Collection = get_data_into_collection(db, sql, 0, Nothing, Nothing, procok, True)
+        If Not procok Then Return errmsg
+        Return collection_tostring(res, vbCrLf, False, False, False)
+    End Function
+#End Region
+
+#Region "object compare"
+    ''' <summary>The object, its sub-objects and its related objects that a compare can cover.</summary>
+    Public Function adm_load_compare_options(ByVal adm() As admobj, ByVal db() As AQTDatabase, ByVal objname As String) As Collection
+        Dim list As New Collection
+        Dim c As New compare_obj_type
+        c.title = docase(adm(0).title, 3, False)
+        c.type = "obj"
+        c.obj = adm(0)
+        c.Do_Compare = True
+        list.Add(c)
+        For Each s As admsubobj In adm(0).SubObjects
+            If s.compare_this = "n" Or s.subobj Is Nothing Then Continue For
+            c = New compare_obj_type
+            c.title = s.subobj.title : c.type = "sub" : c.obj = s.subobj : c.Do_Compare = True
+            list.Add(c)
+        Next
+        For Each r As admrelobj In adm(0).RelObjects
+            If Not r.compare_this Or r.relobj Is Nothing Then Continue For
+            c = New compare_obj_type
+            c.title = r.relobj.objname : c.type = "rel" : c.obj = r.relobj : c.Do_Compare = True
+            list.Add(c)
+        Next
+        Return list
+    End Function
+
+    ''' <summary>
+    ''' Reads saved compare options (title line, option line, then one line per compare entry of
+    ''' "title=y/n" and "parameter=compare" fields) into the list. Returns "" or the error.
+    ''' </summary>
+    Public Function adm_load_compoptions(ByVal fstr As String, ByVal adm As admobj, ByVal list As Collection, ByVal entrydelim As String, ByVal parmdelim As String,
+                                         ByVal domsg As Boolean, ByVal objname As String) As String
+        Dim lines() As String = Split(fstr, entrydelim)
+        If lines.Length < 2 Then Return "File is not a compare options file"
+        If StrComp(Trim(lines(0)), adm.title, CompareMethod.Text) <> 0 Then Return "The options are for " & lines(0) & ", not " & adm.title
+        For i As Integer = 2 To lines.Length - 1
+            Dim fields() As String = Split(lines(i), parmdelim)
+            Dim n As String = "", v As String = ""
+            split_two(fields(0), "=", n, v, True)
+            For Each c As compare_obj_type In list
+                If StrComp(c.title, n, CompareMethod.Text) <> 0 Then Continue For
+                c.Do_Compare = is_yes(v)
+                For j As Integer = 1 To fields.Length - 1
+                    split_two(fields(j), "=", n, v, True)
+                    For Each p As admparm In c.obj.Parameters
+                        If StrComp(p.parmname, n, CompareMethod.Text) = 0 Then p.Do_Compare = v
+                    Next
+                Next
+            Next
+        Next
+        Return ""
+    End Function
+
+    Public Function adm_CompareResyncDesc(ByVal compare_one As Boolean, ByVal resync As Integer, ByVal obj1 As String, ByVal obj2 As String, ByVal schema1 As String,
+                                          ByVal schema2 As String, ByVal db1 As String, ByVal db2 As String) As String
+        Dim n1 As String = IIf(compare_one, concat(schema1, obj1, "."), schema1) & " in " & db1
+        Dim n2 As String = IIf(compare_one, concat(schema2, obj2, "."), schema2) & " in " & db2
+        Select Case resync
+            Case 0 : Return "Script will make " & n1 & " the same as " & n2
+            Case 1 : Return "Script will make " & n2 & " the same as " & n1
+            Case Else : Return ""
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Compares one object in the two databases: the parameter values of each compared entry are
+    ''' read on both sides and each pair whose values differ is listed in the results grid and the
+    ''' report. Returns the number of differences.
+    ''' </summary>
+    Public Function adm_compare_xg(ByVal db() As AQTDatabase, ByVal action_number() As Short, ByVal adm() As admobj, ByVal stat As ToolStripStatusLabel, ByVal ca As Button,
+                                   ByVal objname As String, ByVal xg As Xceed.Grid.GridControl, ByVal compare_obj As Object, ByVal clear_grid As Boolean, ByVal show As Boolean,
+                                   ByVal objcomp As aqtobjcomp, ByVal write_report As Boolean, ByVal report_file As String) As Integer
+        Dim ndiff As Integer = 0
+        Dim report As New System.Text.StringBuilder
+        If xg IsNot Nothing And clear_grid Then adm_setup_compare_grid(xg)
+        report.AppendLine("Compare " & objname & " " & adm(0).fullname & " in " & db(0).Name & " to " & adm(1).fullname & " in " & db(1).Name)
+        For m As Integer = 0 To 1
+            adm_load_values(db(m), adm(m), stat, ca)
+        Next
+        Dim i As Integer = 0
+        For Each p As admparm In adm(0).Parameters
+            i += 1
+            If p.Do_Compare = "n" Or p.Do_Compare = "h" Then Continue For
+            Dim j As Integer = IIf(p.compare_to_parmno > 0, p.compare_to_parmno, i)
+            If j > adm(1).Parameters.Count Then Continue For
+            Dim p2 As admparm = adm(1).Parameters.Item(j)
+            Dim v1 As String = If(p.Value, ""), v2 As String = If(p2.Value, "")
+            Dim same As Boolean = StrComp(v1, v2, IIf(objcomp Is Nothing OrElse objcomp.ignorecase, CompareMethod.Text, CompareMethod.Binary)) = 0
+            If Not same Then ndiff += 1
+            If objcomp Is Nothing OrElse Not objcomp.report_only_diffs OrElse Not same Then
+                report.AppendLine(IIf(same, "  same  ", "  DIFF  ") & p.parmname & ": " & v1 & IIf(same, "", " <> " & v2))
+                If xg IsNot Nothing Then adm_add_compare_row(xg, objname, p.parmname, v1, v2, same)
+            End If
+        Next
+        Dim summary As String = objname & " compared: " & format_word("difference", ndiff, True)
+        report.AppendLine(summary)
+        If write_report And report_file <> "" Then save_file(report_file, report.ToString, objcomp IsNot Nothing AndAlso objcomp.fileappend)
+        If stat IsNot Nothing Then stat.Text = summary
+        Return ndiff
+    End Function
+
+    Private Sub adm_setup_compare_grid(ByVal xg As Xceed.Grid.GridControl)
+        xg.DataRows.Clear()
+        xg.Columns.Clear()
+        For Each t As String In New String() {"Object", "Property", "Value 1", "Value 2", "Result"}
+            Dim c As New Xceed.Grid.Column(Replace(t, " ", ""), GetType(String))
+            c.Title = t
+            xg.Columns.Add(c)
+        Next
+    End Sub
+
+    Private Sub adm_add_compare_row(ByVal xg As Xceed.Grid.GridControl, ByVal obj As String, ByVal prop As String, ByVal v1 As String, ByVal v2 As String, ByVal same As Boolean)
+        Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew()
+        dr.Cells(0).Value = obj : dr.Cells(1).Value = prop : dr.Cells(2).Value = v1 : dr.Cells(3).Value = v2
+        dr.Cells(4).Value = IIf(same, "Same", "Different")
+        dr.Cells(0).Tag = IIf(same, "ok", "notok")
+        If Not same Then dr.Cells(4).BackColor = System.Drawing.Color.Yellow
+        dr.EndEdit()
+    End Sub
+
+    ''' <summary>
+    ''' Compares every object of the type in the two schemas (that the filter lets through): those on
+    ''' one side only are listed, those on both are compared with adm_compare_xg.
+    ''' </summary>
+    Public Sub adm_compare_mult_xg(ByVal db() As AQTDatabase, ByVal action_number() As Short, ByVal adm() As admobj, ByVal xg As Xceed.Grid.GridControl, ByVal ca As Button,
+                                   ByVal stat As ToolStripStatusLabel, ByVal compare_obj As Object, ByVal objcomp As aqtobjcomp)
+        If xg IsNot Nothing Then adm_setup_compare_grid(xg)
+        Dim l1 As Collection = GetTableCollection2(db(0), objcomp.schema(0), False, False)
+        Dim l2 As Collection = GetTableCollection2(db(1), objcomp.schema(1), False, False)
+        Dim ndiff As Integer = 0, n As Integer = 0
+        abort = False
+        If objcomp.do_report And Not objcomp.fileappend Then DeleteFile(objcomp.report_filename)
+        For Each t As String In l1
+            If abort Or pause Then Exit For
+            If Not matches_filter(objcomp.filt, t) Then Continue For
+            n += 1
+            If Not collection_contains_value(l2, t) Then
+                ndiff += 1
+                If xg IsNot Nothing Then adm_add_compare_row(xg, t, "", "exists", "missing", False)
+                If objcomp.do_report Then save_file(objcomp.report_filename, t & " is not in " & db(1).Name & vbCrLf, True)
+                Continue For
+            End If
+            For m As Integer = 0 To 1
+                adm_set_object_parms_obj(adm(m), objcomp.schema(m), t, concat(objcomp.schema(m), t, "."), "", "", "", "", "")
+            Next
+            Dim saveappend As Boolean = objcomp.fileappend
+            objcomp.fileappend = True
+            If adm_compare_xg(db, action_number, adm, stat, ca, t, xg, compare_obj, False, True, objcomp, objcomp.do_report, objcomp.report_filename) > 0 Then ndiff += 1
+            objcomp.fileappend = saveappend
+            Application.DoEvents()
+        Next
+        For Each t As String In l2
+            If matches_filter(objcomp.filt, t) AndAlso Not collection_contains_value(l1, t) Then
+                ndiff += 1
+                If xg IsNot Nothing Then adm_add_compare_row(xg, t, "", "missing", "exists", False)
+            End If
+        Next
+        If stat IsNot Nothing Then stat.Text = format_word("object", n, True) & " compared, " & format_word("difference", ndiff, True)
+    End Sub
+
+    ''' <summary>"--aqt objcomp": compares the objects that the options name. Returns "" or the error.</summary>
+    Public Function adm_compare_objects_batch(ByVal aqtoc As aqtobjcomp, ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal abortbutton As ToolStripButton) As String
+        Try
+            Dim msg As String = aqtoc.check_mandatory()
+            If msg <> "" Then Return msg
+            Dim db(1) As AQTDatabase, adm(1) As admobj, actno(1) As Short
+            For m As Integer = 0 To 1
+                db(m) = Databases.GetDBWithName(aqtoc.dbname(m))
+                If db(m) Is Nothing Then Return "You are not signed onto database " & aqtoc.dbname(m)
+                If Not db(m).db_group.actions.loaded_cfg Then
+                    load_admin_info(db(m).db_group, db(m).adm_inifile, db(m), False)
+                    load_admin_info(db(m).db_group, db(m).adm_inifile_usr, db(m), True)
+                End If
+                actno(m) = adm_get_action_for_obj(db(m), db(m).db_group, aqtoc.objname)
+                If actno(m) = 0 Then Return "AQT admin component cannot find definition of object " & aqtoc.objname & " in database " & aqtoc.dbname(m)
+                adm(m) = New admobj
+                If Not adm(m).get_parms(db(m).db_group, db(m), actno(m), True, False, True, True, 0, True) Then Return "AQT admin component cannot find definition of object " & aqtoc.objname
+                aqtoc.db(m) = db(m)
+                aqtoc.adm(m) = adm(m)
+            Next
+            adm_compare_mult_xg(db, actno, adm, Nothing, ca, stat, Nothing, aqtoc)
+            Return ""
+        Catch ex As Exception
+            Return "Processing error: " & ex.Message
+        End Try
+    End Function
+#End Region
+End Module
