@@ -88,7 +88,7 @@ namespace Xceed.Grid.Collections
             row.parentGroup = group;
             if (grid != null) row.Attach(grid);
             items.Insert(Math.Max(0, Math.Min(index, items.Count)), row);
-            grid?.ElementChanged(true);
+            grid?.ElementChanged();
         }
         public int IndexOf(Row row) => items.IndexOf(row);
         public void Remove(Row row)
@@ -96,7 +96,7 @@ namespace Xceed.Grid.Collections
             if (!items.Remove(row)) return;
             row.owner = null;
             grid?.RowRemoved(row);
-            grid?.ElementChanged(true);
+            grid?.ElementChanged();
         }
         public void RemoveAt(int index) => Remove(items[index]);
         public void Clear() { foreach (var r in items.ToArray()) Remove(r); }
@@ -196,7 +196,7 @@ namespace Xceed.Grid.Collections
         {
             if (!order.Remove(c)) return;
             order.Insert(Math.Max(0, Math.Min(index, order.Count)), c);
-            grid.ElementChanged(true);
+            grid.ElementChanged();
             foreach (var x in items) x.RaiseVisibleIndexChanged();
         }
         internal void SetOrder(List<Column> shown)
@@ -204,14 +204,14 @@ namespace Xceed.Grid.Collections
             if (shown.Count != order.Count) return;
             order.Clear();
             order.AddRange(shown);
-            grid.ElementChanged(true);
+            grid.ElementChanged();
             foreach (var x in items) x.RaiseVisibleIndexChanged();
         }
         public int DisplayableColumnCount => Displayable.Count;
         public Column GetColumnAtDisplayableIndex(int index) { var l = Displayable; return index >= 0 && index < l.Count ? l[index] : null; }
         public Column GetColumnAtVisibleIndex(int index) { var l = ShownOrder; return index >= 0 && index < l.Count ? l[index] : null; }
 
-        void Changed() { Version++; grid.ElementChanged(true); }
+        void Changed() { Version++; grid.ElementChanged(); }
         public IEnumerator<Column> GetEnumerator() => items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => items.GetEnumerator();
     }

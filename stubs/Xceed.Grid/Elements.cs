@@ -27,7 +27,7 @@ namespace Xceed.Grid
         internal void Raise(string name, object sender, EventArgs e) => Handler(name)?.DynamicInvoke(sender, e);
         // A row or cell made from a template gets the template's event handlers, as the program expects.
         internal void CopyHandlersFrom(GridElement template) { foreach (var kv in template.handlers) handlers[kv.Key] = kv.Value; }
-        internal void Changed() => grid?.ElementChanged(false);
+        internal void Changed() => grid?.ElementChanged();
     }
 
     public class VisualGridElement : GridElement
@@ -104,9 +104,9 @@ namespace Xceed.Grid
         protected Row(RowSelector selector) { RowSelector = selector; }
 
         internal override VisualGridElement Parent => null;
-        public bool Visible { get => visible; set { if (visible == value) return; visible = value; Raise("VisibleChanged", this, EventArgs.Empty); grid?.ElementChanged(true); } }
+        public bool Visible { get => visible; set { if (visible == value) return; visible = value; Raise("VisibleChanged", this, EventArgs.Empty); grid?.ElementChanged(); } }
         public bool VisibleWhenCollapsed { get; set; }
-        public int Height { get => height >= 0 ? height : 18; set { height = value; Raise("HeightChanged", this, EventArgs.Empty); Changed(); } }
+        public int Height { get => height >= 0 ? height : (int)Math.Ceiling(Font.GetHeight()) + 6; set { height = value; Raise("HeightChanged", this, EventArgs.Empty); Changed(); } }
         public int MinHeight { get; set; }
         public int MaxHeight { get; set; }
         public void ResetHeight() => Height = -1;
@@ -191,7 +191,7 @@ namespace Xceed.Grid
             editing = false;
             OnEditEnded();
             Raise("EditEnded", this, EventArgs.Empty);
-            grid?.ElementChanged(true);
+            grid?.ElementChanged();
         }
         public void CancelEdit()
         {
@@ -207,7 +207,7 @@ namespace Xceed.Grid
         internal void CellValueChangedBy(Cell cell)
         {
             Raise("CellValueChanged", this, EventArgs.Empty);
-            grid?.ElementChanged(false);
+            grid?.ElementChanged();
         }
 
         public event CancelEventHandler BeginningEdit { add => AddHandler("BeginningEdit", value); remove => RemoveHandler("BeginningEdit", value); }
@@ -288,7 +288,7 @@ namespace Xceed.Grid
             r.EndEdit();
             foreach (var c in CellItems) c.SetValueSilently(null);
         }
-        internal override void OnEditCanceled() { foreach (var c in CellItems) c.SetValueSilently(null); grid?.ElementChanged(false); }
+        internal override void OnEditCanceled() { foreach (var c in CellItems) c.SetValueSilently(null); grid?.ElementChanged(); }
     }
 
     public class SummaryRow : CellRow
@@ -414,7 +414,7 @@ namespace Xceed.Grid
         public RowList HeaderRows { get; }
         public RowList FooterRows { get; }
         public GroupList Groups => groups;
-        public bool Collapsed { get => collapsed; set { collapsed = value; grid?.ElementChanged(true); } }
+        public bool Collapsed { get => collapsed; set { collapsed = value; grid?.ElementChanged(); } }
         public void Collapse() => Collapsed = true;
         public void Expand() => Collapsed = false;
         public ReadOnlyDataRowList GetSortedDataRows(bool recursive)

@@ -23,7 +23,7 @@ namespace Xceed.Grid
         bool dirty, posted, syncing, groupsDirty = true;
         List<Row> shown = new List<Row>();
         VisualGridElementStyleList rowStyles;
-        object firstShownRow;
+        int firstShownRow = -1;
         int firstShownColumn = -1;
 
         public GridControl()
@@ -77,7 +77,7 @@ namespace Xceed.Grid
         public DataRow DataRowTemplate
         {
             get => template;
-            set { template = value ?? new DataRow(); template.Attach(this); ElementChanged(true); }
+            set { template = value ?? new DataRow(); template.Attach(this); ElementChanged(); }
         }
 
         public bool SingleClickEdit { get; set; }
@@ -109,14 +109,13 @@ namespace Xceed.Grid
             set
             {
                 scrollBars = value;
-                var v = (int)value;
-                view.ScrollBars = (System.Windows.Forms.ScrollBars)v;
+                view.ScrollBars = (System.Windows.Forms.ScrollBars)(int)value;
             }
         }
         public new bool Focused => base.Focused || view.Focused || (EditorControl != null && EditorControl.ContainsFocus);
 
         public void BeginInit() => initLevel++;
-        public void EndInit() { if (--initLevel <= 0) { initLevel = 0; ElementChanged(true); } }
+        public void EndInit() { if (--initLevel <= 0) { initLevel = 0; ElementChanged(); } }
 
         /// <summary>Empties the grid: its rows, columns, groups and selection.</summary>
         public void Clear()
@@ -168,6 +167,7 @@ namespace Xceed.Grid
             var templates = new List<Group>(GroupTemplates);
             var built = new List<Group>();
             var added = new List<Group>();
+            foreach (DataRow r in DataRows) r.parentGroup = null;
             if (templates.Count > 0) Partition(SortedRows(), templates, 0, null, "", old, built, added);
             groups.items.Clear();
             groups.items.AddRange(built);
@@ -257,13 +257,13 @@ namespace Xceed.Grid
         internal void DataRowsChangedBy()
         {
             groupsDirty = true;
-            ElementChanged(true);
+            ElementChanged();
             DataRowsChanged?.Invoke(this, EventArgs.Empty);
         }
         internal void SortingChanged()
         {
             groupsDirty = true;
-            ElementChanged(true);
+            ElementChanged();
             SortedColumnsChanged?.Invoke(this, EventArgs.Empty);
             Sorted?.Invoke(this, EventArgs.Empty);
         }
@@ -272,14 +272,14 @@ namespace Xceed.Grid
             if (!syncing) SyncSelection();
             SelectedRowsChanged?.Invoke(this, EventArgs.Empty);
         }
-        internal void ElementChanged(bool layout)
+        internal void ElementChanged()
         {
             dirty = true;
             if (posted || initLevel > 0 || !IsHandleCreated) return;
             posted = true;
             BeginInvoke((MethodInvoker)SyncNow);
         }
-        internal void TemplatesChanged() { groupsDirty = true; ElementChanged(true); }
+        internal void TemplatesChanged() { groupsDirty = true; ElementChanged(); }
 
         /// <summary>Applies the style sheet's data row styles to the data rows in turn.</summary>
         public void ApplyStyleSheet(StyleSheet styleSheet)
@@ -298,7 +298,7 @@ namespace Xceed.Grid
             insertionStyle = styleSheet.InsertionRow;
             groupStyle = styleSheet.GroupManagerRow;
             view.EnableHeadersVisualStyles = false;
-            ElementChanged(false);
+            ElementChanged();
         }
         VisualGridElementStyle insertionStyle, groupStyle;
 

@@ -168,7 +168,7 @@ namespace Xceed.Grid
             {
                 int r = shown.IndexOf(currentRow);
                 int c = ViewIndex(currentColumn);
-                if (r < 0 || r >= view.Rows.Count) return;
+                if (r < 0 || r >= view.Rows.Count) { view.CurrentCell = null; return; }   // so that a click on any row makes it current
                 if (c < 0 || !view.Columns[c].Visible) c = FirstVisibleViewColumn();
                 if (c >= 0 && (view.CurrentCell == null || view.CurrentCell.RowIndex != r || view.CurrentCell.ColumnIndex != c))
                     view.CurrentCell = view.Rows[r].Cells[c];
@@ -313,7 +313,7 @@ namespace Xceed.Grid
             {
                 if (e.ScrollOrientation == ScrollOrientation.VerticalScroll)
                 {
-                    if (!Equals(firstShownRow, view.FirstDisplayedScrollingRowIndex)) { firstShownRow = view.FirstDisplayedScrollingRowIndex; FirstVisibleRowChanged?.Invoke(this, EventArgs.Empty); }
+                    if (firstShownRow != view.FirstDisplayedScrollingRowIndex) { firstShownRow = view.FirstDisplayedScrollingRowIndex; FirstVisibleRowChanged?.Invoke(this, EventArgs.Empty); }
                 }
                 else if (firstShownColumn != view.FirstDisplayedScrollingColumnIndex) { firstShownColumn = view.FirstDisplayedScrollingColumnIndex; FirstVisibleColumnChanged?.Invoke(this, EventArgs.Empty); }
             };
