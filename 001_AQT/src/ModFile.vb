@@ -232,9 +232,15 @@ Module ModFile
         cmb.Text = current
     End Sub
 
-    Private Function file_dialog_filter_index(ByVal filter As String, ByVal idx As Integer) As Integer
-        If idx < 1 Then Return 1
-        Return idx
+    Private Function run_file_dialog(ByVal dlg As FileDialog, ByVal fname As String, ByVal filter As String, ByVal filterindex As Integer,
+                                     ByVal title As String, ByVal initdir As String) As String
+        dlg.Filter = filter
+        dlg.FilterIndex = Math.Max(filterindex, 1)
+        If title <> "" Then dlg.Title = title
+        dlg.FileName = file_fname(fname)
+        dlg.InitialDirectory = IIf(initdir <> "", initdir, file_dir(fname))
+        If dlg.ShowDialog() <> DialogResult.OK Then Return ""
+        Return dlg.FileName
     End Function
 
     '--The file picked in an Open dialog starting at fname ("" when cancelled).
@@ -242,14 +248,8 @@ Module ModFile
                                        Optional ByVal title As String = "", Optional ByVal dlg As OpenFileDialog = Nothing,
                                        Optional ByVal initdir As String = "") As String
         If dlg Is Nothing Then dlg = New OpenFileDialog
-        dlg.Filter = filter
-        dlg.FilterIndex = file_dialog_filter_index(filter, filterindex)
-        If title <> "" Then dlg.Title = title
         dlg.CheckFileExists = True
-        dlg.FileName = file_fname(fname)
-        dlg.InitialDirectory = IIf(initdir <> "", initdir, file_dir(fname))
-        If dlg.ShowDialog() <> DialogResult.OK Then Return ""
-        Return dlg.FileName
+        Return run_file_dialog(dlg, fname, filter, filterindex, title, initdir)
     End Function
 
     '--The file named in a Save dialog starting at fname ("" when cancelled); overwrite_prompt
@@ -258,14 +258,8 @@ Module ModFile
                                        Optional ByVal title As String = "", Optional ByVal initdir As String = "",
                                        Optional ByVal overwrite_prompt As Boolean = True) As String
         Using dlg As New SaveFileDialog
-            dlg.Filter = filter
-            dlg.FilterIndex = file_dialog_filter_index(filter, filterindex)
-            If title <> "" Then dlg.Title = title
             dlg.OverwritePrompt = overwrite_prompt
-            dlg.FileName = file_fname(fname)
-            dlg.InitialDirectory = IIf(initdir <> "", initdir, file_dir(fname))
-            If dlg.ShowDialog() <> DialogResult.OK Then Return ""
-            Return dlg.FileName
+            Return run_file_dialog(dlg, fname, filter, filterindex, title, initdir)
         End Using
     End Function
 

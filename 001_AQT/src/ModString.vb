@@ -358,7 +358,7 @@ Module ModString
     Public Function split_into_value_pairs(ByVal s As String, ByVal delim As String, ByVal eq As String) As Collection
         Dim c As New Collection
         Dim n As String = "", v As String = ""
-        For Each part As String In splitup_line_coll(s, delim, True, True, False, "", False, False, False, False, False)
+        For Each part As String In splitup_line_coll(s, delim, True, True, False, "", False, False, False, False, True)
             split_two(part, eq, n, v, True)
             c.Add(New twovals(n, dequote(v)))
         Next
@@ -750,34 +750,18 @@ Module ModString
         Next
     End Sub
 
-    '--Removes -- and /* */ comments outside quotes. keep_aqt keeps the "--aqt" directive lines.
+    '--Removes -- and /* */ comments outside quotes, line by line. keep_aqt keeps the "--aqt"
+    '--directive lines.
     Public Function remove_comments(ByVal s As String, Optional ByVal keep_aqt As Boolean = False) As String
         If s Is Nothing Then Return ""
-        Dim res As New System.Text.StringBuilder
-        Dim i As Integer = 1
-        Dim inq As String = ""
-        While i <= Len(s)
-            Dim c As String = Mid(s, i, 1)
-            If inq <> "" Then
-                If c = inq Then inq = ""
-            ElseIf c = "'" Or c = """" Then
-                inq = c
-            ElseIf Mid(s, i, 2) = "--" AndAlso Not (keep_aqt AndAlso StrComp(Mid(s, i, 5), "--aqt", CompareMethod.Text) = 0) Then
-                Dim e As Integer = InStr(i, s, vbLf)
-                If e = 0 Then Exit While
-                i = e
-                If Mid(s, i - 1, 1) = vbCr Then i -= 1
-                Continue While
-            ElseIf Mid(s, i, 2) = "/*" Then
-                Dim e As Integer = InStr(i + 2, s, "*/")
-                If e = 0 Then Exit While
-                i = e + 2
-                Continue While
+        Dim inblock, ended As Boolean
+        Dim lines() As String = Split(Replace(s, vbCrLf, vbLf), vbLf)
+        For i As Integer = 0 To UBound(lines)
+            If Not (keep_aqt AndAlso Not inblock AndAlso StrComp(Left(Trim(lines(i)), 5), "--aqt", CompareMethod.Text) = 0) Then
+                lines(i) = sql_remove_comment(Nothing, lines(i), inblock, ended)
             End If
-            res.Append(c)
-            i += 1
-        End While
-        Return res.ToString
+        Next
+        Return Join(lines, vbCrLf)
     End Function
 
     Public Function remove_block_comments(ByVal s As String) As String
