@@ -14,6 +14,7 @@ namespace Xceed.Grid
         internal Cell EditedCell { get; private set; }
         internal Control EditorControl { get; private set; }
         Cell hoverCell;
+        Row hoverRow;
 
         protected override void OnContextMenuStripChanged(EventArgs e)
         {
@@ -332,14 +333,14 @@ namespace Xceed.Grid
                 if (!cell.ParentRow.IsBeingEdited) { e.Cancel = true; return; }
                 EditedCell = cell;
             };
-            view.EditingControlShowing += (s, e) => EditorControl = null;
             view.CellEndEdit += (s, e) =>
             {
                 var cell = EditedCell;
                 EditedCell = null;
                 if (cell == null) return;
                 var text = Convert.ToString(view.Rows[e.RowIndex].Cells[e.ColumnIndex].Value);
-                Commit(cell, cell is FilterCell ? text : Parse(text, cell.ParentColumn));
+                if (text == cell.GetDisplayText()) { if (!(cell.ParentRow is InsertionRow)) cell.ParentRow.CancelEdit(); }   // left unchanged
+                else Commit(cell, cell is FilterCell ? text : Parse(text, cell.ParentColumn));
                 BeginInvoke((MethodInvoker)SyncNow);
             };
             view.CellClick += (s, e) =>
@@ -412,12 +413,16 @@ namespace Xceed.Grid
                     hoverCell?.Raise("MouseLeave", hoverCell, EventArgs.Empty);
                     hoverCell = el;
                     el?.Raise("MouseEnter", el, EventArgs.Empty);
-                    (el?.ParentRow)?.Raise("MouseEnter", el.ParentRow, EventArgs.Empty);
+                }
+                if (el?.ParentRow != hoverRow)
+                {
+                    hoverRow = el?.ParentRow;
+                    hoverRow?.Raise("MouseEnter", hoverRow, EventArgs.Empty);
                 }
                 Element(e.Location, "MouseMove", Translate(e), false);
                 OnMouseMove(Translate(e));
             };
-            view.MouseLeave += (s, e) => { hoverCell?.Raise("MouseLeave", hoverCell, EventArgs.Empty); hoverCell = null; OnMouseLeave(e); };
+            view.MouseLeave += (s, e) => { hoverCell?.Raise("MouseLeave", hoverCell, EventArgs.Empty); hoverCell = null; hoverRow = null; OnMouseLeave(e); };
             view.MouseEnter += (s, e) => OnMouseEnter(e);
             view.MouseClick += (s, e) => { Element(e.Location, "Click", EventArgs.Empty, true); OnClick(e); OnMouseClick(Translate(e)); };
             view.MouseDoubleClick += (s, e) => { Element(e.Location, "DoubleClick", EventArgs.Empty, true); OnDoubleClick(e); OnMouseDoubleClick(Translate(e)); };
