@@ -44,9 +44,9 @@ Module ODBCCode
         Return VB6Format(d, db.tformat)
     End Function
 
-    '--A timestamp as text, with its fraction (in milliseconds) after a "."; without
-    '--always_show_time a time of midnight with no fraction is left out. lng_ts > 0 cuts the
-    '--text to that length.
+    '--A timestamp as text; without always_show_time a time of midnight with no fraction is
+    '--left out. The fraction (in milliseconds) follows a "." when the field's long form
+    '--(lng_ts) has room for it beyond its short form (short_ts); the text is cut to lng_ts.
     Public Function format_timestamp(ByVal ts As Database.timestamp_type, ByVal nativedt_format As Boolean, ByVal precision As Integer,
                                      ByVal lng_ts As Integer, ByVal short_ts As Integer, ByRef db As AQTDatabase,
                                      Optional ByVal always_show_time As Boolean = True) As String
@@ -59,7 +59,7 @@ Module ODBCCode
             s = VB6Format(d, db.dformat)
             If always_show_time Or d.TimeOfDay.Ticks <> 0 Or ts.fraction <> 0 Then s &= db.tsdelim & VB6Format(d, db.tformat)
         End If
-        If ts.fraction > 0 Then s &= "." & Format(ts.fraction, "000")
+        If ts.fraction > 0 And lng_ts > short_ts Then s &= "." & Format(ts.fraction, "000")
         If lng_ts > 0 And Len(s) > lng_ts And Not nativedt_format Then s = Left(s, lng_ts)
         Return s
     End Function
