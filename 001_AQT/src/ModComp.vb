@@ -266,7 +266,6 @@ Module ModComp
     ''' table of the match mask in the second one, and the compare options of the multiple compare.
     ''' </summary>
     Public Sub compdata_set_comp_options(ByVal mult As AQTCompOptionsM, ByVal o As datacomp_options_type, ByVal objname As String)
-        If mult.compopts <> "" Then o.FromString(mult.compopts)
         o.comp_table(0) = True
         o.comp_table(1) = True
         o.dbname(0) = mult.dbname1
@@ -281,9 +280,10 @@ Module ModComp
     ''' <summary>
     ''' Compares the two sources of datacomp_options. The rows of each are matched by their keys;
     ''' rows found on one side only and rows whose compared columns differ are counted, shown in
-    ''' xg0 and xg1 (paired by position, cell 0 of xg0 holding the row's state), written to the report
-    ''' and difference files and, when asked, turned into resync statements. rc is 0 when the compare
-    ''' ran, 8 when it was aborted and 12 on an error. Returns the summary.
+    ''' xg0 and xg1 (paired by position, cell 0 of xg0 holding the row's state), written to the report,
+    ''' difference and Excel files and, when asked, turned into resync statements. In two-pass mode
+    ''' both sides are read again after the delay, and only rows that differ both times count. rc is
+    ''' 0 when the compare ran, 8 when it was aborted and 12 on an error. Returns the summary.
     ''' </summary>
     Public Function compare_data(ByVal batch As Boolean, ByRef rc As Short, ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal xg0 As Xceed.Grid.GridControl, ByVal xg1 As Xceed.Grid.GridControl) As String
         Dim o As datacomp_options_type = datacomp_options
@@ -291,7 +291,6 @@ Module ModComp
         Dim rows(1) As Collection
         Dim qcols(1) As Collection
         Dim keyidx(1) As List(Of Integer)
-        Dim numcols(1) As Short
         Dim emsg As String = ""
         rc = 12
         last_read(0) = 0 : last_read(1) = 0
@@ -301,82 +300,69 @@ Module ModComp
         o.report_rows_written = 0
         abort = False
         Try
-            For c As Integer = 0 To 1
-                db(c) = Databases.GetDBWithName(o.dbname(c))
-                If db(c) Is Nothing Then Return "You are not signed onto database " & o.dbname(c)
-                Dim sql As String = datacomp_sql(o, db(c), c)
-                If sql = "" Then Return "No table or query given for side " & (c + 1)
-                If stat IsNot Nothing Then stat.Text = "Reading " & IIf(o.comp_table(c), o.table(c), "query") & " in " & o.dbname(c)
-                Dim numrows As Integer, procok As Boolean
-                rows(c) = disp_colinfo_collection(db(c), sql, stat, ca, numrows, numcols(c), procok, True, qcols(c), emsg)
-                If Not procok Then Return emsg
-                If o.maxrows > 0 Then
-                    Do While rows(c).Count > o.maxrows
-                        rows(c).Remove(rows(c).Count)
-                    Loop
-                End If
-                last_read(c) = rows(c).Count
-                keyidx(c) = datacomp_key_columns(db(c), o.pklist(c), qcols(c))
-                If keyidx(c) Is Nothing Then Return "Key column not found in the columns of side " & (c + 1) & ": " & o.pklist(c)
-                If keyidx(c).Count = 0 Then Return "No key columns given for side " & (c + 1)
-            Next
-            If keyidx(0).Count <> keyidx(1).Count Then Return "The two sides have a different number of key columns"
-
-            Dim ncomp As Integer = Math.Min(numcols(0), numcols(1))
+            emsg = datacomp_read(o, db, rows, qcols, keyidx, stat, ca)
+            If emsg <> "" Then Return emsg
+            Dim ncomp As Integer = Math.Min(qcols(0).Count, qcols(1).Count)
+            If o.gen_sql_flag < 0 Or o.gen_sql_flag > 2 Then o.gen_sql_flag = 0
             Dim t As Integer = o.gen_sql_flag - 1 ' the side the script changes
+            If o.gen_sql_flag <> 0 AndAlso Not o.comp_table(t) Then Return "A resync script needs a table on the side it changes"
+            Dim pairs As List(Of Integer()) = datacomp_pair(o, rows, keyidx)
+            If o.twopass Then
+                ' Keys that differed the first time; the second reading decides for them.
+                Dim firstdiff As New HashSet(Of String)
+                For Each p As Integer() In pairs
+                    If datacomp_state(o, rows, p, ncomp, Nothing) <> "ok" Then firstdiff.Add(datacomp_pair_key(o, rows, keyidx, p))
+                Next
+                If stat IsNot Nothing Then stat.Text = "Waiting " & o.twopass_delay & " seconds for the second pass"
+                Dim until As Date = Now.AddSeconds(o.twopass_delay)
+                Do While Now < until And Not abort
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(100)
+                Loop
+                emsg = datacomp_read(o, db, rows, qcols, keyidx, stat, ca)
+                If emsg <> "" Then Return emsg
+                pairs = datacomp_pair(o, rows, keyidx)
+                For i As Integer = pairs.Count - 1 To 0 Step -1
+                    ' A row that was the same the first time is not a difference.
+                    If Not firstdiff.Contains(datacomp_pair_key(o, rows, keyidx, pairs(i))) AndAlso datacomp_state(o, rows, pairs(i), ncomp, Nothing) <> "ok" Then pairs(i)(2) = 1
+                Next
+            End If
+            last_read(0) = rows(0).Count
+            last_read(1) = rows(1).Count
+
             Dim script As New Collection, supd As New Collection, sins As New Collection, sdel As New Collection
             Dim report As New System.Text.StringBuilder, diffs As New System.Text.StringBuilder
-            If o.gen_sql_flag < 0 Or o.gen_sql_flag > 2 Then o.gen_sql_flag = 0
-            If o.gen_sql_flag <> 0 AndAlso Not o.comp_table(t) Then Return "A resync script needs a table on the side it changes"
-
+            ' The Excel report takes its rows from grids: the window's, or its own for a batch run or
+            ' when only the differences go to it.
+            Dim xl(1) As Xceed.Grid.GridControl
             If xg0 IsNot Nothing Then datacomp_setup_grid(xg0, qcols(0), True)
             If xg1 IsNot Nothing Then datacomp_setup_grid(xg1, qcols(1), False)
+            If o.xl_rpt_write Then
+                If xg0 Is Nothing Or o.xl_rpt_onlydiff Then
+                    xl(0) = New Xceed.Grid.GridControl : xl(1) = New Xceed.Grid.GridControl
+                    datacomp_setup_grid(xl(0), qcols(0), True)
+                    datacomp_setup_grid(xl(1), qcols(1), False)
+                Else
+                    xl(0) = xg0 : xl(1) = xg1
+                End If
+            End If
 
-            ' Index the second side by key; the first side's rows are then taken in their order.
-            Dim index2 As New Dictionary(Of String, Integer)
-            For r As Integer = 1 To rows(1).Count
-                Dim k As String = datacomp_key(o, rows(1)(r), keyidx(1))
-                If Not index2.ContainsKey(k) Then index2.Add(k, r)
-            Next
-            Dim matched(rows(1).Count) As Boolean
             Dim ndiffs As Integer = 0
             Dim aborted As Boolean = False
-            Dim pairs As New List(Of Integer())
-            For r As Integer = 1 To rows(0).Count
-                Dim k As String = datacomp_key(o, rows(0)(r), keyidx(0))
-                Dim r2 As Integer = 0
-                If index2.TryGetValue(k, r2) AndAlso Not matched(r2) Then
-                    matched(r2) = True
-                    pairs.Add(New Integer() {r, r2})
-                Else
-                    pairs.Add(New Integer() {r, 0})
-                End If
-            Next
-            For r2 As Integer = 1 To rows(1).Count
-                If Not matched(r2) Then pairs.Add(New Integer() {0, r2})
-            Next
-
             For Each p As Integer() In pairs
                 If abort Then aborted = True : Exit For
                 If o.maxdiffs > 0 And ndiffs >= o.maxdiffs Then Exit For
                 Dim row0 As Collection = If(p(0) > 0, rows(0)(p(0)), Nothing)
                 Dim row1 As Collection = If(p(1) > 0, rows(1)(p(1)), Nothing)
-                Dim state As String
                 Dim diffcols As New List(Of Integer)
-                If row0 Is Nothing Then
-                    state = "tab2" : last_only2 += 1
-                ElseIf row1 Is Nothing Then
-                    state = "tab1" : last_only1 += 1
-                Else
-                    For col As Integer = 1 To ncomp
-                        If Not datacomp_values_equal(o, row0(col), row1(col)) Then diffcols.Add(col)
-                    Next
-                    If diffcols.Count = 0 Then
-                        state = "ok" : last_same += 1
-                    Else
-                        state = "notok" : last_diff += 1
-                    End If
-                End If
+                Dim state As String = IIf(p(2) = 1, "ok", datacomp_state(o, rows, p, ncomp, diffcols))
+                If state = "ok" Then diffcols.Clear()
+                Select Case state
+                    Case "ok" : last_same += 1
+                    Case "notok" : last_diff += 1
+                    Case "tab1" : last_only1 += 1
+                    Case "tab2" : last_only2 += 1
+                End Select
                 If state <> "ok" Then ndiffs += 1
 
                 ' The resync statements for side t, taken from the other side's values.
@@ -420,6 +406,10 @@ Module ModComp
 
                 If xg0 IsNot Nothing Then datacomp_add_grid_row(xg0, row0, state, diffcols, True, stmts)
                 If xg1 IsNot Nothing Then datacomp_add_grid_row(xg1, row1, state, diffcols, False, Nothing)
+                If xl(0) IsNot Nothing AndAlso xl(0) IsNot xg0 AndAlso (state <> "ok" Or Not o.xl_rpt_onlydiff) Then
+                    datacomp_add_grid_row(xl(0), row0, state, diffcols, True, stmts)
+                    datacomp_add_grid_row(xl(1), row1, state, diffcols, False, Nothing)
+                End If
                 If stat IsNot Nothing And ((last_same + ndiffs) Mod 100) = 0 Then
                     stat.Text = "Compared " & (last_same + ndiffs) & " rows"
                     Application.DoEvents()
@@ -453,6 +443,17 @@ Module ModComp
                 If emsg <> "" Then Return emsg
                 o.diff_file_in = o.actual_diff_file
             End If
+            If xl(0) IsNot Nothing Then
+                Dim xo As New CompareExportOptions
+                xo.fname = o.xl_rpt_filename_actual
+                xo.format = o.xl_rpt_file_format
+                xo.sheet = load_data_replace_tname(o.xl_rpt_sheetname, IIf(o.comp_table(0), o.table(0), "query"), "", o.dbname(0))
+                xo.newfilemode = Not o.doing_mult_compare
+                xo.db = db(0)
+                xo.tabname = o.table(0)
+                emsg = ExportDataCompareToExcel(xo, xl(0), xl(1), IIf(o.comp_table(0), o.table(0), "query") & " in database " & o.dbname(0), IIf(o.comp_table(1), o.table(1), "query") & " in database " & o.dbname(1))
+                If emsg <> "" Then summary &= ". " & emsg
+            End If
             If o.gen_sql_flag <> 0 And o.show_script_file > 0 And Not batch And script.Count > 0 Then view_file(o.actual_gen_filename(0))
             rc = IIf(aborted, 8, 0)
             If stat IsNot Nothing Then stat.Text = summary
@@ -461,6 +462,81 @@ Module ModComp
             rc = 12
             Return "Processing error: " & ex.Message
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Reads both sides and finds their key columns. Returns "" or the error.
+    ''' </summary>
+    Private Function datacomp_read(ByVal o As datacomp_options_type, ByVal db() As AQTDatabase, ByVal rows() As Collection, ByVal qcols() As Collection,
+                                   ByVal keyidx() As List(Of Integer), ByVal stat As ToolStripStatusLabel, ByVal ca As Button) As String
+        For c As Integer = 0 To 1
+            db(c) = Databases.GetDBWithName(o.dbname(c))
+            If db(c) Is Nothing Then Return "You are not signed onto database " & o.dbname(c)
+            Dim sql As String = datacomp_sql(o, db(c), c)
+            If sql = "" Then Return "No table or query given for side " & (c + 1)
+            If stat IsNot Nothing Then stat.Text = "Reading " & IIf(o.comp_table(c), o.table(c), "query") & " in " & o.dbname(c)
+            Dim numrows As Integer, numcols As Short, procok As Boolean, emsg As String = ""
+            rows(c) = disp_colinfo_collection(db(c), sql, stat, ca, numrows, numcols, procok, True, qcols(c), emsg)
+            If Not procok Then Return emsg
+            If o.maxrows > 0 Then
+                Do While rows(c).Count > o.maxrows
+                    rows(c).Remove(rows(c).Count)
+                Loop
+            End If
+            keyidx(c) = datacomp_key_columns(db(c), o.pklist(c), qcols(c))
+            If keyidx(c) Is Nothing Then Return "Key column not found in the columns of side " & (c + 1) & ": " & o.pklist(c)
+            If keyidx(c).Count = 0 Then Return "No key columns given for side " & (c + 1)
+        Next
+        If keyidx(0).Count <> keyidx(1).Count Then Return "The two sides have a different number of key columns"
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' The rows of both sides paired by key, in the first side's order, then the second side's
+    ''' unmatched rows: {row of side 1 or 0, row of side 2 or 0, 0}.
+    ''' </summary>
+    Private Function datacomp_pair(ByVal o As datacomp_options_type, ByVal rows() As Collection, ByVal keyidx() As List(Of Integer)) As List(Of Integer())
+        Dim index2 As New Dictionary(Of String, Integer)
+        For r As Integer = 1 To rows(1).Count
+            Dim k As String = datacomp_key(o, rows(1)(r), keyidx(1))
+            If Not index2.ContainsKey(k) Then index2.Add(k, r)
+        Next
+        Dim matched(rows(1).Count) As Boolean
+        Dim pairs As New List(Of Integer())
+        For r As Integer = 1 To rows(0).Count
+            Dim r2 As Integer = 0
+            If index2.TryGetValue(datacomp_key(o, rows(0)(r), keyidx(0)), r2) AndAlso Not matched(r2) Then
+                matched(r2) = True
+            Else
+                r2 = 0
+            End If
+            pairs.Add(New Integer() {r, r2, 0})
+        Next
+        For r2 As Integer = 1 To rows(1).Count
+            If Not matched(r2) Then pairs.Add(New Integer() {0, r2, 0})
+        Next
+        Return pairs
+    End Function
+
+    Private Function datacomp_pair_key(ByVal o As datacomp_options_type, ByVal rows() As Collection, ByVal keyidx() As List(Of Integer), ByVal p As Integer()) As String
+        If p(0) > 0 Then Return datacomp_key(o, rows(0)(p(0)), keyidx(0))
+        Return datacomp_key(o, rows(1)(p(1)), keyidx(1))
+    End Function
+
+    ''' <summary>"ok", "notok" (the differing columns go into diffcols), "tab1" or "tab2".</summary>
+    Private Function datacomp_state(ByVal o As datacomp_options_type, ByVal rows() As Collection, ByVal p As Integer(), ByVal ncomp As Integer, ByVal diffcols As List(Of Integer)) As String
+        If p(0) = 0 Then Return "tab2"
+        If p(1) = 0 Then Return "tab1"
+        Dim row0 As Collection = rows(0)(p(0)), row1 As Collection = rows(1)(p(1))
+        Dim state As String = "ok"
+        For col As Integer = 1 To ncomp
+            If Not datacomp_values_equal(o, row0(col), row1(col)) Then
+                state = "notok"
+                If diffcols Is Nothing Then Exit For
+                diffcols.Add(col)
+            End If
+        Next
+        Return state
     End Function
 
     ''' <summary>
