@@ -24,7 +24,19 @@ namespace Xceed.Grid
         internal void AddHandler(string name, Delegate d) { handlers.TryGetValue(name, out var old); handlers[name] = Delegate.Combine(old, d); }
         internal void RemoveHandler(string name, Delegate d) { if (handlers.TryGetValue(name, out var old)) handlers[name] = Delegate.Remove(old, d); }
         internal Delegate Handler(string name) { handlers.TryGetValue(name, out var d); return d; }
-        internal void Raise(string name, object sender, EventArgs e) => Handler(name)?.DynamicInvoke(sender, e);
+        internal void Raise(string name, object sender, EventArgs e)
+        {
+            switch (Handler(name))
+            {
+                case EventHandler h: h(sender, e); break;
+                case MouseEventHandler h: h(sender, (MouseEventArgs)e); break;
+                case KeyEventHandler h: h(sender, (KeyEventArgs)e); break;
+                case CancelEventHandler h: h(sender, (CancelEventArgs)e); break;
+                case DragEventHandler h: h(sender, (DragEventArgs)e); break;
+                case LeavingEditEventHandler h: h(sender, (LeavingEditEventArgs)e); break;
+                case RowValidationErrorEventHandler h: h(sender, (RowValidationErrorEventArgs)e); break;
+            }
+        }
         // A row or cell made from a template gets the template's event handlers, as the program expects.
         internal void CopyHandlersFrom(GridElement template) { foreach (var kv in template.handlers) handlers[kv.Key] = kv.Value; }
         internal void Changed() => grid?.ElementChanged();
@@ -146,7 +158,6 @@ namespace Xceed.Grid
         public CellList Cells { get { SyncCells(); return cellList ?? (cellList = new CellList(this)); } }
         internal List<Cell> CellItems { get { SyncCells(); return cells; } }
         protected virtual Cell CreateCell(Column column) => new DataCell(column);
-        internal Cell NewCell(Column c) => CreateCell(c);
 
         // The row holds one cell a column of its grid, in the grid's column order.
         internal void SyncCells()
