@@ -81,7 +81,8 @@ namespace Xceed.Grid
         }
 
         public bool SingleClickEdit { get; set; }
-        public bool ReadOnly { get; set; }
+        bool readOnly;
+        public bool ReadOnly { get => readOnly; set { if (readOnly == value) return; readOnly = value; ElementChanged(); } }
         public bool AllowCellNavigation { get; set; } = true;
         public bool HideSelection { get; set; }
         public bool OverrideUIStyle { get; set; }

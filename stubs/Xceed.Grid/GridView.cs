@@ -22,6 +22,12 @@ namespace Xceed.Grid
             view.ContextMenuStrip = ContextMenuStrip;
         }
 
+        protected override void OnFontChanged(EventArgs e)
+        {
+            base.OnFontChanged(e);
+            ElementChanged();   // row heights follow the font
+        }
+
         protected override void OnHandleCreated(EventArgs e)
         {
             base.OnHandleCreated(e);
