@@ -19,7 +19,7 @@ Partial Friend Module dbaguits
         Public whenclauses As New Collection   ' of WhenClause
 
         Public Function gensql() As String
-            Dim k As QOptions = IIf(QB Is Nothing, New QOptions, QB.Qopt)
+            Dim k As QOptions = If(QB Is Nothing, New QOptions, QB.Qopt)
             Dim s As String = k.kw("case")
             If HasCaseExpression And col IsNot Nothing Then
                 s &= " " & replace_colon(func, col.Tab.QB.ColRef(col.Tab.db, col))

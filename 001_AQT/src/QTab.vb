@@ -78,17 +78,31 @@ Partial Friend Module dbaguits
             End Get
         End Property
 
-        ''' <summary>The columns: in the table's order, or with sorted by name (byname) or by type and name.</summary>
-        Public ReadOnly Property Cols(Optional ByVal sorted As Boolean = False, Optional ByVal byname As Boolean = True) As Collection
+        ''' <summary>The columns in the table's order.</summary>
+        Public ReadOnly Property Cols() As Collection
             Get
                 If Not gotcols Then GetColsForTable(False, False, False)
-                If Not sorted Then Return m_cols
+                Return m_cols
+            End Get
+        End Property
+
+        ''' <summary>Column index (1-based).</summary>
+        Public ReadOnly Property Cols(ByVal index As Integer) As QTabCol
+            Get
+                Return Cols()(index)
+            End Get
+        End Property
+
+        ''' <summary>The columns sorted by name (byname), or by type and then name.</summary>
+        Public ReadOnly Property Cols(ByVal sorted As Boolean, ByVal byname As Boolean) As Collection
+            Get
+                If Not sorted Then Return Cols()
                 Dim l As New List(Of QTabCol)
-                For Each tc As QTabCol In m_cols
+                For Each tc As QTabCol In Cols()
                     l.Add(tc)
                 Next
                 Dim res As New Collection
-                For Each tc As QTabCol In l.OrderBy(Function(c) IIf(byname, "", UCase(c.coltype))).ThenBy(Function(c) UCase(c.Colname))
+                For Each tc As QTabCol In l.OrderBy(Function(c) If(byname, "", UCase(c.coltype))).ThenBy(Function(c) UCase(c.Colname))
                     res.Add(tc)
                 Next
                 Return res
@@ -210,6 +224,7 @@ Partial Friend Module dbaguits
         Public coldesc As String = ""
         Public DisplayName As String = ""
         Public insql As Boolean          ' the column is in the select list
+        Public pkcol As Boolean           ' the column is in the table's primary key
         Public txtbox As System.Windows.Forms.Label  ' the column's label in the table's box on the joins plane
 
         Public Overrides Function ToString() As String

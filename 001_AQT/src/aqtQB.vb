@@ -395,6 +395,7 @@ Partial Friend Module dbaguits
                 If Not c.ShowCol Then Continue For
                 shown.Add(c)
                 Dim t As String = c.GenColSQL(db)
+                If k.format_case AndAlso c.TabCol Is Nothing AndAlso Regex.IsMatch(t, "^case\s", RegexOptions.IgnoreCase) Then t = format_sql_case(t, 0)
                 If c.asname <> "" Then t &= " " & k.kw("as") & " " & format_col_name(db, c.asname, True, False)
                 cols.Add(t)
             Next
@@ -605,7 +606,7 @@ Partial Friend Module dbaguits
             If Trim(sql) = "" Then Exit Sub
             StartCommands = get_start_commands(sql)
 
-            Dim verbs As Collection = IIf(db Is Nothing, SetDefaultUnionVerbs(), db.db_group.unionverbs)
+            Dim verbs As Collection = If(db Is Nothing, SetDefaultUnionVerbs(), db.db_group.unionverbs)
             Dim fv As String = ""
             Dim flat As String = Replace(Replace(Replace(remove_comments(sql, False), vbCr, " "), vbLf, " "), vbTab, " ")
             Dim up As Integer = findstring_mult(flat, verbs, fv)
@@ -849,7 +850,7 @@ Partial Friend Module dbaguits
                 If prefix <> "" Then
                     Dim pb As String = remove_delim_chars(prefix)
                     Dim lastpart As String = remove_delim_chars(Mid(prefix, InStrRev(prefix, ".") + 1))
-                    If StrComp(t.Correl, pb, CompareMethod.Text) <> 0 And (t.Correl <> "" Or StrComp(t.tname, lastpart, CompareMethod.Text) <> 0) Then Continue For
+                    If StrComp(t.Correl, pb, CompareMethod.Text) <> 0 And (t.correl_given Or StrComp(t.tname, lastpart, CompareMethod.Text) <> 0) Then Continue For
                 End If
                 t.GetColsForTable(False, False, False)
                 Dim tc As QTabCol = t.FindCol(col)
@@ -880,7 +881,7 @@ Partial Friend Module dbaguits
             alias_ = remove_delim_chars(alias_)
 
             If s = "*" Or s.EndsWith(".*") Then
-                Dim pre As String = IIf(s = "*", "", Left(s, Len(s) - 2))
+                Dim pre As String = If(s = "*", "", Left(s, Len(s) - 2))
                 For Each t As QTab In QTabs
                     If pre = "" OrElse StrComp(t.Correl, remove_delim_chars(pre), CompareMethod.Text) = 0 OrElse (t.Correl = "" And StrComp(t.tname, remove_delim_chars(pre), CompareMethod.Text) = 0) Then
                         AddAllColsForTable(t, False)

@@ -110,7 +110,7 @@ Partial Friend Module dbaguits
                 Dim types As New List(Of String)
                 For Each c As QCol In o.qb.QColsSorted
                     If Not c.ShowCol Then Continue For
-                    types.Add(IIf(c.TabCol Is Nothing, "", c.TabCol.coltype))
+                    types.Add(If(c.TabCol Is Nothing, "", c.TabCol.coltype))
                 Next
                 If first Is Nothing Then
                     first = types
