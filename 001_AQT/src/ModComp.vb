@@ -167,6 +167,7 @@ Module ModComp
             Dim n As String = "", v As String = ""
             s = Trim(Replace(Replace(s, vbCr, ""), vbLf, ""))
             If LCase(Left(s, Len(PREFIX))) = PREFIX Then s = Mid(s, Len(PREFIX) + 2)
+            Dim named_sepfiles As Boolean = False, named_script As Boolean = False
             Try
                 For Each w As String In splitup_line_coll(s, ",", True, True, True)
                     If w = "" Then Continue For
@@ -181,7 +182,12 @@ Module ModComp
                     SetValue(i, v)
                     If keywords(i, 1) = "table" Then comp_table(CInt(keywords(i, 2))) = True
                     If keywords(i, 1) = "query" Then comp_table(CInt(keywords(i, 2))) = False
+                    If keywords(i, 1) = "gen_filename" Then
+                        If keywords(i, 2) = "0" Then named_script = True Else named_sepfiles = True
+                    End If
                 Next
+                ' The separate files are named after a script file given without them.
+                If named_script And Not named_sepfiles Then SetScriptFileNames()
             Catch ex As Exception
                 Return "Invalid compare options: " & ex.Message
             End Try
