@@ -38,9 +38,10 @@ Partial Friend Module dbaguits
             End Get
         End Property
 
-        ''' <summary>The name as a user reads it: schema.table, or the WITH name.</summary>
+        ''' <summary>The name as a user reads it: schema.table, the WITH name, or an expression's SQL.</summary>
         Public ReadOnly Property TabName() As String
             Get
+                If IsExpression And tname = "" Then Return ExpressionB
                 If Schema <> "" Then Return Schema & "." & tname
                 Return tname
             End Get
@@ -128,7 +129,7 @@ Partial Friend Module dbaguits
             End If
             Dim newcols As New Collection
             For Each c As column_type In tabinfo(n).cols
-                Dim tc As QTabCol = FindCol(c.Name)
+                Dim tc As QTabCol = find_in(m_cols, c.Name)
                 If tc Is Nothing Then tc = New QTabCol
                 tc.Tab = Me
                 tc.Colname = c.Name
@@ -150,9 +151,14 @@ Partial Friend Module dbaguits
 
         ''' <summary>The column of that name (any case), or Nothing.</summary>
         Public Function FindCol(ByVal colname As String) As QTabCol
+            If Not gotcols Then GetColsForTable(False, False, False)
+            Return find_in(m_cols, colname)
+        End Function
+
+        Private Shared Function find_in(ByVal cols As Collection, ByVal colname As String) As QTabCol
             If colname Is Nothing Then Return Nothing
             Dim bare As String = remove_delim_chars(colname)
-            For Each tc As QTabCol In m_cols
+            For Each tc As QTabCol In cols
                 If StrComp(tc.Colname, bare, CompareMethod.Text) = 0 Then Return tc
             Next
             Return Nothing
