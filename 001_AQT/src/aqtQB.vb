@@ -205,14 +205,15 @@ Partial Friend Module dbaguits
 
         ''' <summary>
         ''' Makes the correlation names of the tables that got none from the SQL or the user, as
-        ''' the options say (all again when remake). A query of one table needs none.
+        ''' the options say (all again when remake). A query of one table needs none, nor does a
+        ''' WITH table, which has its name.
         ''' </summary>
         Public Sub SetTableCorrelids(ByVal remake As Boolean)
             For Each t As QTab In QTabs
                 If Not t.correl_given And (remake Or t.Correl = "") Then t.Correl = ""
             Next
             For Each t As QTab In QTabs
-                If Not t.correl_given And t.Correl = "" And (QTabs.Count > 1 Or t.IsExpression) Then SetTableCorrelid(t, "")
+                If Not t.correl_given And t.Correl = "" And (If(t.IsExpression, t.tname = "", QTabs.Count > 1)) Then SetTableCorrelid(t, "")
             Next
         End Sub
 
@@ -564,11 +565,25 @@ Partial Friend Module dbaguits
             Return s
         End Function
 
+        '--A table as the FROM list writes it: its name (a WITH name) or its expression, and its id.
         Private Function tab_ref(ByVal db As AQTDatabase, ByVal t As QTab) As String
-            Dim s As String
-            If t.IsExpression And t.tname = "" Then s = t.ExpressionB Else s = t.formatted_name()
-            If t.Correl <> "" Then s &= " " & IIf(Qopt.useAS, Qopt.kw("as") & " ", "") & format_col_name(db, t.Correl, True, False)
+            Dim s As String = t.formatted_name()
+            Dim id As String = t.Correl
+            If t.IsExpression Then
+                If IsWith Then
+                    s = format_col_name(db, with_name(t), True, False)
+                    If StrComp(id, with_name(t), CompareMethod.Text) = 0 Then id = ""
+                Else
+                    s = t.ExpressionB
+                    If id = "" Then id = t.tname
+                End If
+            End If
+            If id <> "" Then s &= " " & IIf(Qopt.useAS, Qopt.kw("as") & " ", "") & format_col_name(db, id, True, False)
             Return s
+        End Function
+
+        Private Shared Function with_name(ByVal t As QTab) As String
+            Return If(t.tname <> "", t.tname, t.Correl)
         End Function
 
         '--WITH name (cols) AS (expression), ... for the tables that stand for WITH expressions.
@@ -576,16 +591,16 @@ Partial Friend Module dbaguits
             Dim s As String = ""
             Dim done As New List(Of String)
             For Each t As QTab In QTabs
-                If Not (t.IsExpression And t.tname <> "") Then Continue For
-                If done.Contains(LCase(t.tname)) Then Continue For
-                done.Add(LCase(t.tname))
+                If Not t.IsExpression Then Continue For
+                If done.Contains(LCase(with_name(t))) Then Continue For
+                done.Add(LCase(with_name(t)))
                 Dim cl As String = t.WithColList
                 If cl = "" And Qopt.WithGenCols Then
                     For Each tc As QTabCol In t.Cols
                         cl = concat(cl, format_col_name(db, tc.Colname, False, False), ", ")
                     Next
                 End If
-                Dim one As String = format_col_name(db, t.tname, True, False) & IIf(cl <> "", " (" & cl & ")", "") & " " & Qopt.kw("as") & " " & t.ExpressionB
+                Dim one As String = format_col_name(db, with_name(t), True, False) & IIf(cl <> "", " (" & cl & ")", "") & " " & Qopt.kw("as") & " " & t.ExpressionB
                 s = concat(s, one, "," & nl & "     ")
             Next
             If s = "" Then Return ""
