@@ -86,7 +86,7 @@ Partial Friend Module dbaguits
             If t.StartsWith("(") Then
                 Dim qt As QTab = new_tab(db)
                 qt.Expression = remove_enclosing_brackets(t)
-                SetTableCorrelid(qt, "")
+                SetTableCorrelids(False)
                 If getcols Then qt.GetColsForTable(False, False, False)
                 Return qt
             End If
@@ -96,8 +96,8 @@ Partial Friend Module dbaguits
         End Function
 
         ''' <summary>
-        ''' Adds the table from its parts; correl is its correlation name, and setcorrel gives it
-        ''' one by the options when it has none.
+        ''' Adds the table from its parts; correl is its correlation name, and setcorrel gives the
+        ''' tables that have none one by the options.
         ''' </summary>
         Public Function AddTable(ByVal db As AQTDatabase, ByVal servername As String, ByVal dbname As String, ByVal schema As String,
                                  ByVal tname As String, ByVal correl As String, ByVal setcorrel As Boolean, ByVal getcols As Boolean) As QTab
@@ -106,7 +106,11 @@ Partial Friend Module dbaguits
             qt.dbname = dbname
             qt.Schema = remove_delim_chars(schema)
             qt.tname = remove_delim_chars(tname)
-            If correl <> "" Or setcorrel Then SetTableCorrelid(qt, correl)
+            If correl <> "" Then
+                SetTableCorrelid(qt, correl)
+            ElseIf setcorrel Then
+                SetTableCorrelids(False)
+            End If
             If getcols Then qt.GetColsForTable(False, False, False)
             Return qt
         End Function
