@@ -390,7 +390,11 @@ Module sysadmin
             Dim v As String = adm_lookup_value(name, adm, row_values, columns, result_columns, found)
             If found Then
                 If v = "" Then missing = True Else anyvalue = True
-                If quote_values Then v = "'" & Replace(v, "'", "''") & "'"
+                If quote_values Then
+                    v = "'" & Replace(v, "'", "''") & "'"
+                ElseIf p1 > 1 AndAlso Mid(skel, p1 - 1, 1) = "'" AndAlso Mid(skel, p2 + 1, 1) = "'" Then
+                    v = Replace(v, "'", "''") ' a value inside a string literal of the skeleton
+                End If
                 res.Append(v)
             Else
                 res.Append("<" & name & ">")
@@ -529,9 +533,12 @@ Module sysadmin
         parms(7) = switchdb : parms(8) = tname_id2
     End Sub
 
-    ''' <summary>Puts the passed object into the object's parameters.</summary>
+    ''' <summary>Puts the passed object into the object's passed values and its parameters.</summary>
     Public Sub adm_get_passparms(ByVal adm As admobj, ByVal parms() As String, ByVal right_grid As Object)
         If parms Is Nothing OrElse UBound(parms) < 8 Then Exit Sub
+        For i As Short = 1 To CShort(UBound(parms))
+            adm(i) = parms(i)
+        Next
         adm_set_object_parms_obj(adm, parms(1), parms(2), parms(3), parms(4), parms(5), parms(6), parms(7), parms(8))
     End Sub
 
@@ -771,8 +778,55 @@ Module sysadmin
                 If Trim(stmt) <> "" Then res.Append(stmt).Append(delim).Append(vbCrLf)
             Next
         End If
+        ' The related objects (a table's indexes, its parent ...): each one its list query names gets
+        ' its own DDL, inline or kept for admddl_get_parent_ddl / admddl_get_child_ddl.
+        If level < 3 Then
+            For Each rel As admrelobj In adm.RelObjects
+                If rel.relobj Is Nothing Or Not (rel.gen_ddl_for_this Or rel.must_gen Or rel.is_parent) Then Continue For
+                For Each p() As String In adm_list_related(db, adm, rel, stat, ca)
+                    Dim key As String = Join(p, ".")
+                    If rel.remove_dups AndAlso collection_contains_value(rel.genned_object_list, key) Then Continue For
+                    rel.genned_object_list.Add(key)
+                    Dim ddl As String = adm_gen_ddl_obj(db, dbg, rel.obj_name, 0, rel.relobj, source, ddlopt, gen_comments, gen_auth, p(1), p(2), p(3), p(4), stat, ca, True, level + 1, status, genddldb)
+                    rel.num_genned += 1
+                    If rel.gen_inline Then res.Append(ddl) Else rel.genned_sql &= ddl
+                Next
+            Next
+        End If
         If stat IsNot Nothing Then stat.Text = status & adm.fullname
         Return res.ToString
+    End Function
+
+    ''' <summary>
+    ''' The related objects of an object from the related object's list query: for each, the four
+    ''' values passed to it (index 1 to 4), taken from the list's columns in the order it names.
+    ''' </summary>
+    Private Function adm_list_related(ByVal db As AQTDatabase, ByVal adm As admobj, ByVal rel As admrelobj, ByVal stat As ToolStripStatusLabel, ByVal ca As Button) As List(Of String())
+        Dim res As New List(Of String())
+        Dim sql As String = adm_get_sql2(db, CStr(rel.get_list_queryno))
+        If rel.get_list_queryno = 0 Or sql = "" Then Return res
+        Dim m1, m2 As Boolean
+        For i As Short = 1 To 4
+            If rel.get_list_parm(i) <> "" Then sql_parms_value(i) = adm_gen_sql_obj(db, rel.get_list_parm(i), adm, m1, m2)
+        Next
+        Dim numrows As Integer, numcols As Short, procok As Boolean, qcols As Collection = Nothing, emsg As String = ""
+        Dim rows As Collection = disp_colinfo_collection(db, sql, stat, ca, numrows, numcols, procok, True, qcols, emsg)
+        If Not procok Then Return res
+        For Each r As Collection In rows
+            Dim v(4) As String, p(4) As String
+            For i As Short = 1 To 4
+                Dim c As String = rel.disp_col(i)
+                If c = "" Then Continue For
+                For k As Integer = 1 To numcols
+                    If StrComp(CType(qcols(k), aqtdbinterface.aqtcolinfo).colname, c, CompareMethod.Text) = 0 Or CStr(k) = c Then v(i) = If(r(k), "") : Exit For
+                Next
+            Next
+            For i As Short = 1 To 4
+                p(i) = If(rel(i) >= 1 And rel(i) <= 4, v(rel(i)), "")
+            Next
+            res.Add(p)
+        Next
+        Return res
     End Function
 
     ''' <summary>Reads the object's parameter values from the first row of its query.</summary>
