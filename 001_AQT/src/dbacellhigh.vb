@@ -1,0 +1,127 @@
+''' <summary>
+''' The cell highlights of a data window (f): rules of a column (or all), a comparison, a value and a
+''' colour. OK hands them to f (SetCellHigh) and applies them (ApplyCellHigh, GridHighlightCells).
+''' </summary>
+Partial Friend Class dbacellhigh
+
+    Public f As dbadata
+    Private rules As Collection
+
+    Private Const ALLCOLS As String = "(any column)"
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub dbacellhigh_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        initialise_form(Me, False)
+        cmbop.SelectedIndex = 0
+    End Sub
+
+    '--Filled from f at each showing: the default instance is shown again and again.
+    Private Sub dbacellhigh_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Not Visible Or f Is Nothing Then Exit Sub
+        cmbcol.Items.Clear()
+        cmbcol.Items.Add(ALLCOLS)
+        For Each c As Xceed.Grid.Column In f.GetXG().Columns
+            If c.Visible Then cmbcol.Items.Add(c.FieldName)
+        Next
+        cmbcol.SelectedIndex = 0
+        rules = New Collection
+        If f.cellhighlights IsNot Nothing Then
+            For Each r As CellHighlight In f.cellhighlights
+                rules.Add(r)
+            Next
+        End If
+        chkonlyshow.Checked = f.cellhighlight_onlyshow
+        show_rules()
+    End Sub
+
+    Private Sub show_rules()
+        lstrules.Items.Clear()
+        For Each r As CellHighlight In rules
+            lstrules.Items.Add(r.ToString)
+        Next
+        btnremove.Enabled = rules.Count > 0
+    End Sub
+
+    Private Sub cmbop_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbop.SelectedIndexChanged
+        txtval.Enabled = (cmbop.Text <> "is null")
+    End Sub
+
+    Private Sub btncolor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btncolor.Click
+        dlgcolor.Color = btncolor.BackColor
+        If dlgcolor.ShowDialog(Me) = DialogResult.OK Then btncolor.BackColor = dlgcolor.Color
+    End Sub
+
+    Private Sub btnadd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnadd.Click
+        Dim r As New CellHighlight
+        If cmbcol.Text <> ALLCOLS Then r.colname = cmbcol.Text
+        r.op = cmbop.Text
+        If txtval.Enabled Then r.value = txtval.Text
+        r.backcolor = btncolor.BackColor
+        rules.Add(r)
+        show_rules()
+    End Sub
+
+    Private Sub btnremove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnremove.Click
+        If lstrules.SelectedIndex < 0 Then Exit Sub
+        rules.Remove(lstrules.SelectedIndex + 1)
+        show_rules()
+    End Sub
+
+    Private Sub comok_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comok.Click
+        Try
+            f.SetCellHigh(rules, chkonlyshow.Checked)
+            f.ApplyCellHigh()
+            Me.Close()
+        Catch ex As Exception
+            err_msg_simple("dbacellhigh > OK: ", ex.Message, "")
+        End Try
+    End Sub
+
+    Private Sub comcan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comcan.Click
+        Me.Close()
+    End Sub
+End Class
+
+''' <summary>
+''' One cell highlight rule of a data window (the items of dbadata.cellhighlights): the cells of
+''' column colname (any column when empty) whose value passes op against value get backcolor.
+''' </summary>
+Friend Class CellHighlight
+    Public colname As String = ""
+    Public op As String = "="
+    Public value As String = ""
+    Public backcolor As Color = Color.Yellow
+
+    '--Numbers compare as numbers, other values as text (ignoring case).
+    Public Function Matches(ByVal v As Object) As Boolean
+        If op = "is null" Then Return v Is Nothing OrElse IsDBNull(v)
+        If v Is Nothing OrElse IsDBNull(v) Then Return False
+        Dim s As String = v.ToString
+        Dim c As Integer
+        If IsNumeric(s) And IsNumeric(value) Then
+            c = Val(s).CompareTo(Val(value))
+        Else
+            c = String.Compare(s, value, True)
+        End If
+        Select Case op
+            Case "=" : Return c = 0
+            Case "<>" : Return c <> 0
+            Case "<" : Return c < 0
+            Case "<=" : Return c <= 0
+            Case ">" : Return c > 0
+            Case ">=" : Return c >= 0
+            Case "contains" : Return s.IndexOf(value, StringComparison.OrdinalIgnoreCase) >= 0
+            Case "starts with" : Return s.StartsWith(value, StringComparison.OrdinalIgnoreCase)
+        End Select
+        Return False
+    End Function
+
+    Public Overrides Function ToString() As String
+        Dim t As String = IIf(colname = "", "any column", colname) & " " & op
+        If op <> "is null" Then t = t & " " & value
+        Return t & " (" & backcolor.Name & ")"
+    End Function
+End Class
