@@ -556,9 +556,25 @@ Partial Friend Module dbaguits
                         End If
                     End If
                 Next
+                Dim dbt As String = If(db Is Nothing, "", db.aqt_type)
                 If jt = "Inner" And k.inner_jtype = 0 Then
                     s &= "," & tb & tab_ref(db, nextt)
                     extra_where = concat(extra_where, cond, andt)
+                ElseIf jt <> "Inner" And jt <> "Full" And k.outer_jtype = 1 And dbt <> "" And InStr("OBEMI", dbt) > 0 Then
+                    '--the database's own outer join: a.x = b.y(+), a.x *= b.y, or OUTER b
+                    s &= "," & tb & IIf(dbt = "I", k.kw("outer") & " ", "") & tab_ref(db, nextt)
+                    Dim opt2 As Boolean = (via.Table2 Is nextt) = (jt = "Left")
+                    Dim oc As String = ""
+                    For Each jc As QJoinCol In via.JoinCols
+                        Dim l As String = jc.side(db, jc.TabCol1, jc.Func1), r As String = jc.side(db, jc.TabCol2, jc.Func2), o As String = jc.JoinOp
+                        If dbt = "O" Or dbt = "B" Then
+                            If opt2 Then r &= "(+)" Else l &= "(+)"
+                        ElseIf dbt <> "I" And o = "=" Then
+                            o = IIf(opt2, "*=", "=*")
+                        End If
+                        oc = concat(oc, l & " " & o & " " & r, andt)
+                    Next
+                    extra_where = concat(extra_where, oc, andt)
                 ElseIf cond = "" Then
                     s &= tb & k.kw("cross join") & " " & tab_ref(db, nextt)
                 Else
