@@ -629,9 +629,11 @@ Module sysadmin
         Dim i As Integer = 0
         For Each p As admparm In adm.Parameters
             i += 1
-            Dim t As Type = IIf(p.ParmType = "c" Or i = 1, GetType(Boolean), GetType(String))
+            ' A check parameter, and a first one with no source (the select column), are check boxes.
+            Dim t As Type = IIf(p.ParmType = "c" Or (i = 1 And p.source = ""), GetType(Boolean), GetType(String))
             Dim col As New Xceed.Grid.Column("p" & i, t)
             col.Title = IIf(p.Desc <> "", p.Desc, p.parmname)
+            col.Tag = p
             col.Visible = showall Or adm_showif(db, p.showif, adm)
             col.ReadOnly = Not editable Or (i > 1 And p.ReadOnly_Renamed)
             xg.Columns.Add(col)
@@ -650,11 +652,18 @@ Module sysadmin
         Dim sql As String = query
         If sql = "" And adm.queries.Count > 0 Then sql = adm.queries.Item(1).get_sql(db, db.db_group)
         If sql = "" Then Exit Sub
-        adm_fill_rows(db, xg, adm, sql, stat, ca, filter, selected_items, 0)
+        adm_fill_rows(db, xg, adm, sql, stat, ca, filter, selected_items, False)
     End Sub
 
     Private Sub adm_fill_rows(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByVal adm As admobj, ByVal sql As String, ByVal stat As ToolStripStatusLabel,
-                              ByVal ca As Button, ByVal filter As String, ByVal selected_items As Collection, ByVal firstcol As Integer)
+                              ByVal ca As Button, ByVal filter As String, ByVal selected_items As Collection, ByVal set_baseline As Boolean)
+        Dim m1, m2 As Boolean
+        If adm.queries.Count > 0 Then
+            Dim q As admquery = adm.queries.Item(1)
+            For i As Short = 1 To 4
+                If q(i) <> "" Then sql_parms_value(i) = adm_gen_sql_obj(db, q(i), adm, m1, m2)
+            Next
+        End If
         Dim numrows As Integer, numcols As Short, procok As Boolean, qcols As Collection = Nothing, emsg As String = ""
         Dim rows As Collection = disp_colinfo_collection(db, sql, stat, ca, numrows, numcols, procok, True, qcols, emsg)
         If Not procok Then
@@ -665,7 +674,6 @@ Module sysadmin
         For c As Integer = 1 To numcols
             colnames(c) = CType(qcols(c), aqtdbinterface.aqtcolinfo).colname
         Next
-        Dim m1, m2 As Boolean
         For Each r As Collection In rows
             Dim vals(numcols) As String
             For c As Integer = 1 To numcols
@@ -676,13 +684,17 @@ Module sysadmin
             Dim i As Integer = 0
             For Each p As admparm In adm.Parameters
                 i += 1
-                If i - 1 < firstcol Or i - 1 >= dr.Cells.Count Then Continue For
-                If i = 1 And firstcol = 0 Then
-                    dr.Cells(0).Value = selected_items IsNot Nothing AndAlso collection_contains_value(selected_items, vals(1))
+                If i - 1 >= dr.Cells.Count Then Exit For
+                Dim isbool As Boolean = dr.Cells(i - 1).ParentColumn.DataType Is GetType(Boolean)
+                If isbool And p.source = "" Then
+                    ' The select column: ticked for the items selected in the calling window.
+                    dr.Cells(i - 1).Value = selected_items IsNot Nothing AndAlso collection_contains_value(selected_items, vals(1))
                 Else
                     Dim v As String = adm_gen_sql_obj(db, p.source, adm, m1, m2, 0, Nothing, Nothing, False, False, 1, vals, colnames, numcols)
-                    If dr.Cells(i - 1).ParentColumn.DataType Is GetType(Boolean) Then dr.Cells(i - 1).Value = is_yes(v) Else dr.Cells(i - 1).Value = v
+                    If isbool Then dr.Cells(i - 1).Value = is_yes(v) Else dr.Cells(i - 1).Value = v
                 End If
+                ' The value as read, which changes are measured against.
+                If set_baseline Then dr.Cells(i - 1).Tag = dr.Cells(i - 1).Value
             Next
             dr.EndEdit()
         Next
@@ -695,7 +707,7 @@ Module sysadmin
         If adm.queries.Count = 0 Then Exit Sub
         sqlstring = adm.queries.Item(1).get_sql(db, db.db_group)
         If Not append Then xg.DataRows.Clear()
-        adm_fill_rows(db, xg, adm, sqlstring, stat, ca, filter, Nothing, 1)
+        adm_fill_rows(db, xg, adm, sqlstring, stat, ca, filter, Nothing, True)
     End Sub
 
     ''' <summary>Adds a row for each user or group the query lists, its name in the first column.</summary>
@@ -725,32 +737,55 @@ Module sysadmin
     End Sub
 
     ''' <summary>
-    ''' The GRANT and REVOKE statements for the authorities grid: each check box column whose value
-    ''' differs from what was read gives the grant (checked) or revoke skeleton of its parameter,
-    ''' filled with the row's object, the column's authority and the grantee.
+    ''' The GRANT and REVOKE statements for the authorities grid. Each row's cells become its
+    ''' parameters' values; each authority column (special type "a") whose value differs from the
+    ''' value read (gen_mode 0), or every one (1 grant all, 2 revoke all), gives the grant or revoke
+    ''' skeleton filled with &lt;auth&gt; (the column's privilege), &lt;grantopt&gt; (for "G"),
+    ''' &lt;grantee&gt;, &lt;usertype&gt;, &lt;grantor&gt; and the parameters. A grantee is the user of
+    ''' the window (user_mode) or the row's user parameter (special type "u").
     ''' </summary>
     Public Sub adm_gen_auth_fromgrid_xg(ByVal db As AQTDatabase, ByVal dbg As AQTDBGroup, ByVal xg As Xceed.Grid.GridControl, ByVal adm As admobj, ByVal gen_mode As Integer,
-                                        ByVal user_mode As Boolean, ByVal unused As String, ByVal username As String, ByVal usertype As String, ByVal grantee As String,
+                                        ByVal user_mode As Boolean, ByVal unused As String, ByVal username As String, ByVal usertype As String, ByVal grantor As String,
                                         ByVal skel_grant As String, ByVal skel_revoke As String, ByVal stat As ToolStripStatusLabel)
         adm_sql_count = 0
         Dim m1, m2 As Boolean
+        Dim cols() As String = {"", "auth", "grantopt", "grantee", "usertype", "grantor"}
         For r As Integer = 0 To xg.DataRows.Count - 1
             Dim dr As Xceed.Grid.DataRow = xg.DataRows(r)
-            For c As Integer = 1 To dr.Cells.Count - 1
-                If c + 1 > adm.Parameters.Count Then Exit For
+            Dim grantee As String = username, gtype As String = usertype
+            For c As Integer = 0 To Math.Min(dr.Cells.Count, adm.Parameters.Count) - 1
                 Dim p As admparm = adm.Parameters.Item(c + 1)
-                If xg.Columns(c).DataType IsNot GetType(Boolean) Then Continue For
-                Dim now_on As Boolean = CBool(If(dr.Cells(c).Value, False))
-                Dim was_on As Boolean = is_yes(dr.Cells(c).Tag)
-                If now_on = was_on And gen_mode = 0 Then Continue For
-                Dim skel As String = IIf(now_on, skel_grant, skel_revoke)
-                Dim vals() As String = {"", CStr(If(dr.Cells(0).Value, "")), IIf(p.Alter_SQL <> "", p.Alter_SQL, p.parmname), IIf(grantee <> "", grantee, username), usertype}
-                Dim cols() As String = {"", "object", "auth", "grantee", "usertype"}
-                adm_add_sql(adm_gen_sql_obj(db, skel, adm, m1, m2, 0, Nothing, Nothing, False, False, 1, vals, cols, 4), r + 1, c + 1)
+                p.Value = CStr(If(dr.Cells(c).Value, ""))
+                If Not user_mode And p.Special_Type = "u" Then grantee = p.Value
+                If Not user_mode And p.Special_Type = "t" Then gtype = p.Value
+            Next
+            For c As Integer = 0 To Math.Min(dr.Cells.Count, adm.Parameters.Count) - 1
+                Dim p As admparm = adm.Parameters.Item(c + 1)
+                If p.Special_Type <> "a" Then Continue For
+                Dim newv As String = adm_auth_value(dr.Cells(c).Value), oldv As String = adm_auth_value(dr.Cells(c).Tag)
+                Dim grant As Boolean
+                Select Case gen_mode
+                    Case 1 : grant = True : newv = IIf(newv = "", "Y", newv)
+                    Case 2 : grant = False
+                    Case Else
+                        If newv = oldv Then Continue For
+                        grant = newv <> ""
+                End Select
+                Dim vals() As String = {"", IIf(p.Alter_SQL <> "", p.Alter_SQL, p.parmname), IIf(grant And newv = "G", "WITH GRANT OPTION", ""), grantee, gtype, grantor}
+                Dim sql As String = adm_gen_sql_obj(db, IIf(grant, skel_grant, skel_revoke), adm, m1, m2, 0, Nothing, Nothing, False, False, 1, vals, cols, 5)
+                adm_add_sql(Trim(sql), r + 1, c + 1)
             Next
         Next
         If stat IsNot Nothing Then stat.Text = format_word("statement", adm_sql_count, True) & " generated"
     End Sub
+
+    ''' <summary>An authority cell's value: "" for none ("N" or empty), else "Y" or "G".</summary>
+    Private Function adm_auth_value(ByVal v As Object) As String
+        Dim s As String = UCase(Trim(CStr(If(v, ""))))
+        If s = "N" Or s = "FALSE" Then Return ""
+        If s = "TRUE" Then Return "Y"
+        Return s
+    End Function
 #End Region
 
 #Region "DDL"
