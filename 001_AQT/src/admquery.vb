@@ -12,9 +12,7 @@ Friend Class admquery
     Public runif As String = ""
 
     Public Sub New()
-        For i As Integer = 1 To 4
-            mvarparms(i) = ""
-        Next
+        init_array(mvarparms)
     End Sub
 
     ''' <summary>The source of the value bound to the parameter marker i (1 to 4); "" past them.</summary>
@@ -30,20 +28,12 @@ Friend Class admquery
 
     ''' <summary>
     ''' The text of the query: the user's own text for its number when there is one, unless
-    ''' system_only asks for the cfg's own; "" when the number has no query or its runif
-    ''' condition does not hold for db.
+    ''' system_only asks for the cfg's own; "" when the number has no query.
     ''' </summary>
     Public Function get_sql(ByVal db As AQTDatabase, ByVal dbg As AQTDBGroup, Optional ByVal system_only As Boolean = False) As String
         Dim text As String = ""
-        If runif <> "" AndAlso Not sysadmin.adm_showif(db, runif) Then Return ""
-        For Each q As admqueryobj In dbg.actions.admqueries
-            If q.queryno <> Query Then Continue For
-            If q.userentry Then
-                If Not system_only And q.sql <> "" Then Return q.sql
-            Else
-                text = q.sql
-            End If
-        Next
+        If Not system_only Then text = sysadmin.adm_get_query_text(dbg, Query, True)
+        If text = "" Then text = sysadmin.adm_get_query_text(dbg, Query, False)
         Return text
     End Function
 End Class
