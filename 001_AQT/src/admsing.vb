@@ -190,7 +190,7 @@ Friend Class admsing
         Return IIf(InStr(admobj.entry_field(f, j), "=") > 0, v, disp)
     End Function
 
-    ''' <summary>Puts the fields' values into the parameters.</summary>
+    ''' <summary>Puts the fields' values into the parameters, and the object's schema and name.</summary>
     Private Sub read_fields()
         For i As Integer = 1 To adm.Parameters.Count
             Dim p As admparm = adm.Parameters(i)
@@ -204,6 +204,10 @@ Friend Class admsing
                 p.Value = ctl.Text
             End If
         Next
+        ' As in the multi-object window: the schema and name parameters name the object.
+        If adm.Schema_Parmno > 0 Then adm.Schema = adm.Parameters(adm.Schema_Parmno).Value
+        If adm.Name_Parmno > 0 Then adm.Tname = adm.Parameters(adm.Name_Parmno).Value
+        If adm.Schema_Parmno > 0 Or adm.Name_Parmno > 0 Then adm.fullname = get_tabname(db, format_col_name(db, adm.Schema), format_col_name(db, adm.Tname))
     End Sub
 
     ''' <summary>
