@@ -177,42 +177,82 @@ Partial Friend Module dbaguits
         End Sub
 
         ''' <summary>
-        ''' The joins of the table that the database's foreign keys give: to its parents and from
-        ''' its children. Read once, until gotfks is cleared.
+        ''' The joins of the table: those the database's foreign keys give (to its parents and from
+        ''' its children), read until gotfks is cleared, and the user's own relationships, read
+        ''' until gotudrjoins is cleared. These are kept one a line in the connection's udr file
+        ''' as "table=...;reltable=...;cols=a,b;relcols=c,d;alias=...;where=...;desc=...".
         ''' </summary>
         Public Sub GetAllJoinsForTable()
-            If gotfks Or IsExpression Or db Is Nothing Then Exit Sub
-            gotfks = True
-            TabJoins.Clear()
-            For Each kind As String In New String() {"P", "D"}
-                getODBCForeignKeys(db, 3, Schema, tname, kind, False)
-                For Each f As fkobj In f_keys
-                    Dim tj As New QTabJoin
-                    tj.tab = Me
-                    tj.isfkjoin = True
-                    tj.join_source = "fk"
-                    tj.join_type = "Inner"
-                    If kind = "P" Then
-                        tj.rel_dbname = f.pk_dbname : tj.rel_schema = f.pk_schema : tj.rel_tname = f.pk_tabname
-                        tj.Desc = "Parent " & f.f_kname
-                    Else
-                        tj.rel_dbname = f.fk_dbname : tj.rel_schema = f.fk_schema : tj.rel_tname = f.fk_tabname
-                        tj.Desc = "Child " & f.f_kname
-                    End If
-                    For Each fc As fkcolobj In f.cols
-                        Dim jc As New QTabJoinCol
+            If IsExpression Or db Is Nothing Then Exit Sub
+            If Not gotfks Then
+                gotfks = True
+                remove_joins("fk")
+                For Each kind As String In New String() {"P", "D"}
+                    getODBCForeignKeys(db, 3, Schema, tname, kind, False)
+                    For Each f As fkobj In f_keys
+                        Dim tj As QTabJoin = new_join("fk")
+                        tj.isfkjoin = True
                         If kind = "P" Then
-                            jc.colname = fc.fk_colname : jc.rel_colname = fc.pk_colname
+                            tj.rel_dbname = f.pk_dbname : tj.rel_schema = f.pk_schema : tj.rel_tname = f.pk_tabname
+                            tj.Desc = "Parent " & f.f_kname
                         Else
-                            jc.colname = fc.pk_colname : jc.rel_colname = fc.fk_colname
+                            tj.rel_dbname = f.fk_dbname : tj.rel_schema = f.fk_schema : tj.rel_tname = f.fk_tabname
+                            tj.Desc = "Child " & f.f_kname
                         End If
-                        jc.joinop = "="
-                        tj.JoinCols.Add(jc)
+                        For Each fc As fkcolobj In f.cols
+                            If kind = "P" Then tj.add_col(fc.fk_colname, fc.pk_colname) Else tj.add_col(fc.pk_colname, fc.fk_colname)
+                        Next
                     Next
-                    TabJoins.Add(tj)
                 Next
+            End If
+            If Not gotudrjoins Then
+                gotudrjoins = True
+                remove_joins("udr")
+                If db.udr_filename = "" Then Exit Sub
+                For Each ln As String In read_file_lines(db.udr_filename)
+                    Dim v As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+                    For Each p As twovals In split_into_value_pairs(ln, ";", "=")
+                        v(p.s1) = p.s2
+                    Next
+                    If Not v.ContainsKey("table") Or Not v.ContainsKey("reltable") Then Continue For
+                    Dim mine As Boolean = same_table(v("table")), theirs As Boolean = same_table(v("reltable"))
+                    If Not mine And Not theirs Then Continue For
+                    Dim tj As QTabJoin = new_join("udr")
+                    Dim rel As String = v(If(mine, "reltable", "table"))
+                    split_tabname(db, rel, tj.rel_schema, tj.rel_tname, True, tj.rel_dbname)
+                    If v.ContainsKey("alias") Then tj.udralias = v("alias")
+                    If v.ContainsKey("where") Then tj.joinwhere = v("where")
+                    If v.ContainsKey("desc") Then tj.Desc = v("desc")
+                    Dim c1() As String = Split(If(v.ContainsKey("cols"), v("cols"), ""), ",")
+                    Dim c2() As String = Split(If(v.ContainsKey("relcols"), v("relcols"), ""), ",")
+                    For i As Integer = 0 To Math.Min(UBound(c1), UBound(c2))
+                        If mine Then tj.add_col(Trim(c1(i)), Trim(c2(i))) Else tj.add_col(Trim(c2(i)), Trim(c1(i)))
+                    Next
+                Next
+            End If
+        End Sub
+
+        Private Function new_join(ByVal source As String) As QTabJoin
+            Dim tj As New QTabJoin
+            tj.tab = Me
+            tj.join_source = source
+            TabJoins.Add(tj)
+            Return tj
+        End Function
+
+        Private Sub remove_joins(ByVal source As String)
+            For i As Integer = TabJoins.Count To 1 Step -1
+                If CType(TabJoins(i), QTabJoin).join_source = source Then TabJoins.Remove(i)
             Next
         End Sub
+
+        '--Whether a table name (schema.table or table) names this table.
+        Private Function same_table(ByVal name As String) As Boolean
+            Dim c As String = "", t As String = ""
+            split_tabname(db, name, c, t, True)
+            If StrComp(remove_delim_chars(t), tname, CompareMethod.Text) <> 0 Then Return False
+            Return c = "" Or Schema = "" Or StrComp(remove_delim_chars(c), Schema, CompareMethod.Text) = 0
+        End Function
 
         Public Overrides Function ToString() As String
             If Correl <> "" Then Return TabName & " " & Correl
@@ -274,6 +314,13 @@ Partial Friend Module dbaguits
             Next
             Return s
         End Function
+
+        Friend Sub add_col(ByVal colname As String, ByVal rel_colname As String)
+            Dim jc As New QTabJoinCol
+            jc.colname = colname
+            jc.rel_colname = rel_colname
+            JoinCols.Add(jc)
+        End Sub
 
         Public Overrides Function ToString() As String
             Return rel_tabname & " (" & get_collist(True) & ")"
