@@ -5,8 +5,9 @@ Option Explicit On
 Friend Class dbadbsnew
     Inherits System.Windows.Forms.Form
 
-    Private Sub dbadbsnew_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub dbadbsnew_VisibleChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.VisibleChanged
         Dim driver_obj As aqtdbinterface.aqtdb_Driver
+        If Not Me.Visible Then Exit Sub
         lstdrivers.Items.Clear()
         For Each driver_obj In dbenv.GetDrivers
             lstdrivers.Items.Add(driver_obj.DriverName)
