@@ -682,8 +682,7 @@ Partial Friend Module dbaguits
             Next
 
             '--conditions
-            Dim wh As String = Trim(q.Where)
-            If StrComp(Left(wh, 6), "where ", CompareMethod.Text) = 0 Then wh = Trim(Mid(wh, 7))
+            Dim wh As String = Regex.Replace(Trim(q.Where), "^where\s+", "", RegexOptions.IgnoreCase)
             read_conditions(wh, False, True)
 
             '--group by, having, order by
