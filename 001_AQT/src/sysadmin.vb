@@ -962,9 +962,10 @@ Module sysadmin
                     n += 1
                 End If
             Next
-            If ddlopt.output_type = ddl_output_type.window Then
-                ddlopt.output_type = ddl_output_type.singlefile
-                admddl_write_one(ddlopt, "", "")
+            ' A batch run has no window: the DDL goes to the options' file when one is named.
+            If ddlopt.output_type = ddl_output_type.window And ddlopt.fname <> "" Then
+                ddlopt.GetActualFileName()
+                If save_file(ddlopt.actual_filename, ddlopt.genned_ddl, ddlopt.appendmode) <> "" Then Return "Error writing " & ddlopt.actual_filename
             End If
             errmsg = "DDL generated for " & format_word("object", n, True)
             Return ""
@@ -1049,99 +1050,291 @@ Module sysadmin
     End Function
 
     ''' <summary>
-    ''' Compares one object in the two databases: the parameter values of each compared entry are
-    ''' read on both sides and each pair whose values differ is listed in the results grid and the
-    ''' report. Returns the number of differences.
+    ''' Compares one object in the two databases and adds its row to the results grid: the names in
+    ''' cells 0 and 1, then a cell for each compared item (compare_obj(1), compare_obj(2) ... up to
+    ''' Nothing): its status image, and in its Tag the detail that the compare window shows - for the
+    ''' object itself its parameters (entries split by Chr(3), fields by Chr(4): name, value 1,
+    ''' value 2, "", status), for a sub-object or related object one line per item (split by Chr(1),
+    ''' fields by Chr(2): status, differences, name 1, name 2, parameter detail; a sub-object's list
+    ''' starts with a heading line). Writes the report. Returns the number of items that differ.
     ''' </summary>
     Public Function adm_compare_xg(ByVal db() As AQTDatabase, ByVal action_number() As Short, ByVal adm() As admobj, ByVal stat As ToolStripStatusLabel, ByVal ca As Button,
-                                   ByVal objname As String, ByVal xg As Xceed.Grid.GridControl, ByVal compare_obj As Object, ByVal clear_grid As Boolean, ByVal show As Boolean,
+                                   ByVal objname As String, ByVal xg As Xceed.Grid.GridControl, ByVal compare_obj() As admobj, ByVal unused1 As Boolean, ByVal unused2 As Boolean,
                                    ByVal objcomp As aqtobjcomp, ByVal write_report As Boolean, ByVal report_file As String) As Integer
         Dim ndiff As Integer = 0
         Dim report As New System.Text.StringBuilder
-        If xg IsNot Nothing And clear_grid Then adm_setup_compare_grid(xg)
-        report.AppendLine("Compare " & objname & " " & adm(0).fullname & " in " & db(0).Name & " to " & adm(1).fullname & " in " & db(1).Name)
+        Dim vals(1) As Dictionary(Of String, String)
         For m As Integer = 0 To 1
-            adm_load_values(db(m), adm(m), stat, ca)
+            vals(m) = adm_object_values(db(m), adm(m), stat, ca)
         Next
-        Dim i As Integer = 0
-        For Each p As admparm In adm(0).Parameters
-            i += 1
-            If p.Do_Compare = "n" Or p.Do_Compare = "h" Then Continue For
-            Dim j As Integer = IIf(p.compare_to_parmno > 0, p.compare_to_parmno, i)
-            If j > adm(1).Parameters.Count Then Continue For
-            Dim p2 As admparm = adm(1).Parameters.Item(j)
-            Dim v1 As String = If(p.Value, ""), v2 As String = If(p2.Value, "")
-            Dim same As Boolean = StrComp(v1, v2, IIf(objcomp Is Nothing OrElse objcomp.ignorecase, CompareMethod.Text, CompareMethod.Binary)) = 0
-            If Not same Then ndiff += 1
-            If objcomp Is Nothing OrElse Not objcomp.report_only_diffs OrElse Not same Then
-                report.AppendLine(IIf(same, "  same  ", "  DIFF  ") & p.parmname & ": " & v1 & IIf(same, "", " <> " & v2))
-                If xg IsNot Nothing Then adm_add_compare_row(xg, objname, p.parmname, v1, v2, same)
+        report.AppendLine("Compare " & objname & " " & adm(0).fullname & " in " & db(0).Name & " to " & adm(1).fullname & " in " & db(1).Name)
+        Dim dr As Xceed.Grid.DataRow = Nothing
+        If xg IsNot Nothing Then
+            dr = xg.DataRows.AddNew()
+            dr.Cells(0).Value = adm(0).fullname
+            dr.Cells(1).Value = adm(1).fullname
+        End If
+        Dim items() As admobj = IIf(compare_obj Is Nothing, New admobj() {Nothing, adm(0), Nothing}, compare_obj)
+        Dim col As Integer = 2
+        For k As Integer = 1 To UBound(items)
+            Dim o As admobj = items(k)
+            If o Is Nothing Then Exit For
+            Dim detail As String = "", ok As Boolean = True
+            If o Is adm(0) Then
+                detail = adm_compare_parms(adm(0), vals(0), adm(1), vals(1), objcomp, ok)
+                If Not ok Then report.AppendLine("  " & Replace(Replace(adm_detail_text(detail), Chr(3), vbCrLf & "  "), Chr(4), " "))
+            Else
+                detail = adm_compare_children(db, adm, o, objcomp, stat, ca, ok, report)
             End If
+            If Not ok Then ndiff += 1
+            If dr IsNot Nothing AndAlso col < dr.Cells.Count Then
+                dr.Cells(col).Value = IIf(ok, BMnormal, BMnotok)
+                dr.Cells(col).Tag = detail
+            End If
+            col += 1
         Next
-        Dim summary As String = objname & " compared: " & format_word("difference", ndiff, True)
+        If dr IsNot Nothing Then dr.EndEdit()
+        Dim summary As String = objname & " " & adm(0).fullname & ": " & IIf(ndiff = 0, "the same", format_word("item", ndiff, True) & " different")
         report.AppendLine(summary)
-        If write_report And report_file <> "" Then save_file(report_file, report.ToString, objcomp IsNot Nothing AndAlso objcomp.fileappend)
+        If write_report And report_file <> "" And (ndiff > 0 Or objcomp Is Nothing OrElse Not objcomp.report_only_diffs) Then
+            save_file(report_file, report.ToString, True)
+        End If
         If stat IsNot Nothing Then stat.Text = summary
         Return ndiff
     End Function
 
-    Private Sub adm_setup_compare_grid(ByVal xg As Xceed.Grid.GridControl)
-        xg.DataRows.Clear()
-        xg.Columns.Clear()
-        For Each t As String In New String() {"Object", "Property", "Value 1", "Value 2", "Result"}
-            Dim c As New Xceed.Grid.Column(Replace(t, " ", ""), GetType(String))
-            c.Title = t
-            xg.Columns.Add(c)
+    ''' <summary>The parameter lines of a detail that differ, for the report.</summary>
+    Private Function adm_detail_text(ByVal detail As String) As String
+        Dim res As String = ""
+        For Each e As String In Split(detail, Chr(3))
+            If e.EndsWith(Chr(4) & "notok") Then res = concat(res, Left(e, Len(e) - 6), Chr(3))
         Next
-    End Sub
-
-    Private Sub adm_add_compare_row(ByVal xg As Xceed.Grid.GridControl, ByVal obj As String, ByVal prop As String, ByVal v1 As String, ByVal v2 As String, ByVal same As Boolean)
-        Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew()
-        dr.Cells(0).Value = obj : dr.Cells(1).Value = prop : dr.Cells(2).Value = v1 : dr.Cells(3).Value = v2
-        dr.Cells(4).Value = IIf(same, "Same", "Different")
-        dr.Cells(0).Tag = IIf(same, "ok", "notok")
-        If Not same Then dr.Cells(4).BackColor = System.Drawing.Color.Yellow
-        dr.EndEdit()
-    End Sub
+        Return res
+    End Function
 
     ''' <summary>
-    ''' Compares every object of the type in the two schemas (that the filter lets through): those on
-    ''' one side only are listed, those on both are compared with adm_compare_xg.
+    ''' The parameter values of an object (by parameter name) from the first row of its query; with
+    ''' allrows, one set for each row.
+    ''' </summary>
+    Private Function adm_object_values(ByVal db As AQTDatabase, ByVal adm As admobj, ByVal stat As ToolStripStatusLabel, ByVal ca As Button, Optional ByVal allrows As List(Of Dictionary(Of String, String)) = Nothing) As Dictionary(Of String, String)
+        Dim first As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        For Each p As admparm In adm.Parameters
+            first(p.parmname) = p.Value
+        Next
+        If adm.queries.Count = 0 Then Return first
+        Dim q As admquery = adm.queries.Item(1)
+        Dim sql As String = q.get_sql(db, db.db_group)
+        If sql = "" Then Return first
+        Dim m1, m2 As Boolean
+        For i As Short = 1 To 4
+            If q(i) <> "" Then sql_parms_value(i) = adm_gen_sql_obj(db, q(i), adm, m1, m2)
+        Next
+        Dim numrows As Integer, numcols As Short, procok As Boolean, qcols As Collection = Nothing, emsg As String = ""
+        Dim rows As Collection = disp_colinfo_collection(db, sql, stat, ca, numrows, numcols, procok, True, qcols, emsg)
+        If Not procok Then Return first
+        Dim names(numcols) As String
+        For c As Integer = 1 To numcols
+            names(c) = CType(qcols(c), aqtdbinterface.aqtcolinfo).colname
+        Next
+        Dim n As Integer = 0
+        For Each r As Collection In rows
+            n += 1
+            Dim v(numcols) As String
+            For c As Integer = 1 To numcols
+                v(c) = If(r(c), "")
+            Next
+            Dim d As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+            For Each p As admparm In adm.Parameters
+                If p.source = "" Then Continue For
+                d(p.parmname) = adm_gen_sql_obj(db, p.source, adm, m1, m2, 0, Nothing, Nothing, False, False, 1, v, names, numcols)
+                If n = 1 And allrows Is Nothing Then p.Value = d(p.parmname)
+            Next
+            If n = 1 Then
+                For Each kv As KeyValuePair(Of String, String) In d
+                    first(kv.Key) = kv.Value
+                Next
+            End If
+            If allrows Is Nothing Then Exit For
+            allrows.Add(d)
+        Next
+        Return first
+    End Function
+
+    ''' <summary>
+    ''' The parameter compare of two objects in the compare window's detail form; ok is False when a
+    ''' compared parameter differs. Parameters pair by compare_to_parmno, else by name.
+    ''' </summary>
+    Private Function adm_compare_parms(ByVal a0 As admobj, ByVal v0 As Dictionary(Of String, String), ByVal a1 As admobj, ByVal v1 As Dictionary(Of String, String),
+                                       ByVal objcomp As aqtobjcomp, ByRef ok As Boolean) As String
+        Dim res As String = ""
+        Dim i As Integer = 0
+        ok = True
+        For Each p As admparm In a0.Parameters
+            i += 1
+            If p.Do_Compare = "h" Then Continue For
+            Dim name1 As String = p.parmname
+            If p.compare_to_parmno > 0 And p.compare_to_parmno <= a1.Parameters.Count Then name1 = CType(a1.Parameters.Item(p.compare_to_parmno), admparm).parmname
+            Dim x0 As String = "", x1 As String = ""
+            v0.TryGetValue(p.parmname, x0)
+            Dim has1 As Boolean = v1.TryGetValue(name1, x1)
+            Dim status As String
+            If p.Do_Compare = "n" Or Not has1 Then
+                status = "notcomp"
+            ElseIf StrComp(If(x0, ""), If(x1, ""), IIf(objcomp Is Nothing OrElse objcomp.ignorecase, CompareMethod.Text, CompareMethod.Binary)) = 0 Then
+                status = "ok"
+            Else
+                status = "notok"
+                ok = False
+            End If
+            res = concat(res, IIf(p.Desc <> "", p.Desc, p.parmname) & Chr(4) & x0 & Chr(4) & x1 & Chr(4) & Chr(4) & status, Chr(3))
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Compares a sub-object (all the rows of its query, such as a table's columns) or a related
+    ''' object (each item its list query names, such as a table's indexes) of the two objects: items
+    ''' pair by name; each pair's parameters are compared.
+    ''' </summary>
+    Private Function adm_compare_children(ByVal db() As AQTDatabase, ByVal adm() As admobj, ByVal o As admobj, ByVal objcomp As aqtobjcomp, ByVal stat As ToolStripStatusLabel,
+                                          ByVal ca As Button, ByRef ok As Boolean, ByVal report As System.Text.StringBuilder) As String
+        ok = True
+        Dim objs(1) As admobj
+        Dim items(1) As Dictionary(Of String, Dictionary(Of String, String))
+        Dim is_sub As Boolean = False
+        For m As Integer = 0 To 1
+            items(m) = New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
+        Next
+        For Each s As admsubobj In adm(0).SubObjects
+            If s.subobj Is o And s.compare_to_subobjno > 0 And s.compare_to_subobjno <= adm(1).SubObjects.Count Then
+                is_sub = True
+                Dim subs() As admsubobj = {s, adm(1).SubObjects.Item(s.compare_to_subobjno)}
+                For m As Integer = 0 To 1
+                    objs(m) = subs(m).subobj
+                    If objs(m) Is Nothing Then Return ""
+                    Dim m1, m2 As Boolean
+                    For i As Short = 1 To 4
+                        objs(m)(i) = adm_gen_sql_obj(db(m), subs(m)(i), adm(m), m1, m2)
+                    Next
+                    adm_set_object_parms_obj(objs(m), objs(m)(1), objs(m)(2), concat(objs(m)(1), objs(m)(2), "."), "", "", "", "", "")
+                    Dim rows As New List(Of Dictionary(Of String, String))
+                    adm_object_values(db(m), objs(m), stat, ca, rows)
+                    For Each r As Dictionary(Of String, String) In rows
+                        Dim key As String = adm_item_name(objs(m), r)
+                        If Not items(m).ContainsKey(key) Then items(m).Add(key, r)
+                    Next
+                Next
+                Exit For
+            End If
+        Next
+        If Not is_sub Then
+            For Each r As admrelobj In adm(0).RelObjects
+                If r.relobj Is o And r.compare_to_relno > 0 And r.compare_to_relno <= adm(1).RelObjects.Count Then
+                    Dim rels() As admrelobj = {r, adm(1).RelObjects.Item(r.compare_to_relno)}
+                    For m As Integer = 0 To 1
+                        objs(m) = rels(m).relobj
+                        If objs(m) Is Nothing Then Return ""
+                        For Each p() As String In adm_list_related(db(m), adm(m), rels(m), stat, ca)
+                            For i As Short = 1 To 4
+                                objs(m)(i) = p(i)
+                            Next
+                            adm_set_object_parms_obj(objs(m), p(1), p(2), concat(p(1), p(2), "."), p(3), p(4), "", "", "")
+                            Dim key As String = IIf(p(2) <> "", p(2), p(1))
+                            If Not items(m).ContainsKey(key) Then items(m).Add(key, adm_object_values(db(m), objs(m), stat, ca))
+                        Next
+                    Next
+                    Exit For
+                End If
+            Next
+        End If
+        If objs(0) Is Nothing Then Return ""
+        Dim lines As New List(Of String)
+        If is_sub Then lines.Add("Status" & Chr(2) & "Differences" & Chr(2) & "Name1" & Chr(2) & "Name2" & Chr(2) & "Detail")
+        Dim keys As New List(Of String)(items(0).Keys)
+        For Each k As String In items(1).Keys
+            If Not items(0).ContainsKey(k) Then keys.Add(k)
+        Next
+        For Each k As String In keys
+            Dim status As String, detail As String = "", ndiff As Integer = 0
+            Dim in0 As Boolean = items(0).ContainsKey(k), in1 As Boolean = items(1).ContainsKey(k)
+            If in0 And in1 Then
+                Dim same As Boolean
+                detail = adm_compare_parms(objs(0), items(0)(k), objs(1), items(1)(k), objcomp, same)
+                For Each e As String In Split(detail, Chr(3))
+                    If e.EndsWith(Chr(4) & "notok") Then ndiff += 1
+                Next
+                status = IIf(same, "ok", "notok")
+            Else
+                status = "notok"
+                ndiff = 1
+                report.AppendLine("  " & objs(0).objname & " " & k & " is only in " & IIf(in0, "database 1", "database 2"))
+            End If
+            If status <> "ok" Then ok = False
+            If in0 And in1 And status <> "ok" Then report.AppendLine("  " & objs(0).objname & " " & k & ": " & Replace(Replace(adm_detail_text(detail), Chr(3), "; "), Chr(4), " "))
+            lines.Add(status & Chr(2) & IIf(ndiff > 0, format_word("difference", ndiff, True), "") & Chr(2) & IIf(in0, k, "") & Chr(2) & IIf(in1, k, "") & Chr(2) & detail)
+        Next
+        Return Join(lines.ToArray, Chr(1))
+    End Function
+
+    ''' <summary>The name of one item of a sub-object: its name parameter (special type "n"), else its first.</summary>
+    Private Function adm_item_name(ByVal o As admobj, ByVal vals As Dictionary(Of String, String)) As String
+        Dim first As String = Nothing
+        For Each p As admparm In o.Parameters
+            Dim v As String = ""
+            If Not vals.TryGetValue(p.parmname, v) Then Continue For
+            If p.Special_Type = "n" Then Return v
+            If first Is Nothing Then first = v
+        Next
+        Return If(first, "")
+    End Function
+
+    ''' <summary>
+    ''' Compares every object of the type in the two schemas (that the filter lets through), a row
+    ''' each: those on one side only get a row with the other name empty, those on both are compared
+    ''' with adm_compare_xg. A pause or abort stops after the current object.
     ''' </summary>
     Public Sub adm_compare_mult_xg(ByVal db() As AQTDatabase, ByVal action_number() As Short, ByVal adm() As admobj, ByVal xg As Xceed.Grid.GridControl, ByVal ca As Button,
-                                   ByVal stat As ToolStripStatusLabel, ByVal compare_obj As Object, ByVal objcomp As aqtobjcomp)
-        If xg IsNot Nothing Then adm_setup_compare_grid(xg)
+                                   ByVal stat As ToolStripStatusLabel, ByVal compare_obj() As admobj, ByVal objcomp As aqtobjcomp)
         Dim l1 As Collection = GetTableCollection2(db(0), objcomp.schema(0), False, False)
         Dim l2 As Collection = GetTableCollection2(db(1), objcomp.schema(1), False, False)
         Dim ndiff As Integer = 0, n As Integer = 0
         abort = False
+        pause = False
         If objcomp.do_report And Not objcomp.fileappend Then DeleteFile(objcomp.report_filename)
+        Dim names As New List(Of String)
         For Each t As String In l1
+            If matches_filter(objcomp.filt, t) Then names.Add(t)
+        Next
+        For Each t As String In l2
+            If matches_filter(objcomp.filt, t) AndAlso Not collection_contains_value(l1, t) Then names.Add(t)
+        Next
+        For Each t As String In names
             If abort Or pause Then Exit For
-            If Not matches_filter(objcomp.filt, t) Then Continue For
             n += 1
-            If Not collection_contains_value(l2, t) Then
+            Dim in1 As Boolean = collection_contains_value(l1, t), in2 As Boolean = collection_contains_value(l2, t)
+            If Not (in1 And in2) Then
                 ndiff += 1
-                If xg IsNot Nothing Then adm_add_compare_row(xg, t, "", "exists", "missing", False)
-                If objcomp.do_report Then save_file(objcomp.report_filename, t & " is not in " & db(1).Name & vbCrLf, True)
+                If xg IsNot Nothing Then
+                    Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew()
+                    dr.Cells(0).Value = IIf(in1, concat(objcomp.schema(0), t, "."), "")
+                    dr.Cells(1).Value = IIf(in2, concat(objcomp.schema(1), t, "."), "")
+                    For c As Integer = 2 To dr.Cells.Count - 1
+                        dr.Cells(c).Value = BMnotcomp
+                        dr.Cells(c).Tag = ""
+                    Next
+                    dr.EndEdit()
+                End If
+                If objcomp.do_report Then save_file(objcomp.report_filename, t & " is only in " & db(IIf(in1, 0, 1)).Name & vbCrLf, True)
                 Continue For
             End If
             For m As Integer = 0 To 1
-                adm_set_object_parms_obj(adm(m), objcomp.schema(m), t, concat(objcomp.schema(m), t, "."), "", "", "", "", "")
+                adm_set_object_parms_obj(adm(m), objcomp.schema(m), t, get_tabname(db(m), objcomp.schema(m), t), "", "", "", "", "")
+                adm(m)(1) = objcomp.schema(m) : adm(m)(2) = t : adm(m)(3) = adm(m).fullname
             Next
-            Dim saveappend As Boolean = objcomp.fileappend
-            objcomp.fileappend = True
             If adm_compare_xg(db, action_number, adm, stat, ca, t, xg, compare_obj, False, True, objcomp, objcomp.do_report, objcomp.report_filename) > 0 Then ndiff += 1
-            objcomp.fileappend = saveappend
             Application.DoEvents()
         Next
-        For Each t As String In l2
-            If matches_filter(objcomp.filt, t) AndAlso Not collection_contains_value(l1, t) Then
-                ndiff += 1
-                If xg IsNot Nothing Then adm_add_compare_row(xg, t, "", "missing", "exists", False)
-            End If
-        Next
-        If stat IsNot Nothing Then stat.Text = format_word("object", n, True) & " compared, " & format_word("difference", ndiff, True)
+        If stat IsNot Nothing Then stat.Text = format_word("object", n, True) & " compared, " & format_word("difference", ndiff, True) & IIf(pause, ". Paused", "")
     End Sub
 
     ''' <summary>"--aqt objcomp": compares the objects that the options name. Returns "" or the error.</summary>
@@ -1164,7 +1357,26 @@ Module sysadmin
                 aqtoc.db(m) = db(m)
                 aqtoc.adm(m) = adm(m)
             Next
-            adm_compare_mult_xg(db, actno, adm, Nothing, ca, stat, Nothing, aqtoc)
+            ' Sub-objects and related objects pair with those of the same name on the other side.
+            For Each s As admsubobj In adm(0).SubObjects
+                s.compare_to_subobjno = 0
+                For i As Short = 1 To CShort(adm(1).SubObjects.Count)
+                    If StrComp(s.obj_name, adm(1).SubObjects.Item(i).obj_name, CompareMethod.Text) = 0 Then s.compare_to_subobjno = i : Exit For
+                Next
+            Next
+            For Each r As admrelobj In adm(0).RelObjects
+                r.compare_to_relno = 0
+                For i As Short = 1 To CShort(adm(1).RelObjects.Count)
+                    If StrComp(r.obj_name, adm(1).RelObjects.Item(i).obj_name, CompareMethod.Text) = 0 Then r.compare_to_relno = i : Exit For
+                Next
+            Next
+            Dim items As New List(Of admobj)
+            items.Add(Nothing)
+            For Each c As compare_obj_type In adm_load_compare_options(adm, db, aqtoc.objname)
+                If c.Do_Compare Then items.Add(c.obj)
+            Next
+            items.Add(Nothing)
+            adm_compare_mult_xg(db, actno, adm, Nothing, ca, stat, items.ToArray, aqtoc)
             Return ""
         Catch ex As Exception
             Return "Processing error: " & ex.Message
