@@ -458,14 +458,14 @@ err_:
         ' to "" below returns that text too. Otherwise an error returns "".
         gen_table_create = ("Error: unable to obtain information on query columns" & vbCrLf & errmsg)
         If tabnum = 0 Then Exit Function
-        If tabinfo.Item(tabnum).cols.Count = 0 Then Exit Function
-        num = tabinfo.Item(tabnum).cols.Count
+        If tabinfo(tabnum).cols.Count = 0 Then Exit Function
+        num = tabinfo(tabnum).cols.Count
         ' Both arrays are used from index 1 to num. Index 0 stays unused.
         ReDim coltypes(num)
         ReDim colnames(num)
         gen_table_create = ""
         k = 0
-        For Each xc As column_type In tabinfo.Item(tabnum).cols
+        For Each xc As column_type In tabinfo(tabnum).cols
             k = k + 1
             typstr = convert_coltype(source_db.db_group, target_db.db_group, xc.type)
             coltypes(k) = Module1.format_col_type(typstr, xc.len_Renamed, xc.dscale)

@@ -112,7 +112,7 @@ err_renamed:
 
         ' Timer() is seconds since midnight; the difference below gives the elapsed seconds shown
         ' in the status text.
-        elap = Timer()
+        elap = DateAndTime.Timer
 
         firsthitrow = Nothing
 
@@ -209,7 +209,7 @@ err_renamed:
         If datasearch2_string <> "" Then
             ToolStripStatusLabel1.Text = ToolStripStatusLabel1.Text & " and " & datasearch2_string
         End If
-        elap = Timer() - elap
+        elap = DateAndTime.Timer - elap
         ' i counts rows processed, so after an abort it is less than the total row count. For
         ' example: "3 of 500 rows shown. Elapsed=0.42 secs".
         ToolStripStatusLabel1.Text = ToolStripStatusLabel1.Text & ". " & nhits.ToString & " of " & i.ToString & " rows shown. " & "Note: hit Shift+F5 to unhide all rows. Elapsed=" & elap.ToString("F2") & " secs"

@@ -409,7 +409,7 @@ err_:
 
 
         Next
-        elapsed_time = Timer - elapsed_time
+        elapsed_time = DateAndTime.Timer - elapsed_time
         If dbug Then mod_trace("query_show_tree", fdir, elapsed_time.ToString, "", "", "", "", "", "")
         Exit Sub
 err_:

@@ -24,10 +24,10 @@ Partial Friend Class dbatab
         ' Closing several windows within one second writes the settings only once, because the
         ' first close updates last_save_time. The disconnect and cleanup below still run every
         ' time.
-        If Timer - last_save_time < 1 Then
+        If DateAndTime.Timer - last_save_time < 1 Then
             'insternal save to disk flag to prevent frequent file writes
         Else
-            last_save_time = Timer
+            last_save_time = DateAndTime.Timer
             'save directories
             For i = 1 To savedirs.Count
                 ' Empty entries are skipped, so the stored keys can have gaps, for example dir1

@@ -31,11 +31,11 @@ Friend Class dbawheresub
         End If
         If seljoins.Count > 0 Then
             Dim jn As QTabJoin = seljoins(1)
-            Dim jc As QJoinCol
+            Dim jc As QTabJoinCol
             Dim joinrel As String = ""
             For Each jc In jn.JoinCols
                 ' Only the first join's columns are used, with the subselect side prefixed "a.".
-                joinrel = joinrel & "a." & jc.TabCol1.Colname & " = " & jc.TabCol2.Colname
+                joinrel = joinrel & "a." & jc.colname & " = " & jc.rel_colname
             Next jc
             txtsw.Text = joinrel
         End If

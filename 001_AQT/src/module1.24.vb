@@ -306,7 +306,7 @@ disp_tab_end:
         sysno = 0
         cnt = 0
         t4 = 0
-        t5 = Timer
+        t5 = DateAndTime.Timer
         ReDim colheads(1)
 
         Cursor.Current = Cursors.WaitCursor
@@ -410,7 +410,7 @@ l0:
             GoTo getcoltab_end
         End If
         dataval = ""
-        t3 = Timer
+        t3 = DateAndTime.Timer
 
         With xg
             ' Column functions run on all fields before any cell is set, so the object type lookup
@@ -462,7 +462,7 @@ l0:
         End With
 
         i += 1
-        t4 += Timer - t3
+        t4 += DateAndTime.Timer - t3
         ' Every 100 rows, pending UI events such as abort clicks are handled and the status label
         ' gets the row count.
         If i Mod 100 = 0 Then
@@ -523,7 +523,7 @@ getcoltab_end:
         End If
 
         xg.Tag = numrows
-        t2 = Timer
+        t2 = DateAndTime.Timer
         If no_grid_repaint Then
             GridSetColWidthH(xg, opt.maxwidthSys(db))
         Else
@@ -532,8 +532,8 @@ getcoltab_end:
         xg.CurrentRow = Nothing
         xg.Visible = True
 
-        t2 = Timer - t2
-        t5 = Timer - t5
+        t2 = DateAndTime.Timer - t2
+        t5 = DateAndTime.Timer - t5
         If dbug Then
             mod_trace(modname & " elap=" & t5.ToString & " addrows=" & t4.ToString & " resize=" & t2.ToString, "", "", "", "", "", "", "", "")
         End If
