@@ -1042,9 +1042,10 @@ Module sysadmin
                                           ByVal schema2 As String, ByVal db1 As String, ByVal db2 As String) As String
         Dim n1 As String = IIf(compare_one, concat(schema1, obj1, "."), schema1) & " in " & db1
         Dim n2 As String = IIf(compare_one, concat(schema2, obj2, "."), schema2) & " in " & db2
+        ' 0 no script, 1 the first side is resynced, 2 the second.
         Select Case resync
-            Case 0 : Return "Script will make " & n1 & " the same as " & n2
-            Case 1 : Return "Script will make " & n2 & " the same as " & n1
+            Case 1 : Return "Script will make " & n1 & " the same as " & n2
+            Case 2 : Return "Script will make " & n2 & " the same as " & n1
             Case Else : Return ""
         End Select
     End Function
@@ -1094,6 +1095,7 @@ Module sysadmin
             col += 1
         Next
         If dr IsNot Nothing Then dr.EndEdit()
+        If ndiff > 0 Then adm_resync(db, adm, objcomp, "redef")
         Dim summary As String = objname & " " & adm(0).fullname & ": " & IIf(ndiff = 0, "the same", format_word("item", ndiff, True) & " different")
         report.AppendLine(summary)
         If write_report And report_file <> "" And (ndiff > 0 Or objcomp Is Nothing OrElse Not objcomp.report_only_diffs) Then
@@ -1102,6 +1104,49 @@ Module sysadmin
         If stat IsNot Nothing Then stat.Text = summary
         Return ndiff
     End Function
+
+    ''' <summary>
+    ''' Adds the statements that make the object on the side the compare resyncs (schema 1 with
+    ''' resync_schema1, else schema 2) like the other side's to the resync script: "create" the
+    ''' object the other side has, "drop" the one only this side has, "redef" (drop and create
+    ''' again) one that differs. A name in the other schema is written with this side's schema.
+    ''' </summary>
+    Private Sub adm_resync(ByVal db() As AQTDatabase, ByVal adm() As admobj, ByVal objcomp As aqtobjcomp, ByVal kind As String)
+        If objcomp Is Nothing OrElse Not objcomp.gen_resync OrElse objcomp.resync_file_actual = "" Then Exit Sub
+        Dim t As Integer = IIf(objcomp.resync_schema1, 0, 1), s As Integer = 1 - t
+        If kind = "create" And Not objcomp.resync_create Then Exit Sub
+        If kind = "drop" And Not objcomp.resync_drop Then Exit Sub
+        If kind = "redef" And Not objcomp.allow_redefine Then Exit Sub
+        Dim delim As String = IIf(objcomp.resync_delim <> "", objcomp.resync_delim, ";")
+        Dim sb As New System.Text.StringBuilder
+        If Not objcomp.resync_header_written Then
+            sb.AppendLine("-- " & adm_CompareResyncDesc(False, IIf(objcomp.resync_schema1, 1, 2), "", "", objcomp.schema(0), objcomp.schema(1), db(0).Name, db(1).Name))
+            objcomp.resync_header_written = True
+        End If
+        Dim m1, m2 As Boolean
+        Try
+            If kind = "drop" Or kind = "redef" Then
+                If adm(t).DelSQL = "" Then objcomp.genned_failed += 1 : Exit Sub
+                sb.Append(adm_gen_sql_obj(db(t), adm_get_sql_obj(db(t).db_group, adm(t).DelSQL, adm(t)), adm(t), m1, m2)).Append(delim).Append(vbCrLf)
+            End If
+            If kind = "create" Or kind = "redef" Then
+                Dim ddlopt As ddl_options = IIf(objcomp.resync_ddl_opt Is Nothing, New ddl_options, objcomp.resync_ddl_opt)
+                ddlopt.delim = delim
+                Dim ddl As String = adm_unreplace_ctl_chars(adm_gen_ddl_obj(db(s), db(s).db_group, adm(s).objname, 0, adm(s), "dbs", ddlopt, False, False, adm(s).Schema, adm(s).Tname, "", "", Nothing, Nothing, True, 0, "", db(t)))
+                If adm(s).Schema <> "" And adm(t).Schema <> "" And Not objcomp.ignore_schema_names Then ddl = Replace(ddl, adm(s).Schema & ".", adm(t).Schema & ".", 1, -1, CompareMethod.Text)
+                If Trim(ddl) = "" Then objcomp.genned_failed += 1 : Exit Sub
+                sb.Append(ddl)
+            End If
+            Select Case kind
+                Case "create" : objcomp.genned_created += 1
+                Case "drop" : objcomp.genned_drops += 1
+                Case Else : objcomp.genned_redefs += 1
+            End Select
+            save_file(objcomp.resync_file_actual, sb.ToString, True)
+        Catch ex As Exception
+            objcomp.genned_failed += 1
+        End Try
+    End Sub
 
     ''' <summary>The parameter lines of a detail that differ, for the report.</summary>
     Private Function adm_detail_text(ByVal detail As String) As String
@@ -1325,6 +1370,12 @@ Module sysadmin
                     dr.EndEdit()
                 End If
                 If objcomp.do_report Then save_file(objcomp.report_filename, t & " is only in " & db(IIf(in1, 0, 1)).Name & vbCrLf, True)
+                ' Present on the side resynced only: dropped; on the other side only: created.
+                Dim m As Integer = IIf(in1, 0, 1)
+                adm_set_object_parms_obj(adm(m), objcomp.schema(m), t, get_tabname(db(m), objcomp.schema(m), t), "", "", "", "", "")
+                adm_set_object_parms_obj(adm(1 - m), objcomp.schema(1 - m), t, get_tabname(db(1 - m), objcomp.schema(1 - m), t), "", "", "", "", "")
+                adm_object_values(db(m), adm(m), stat, ca)
+                adm_resync(db, adm, objcomp, IIf(m = IIf(objcomp.resync_schema1, 0, 1), "drop", "create"))
                 Continue For
             End If
             For m As Integer = 0 To 1
@@ -1376,6 +1427,10 @@ Module sysadmin
                 If c.Do_Compare Then items.Add(c.obj)
             Next
             items.Add(Nothing)
+            If aqtoc.gen_resync Then
+                aqtoc.resync_file_actual = aqtoc.resync_file
+                DeleteFile(aqtoc.resync_file)
+            End If
             adm_compare_mult_xg(db, actno, adm, Nothing, ca, stat, items.ToArray, aqtoc)
             Return ""
         Catch ex As Exception
