@@ -105,7 +105,7 @@ Module ModComp
             numeric_compare = 1
             twopass_delay = 5
             xl_rpt_filename = dir & "datacomp" & tn & ".xlsx"
-            xl_rpt_file_format = "xlsx"
+            xl_rpt_file_format = "2010"
             xl_rpt_sheetname = "Compare"
             doing_mult_compare = for_mult
         End Sub
