@@ -410,8 +410,9 @@ Module ModComp
                     diffs.AppendLine(state & vbTab & datacomp_row_text(row0) & vbTab & datacomp_row_text(row1))
                 End If
 
-                If xg0 IsNot Nothing Then datacomp_add_grid_row(xg0, row0, state, diffcols, True, stmts)
-                If xg1 IsNot Nothing Then datacomp_add_grid_row(xg1, row1, state, diffcols, False, Nothing)
+                ' With showdiff the rows that are the same are hidden (Show All shows them).
+                If xg0 IsNot Nothing Then datacomp_add_grid_row(xg0, row0, state, diffcols, True, stmts).Visible = Not (o.showdiff And state = "ok")
+                If xg1 IsNot Nothing Then datacomp_add_grid_row(xg1, row1, state, diffcols, False, Nothing).Visible = Not (o.showdiff And state = "ok")
                 If xl(0) IsNot Nothing AndAlso xl(0) IsNot xg0 AndAlso (state <> "ok" Or Not o.xl_rpt_onlydiff) Then
                     datacomp_add_grid_row(xl(0), row0, state, diffcols, True, stmts)
                     datacomp_add_grid_row(xl(1), row1, state, diffcols, False, Nothing)
@@ -731,7 +732,7 @@ Module ModComp
         Next
     End Sub
 
-    Private Sub datacomp_add_grid_row(ByVal xg As Xceed.Grid.GridControl, ByVal row As Collection, ByVal state As String, ByVal diffcols As List(Of Integer), ByVal first As Boolean, ByVal stmts As Collection)
+    Private Function datacomp_add_grid_row(ByVal xg As Xceed.Grid.GridControl, ByVal row As Collection, ByVal state As String, ByVal diffcols As List(Of Integer), ByVal first As Boolean, ByVal stmts As Collection) As Xceed.Grid.DataRow
         Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew()
         Dim off As Integer = IIf(first, 1, 0)
         If first Then
@@ -761,7 +762,8 @@ Module ModComp
             End If
         Next
         dr.EndEdit()
-    End Sub
+        Return dr
+    End Function
 
     ''' <summary>
     ''' Compares each table of the list (each selected grid row's table, or with no list every table of
