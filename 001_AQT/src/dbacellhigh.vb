@@ -1,6 +1,7 @@
 ''' <summary>
-''' The cell highlights of a data window (f): rules of a column (or all), a comparison, a value and a
-''' colour. OK hands them to f (SetCellHigh) and applies them (ApplyCellHigh, GridHighlightCells).
+''' The cell highlights of a data window (f): rules (CellHighlight) of a column (or any), a
+''' comparison (=, <>, <, <=, >, >=, contains, starts with, is null), a value and a colour. OK hands
+''' them to f (SetCellHigh) and applies them (ApplyCellHigh, GridHighlightCells).
 ''' </summary>
 Partial Friend Class dbacellhigh
 
@@ -40,10 +41,16 @@ Partial Friend Class dbacellhigh
     Private Sub show_rules()
         lstrules.Items.Clear()
         For Each r As CellHighlight In rules
-            lstrules.Items.Add(r.ToString)
+            lstrules.Items.Add(rule_text(r))
         Next
         btnremove.Enabled = rules.Count > 0
     End Sub
+
+    Private Function rule_text(ByVal r As CellHighlight) As String
+        Dim t As String = IIf(r.colname = "", "any column", r.colname) & " " & r.op
+        If r.op <> "is null" Then t = t & " " & r.value
+        Return t & " (" & r.backcolor.Name & ")"
+    End Function
 
     Private Sub cmbop_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbop.SelectedIndexChanged
         txtval.Enabled = (cmbop.Text <> "is null")
@@ -83,45 +90,4 @@ Partial Friend Class dbacellhigh
     Private Sub comcan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comcan.Click
         Me.Close()
     End Sub
-End Class
-
-''' <summary>
-''' One cell highlight rule of a data window (the items of dbadata.cellhighlights): the cells of
-''' column colname (any column when empty) whose value passes op against value get backcolor.
-''' </summary>
-Friend Class CellHighlight
-    Public colname As String = ""
-    Public op As String = "="
-    Public value As String = ""
-    Public backcolor As Color = Color.Yellow
-
-    '--Numbers compare as numbers, other values as text (ignoring case).
-    Public Function Matches(ByVal v As Object) As Boolean
-        If op = "is null" Then Return v Is Nothing OrElse IsDBNull(v)
-        If v Is Nothing OrElse IsDBNull(v) Then Return False
-        Dim s As String = v.ToString
-        Dim c As Integer
-        If IsNumeric(s) And IsNumeric(value) Then
-            c = Val(s).CompareTo(Val(value))
-        Else
-            c = String.Compare(s, value, True)
-        End If
-        Select Case op
-            Case "=" : Return c = 0
-            Case "<>" : Return c <> 0
-            Case "<" : Return c < 0
-            Case "<=" : Return c <= 0
-            Case ">" : Return c > 0
-            Case ">=" : Return c >= 0
-            Case "contains" : Return s.IndexOf(value, StringComparison.OrdinalIgnoreCase) >= 0
-            Case "starts with" : Return s.StartsWith(value, StringComparison.OrdinalIgnoreCase)
-        End Select
-        Return False
-    End Function
-
-    Public Overrides Function ToString() As String
-        Dim t As String = IIf(colname = "", "any column", colname) & " " & op
-        If op <> "is null" Then t = t & " " & value
-        Return t & " (" & backcolor.Name & ")"
-    End Function
 End Class
