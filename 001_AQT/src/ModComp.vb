@@ -793,8 +793,11 @@ Module ModComp
             If reset_required Or Not retain Then msg = mult.InitializeReport(base)
             If msg <> "" Then Return msg
             ' One script file for every table is emptied once, then each table appends to it.
-            Dim first_single As Boolean = base.IsSingleScriptFile
-            If reset_required And first_single And base.gen_sql_flag <> 0 Then DeleteFile(base.gen_filename(0))
+            If reset_required And base.IsSingleScriptFile And base.gen_sql_flag <> 0 Then
+                For i As Integer = 0 To 3
+                    DeleteFile(base.gen_filename(i))
+                Next
+            End If
             abort = False : pause = False
             If abortbutton IsNot Nothing Then abortbutton.Enabled = True
             For Each ol As AQTMultObjects.objlist In coll
