@@ -594,7 +594,7 @@ Module sysadmin
                     frm.setvars(db, actno, parms, f, obtype, rightgrid)
                 Case "mult", "index", "pk", "fk"
                     Dim frm As New admmult
-                    frm.setvars(db, actno, parms, obtype, auth_mode, Nothing, "", "False", "False", selected_item, rightgrid)
+                    frm.setvars(db, actno, parms, obtype, auth_mode, Nothing, If(f Is Nothing, "", f.txtfilter.Text), "False", "False", selected_item, rightgrid)
                     frm.Show()
                 Case "comp"
                     Dim frm As New admcompare
@@ -802,7 +802,7 @@ Module sysadmin
         adm_set_object_parms_obj(adm, v1, v2, IIf(v1 <> "", v1 & "." & v2, v2), v3, v4, "", "", "")
         adm_load_values(db, adm, stat, ca)
         Dim res As New System.Text.StringBuilder
-        Dim delim As String = IIf(ddlopt Is Nothing, ";", ddlopt.delim)
+        Dim delim As String = If(ddlopt Is Nothing, ";", ddlopt.delim)
         If gen_comments Then res.Append("-- " & cname & " " & adm.fullname & vbCrLf)
         Dim m1, m2 As Boolean
         If gen_main Then
