@@ -7,16 +7,17 @@ Partial Friend Class dbacellhigh
 
     Public f As dbadata
     Private rules As Collection
+    Private hicolor As Color = Color.Yellow
 
     Private Const ALLCOLS As String = "(any column)"
 
     Public Sub New()
         InitializeComponent()
+        cmbop.SelectedIndex = 0
     End Sub
 
     Private Sub dbacellhigh_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         initialise_form(Me, False)
-        cmbop.SelectedIndex = 0
     End Sub
 
     '--Filled from f at each showing: the default instance is shown again and again.
@@ -35,6 +36,7 @@ Partial Friend Class dbacellhigh
             Next
         End If
         chkonlyshow.Checked = f.cellhighlight_onlyshow
+        btncolor.BackColor = hicolor
         show_rules()
     End Sub
 
@@ -57,8 +59,9 @@ Partial Friend Class dbacellhigh
     End Sub
 
     Private Sub btncolor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btncolor.Click
-        dlgcolor.Color = btncolor.BackColor
-        If dlgcolor.ShowDialog(Me) = DialogResult.OK Then btncolor.BackColor = dlgcolor.Color
+        dlgcolor.Color = hicolor
+        If dlgcolor.ShowDialog(Me) = DialogResult.OK Then hicolor = dlgcolor.Color
+        btncolor.BackColor = hicolor
     End Sub
 
     Private Sub btnadd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnadd.Click
@@ -66,7 +69,7 @@ Partial Friend Class dbacellhigh
         If cmbcol.Text <> ALLCOLS Then r.colname = cmbcol.Text
         r.op = cmbop.Text
         If txtval.Enabled Then r.value = txtval.Text
-        r.backcolor = btncolor.BackColor
+        r.backcolor = hicolor
         rules.Add(r)
         show_rules()
     End Sub

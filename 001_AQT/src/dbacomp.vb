@@ -10,13 +10,13 @@ Partial Friend Class dbacomp
 
     Public Sub New()
         InitializeComponent()
+        For Each h As String In New String() {"Column", "Type", "Length", "Scale", "Nulls", "Column", "Type", "Length", "Scale", "Nulls", "Difference"}
+            lvcomp.Columns.Add(h, IIf(h = "Column" Or h = "Difference", 130, 70))
+        Next
     End Sub
 
     Private Sub dbacomp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         initialise_form(Me, False)
-        For Each h As String In New String() {"Column", "Type", "Length", "Scale", "Nulls", "Column", "Type", "Length", "Scale", "Nulls", "Difference"}
-            lvcomp.Columns.Add(h, IIf(h = "Column" Or h = "Difference", 130, 70))
-        Next
     End Sub
 
     '--Compared at each showing: the default instance is shown again and again.

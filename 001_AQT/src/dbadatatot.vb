@@ -9,14 +9,14 @@ Partial Friend Class dbadatatot
 
     Public Sub New()
         InitializeComponent()
-    End Sub
-
-    Private Sub dbadatatot_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        initialise_form(Me, False)
         For Each s As Xceed.Grid.StatFunction In [Enum].GetValues(GetType(Xceed.Grid.StatFunction))
             If s <> Xceed.Grid.StatFunction.None Then cmbstat.Items.Add(s.ToString)
         Next
         cmbstat.SelectedIndex = 0
+    End Sub
+
+    Private Sub dbadatatot_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        initialise_form(Me, False)
     End Sub
 
     '--Filled from f at each showing: the default instance is shown again and again.
