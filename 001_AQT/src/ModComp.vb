@@ -699,9 +699,30 @@ Module ModComp
     End Function
 
     Private Sub datacomp_add_stmt(ByVal stmts As Collection, ByVal sep As Collection, ByVal s As String)
+        If datacomp_options.gen72 Then s = datacomp_wrap72(s)
         stmts.Add(s)
         sep.Add(s)
     End Sub
+
+    ''' <summary>
+    ''' A statement in lines of at most 72 characters, broken at spaces outside string literals (a
+    ''' longer literal stays whole).
+    ''' </summary>
+    Private Function datacomp_wrap72(ByVal s As String) As String
+        Dim res As New System.Text.StringBuilder
+        Dim start As Integer = 0, lastspace As Integer = -1
+        Dim inq As Boolean = False
+        For i As Integer = 0 To s.Length - 1
+            If s(i) = "'"c Then inq = Not inq
+            If s(i) = " "c And Not inq Then lastspace = i
+            If i - start >= 72 And lastspace > start Then
+                res.Append(s, start, lastspace - start).Append(vbCrLf)
+                start = lastspace + 1
+                lastspace = -1
+            End If
+        Next
+        Return res.Append(s.Substring(start)).ToString
+    End Function
 
     Private Sub datacomp_write_script(ByVal fname As String, ByVal stmts As Collection, ByVal semi As String, ByVal append As Boolean)
         Dim sb As New System.Text.StringBuilder
