@@ -54,7 +54,7 @@ Partial Friend Class dbaguitab
                 AddHandler chk.CheckedChanged, AddressOf col_CheckedChanged
                 Dim lbl As New Label
                 lbl.Location = New Point(20, y)
-                lbl.Size = New Size(Math.Max(Panel1.ClientSize.Width - 20, 40), ROWH)
+                lbl.Height = ROWH
                 lbl.AutoEllipsis = True
                 lbl.TextAlign = ContentAlignment.MiddleLeft
                 lbl.Tag = tc
@@ -67,7 +67,8 @@ Partial Friend Class dbaguitab
                 Panel2.Controls.Add(lbl)
                 y += ROWH
             Next
-            Panel2.Size = New Size(Math.Max(Panel1.ClientSize.Width, 60), Math.Max(y, 1))
+            Panel2.Height = Math.Max(y, 1)
+            fit_width()
         End If
         For Each c As Control In Panel2.Controls
             Dim tc As QTabCol = CType(c.Tag, QTabCol)
@@ -80,6 +81,14 @@ Partial Friend Class dbaguitab
         Next
         Panel2.ResumeLayout()
         loading = False
+    End Sub
+
+    '--The column labels as wide as the box.
+    Private Sub fit_width()
+        For Each c As Control In Panel2.Controls
+            If TypeOf c Is Label Then c.Width = Math.Max(Panel1.ClientSize.Width - 20, 40)
+        Next
+        Panel2.Width = Math.Max(Panel1.ClientSize.Width, 60)
     End Sub
 
     Private Sub col_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -173,11 +182,8 @@ Partial Friend Class dbaguitab
     End Sub
 
     Private Sub dbaguitab_Move(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Move, Me.Resize
+        fit_width()
         If f Is Nothing Or gui_setting_up Then Exit Sub
-        For Each c As Control In Panel2.Controls
-            If TypeOf c Is Label Then c.Width = Math.Max(Panel1.ClientSize.Width - 20, 40)
-        Next
-        Panel2.Width = Math.Max(Panel1.ClientSize.Width, 60)
         f.SetCanvasSize()
         f.do_repaint()
     End Sub
