@@ -13,11 +13,8 @@ Partial Module ModGrid
         GridFooting
     End Enum
 
-    ''' <summary>The grid of an object tab, with its tree, kept by the explorer windows.</summary>
+    ''' <summary>A grid of an explorer window (declared by the explorer code, which holds no member of it).</summary>
     Public Class aqtgrid
-        Public xg As GridControl
-        Public name As String = ""
-        Public tag As Object
     End Class
 
     ''' <summary>A row selector that shows the row's number (its place among the data rows, from 1).</summary>
