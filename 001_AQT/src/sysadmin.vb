@@ -75,7 +75,6 @@ Module sysadmin
                 acts.admqueries.Clear()
                 acts.admddls.Clear()
                 acts.has_monitor = False
-                acts.default_cfg = InStr(LCase(file_name(fname)), "default") > 0
             End If
             acts.loaded_cfg = True
             If fname = "" OrElse Not fileexists(fname, False) Then Exit Sub
