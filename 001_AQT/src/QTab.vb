@@ -336,6 +336,31 @@ Partial Friend Module dbaguits
         Public joinop As String = "="
     End Class
 
+    ''' <summary>
+    ''' Remember Join: the join is added to the connection's udr file as a user defined
+    ''' relationship, which GetAllJoinsForTable offers for every query; its tables read their
+    ''' joins again.
+    ''' </summary>
+    Public Sub sql_save_join(ByVal db As AQTDatabase, ByVal j As QJoin)
+        If j Is Nothing OrElse j.Table1 Is Nothing OrElse j.Table2 Is Nothing Then Exit Sub
+        If db Is Nothing OrElse db.udr_filename = "" OrElse j.Table1.IsExpression OrElse j.Table2.IsExpression Then Exit Sub
+        Dim c1 As String = "", c2 As String = ""
+        For Each jc As QJoinCol In j.JoinCols
+            c1 = concat(c1, If(jc.TabCol1 Is Nothing, jc.Func1, jc.TabCol1.Colname), ",")
+            c2 = concat(c2, If(jc.TabCol2 Is Nothing, jc.Func2, jc.TabCol2.Colname), ",")
+        Next
+        Dim ln As String = "table=" & j.Table1.TabName & ";reltable=" & j.Table2.TabName & ";cols=" & c1 & ";relcols=" & c2
+        If j.Table2.correl_given Then ln &= ";alias=" & j.Table2.Correl
+        Dim emsg As String = save_file(db.udr_filename, ln, True, False)
+        If emsg <> "" Then
+            MsgBox(emsg, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        j.Table1.gotudrjoins = False
+        j.Table2.gotudrjoins = False
+        MsgBox("The join has been remembered in " & db.udr_filename, MsgBoxStyle.Information)
+    End Sub
+
     '--A name without the quotes or brackets round it.
     Friend Function remove_delim_chars(ByVal s As String) As String
         s = Trim(s)

@@ -386,8 +386,9 @@ Partial Friend Module dbaguits
             Return s
         End Function
 
-        ''' <summary>The statement's SQL, each line after indent.</summary>
+        ''' <summary>The statement's SQL, each line after indent; "" while it has no table and no column.</summary>
         Public Function GenSQL(ByVal db As AQTDatabase, ByVal indent As String) As String
+            If QTabs.Count = 0 And QCols.Count = 0 Then Return ""
             Dim k As QOptions = Qopt
             Dim nl As String = vbCrLf & indent
             Dim kb As String = IIf(k.keyb <> 0, nl, " ")
