@@ -235,7 +235,7 @@ Module sysadmin
     Public Sub get_actions_for_obj(ByVal db As AQTDatabase, ByVal objtype As String, ByRef acts As Collection)
         If acts Is Nothing Then acts = New Collection
         For Each a As admactionobj In db.db_group.actions.admactions
-            If a.title <> "" AndAlso adm_action_has_type(a, objtype) AndAlso adm_showif(db, a.ShowIf) Then acts.Add(a)
+            If a.title <> "" AndAlso adm_action_has_type(a, objtype) AndAlso (a.ShowIf = "" OrElse adm_showif(db, a.ShowIf)) Then acts.Add(a)
         Next
     End Sub
 
@@ -251,7 +251,7 @@ Module sysadmin
     Public Function get_actions_ddl_all(ByVal db As AQTDatabase) As Collection
         Dim acts As New Collection
         For Each a As admactionobj In db.db_group.actions.admactions
-            If a.title <> "" And a.menu_group = "ddl_all" And adm_showif(db, a.ShowIf) Then acts.Add(a)
+            If a.title <> "" And a.menu_group = "ddl_all" AndAlso (a.ShowIf = "" OrElse adm_showif(db, a.ShowIf)) Then acts.Add(a)
         Next
         Return acts
     End Function
@@ -428,15 +428,16 @@ Module sysadmin
     End Function
 
     ''' <summary>
-    ''' True when a ShowIf condition holds for the database. Empty holds; "!" negates; "Vn" holds
-    ''' from major version n on; eq/ne/gt/ge/lt/le(a,b) and in(a,b,c...) compare their arguments
+    ''' True when a ShowIf condition holds for the database. An empty one does not: callers show
+    ''' what has none without asking, and an unset condition (such as oradbms) holds nowhere. "!"
+    ''' negates; "Vn" holds from major version n on; eq/ne/gt/ge/lt/le(a,b) and in(a,b,c...) compare their arguments
     ''' after &lt;name&gt; substitution (parameters of adm, and version, dbms, user, type of the
     ''' database); "a|b" holds when either does; any other word holds when the DBMS name or the
     ''' database type contains it.
     ''' </summary>
     Public Function adm_showif(ByVal db As AQTDatabase, ByVal cond As String, Optional ByVal adm As admobj = Nothing) As Boolean
         cond = Trim(cond)
-        If cond = "" Then Return True
+        If cond = "" Then Return False
         If db Is Nothing Then Return False
         If InStr(cond, "|") > 0 And InStr(cond, "(") = 0 Then
             For Each c As String In Split(cond, "|")
@@ -633,7 +634,7 @@ Module sysadmin
             Dim col As New Xceed.Grid.Column("p" & i, t)
             col.Title = IIf(p.Desc <> "", p.Desc, p.parmname)
             col.Tag = p
-            col.Visible = showall Or adm_showif(db, p.showif, adm)
+            col.Visible = showall OrElse p.showif = "" OrElse adm_showif(db, p.showif, adm)
             col.ReadOnly = Not editable Or (i > 1 And p.ReadOnly_Renamed)
             xg.Columns.Add(col)
         Next
