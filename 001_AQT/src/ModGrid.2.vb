@@ -166,7 +166,7 @@ Partial Module ModGrid
 
     ''' <summary>Numbers the data rows in their row selectors.</summary>
     Public Sub Grid_Add_Numbers(ByVal xg As GridControl)
-        xg.DataRowTemplate = New DataRow(New NumberedRowSelector())
+        xg.DataRowTemplate.RowSelector = New NumberedRowSelector()
         xg.RowSelectorPane.Visible = True
         SetRowSelectorWidth(xg)
     End Sub

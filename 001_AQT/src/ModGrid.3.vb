@@ -135,7 +135,7 @@ Partial Module ModGrid
     End Function
 
     ''' <summary>Adds the rows of grid_export's text to the grid. With header the first row names the
-    ''' columns, made as text columns when the grid has none. With dbg, a row's Tag gives its icon.</summary>
+    ''' columns, made as text columns (with their headers) when the grid has none. With dbg, a row's Tag gives its icon.</summary>
     Public Sub grid_import(ByVal xg As GridControl, ByVal dbg As AQTDBGroup, ByVal text As String, ByVal coldelim As String, ByVal rowdelim As String, ByVal header As Boolean)
         Try
             Dim lines() As String = Split(text, rowdelim)
@@ -147,6 +147,7 @@ Partial Module ModGrid
                     For k As Integer = 1 To names.Length - 1
                         xg.Columns.Add(New Column(names(k), GetType(String)))
                     Next
+                    grid_add_column_manager_row(xg)
                 End If
             End If
             Dim types() As String = Nothing

@@ -12,7 +12,7 @@ Partial Module ModGrid
 
     ''' <summary>
     ''' The grid's layout as text: each column's title, width, place, visibility, fixing, format,
-    ''' alignment and sorting, the grouping, the totals and filter rows, the font, and the
+    ''' alignment and sorting, the grouping, the totals and filter rows, the caption, the font, and the
     ''' window's own settings handed in (group calculations, style sheet, group-by box, row
     ''' selectors, fixed row height, cell highlights).
     ''' </summary>
@@ -49,11 +49,24 @@ Partial Module ModGrid
                               "back", ColorTranslator.ToHtml(h.backcolor), "fore", ColorTranslator.ToHtml(h.forecolor))
                 Next
             End If
+            Dim cap As TextRow = grid_get_caption_row(xg)
+            If cap IsNot Nothing Then
+                set_attrs(root.AppendChild(doc.CreateElement("caption")), "text", cap.Text, "font", New FontConverter().ConvertToInvariantString(cap.Font), _
+                          "fore", ColorTranslator.ToHtml(cap.ForeColor), "back", ColorTranslator.ToHtml(cap.BackColor), "align", cap.HorizontalAlignment.ToString)
+            End If
             Return LAYOUT_MARKER & vbCrLf & doc.OuterXml
         Catch ex As Exception
             err_msg_simple("grid_save_state_net", ex.Message, "")
             Return ""
         End Try
+    End Function
+
+    ' The caption row that the format window puts at the top of the grid, or Nothing.
+    Private Function grid_get_caption_row(ByVal xg As GridControl) As TextRow
+        For Each r As Row In xg.FixedHeaderRows
+            If TypeOf r Is TextRow AndAlso r.AccessibleName = GridHeaderFooterRows.GridHeading.ToString Then Return CType(r, TextRow)
+        Next
+        Return Nothing
     End Function
 
     ' Sets attributes from name, value pairs.
@@ -152,6 +165,21 @@ Partial Module ModGrid
                 h.forecolor = ColorTranslator.FromHtml(e.GetAttribute("fore"))
                 cellhighlights.Add(h)
             Next
+            Dim ce As XmlElement = CType(root.SelectSingleNode("caption"), XmlElement)
+            If ce IsNot Nothing Then
+                Dim cap As TextRow = grid_get_caption_row(xg)
+                If cap Is Nothing Then
+                    cap = New TextRow()
+                    cap.AccessibleName = GridHeaderFooterRows.GridHeading.ToString
+                    cap.CanBeCurrent = False
+                    xg.FixedHeaderRows.Insert(0, cap)
+                End If
+                cap.Text = ce.GetAttribute("text")
+                cap.Font = CType(New FontConverter().ConvertFromInvariantString(ce.GetAttribute("font")), Font)
+                cap.ForeColor = ColorTranslator.FromHtml(ce.GetAttribute("fore"))
+                cap.BackColor = ColorTranslator.FromHtml(ce.GetAttribute("back"))
+                cap.HorizontalAlignment = CType([Enum].Parse(GetType(HorizontalAlignment), ce.GetAttribute("align")), HorizontalAlignment)
+            End If
         Catch ex As Exception
             err_msg_simple("grid_set_state_net", ex.Message, "")
         End Try

@@ -7,10 +7,9 @@ Imports Xceed.Grid
 ''' </summary>
 Partial Module ModGrid
 
-    ''' <summary>The heading and footing rows that a grid may carry, named in a row's AccessibleName.</summary>
+    ''' <summary>The heading row (caption) that a grid may carry, named in a row's AccessibleName.</summary>
     Public Enum GridHeaderFooterRows
         GridHeading
-        GridFooting
     End Enum
 
     ''' <summary>A grid of an explorer window (declared by the explorer code, which holds no member of it).</summary>
