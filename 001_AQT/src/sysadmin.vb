@@ -428,16 +428,15 @@ Module sysadmin
     End Function
 
     ''' <summary>
-    ''' True when a ShowIf condition holds for the database. An empty one does not: callers show
-    ''' what has none without asking, and an unset condition (such as oradbms) holds nowhere. "!"
-    ''' negates; "Vn" holds from major version n on; eq/ne/gt/ge/lt/le(a,b) and in(a,b,c...) compare their arguments
+    ''' True when a ShowIf condition holds for the database. Empty holds; "!" negates; "Vn" holds
+    ''' from major version n on; eq/ne/gt/ge/lt/le(a,b) and in(a,b,c...) compare their arguments
     ''' after &lt;name&gt; substitution (parameters of adm, and version, dbms, user, type of the
     ''' database); "a|b" holds when either does; any other word holds when the DBMS name or the
     ''' database type contains it.
     ''' </summary>
     Public Function adm_showif(ByVal db As AQTDatabase, ByVal cond As String, Optional ByVal adm As admobj = Nothing) As Boolean
         cond = Trim(cond)
-        If cond = "" Then Return False
+        If cond = "" Then Return True
         If db Is Nothing Then Return False
         If InStr(cond, "|") > 0 And InStr(cond, "(") = 0 Then
             For Each c As String In Split(cond, "|")
