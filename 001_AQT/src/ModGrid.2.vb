@@ -344,7 +344,7 @@ Partial Module ModGrid
     ''' <summary>False, after a message, when no row is ticked.</summary>
     Public Function GridCheckSelected(ByVal xg As GridControl) As Boolean
         If GridNumSelected(xg) > 0 Then Return True
-        MsgBox("No rows are selected. Tick the rows to process first.", MsgBoxStyle.Exclamation)
+        MsgBox("No tables selected")
         Return False
     End Function
 

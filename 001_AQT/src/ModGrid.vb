@@ -51,7 +51,6 @@ Partial Module ModGrid
         Try
             xg.Visible = visible
             xg.SingleClickEdit = singleclickedit
-            xg.SelectionMode = SelectionMode.MultiExtended
             If stylesheet <> "" Then GridApplyStyle(xg, stylesheet, "simple")
         Catch ex As Exception
             err_msg_simple("grid_setup_xg", ex.Message, "")
