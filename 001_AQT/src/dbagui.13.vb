@@ -36,7 +36,6 @@ Partial Friend Class dbagui
             QBall = New aqtQBall
             QBall.AddQB(QB)
             QBAll_current = 1
-            comb2 = New Xceed.Editors.WinComboBox   ' the join type editor that build_grids fills
             build_grids()
             initialize_window()
         End If

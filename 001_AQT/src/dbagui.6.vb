@@ -331,7 +331,7 @@ err_:
             .Trimming = StringTrimming.EllipsisCharacter
         End With
 
-        combex = New WinComboBox
+        comb2 = New WinComboBox
         comb2.Width = 100
         comb2.AllowFreeText = False
         With xgjoin_drt
