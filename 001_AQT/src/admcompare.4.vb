@@ -310,7 +310,7 @@ err_exit:
 
     End Sub
 
-    Private Sub admcompare_FormClosing(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub admcompare_FormClosing(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         Try
@@ -329,12 +329,12 @@ err_exit:
         End Try
     End Sub
 
-    Private Sub admcompare_Resize(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub admcompare_Resize(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Resize
 
     End Sub
 
 
-    Private Sub admcompare_FormClosed(ByVal eventSender As Object, ByVal eventArgs As FormClosedEventArgs)
+    Private Sub admcompare_FormClosed(ByVal eventSender As Object, ByVal eventArgs As FormClosedEventArgs) Handles MyBase.FormClosed
         Try
             Call set_options(New aqtobjcomp)
 

@@ -512,7 +512,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("comwnew_click", Err.Description, CStr(QB.QTabs.Count))
     End Sub
-    Private Sub dbagui_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub dbagui_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         Dim dochanged As Boolean
         On Error GoTo err_handler
         Dim t As String = ""
@@ -545,7 +545,7 @@ err_handler:
 err_handler:
         Call err_msg_simple("guiact", Err.Description, "")
     End Sub
-    Private Sub dbagui_Deactivate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub dbagui_Deactivate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Deactivate
         ' These are the same 2 and 7 arguments used by window_setpos_simple in Load, so the
         ' position saved here is the one read back.
         window_savepos_simple(Me, 2, 7, False, 0, 0)

@@ -486,7 +486,7 @@ err_:
         err_msg_simple("build_headers", Err.Description, "")
     End Sub
 
-    Private Sub dbagui_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub dbagui_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         ' check_file_save returning True cancels the close.
@@ -494,7 +494,7 @@ err_:
         eventArgs.Cancel = Cancel
     End Sub
 
-    Private Sub dbagui_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub dbagui_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
         On Error Resume Next
         ' Only the active MDI child re-lays itself out. Errors are ignored because resize can fire
         ' while the controls are not yet ready.
@@ -502,7 +502,7 @@ err_:
         resize_gui()
     End Sub
 
-    Private Sub dbagui_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub dbagui_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         On Error Resume Next
         ' Set before the tables and their windows are torn down.
         sql_gui_closing = True

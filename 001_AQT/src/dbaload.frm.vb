@@ -382,7 +382,7 @@ err_label:
             Call err_msg_simple("dbaload > get_pk_for_table: ", ex.Message, "")
         End Try
     End Sub
-    Private Sub dbaload_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub dbaload_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Excel is closed before the settings are saved. Each list is joined with "+" into one
         ' setting.
         If Not xa Is Nothing Then
