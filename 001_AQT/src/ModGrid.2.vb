@@ -150,12 +150,16 @@ Partial Module ModGrid
         Return Join(l.ToArray, ",")
     End Function
 
-    ''' <summary>Sets the column widths from grid_save_colwidths' list, or every column to one width.</summary>
+    ''' <summary>Sets the column widths from grid_save_colwidths' list (an empty list leaves them);
+    ''' a number instead fits the columns to their contents, at most that many characters wide.</summary>
     Public Sub grid_set_colwidths(ByVal xg As GridControl, ByVal widths As Object)
+        If Not TypeOf widths Is String Then
+            GridSetColWidth(xg, CInt(widths))
+            Exit Sub
+        End If
         Dim w() As String = Split(CStr(widths), ",")
         For i As Integer = 0 To xg.Columns.Count - 1
-            Dim s As String = If(w.Length = 1, w(0), list_item(w, i))
-            If Val(s) > 0 Then xg.Columns(i).Width = CInt(Val(s))
+            If Val(list_item(w, i)) > 0 Then xg.Columns(i).Width = CInt(Val(list_item(w, i)))
         Next
     End Sub
 
