@@ -69,7 +69,7 @@ Partial Module ModExport
     ''' <summary>Writes the rows to a worksheet: from the start cell, or below the sheet's rows when appending.</summary>
     Private Sub export_write_excel(ByVal c As export_ctx, ByVal src As export_source, ByVal limit As Integer, ByVal stat As ToolStripStatusLabel, ByVal f As String, ByVal sheet As String)
         Dim o As export_options_type = c.o
-        Dim xt As New xl_target(f, sheet, o.xl_native_export, Not o.append)
+        Dim xt As New xl_target(f, sheet, o.xl_native_export, False)
         Dim r As Integer = 1
         Dim col0 As Integer = 1
         If o.startfrom Then
@@ -96,6 +96,33 @@ Partial Module ModExport
         End While
         xt.Save(f)
     End Sub
+
+    ''' <summary>
+    ''' Checks the export file before a run: a name, its folder, not read-only, and for a file that
+    ''' exists a file mode that says what to do (with prompt, the user is asked whether to replace it
+    ''' and told of any other fault). Returns "" when the export can go ahead.
+    ''' </summary>
+    Public Function check_file(ByVal export_options As export_options_type, ByVal prompt As Boolean) As String
+        Dim f As String = format_filename(export_options.filename)
+        Dim msg As String = ""
+        If f = "" Then
+            msg = "Enter a file name"
+        ElseIf IsDLFile(f) Then
+            Return ""
+        ElseIf file_dir(f) <> "" And InStr(file_dir(f), "<") = 0 AndAlso Not direxists(file_dir(f)) Then
+            msg = "Directory " & file_dir(f) & " does not exist"
+        ElseIf fileexists(f, False) Then
+            If FileReadOnly(f) Then
+                msg = "File " & f & " is read only"
+            ElseIf Not (export_options.append Or export_options.overwrite Or export_options.newfile) Then
+                If Not prompt Then Return "File " & f & " already exists. Specify filemode=replace, append or new"
+                If MsgBox("File " & f & " already exists. Replace it?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.No Then Return "Cancelled"
+                export_options.overwrite = True
+            End If
+        End If
+        If prompt And msg <> "" Then MsgBox(msg)
+        Return msg
+    End Function
 
     ''' <summary>After an export: offers to show the file when the options ask for it (not in batch mode).</summary>
     Public Sub get_data_file_msg(ByVal export_options As export_options_type)

@@ -294,7 +294,7 @@ Partial Module ModExport
     Public Function export_set_options(ByVal export_options As export_options_type, ByVal s As String, ByVal alltables As Boolean, ByVal from_command As Boolean) As String
         Dim kv As String, k As String = "", v As String = ""
         s = Trim(Replace(Replace(s, vbCr, ""), vbLf, ""))
-        If s.StartsWith("--aqt ", StringComparison.OrdinalIgnoreCase) Then s = text_after(s, ",")
+        If s.StartsWith("--aqt ", StringComparison.OrdinalIgnoreCase) Then s = IIf(InStr(s, ",") > 0, text_after(s, ","), "")
         If alltables Then export_options.export_all_tables_in_schema = True
         Dim csvdelim As String = ""
         For Each kv In export_split(s)
