@@ -614,7 +614,7 @@ err_h:
         Call err_msg_simple("load_drivers", Err.Description, "")
     End Sub
 
-    Public Function SQLExecD(ByRef db As AQTDatabase, ByRef sql As String, ByRef doaudit As Boolean, ByRef sqlstate As String, Optional ByRef check_query_already_running As Boolean = True, Optional ByRef do_dbug As Boolean = True _
+    Public Function SQLExecD(ByRef db As AQTDatabase, ByRef sql As String, Optional ByRef doaudit As Boolean = True, Optional ByRef sqlstate As String = "", Optional ByRef check_query_already_running As Boolean = True, Optional ByRef do_dbug As Boolean = True _
          , Optional ByVal ca As Windows.Forms.Button = Nothing, Optional ByRef return_code As Integer = 0, Optional ByVal abortbutton As Windows.Forms.ToolStripButton = Nothing) As String
 
         ' execute a sql statement that does not return rows, e.g. creates, drops, deletes etc

@@ -34,8 +34,8 @@ Partial Module Module1
     '----------------------------------------------------------------------------------------
     Public Function get_system_info_xg(ByRef xg As GridControl, ByRef gridno As Short,
       ByRef stmtno As Short, ByRef db As AQTDatabase, ByRef gsi_result As String,
-      ByRef creator As String, ByRef Tname As String, ByRef dbname As String,
-      ByRef showpref As Boolean, ByRef stat As ToolStripStatusLabel, ByRef ca As Button,
+      Optional ByRef creator As String = "", Optional ByRef Tname As String = "", Optional ByRef dbname As String = "",
+      Optional ByRef showpref As Boolean = False, Optional ByRef stat As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing,
       Optional ByRef ec As Syncfusion.Windows.Forms.Edit.EditControl = Nothing,
       Optional ByRef creator_id As String = "", Optional ByRef tname_id As String = "",
       Optional ByRef objtype As String = "", Optional ByRef basenode As TreeNode = Nothing,

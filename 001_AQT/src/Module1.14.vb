@@ -16,9 +16,9 @@ Imports aqtdbinterface.CONCURRENCYEnum
 Partial Module Module1
 
     Public Sub do_sql_new(ByRef db As AQTDatabase, ByVal sqlline As String,
-        ByRef maxrows As Integer, ByRef maxcollen As Integer, ByRef xg As GridControl, ByVal showgrid As String,
-        ByRef procok As Boolean, ByRef result As String, ByRef numcols As Integer,
-        ByRef storedproc As Boolean, ByRef s As ToolStripStatusLabel, ByRef ca As Button, Optional ByRef q As aqtdbinterface.aqtquery =
+        ByRef maxrows As Integer, ByRef maxcollen As Integer, Optional ByRef xg As GridControl = Nothing, Optional ByVal showgrid As String = "",
+        Optional ByRef procok As Boolean = False, Optional ByRef result As String = "", Optional ByRef numcols As Integer = 0,
+        Optional ByRef storedproc As Boolean = False, Optional ByRef s As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing, Optional ByRef q As aqtdbinterface.aqtquery =
             Nothing, Optional ByRef gotparms As Boolean = False, Optional ByRef syntaxcheck As Boolean = False,
             Optional ByRef showmsgs As Boolean = False, Optional ByRef always_sync As Boolean = False, Optional ByVal showblobsasfiles As Boolean = True, Optional ByRef dbasql_form As dbasql = Nothing,
             Optional ByRef dbadata_form As dbadata = Nothing, Optional ByRef systemquery As Boolean = False,

@@ -59,7 +59,7 @@ Partial Module Module1
         Next i
         If db Is Nothing Then Exit Function
         ' A "#" forces quoting except for database type "E".
-        If InStr(cname, "#") > 0 And db.aqt_type() <> "E" Then GoTo iexit   'Excel column #1
+        If InStr(cname, "#") > 0 And db.aqt_type <> "E" Then GoTo iexit   'Excel column #1
         If Not dontworryaboutcase Then
             ' casenames 1 quotes any name that is not all uppercase. casenames 2 quotes any name
             ' that is not all lowercase.
@@ -227,7 +227,7 @@ iexit:
         Dim otd As String, rc As String
 
         ' The format is stored on db and its dbobj even if the ALTER SESSION below fails.
-        db.dformat() = date_format
+        db.dformat = date_format
 
         If Not db.dbobj Is Nothing Then
             db.dbobj.format_dateformat = date_format

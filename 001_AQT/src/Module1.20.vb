@@ -479,7 +479,7 @@ err_handler:
         Return 0
     End Function
 
-    Sub window_setpos_simple(ByRef f As Form, ByRef fType As Int16, ByRef num As Int16, Optional ByRef tabkey As String = "", Optional ByRef never_maximised As Boolean = False, Optional ByRef check_valid_pos As Boolean = False, Optional ByRef Dividor1 As Integer = 0, Optional ByRef Dividor2 As Integer = 0, Optional ByRef min_width As Integer = 0, Optional ByRef min_height As Integer = 0, Optional is_dbamdi_form As Boolean = False)
+    Sub window_setpos_simple(ByRef f As Form, Optional ByRef fType As Int16 = 0, Optional ByRef num As Int16 = 0, Optional ByRef tabkey As String = "", Optional ByRef never_maximised As Boolean = False, Optional ByRef check_valid_pos As Boolean = False, Optional ByRef Dividor1 As Integer = 0, Optional ByRef Dividor2 As Integer = 0, Optional ByRef min_width As Integer = 0, Optional ByRef min_height As Integer = 0, Optional is_dbamdi_form As Boolean = False)
         Dim temp As String
         Dim wid As Integer
         Dim L As Integer
@@ -664,7 +664,7 @@ err_handler:
         Call err_msg_simple(caller_name, Err.Description, CStr(num))
     End Sub
 
-    Sub window_savepos_simple(ByRef f As Form, ByRef fType As Int16, ByRef num As Int16, Optional ByRef onlysavepos As Boolean = False, Optional ByVal Dividor1 As Integer = 0, Optional ByVal Dividor2 As Integer = 0)
+    Sub window_savepos_simple(ByRef f As Form, Optional ByRef fType As Int16 = 0, Optional ByRef num As Int16 = 0, Optional ByRef onlysavepos As Boolean = False, Optional ByVal Dividor1 As Integer = 0, Optional ByVal Dividor2 As Integer = 0)
         Dim wi As AQTWindowInfo
         On Error GoTo err_handler
         wi = window_info(num)

@@ -86,11 +86,11 @@ Partial Module Module1
                          ByVal tabname As String, _
                          ByVal creator As String, _
                          ByVal Tname As String, _
-                         ByRef dbname As String, _
-                         ByRef creator_id As String, _
-                         ByRef tname_id As String, _
-                         ByRef stat As ToolStripStatusLabel, _
-                         ByRef ca As System.Windows.Forms.Button, _
+                         Optional ByRef dbname As String = "", _
+                         Optional ByRef creator_id As String = "", _
+                         Optional ByRef tname_id As String = "", _
+                         Optional ByRef stat As ToolStripStatusLabel = Nothing, _
+                         Optional ByRef ca As System.Windows.Forms.Button = Nothing, _
                          Optional ByRef alwaysget As Boolean = False, _
                          Optional ByRef keep_abort_button_active As Boolean = False, _
                          Optional ByRef sort_columns As Boolean = False, _

@@ -370,7 +370,7 @@ Partial Module Module1
         Dim x As Short
         Try
             dbname_config = ""
-            dbtitle_options = splitup_line_coll(opt.DBTitle(db))
+            dbtitle_options = splitup_line_coll(opt.DBTitle(db), ";")
             For Each item As String In dbtitle_options
                 'DBTitle consists of a series of config strings separated by semicolons, one for each type of database
                 'e.g. O;:db:<user>;MS;<dbs>;em;<db>;

@@ -361,8 +361,8 @@ L21:
 
     End Sub
 
-    Public Function get_tabsql(ByRef db As AQTDatabase, ByRef tabname As String, ByRef Schema As String, ByRef Tname As String, ByRef dbname As String, ByRef schema_id As String, _
-                               ByRef name_id As String, ByRef stat As ToolStripStatusLabel, ByRef ca As Button, Optional ByVal abortbutton As ToolStripButton = Nothing, Optional tabtype As String = "") As String
+    Public Function get_tabsql(ByRef db As AQTDatabase, ByRef tabname As String, ByRef Schema As String, ByRef Tname As String, Optional ByRef dbname As String = "", Optional ByRef schema_id As String = "", _
+                               Optional ByRef name_id As String = "", Optional ByRef stat As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing, Optional ByVal abortbutton As ToolStripButton = Nothing, Optional tabtype As String = "") As String
         Dim rowid_flag As Boolean
         Dim extended_blob_type As Boolean ' DB uses extended table names (IMS/VSAM)
         Dim i As Short

@@ -447,7 +447,7 @@ setupgriderr:
 			Me.Text = db.Name & " - " & fullname
 			lblcaption.Text = adm_gen_sql_obj(db, adm.Caption, adm, ignore_me1, ignore_me2)
 		Else
-			fullname = "Favorite " & LCase(get_objname_from_type(db.db_group, objtype))
+			fullname = "Favorite " & LCase(get_objname_from_type(db.db_group, objtype, False))
 			Me.Text = db.Name & " - " & fullname
 			lblcaption.Text = fullname
 		End If

@@ -18,7 +18,7 @@ Public Class dbaact
 
     Private Sub dbaact_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         initialise_form(Me)
-        set_backcolor(Me)
+        set_backcolor(Me, Nothing)
         activated_ok = False
         rb1.Checked = True
         SetActMsg(0)

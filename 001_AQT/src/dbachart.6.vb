@@ -537,7 +537,7 @@ Partial Friend Class dbachart
 
     End Sub
 
-    Public Sub setvars(ByVal tname As String, ByVal qname As String, ByVal sql As String, ByVal get_data_from_sql As Boolean, ByVal indb As AQTDatabase, ByVal chart_spec As String, ByVal parent_button As String, ByVal ChartCaption As String, Optional ByVal chartfile As String = "", Optional ByVal viewonly As Boolean = False)
+    Public Sub setvars(ByVal tname As String, ByVal qname As String, ByVal sql As String, ByVal get_data_from_sql As Boolean, ByVal indb As AQTDatabase, ByVal chart_spec As String, ByVal parent_button As String, Optional ByVal ChartCaption As String = "", Optional ByVal chartfile As String = "", Optional ByVal viewonly As Boolean = False)
         'chart attributes
         Try
             parent_butt_id = parent_button

@@ -20,7 +20,7 @@ Partial Friend Class dbadata
     Public WithEvents a As System.Windows.Forms.ToolStripSeparator
     Public WithEvents menrefindtext As System.Windows.Forms.ToolStripMenuItem
 
-	Public Sub setvars(ByVal aq As aqtdbinterface.aqtquery, ByRef indb As AQTDatabase, ByRef elap As String, ByRef query_caption As String, ByRef mult As Boolean, Optional ByRef layoutfile As String = "", Optional ByRef piv_display As Boolean = False, Optional ByVal qparms As Collection = Nothing)
+	Public Sub setvars(ByVal aq As aqtdbinterface.aqtquery, ByRef indb As AQTDatabase, ByRef elap As String, ByRef query_caption As String, Optional ByRef mult As Boolean = False, Optional ByRef layoutfile As String = "", Optional ByRef piv_display As Boolean = False, Optional ByVal qparms As Collection = Nothing)
 		
 		Dim i As Short
         Dim did_layout As Boolean

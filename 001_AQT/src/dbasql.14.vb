@@ -139,7 +139,7 @@ Partial Class dbasql
             Case "rewrite"
                 edit_format(db, ec)
                 If opt.SQL_HighlightTableCols(db) Then
-                    HighlightTableCols()
+                    HighlightTableCols(True)
                 End If
 
             Case "allcols"

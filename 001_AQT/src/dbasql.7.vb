@@ -59,7 +59,7 @@ Partial Friend Class dbasql
         End Try
     End Sub
 
-    Private Sub set_query(ByRef q As String, ByRef qt As String)
+    Private Sub set_query(ByRef q As String, Optional ByRef qt As String = "")
         If queryname <> q Then
             queryname = q
             If Len(queryname) > 0 Then
@@ -172,7 +172,7 @@ Err_set_queryinfo:
         End If
     End Sub
 
-    Public Sub setvars(ByRef s As String, ByRef indb As AQTDatabase, ByRef tnq As String, ByRef cr As String, ByRef Tname As String, ByRef qname As String, ByRef qtime As String, Optional ByRef paste_selected As Boolean = False,
+    Public Sub setvars(ByRef s As String, ByRef indb As AQTDatabase, Optional ByRef tnq As String = "", Optional ByRef cr As String = "", Optional ByRef Tname As String = "", Optional ByRef qname As String = "", Optional ByRef qtime As String = "", Optional ByRef paste_selected As Boolean = False,
                        Optional ByRef clear_undo_buffer As Boolean = True, Optional ByVal use_window_defaults As Boolean = True, Optional ByVal in_listboxpos As Integer = 0,
                        Optional ByVal in_showdata As Boolean = False, Optional ByVal parse_sql As Boolean = True)
         '

@@ -748,7 +748,7 @@ err_set1:
                     statsql.Text = "You must click on a column to select it"
                     lstcol.ContextMenuStrip = Nothing
                 Else
-                    build_func_menu(db, cmlstcol, ctype_Renamed)
+                    build_func_menu(db, cmlstcol, ctype_Renamed, False)
                     lstcol.ContextMenuStrip = cmlstcol
                 End If
             End If

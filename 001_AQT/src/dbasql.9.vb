@@ -167,7 +167,7 @@ Partial Friend Class dbasql
 
         ' db_trans and db_commit report failure by returning non-empty text. The message to show
         ' is in errmsg. On failure the menus and mode stay unchanged.
-        If Len(db_trans(db)) > 0 Then
+        If Len(db_trans(db, True)) > 0 Then
             MsgBox(errmsg)
             Exit Sub
         End If

@@ -196,7 +196,7 @@ Friend Class dbasqlcase
         wc.col = DirectCast(wo.Data, QTabCol)
         GenSQL()
         ' The function list is rebuilt to suit the new column's type.
-        build_func_combobox(db, cmbsfunc, wc.col.coltype)
+        build_func_combobox(db, cmbsfunc, wc.col.coltype, False, "")
         Exit Sub
 err_cmbscol:
         err_msg_simple("cmbscol_sic")

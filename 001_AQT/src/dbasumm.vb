@@ -688,7 +688,7 @@ Friend Class dbasumm
             Dim coltype As String = dr.Cells(1).Value
             ' The function list is rebuilt for this row's column type before being assigned, so
             ' each column offers only the functions its type allows.
-            build_func_xg(db, combstat, coltype, True)
+            build_func_xg(db, combstat, coltype, True, "")
             dr.Cells(2).CellEditorManager = New Xceed.Grid.Editors.ComboBoxEditor(combstat)
             AddHandler CType(xgstat.DataRows(xgstat.DataRows.IndexOf(CType(xgstat.CurrentRow, Xceed.Grid.DataRow))), Xceed.Grid.CellRow).Cells("Function").CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
             AddHandler CType(xgstat.DataRows(xgstat.DataRows.IndexOf(CType(xgstat.CurrentRow, Xceed.Grid.DataRow))), Xceed.Grid.CellRow).Cells("Function").CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl

@@ -68,7 +68,7 @@ Partial Friend Class dbatab
             loading_grid = False
         End Try
     End Sub
-    Public Function flextab_populate_new(ByRef db As AQTDatabase, ByRef doing_refresh As Boolean, ByRef queryno As Short, ByRef xg As Xceed.Grid.GridControl, ByRef ca As System.Windows.Forms.Button, ByRef filter As String, ByRef creator As String, ByRef creator_id As String, ByRef objtype As String, ByRef show_prefix As Boolean, ByRef stat As ToolStripStatusLabel, ByRef tv As TreeView, ByRef cmb As ComboBox, ByRef tsexp As ToolStrip, ByRef nd As TreeNode, Optional ByRef dbname As String = "", Optional ByVal ab As System.Windows.Forms.ToolStripButton = Nothing, Optional ByRef have_read_from_cache As Boolean = False, Optional ByVal use_cache As Boolean = True) As String
+    Public Function flextab_populate_new(ByRef db As AQTDatabase, ByRef doing_refresh As Boolean, ByRef queryno As Short, ByRef xg As Xceed.Grid.GridControl, ByRef ca As System.Windows.Forms.Button, ByRef filter As String, ByRef creator As String, ByRef creator_id As String, ByRef objtype As String, ByRef show_prefix As Boolean, ByRef stat As ToolStripStatusLabel, Optional ByRef tv As TreeView = Nothing, Optional ByRef cmb As ComboBox = Nothing, Optional ByRef tsexp As ToolStrip = Nothing, Optional ByRef nd As TreeNode = Nothing, Optional ByRef dbname As String = "", Optional ByVal ab As System.Windows.Forms.ToolStripButton = Nothing, Optional ByRef have_read_from_cache As Boolean = False, Optional ByVal use_cache As Boolean = True) As String
         Dim hist As ExplorerHist
         Dim errtxt As String = ""
         On Error GoTo err_hand

@@ -255,7 +255,7 @@ Partial Friend Class dbatab
 
 
 
-        q = Get_Setting("Menu", windowname)
+        q = Get_Setting("Menu", windowname, "")
         ' Saved shortcut keys are applied to this form's menu and to the parent's menu. The cast
         ' needs the MdiParent to be a dbamdi.
         If q <> "" Then

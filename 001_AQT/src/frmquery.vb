@@ -590,7 +590,7 @@ Friend Class frmquery
 
             If f IsNot Nothing Then
                 ToolStripStatusLabel1.Text = "Displaying all rows...."
-                f.frmquery_showdata()
+                f.frmquery_showdata("")
                 ToolStripStatusLabel1.Text = ""
             End If
 
