@@ -416,7 +416,7 @@ Partial Friend Class dbagui
                 xgunion.CurrentRow.BringIntoView()
             End If
             Call col_union_updown()
-            grid_set_rowheights_xg(xgunioncols, True)
+            grid_set_rowheights_xg(xgunioncols, True, opt.minheight(db), opt.maxheight(db))
             GridSetColWidth(xgunion, 0, False)
         Catch ex As Exception
             errmsg = "build_uniongrid"

@@ -596,8 +596,8 @@ Partial Friend Class dbatab
                 displayfont = New Font(opt.db_fontname.value, opt.db_fontsize.value + amount_to_inc)
             End If
 
-            grid_increase_fontsize(xgtab, amount_to_inc)
-            grid_increase_fontsize(xgdata, amount_to_inc)
+            grid_increase_fontsize(xgtab, amount_to_inc, True, True)
+            grid_increase_fontsize(xgdata, amount_to_inc, True, True)
 
             ' Recorded after xgtab is resized so SetFontSize can bring other grids to the same row
             ' height.
