@@ -230,8 +230,9 @@ Partial Module ModGrid
 
     ''' <summary>
     ''' Shows a table held in XML: the repeated elements under the root (or under its single child)
-    ''' are the rows, their child elements and attributes the text columns. tab gets the row
-    ''' element's name.
+    ''' are the rows, their child elements and attributes the text columns, and tab gets the row
+    ''' element's name; or, in the XMLDataset form, a table element's columns and rows, and tab
+    ''' gets the table's name.
     ''' </summary>
     Public Sub XML_ShowInGrid(ByVal xml As String, ByVal xg As GridControl, ByRef tab As String)
         Dim doc As New XmlDocument
@@ -259,7 +260,32 @@ Partial Module ModGrid
         Return e.Name
     End Function
 
+    ' The XMLDataset form of a table: its name, column elements naming the columns, and rows whose
+    ' value (or null) elements are the values in column order.
+    Private Sub show_xml_dataset(ByVal tbl As XmlElement, ByVal xg As GridControl, ByRef tab As String)
+        xg.DataRows.Clear()
+        xg.Columns.Clear()
+        tab = tbl.GetAttribute("name")
+        For Each c As XmlElement In tbl.SelectNodes("column")
+            xg.Columns.Add(New Column(c.InnerText, GetType(String)))
+        Next
+        For Each r As XmlElement In tbl.SelectNodes("row")
+            Dim dr As DataRow = xg.DataRows.AddNew()
+            Dim i As Integer = 0
+            For Each v As XmlElement In r.SelectNodes("value|null")
+                If i < dr.Cells.Count And v.Name = "value" Then dr.Cells(i).Value = v.InnerText
+                i += 1
+            Next
+            dr.EndEdit()
+        Next
+    End Sub
+
     Private Sub show_xml_rows(ByVal node As XmlElement, ByVal xg As GridControl, ByRef tab As String)
+        Dim tbl As XmlElement = CType(node.SelectSingleNode("descendant-or-self::table[column]"), XmlElement)
+        If tbl IsNot Nothing Then
+            show_xml_dataset(tbl, xg, tab)
+            Exit Sub
+        End If
         Dim rows As New List(Of XmlElement)
         For Each n As XmlNode In node.ChildNodes
             If TypeOf n Is XmlElement Then rows.Add(CType(n, XmlElement))
