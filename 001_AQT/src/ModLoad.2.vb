@@ -44,6 +44,7 @@ Partial Module ModLoad
             res = check_load_options()
             If res <> "" Then Return res
             db = get_db(lo.dbname)
+            If db Is Nothing Then db = lo.db
             If db Is Nothing OrElse db.dbobj Is Nothing Then Return "Not connected to database " & lo.dbname
             lo.db = db
             sdb = db
@@ -164,6 +165,10 @@ Partial Module ModLoad
                 lo.column_spec = String.Join(",", colnames, 1, numcols)
             End If
             If numcols = 0 Then Return "There are no columns to load into table " & lo.Tname
+            ' The names as this database quotes them, for the update statements
+            For i As Integer = 1 To numcols
+                colnames(i) = format_col_name(db, remove_delim(db, colnames(i), False), False, False)
+            Next
 
             ' Their types: as the caller gives them, else the table's own
             Dim types(numcols) As String
@@ -208,7 +213,15 @@ Partial Module ModLoad
             Dim parm_xref(numcols + 1) As Short
             Dim inssql As String = ""
             Dim updsql As String = ""
-            Dim noparms As New Collection
+            ' The SQL type of each column, which the literal statements format values by:
+            ' numbers bare, everything else quoted.
+            Dim litparms As New Collection
+            For i As Integer = 1 To numcols
+                Dim pi As New aqtdbinterface.aqtparminfo
+                pi.parmtype = IIf(col_type2_string(types(i)) = "N", 2, 1)
+                pi.parmdtype = types(i)
+                litparms.Add(pi)
+            Next
             lv.bulk_insert = lo.insert_mode And lo.use_bulk_insert And lo.bulk_statement_limit > 1
             lv.oracle_bulk_insert = lv.bulk_insert And db.aqt_type = "O"
             lv.insert_statement_limit = IIf(lv.bulk_insert, lo.bulk_statement_limit, 1)
@@ -275,7 +288,7 @@ Partial Module ModLoad
                             data(i) = load_format_cells_initial(lo, v, isdate, dd)
                         Next
                     Case Else
-                        If sq.FetchOne(data, opt.maxcol(sdb)) <> 0 Then Exit Do
+                        If sq.FetchOne(data, Integer.MaxValue) <> 0 Then Exit Do
                         rowno = rowno + 1
                 End Select
 
@@ -295,6 +308,9 @@ Partial Module ModLoad
                 ' The value of each target column
                 For i As Integer = 1 To numcols
                     Dim v As String = load_setvalue(specs(i), data, nsrc, lo.rows_read)
+                    ' A column loaded as it is keeps its null (load_setvalue gives "").
+                    Dim k As Integer = spec_colno(specs(i))
+                    If k >= 1 And k <= nsrc AndAlso data(k) Is Nothing Then v = Nothing
                     If v IsNot Nothing Then
                         If lo.right_trim_strings Then v = RTrim(v)
                         If col_type2_string(types(i)) = "N" Then
@@ -331,7 +347,7 @@ Partial Module ModLoad
                     Else
                         Dim rowsql As String = ""
                         Dim parm_part As String = ""
-                        load_data_gen_insert_values(db, numcols, rowsql, parm_part, stat, ca, lo.todate, vals, noparms, sqlstate)
+                        load_data_gen_insert_values(db, numcols, rowsql, parm_part, stat, ca, lo.todate, vals, litparms, sqlstate)
                         If lv.insert_statement_count = 0 Then
                             lv.insert_statement.Clear()
                             lv.insert_first_row = lo.rows_read
@@ -360,7 +376,7 @@ Partial Module ModLoad
                     Dim rows_updated As Integer = 1
                     If lo.update_mode Then
                         Dim upd As String = ""
-                        result = load_data_do_update(db, numcols, colnames, pkcol, lo.rows_read, upd, Not gen_script, stat, ca, lo.todate, lo.Tname, vals, noparms, sqlstate)
+                        result = load_data_do_update(db, numcols, colnames, pkcol, lo.rows_read, upd, Not gen_script, stat, ca, lo.todate, lo.Tname, vals, litparms, sqlstate)
                         If gen_script Then save_file(scriptfile, upd & get_stmt_delim(db), True, True)
                     Else
                         result = run_load_stmt(uq, vals, sqlstate, parm_xref, rows_updated)
@@ -525,6 +541,14 @@ Partial Module ModLoad
     ''' <summary>The text between the statements of a script: the connection's delimiter and a new line.</summary>
     Private Function get_stmt_delim(ByVal db As AQTDatabase) As String
         Return ";" & vbCrLf
+    End Function
+
+    ''' <summary>n for a load spec that is only &lt;n&gt;, else 0.</summary>
+    Private Function spec_colno(ByVal spec As String) As Integer
+        If spec Is Nothing OrElse Len(spec) < 3 OrElse Left(spec, 1) <> "<" OrElse Right(spec, 1) <> ">" Then Return 0
+        Dim n As String = Mid(spec, 2, Len(spec) - 2)
+        If n <> "" AndAlso n.Trim("0123456789".ToCharArray) = "" Then Return CInt(n)
+        Return 0
     End Function
 
     ''' <summary>A delimited field without the string delimiters around it ("a""b" gives a"b).</summary>
