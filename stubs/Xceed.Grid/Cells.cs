@@ -36,7 +36,7 @@ namespace Xceed.Grid
         internal void SetValueSilently(object v) => value = v;
 
         public string NullText { get => nullText ?? column?.NullText ?? ""; set { nullText = value; Changed(); } }
-        public bool ReadOnly
+        public new bool ReadOnly
         {
             get => readOnly ?? ((column?.ReadOnly ?? false) || (row?.ReadOnly ?? false) || (grid?.ReadOnly ?? false));
             set => readOnly = value;

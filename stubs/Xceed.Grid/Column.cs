@@ -29,13 +29,13 @@ namespace Xceed.Grid
         public void ResetFormatSpecifier() { FormatSpecifier = ""; Changed(); }
         public IFormatProvider FormatProvider { get; set; }
         public string NullText { get; set; } = "";
-        public bool ReadOnly { get; set; }
+        public new bool ReadOnly { get; set; }
         public bool CanBeSorted { get; set; } = true;
         public CellEditorManager CellEditorManager { get; set; }
         public CellViewerManager CellViewerManager { get; set; }
         public int Index => grid?.Columns.IndexOf(this) ?? -1;
 
-        public bool Visible
+        public new bool Visible
         {
             get => visible;
             set { if (visible == value) return; visible = value; Raise("VisibleChanged", this, EventArgs.Empty); Changed(); }

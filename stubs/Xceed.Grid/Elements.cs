@@ -40,6 +40,22 @@ namespace Xceed.Grid
         // A row or cell made from a template gets the template's event handlers, as the program expects.
         internal void CopyHandlersFrom(GridElement template) { foreach (var kv in template.handlers) handlers[kv.Key] = kv.Value; }
         internal void Changed() => grid?.ElementChanged();
+
+        // The program also reaches these through a GridElement reference: they act on the element itself.
+        public bool Visible
+        {
+            get => this is Row r ? r.Visible : this is Column c ? c.Visible : this is RowSelectorPane p ? p.Visible : true;
+            set { if (this is Row r) r.Visible = value; else if (this is Column c) c.Visible = value; else if (this is RowSelectorPane p) p.Visible = value; }
+        }
+        public bool ReadOnly
+        {
+            get => this is Row r ? r.ReadOnly : this is Cell c ? c.ReadOnly : this is Column col && col.ReadOnly;
+            set { if (this is Row r) r.ReadOnly = value; else if (this is Cell c) c.ReadOnly = value; else if (this is Column col) col.ReadOnly = value; }
+        }
+        public Color BackColor { get => (this as VisualGridElement)?.BackColor ?? Color.Empty; set { if (this is VisualGridElement v) v.BackColor = value; } }
+        public Color ForeColor { get => (this as VisualGridElement)?.ForeColor ?? Color.Empty; set { if (this is VisualGridElement v) v.ForeColor = value; } }
+        public bool WordWrap { get => (this as VisualGridElement)?.WordWrap ?? false; set { if (this is VisualGridElement v) v.WordWrap = value; } }
+        public void ResetBackColor() { (this as VisualGridElement)?.ResetBackColor(); }
     }
 
     public class VisualGridElement : GridElement
@@ -48,18 +64,18 @@ namespace Xceed.Grid
         Font font;
         internal virtual VisualGridElement Parent => null;
 
-        public Color BackColor { get => !backColor.IsEmpty ? backColor : Parent?.BackColor ?? Color.Empty; set { backColor = value; Changed(); } }
-        public Color ForeColor { get => !foreColor.IsEmpty ? foreColor : Parent?.ForeColor ?? Color.Empty; set { foreColor = value; Changed(); } }
+        public new Color BackColor { get => !backColor.IsEmpty ? backColor : Parent?.BackColor ?? Color.Empty; set { backColor = value; Changed(); } }
+        public new Color ForeColor { get => !foreColor.IsEmpty ? foreColor : Parent?.ForeColor ?? Color.Empty; set { foreColor = value; Changed(); } }
         public Font Font { get => font ?? Parent?.Font ?? grid?.Font ?? Control.DefaultFont; set { font = value; Changed(); } }
         internal Color OwnBackColor => backColor;
         internal Color OwnForeColor => foreColor;
         internal Font OwnFont => font;
-        public void ResetBackColor() { backColor = Color.Empty; Changed(); }
+        public new void ResetBackColor() { backColor = Color.Empty; Changed(); }
         public void ResetForeColor() { foreColor = Color.Empty; Changed(); }
         HorizontalAlignment horizontalAlignment;
         public HorizontalAlignment HorizontalAlignment { get => horizontalAlignment; set { horizontalAlignment = value; Changed(); } }
         public VerticalAlignment VerticalAlignment { get; set; }
-        public bool WordWrap { get; set; }
+        public new bool WordWrap { get; set; }
         public StringTrimming Trimming { get; set; }
         public string AccessibleName { get; set; }
 
@@ -93,7 +109,7 @@ namespace Xceed.Grid
     public class RowSelectorPane : VisualGridElement
     {
         bool visible = true; int width = 20;
-        public bool Visible { get => visible; set { visible = value; Changed(); } }
+        public new bool Visible { get => visible; set { visible = value; Changed(); } }
         public int Width { get => width; set { width = value; Changed(); } }
         public Xceed.UI.GradientMap GradientMap { get; set; }
         public bool OverrideUIStyle { get; set; }
@@ -116,7 +132,7 @@ namespace Xceed.Grid
         protected Row(RowSelector selector) { RowSelector = selector; }
 
         internal override VisualGridElement Parent => null;
-        public bool Visible { get => visible; set { if (visible == value) return; visible = value; Raise("VisibleChanged", this, EventArgs.Empty); grid?.ElementChanged(); } }
+        public new bool Visible { get => visible; set { if (visible == value) return; visible = value; Raise("VisibleChanged", this, EventArgs.Empty); grid?.ElementChanged(); } }
         public bool VisibleWhenCollapsed { get; set; }
         public int Height { get => height >= 0 ? height : (int)Math.Ceiling(Font.GetHeight()) + 6; set { height = value; Raise("HeightChanged", this, EventArgs.Empty); Changed(); } }
         public int MinHeight { get; set; }
@@ -125,14 +141,19 @@ namespace Xceed.Grid
         public AutoHeightMode AutoHeightMode { get; set; }
         public bool FitHeightToEditors { get; set; }
         public int GetFittedHeight() => (int)Math.Ceiling(Font.GetHeight()) + 4;
+        public int GetFittedHeight(AutoHeightMode mode) => GetFittedHeight();
         public virtual bool CanBeCurrent { get; set; } = true;
         public bool CanBeSelected { get; set; } = true;
-        public bool ReadOnly { get; set; }
+        public new bool ReadOnly { get; set; }
         public ShowFixedColumnSplitter ShowFixedColumnSplitter { get; set; }
         internal Group ParentGroup => parentGroup;
         public RowSelector RowSelector { get => rowSelector ?? (rowSelector = new RowSelector { row = this, grid = grid }); set { rowSelector = value; if (value != null) { value.row = this; value.grid = grid; } } }
         public bool IsCurrent => grid != null && grid.CurrentRow == this;
-        public bool IsSelected => grid != null && grid.SelectedRows.Contains(this);
+        public bool IsSelected
+        {
+            get => grid != null && grid.SelectedRows.Contains(this);
+            set { if (grid == null) return; if (value) grid.SelectedRows.Add(this); else grid.SelectedRows.Remove(this); }
+        }
         public virtual int Index => owner?.IndexOf(this) ?? -1;
         public void BringIntoView() => grid?.BringIntoView(this, null);
         public void Remove() => owner?.RemoveRow(this);

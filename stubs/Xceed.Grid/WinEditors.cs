@@ -106,9 +106,11 @@ namespace Xceed.Editors
                 selected = item;
                 if (item != null) Text = ItemList.Display(item);
                 OnSelectedValueChanged(EventArgs.Empty);
+                SelectedIndexChanged?.Invoke(this, EventArgs.Empty);
             }
         }
         public event EventHandler SelectedValueChanged;
+        public event EventHandler SelectedIndexChanged;
         internal event EventHandler ItemPicked;
         protected virtual void OnSelectedValueChanged(EventArgs e) { SelectedValueChanged?.Invoke(this, e); }
 
