@@ -244,11 +244,14 @@ Partial Module ModGrid
         tr.Font = If(bold, New Font(tr.Font, FontStyle.Bold), Nothing)
     End Sub
 
-    ''' <summary>Takes the text row out of the grid; wasshown tells whether it was there.</summary>
+    ''' <summary>Takes the grid's text row out (with remove) and hands it back in textrow, so that
+    ''' SetTextRow can put it back; wasshown tells whether the grid had one.</summary>
     Public Sub GridRemoveTextRow(ByVal xg As GridControl, ByVal remove As Boolean, ByRef textrow As TextRow, ByRef wasshown As Boolean)
-        If textrow Is Nothing Then textrow = grid_get_textrow(xg)
-        wasshown = textrow IsNot Nothing AndAlso xg.FixedHeaderRows.Contains(textrow)
-        If remove And wasshown Then xg.FixedHeaderRows.Remove(textrow)
+        Dim tr As TextRow = grid_get_textrow(xg)
+        wasshown = tr IsNot Nothing
+        If Not wasshown Then Exit Sub
+        textrow = tr
+        If remove Then xg.FixedHeaderRows.Remove(tr)
     End Sub
 
     ''' <summary>Shows the text row at the top of the grid (with text, when given), or takes it out.</summary>

@@ -169,10 +169,10 @@ Partial Module ModGrid
         Return l
     End Function
 
-    ''' <summary>False, after a message, when the grid shows no column.</summary>
+    ''' <summary>Checked before a column is hidden: False, after a message, when it is the last one shown.</summary>
     Public Function grid_check_number_nohidden_cols(ByVal xg As GridControl) As Boolean
-        If xg.Columns.DisplayableColumnCount > 0 Then Return True
-        MsgBox("There are no visible columns in the grid.", MsgBoxStyle.Exclamation)
+        If xg.Columns.DisplayableColumnCount > 1 Then Return True
+        MsgBox("The last visible column can't be hidden.", MsgBoxStyle.Exclamation)
         Return False
     End Function
 
