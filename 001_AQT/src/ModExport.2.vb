@@ -95,9 +95,11 @@ Partial Module ModExport
                 Dim ci As aqtdbinterface.aqtcolinfo = cols(i)
                 c.names(i) = ci.colname
                 If heads IsNot Nothing AndAlso i <= heads.Count Then c.names(i) = dequote(heads(i))
-                c.types(i) = col_type2(ci.coltype)
+                ' ODBC 3 reports dates, times and timestamps as 91 to 93, which col_type2 knows as 9 to 11.
+                c.types(i) = col_type2(IIf(ci.coltype >= 91 And ci.coltype <= 93, ci.coltype - 82, ci.coltype))
                 c.longtext(i) = (ci.coltype = -1 Or ci.coltype = -10)
-                c.widths(i) = Math.Max(Math.Min(ci.collen, 4000), 1)
+                ' A number's width leaves room for its sign and decimal point.
+                c.widths(i) = Math.Max(Math.Min(ci.collen + IIf(c.types(i) = "N", 2, 0), 4000), 1)
                 If export_options.inc_colheaders Then c.widths(i) = Math.Max(c.widths(i), Len(c.names(i)))
                 src.gridcols(i) = -1
                 If xg IsNot Nothing Then

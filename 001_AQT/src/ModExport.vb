@@ -336,7 +336,7 @@ Partial Module ModExport
                             .forecolor = Val(p(4)) : .backcolor = Val(p(5)) : .alignment = p(6)
                         End With
                     Case Else
-                        Dim f As Reflection.FieldInfo = GetType(export_options_type).GetField(k)
+                        Dim f As Reflection.FieldInfo = GetType(export_options_type).GetField(k, Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
                         If f Is Nothing OrElse InStr(export_not_saved, "|" & k & "|") > 0 Then
                             If from_command Then Return "Parameter " & UCase(k) & " of function EXPORT is invalid"
                         ElseIf f.FieldType Is GetType(Boolean) Then
