@@ -108,6 +108,7 @@ Friend Class admmon
         loading = False
         cmbmon.Visible = cmbmon.Items.Count > 0
         xgmon.Visible = cmbmon.Visible
+        Label3.Visible = cmbmon.Visible
         comflags.Visible = dbg.monitor_switches > 0
         refresh_display()
         If cmbmon.Items.Count > 0 Then cmbmon.SelectedIndex = 0

@@ -19,6 +19,7 @@ Friend Class dbaparms
         Dim txt As TextBox
         Dim btn As Button
         Dim desc As String
+        Dim dd As String
 
         parms_done = ""
         pnlparms.Controls.Clear()
@@ -27,6 +28,8 @@ Friend Class dbaparms
             desc = parms_desc(k)
             If desc = "" Then desc = "Parameter " & k
             If called_from_dosql And parms_type(k) <> "" Then desc = desc & " (" & parms_type(k) & ")"
+            ' Dropdowns come with the parameters of a batch query only.
+            dd = If(called_from_dosql, "", parms_dropdown(k))
             lbl = New Label
             lbl.AutoSize = False
             lbl.Text = desc
@@ -41,8 +44,8 @@ Friend Class dbaparms
             Else
                 cmb = New ComboBox
                 cmb.DropDownStyle = ComboBoxStyle.DropDown
-                If parms_dropdown(k) <> "" And LCase(parms_dropdown(k)) <> "file" Then
-                    get_data_cmb(db, opt.maxrows(db), cmb, parms_dropdown(k), Nothing, ToolStripStatusLabel1, True, Nothing, parms_idparms(k) <> "")
+                If dd <> "" And LCase(dd) <> "file" Then
+                    get_data_cmb(db, opt.maxrows(db), cmb, dd, Nothing, ToolStripStatusLabel1, True, Nothing, parms_idparms(k) <> "")
                 End If
                 cmb.Text = parms_value(k)
                 valctl(k) = cmb
@@ -51,7 +54,7 @@ Friend Class dbaparms
             valctl(k).Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
             pnlparms.Controls.Add(valctl(k))
 
-            If LCase(parms_dropdown(k)) = "file" Then
+            If LCase(dd) = "file" Then
                 btn = New Button
                 btn.Text = "..."
                 btn.Tag = k
