@@ -513,7 +513,7 @@ Module ModActivation
 
             'new proxy stuff
             If opt.activation_proxy.value <> "" Then
-                Dim prox As New Net.WebProxy(opt.activation_proxy.value, False)
+                Dim prox As New Net.WebProxy(CStr(opt.activation_proxy.value), False)
                 If opt.activation_proxy_credentials.value <> "" Then
                     Dim coll As Collection
                     Dim proxy_username, proxy_password, proxy_domain As String
@@ -657,7 +657,7 @@ Module ModActivation
             usein.hashcode = reg_gen_activation_code(usein.regkey, "", True)
             'new proxy stuff
             If opt.activation_proxy.value <> "" Then
-                Dim prox As New Net.WebProxy(opt.activation_proxy.value, False)
+                Dim prox As New Net.WebProxy(CStr(opt.activation_proxy.value), False)
                 If opt.activation_proxy_credentials.value <> "" Then
                     Dim coll As Collection
                     Dim username, password, domain As String

@@ -415,7 +415,7 @@ ErrorHandler:
 		Return ""
 	End Function
 
-	Public Function GetSQLText_Net(ec As EditControl, ByRef get_sql_text_partial As Boolean, Optional ByRef minlen As Short = 5, Optional ByRef maxlines As Integer = 0) As String
+	Public Function GetSQLText_Net(ec As EditControl, ByRef get_sql_text_partial As Boolean, Optional ByRef minlen As Integer = 5, Optional ByRef maxlines As Integer = 0) As String
 		Dim eclen As Integer = ec.Lines.Length
 		Return GetSQLText_Net(ec, eclen, get_sql_text_partial, minlen, maxlines)
 	End Function

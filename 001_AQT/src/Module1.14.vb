@@ -15,7 +15,7 @@ Imports aqtdbinterface.CONCURRENCYEnum
 
 Partial Module Module1
 
-    Public Sub do_sql_new(ByRef db As AQTDatabase, ByVal sqlline As String,
+    Public Function do_sql_new(ByRef db As AQTDatabase, ByVal sqlline As String,
         ByRef maxrows As Integer, ByRef maxcollen As Integer, Optional ByRef xg As GridControl = Nothing, Optional ByVal showgrid As String = "",
         Optional ByRef procok As Boolean = False, Optional ByRef result As String = "", Optional ByRef numcols As Integer = 0,
         Optional ByRef storedproc As Boolean = False, Optional ByRef s As ToolStripStatusLabel = Nothing, Optional ByRef ca As Button = Nothing, Optional ByRef q As aqtdbinterface.aqtquery =
@@ -31,7 +31,7 @@ Partial Module Module1
             Optional ByRef do_not_replace_parms As Boolean = False, Optional ByRef dbagui_form As dbagui = Nothing,
             Optional ByRef append_data As Boolean = False, Optional ByRef called_from_dbalog As Boolean = False,
             Optional ByRef newdb As AQTDatabase = Nothing, Optional ByRef layoutfile As String = "",
-            Optional ByRef querycols As Collection = Nothing, Optional ByVal queryparms As Collection = Nothing, Optional ByVal abortbutton As ToolStripButton = Nothing, Optional ByVal PauseButton As ToolStripButton = Nothing, Optional ByVal qr As AQTQueryReq = Nothing, Optional ByRef sqlstate As String = "", Optional ByRef export_options As ModExport.export_options_type = Nothing)
+            Optional ByRef querycols As Collection = Nothing, Optional ByVal queryparms As Collection = Nothing, Optional ByVal abortbutton As ToolStripButton = Nothing, Optional ByVal PauseButton As ToolStripButton = Nothing, Optional ByVal qr As AQTQueryReq = Nothing, Optional ByRef sqlstate As String = "", Optional ByRef export_options As ModExport.export_options_type = Nothing) As Boolean
 
         'Comments:
         'called from bas_execute and dbadata
@@ -146,14 +146,14 @@ again:
         If db Is Nothing Then
             procok = False
             result = DB_NOTHING
-            Exit Sub
+            Return procok
         End If
 
         webdata = db.dbobj
         If webdata Is Nothing Then
             procok = False
             result = "Database has been closed"
-            Exit Sub
+            Return procok
         End If
 
         If qr Is Nothing Then
@@ -218,7 +218,7 @@ again:
                     ' An include file named by the command is then run as a batch on newdb.
                     procok = process_batch_file(newdb, include_fname, include_delim, 1, export_options, False)
                 End If
-                Exit Sub
+                Return procok
             End If
 
             If Microsoft.VisualBasic.Left(showgrid, 1) = "F" Then
@@ -232,7 +232,7 @@ again:
                 new_smode = ""
                 result = errmsg
                 procok = True
-                Exit Sub
+                Return procok
             End If
 
             If opt.execdirect.value(db) Then
@@ -435,7 +435,7 @@ again:
                 If Len(result) = 0 Then
                     result = "Commit processed OK"
                 End If
-                Exit Sub
+                Return procok
             End If
             If qi.type = "ROL" Then
                 If syntaxcheck Then GoTo checkout
@@ -443,7 +443,7 @@ again:
                 If Len(result) = 0 Then
                     result = "Rollback processed OK"
                 End If
-                Exit Sub
+                Return procok
             End If
 
             ' CR LF line ends are sent as LF only when the Oracle option asks for it.
@@ -1264,7 +1264,7 @@ skiperr2:
             If check_autoconnect(db, s, auto_disconnect_checked, result) Then GoTo again
         End If
 
-        Exit Sub
+        Return procok
 
 errout:
         ' An "Automation error" is only traced and skipped; execution resumes at the next
@@ -1290,7 +1290,7 @@ checkout:
         result = "Syntax checked OK"
         GoTo skiperr
         Resume Next
-    End Sub
+    End Function
 
 
 End Module

@@ -323,7 +323,7 @@ L0:
 			' The id is made only once, from today's date and the seconds since midnight. It is
 			' then saved so later calls reuse it.
 			If regkey = "" Then
-				regkey = Today.ToString("yyyyMMdd-") & CInt(Timer)
+				regkey = Today.ToString("yyyyMMdd-") & CInt(DateAndTime.Timer)
 				Save_Registration_Key("id3", regkey)
 			End If
 			If itype = "R" Then

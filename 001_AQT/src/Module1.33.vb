@@ -405,7 +405,7 @@ startq:
                 sql2 = change_sql_database(db, sql2, dbname, servername)
             End If
 
-            colparms = Trim(dbgru.col_parms(colno))
+            colparms = Strings.Trim(dbgru.col_parms(colno))
             ' Form "1" binds one id, preferring tname_id. Form "2" binds both ids. Otherwise the
             ' names are bound, with double quotes stripped from the table name, so "My Tab"
             ' becomes My Tab.
@@ -421,7 +421,7 @@ startq:
                 sql_parms_value(2) = tname_id
             Else
                 sql_parms_value(1) = creator
-                sql_parms_value(2) = Trim(Strings.Replace(Tname, Chr(34), ""))
+                sql_parms_value(2) = Strings.Trim(Strings.Replace(Tname, Chr(34), ""))
             End If
 
             ' With no owner concept and no creator, the table name becomes the first and only
@@ -520,7 +520,7 @@ startq:
                     tabinfo(id).cols.Add(newcol)
                     newcol.Name = colname
 
-                    newcol.type = Trim(ff(2))
+                    newcol.type = Strings.Trim(ff(2))
 
                     If InStr(1, ff(2), "lob", CompareMethod.Text) > 0 Then
                         gotlob = True

@@ -34,7 +34,7 @@ Partial Module Module2
         End Select
         Dim rnd As String
 
-        rnd = Timer.ToString
+        rnd = DateAndTime.Timer.ToString
         Dim j As Integer = InStr(rnd, ".", CompareMethod.Binary)
         If j = 0 Then
             j = InStr(rnd, ",", CompareMethod.Binary)
@@ -118,7 +118,7 @@ errhandler:
         End Select
         Dim rnd As String
 
-        rnd = Timer.ToString
+        rnd = DateAndTime.Timer.ToString
         Dim j As Integer = InStr(rnd, ".", CompareMethod.Binary)
         If j > 0 Then
             rnd = Mid(rnd, j + 1, 2)

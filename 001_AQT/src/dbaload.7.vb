@@ -191,7 +191,7 @@ Partial Friend Class dbaload
                             ts = New Database.timestamp_type
                             ts.yy = Year(Now())
                             ts.mm = Month(Now())
-                            ts.dd = Day(Now())
+                            ts.dd = DateAndTime.Day(Now())
                             ts.hh = Hour(Now())
                             ts.nn = Minute(Now())
                             ts.ss = Second(Now())

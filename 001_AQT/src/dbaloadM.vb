@@ -774,7 +774,7 @@ erret:
                         ' A non-numeric value keeps the previous setting and warns. The other rows
                         ' are still read.
                         If IsNumeric(val) Then
-                            base_loadopt.numrows = Val(val)
+                            base_loadopt.numrows = Conversion.Val(val)
                         Else
                             MsgBox("Maximum Rows is not numeric")
                         End If
@@ -800,7 +800,7 @@ erret:
                         If val = "" Then
                             base_loadopt.create_scan_rows = -1
                         ElseIf IsNumeric(val) Then
-                            base_loadopt.create_scan_rows = Val(val)
+                            base_loadopt.create_scan_rows = Conversion.Val(val)
                         Else
                             MsgBox("Scan Rows is not numeric")
                         End If

@@ -18,7 +18,7 @@ Partial Friend Class dbaoutput
             ' "out_ctl.csv".
             Dim i As Short = InStrRev(export_options.filename, ".")
             If i > 1 Then
-                txtctl.Text = Left(export_options.filename, i - 1) & "_ctl" & Mid(export_options.filename, i)
+                txtctl.Text = Strings.Left(export_options.filename, i - 1) & "_ctl" & Mid(export_options.filename, i)
             End If
 
             txtxdtd.Text = file_name(file_fname(cmbfile.Text)) & ".dtd"

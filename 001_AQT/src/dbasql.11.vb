@@ -318,7 +318,7 @@ L0:
         For i = 0 To menedit.DropDownItems.Count - 1
             If Not TypeOf menedit.DropDownItems(i) Is System.Windows.Forms.ToolStripSeparator Then
                 If selectedAction = menedit.DropDownItems(i).Text Then
-                    item_clicked(menedit.DropDownItems(i).Tag, level:="")
+                    item_clicked(menedit.DropDownItems(i).Tag, "")
                     Exit Sub
                 End If
             End If
@@ -623,7 +623,7 @@ err_:
 
         Exit Sub
 err_:
-        err_msg_debug("ShowContextColumn", description:=Err.Description)
+        err_msg_debug("ShowContextColumn", Err.Description)
     End Sub
 
     Private Sub ShowAliascolumnFunctionlist(ByVal controller As Syncfusion.Windows.Forms.Edit.Interfaces.IContextChoiceController)

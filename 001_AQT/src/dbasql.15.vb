@@ -45,7 +45,7 @@ Partial Friend Class dbasql
             ' positions and are mapped back to Columns indexes before a cell is read.
             For row = current_grdSel.GetStartRow To current_grdSel.GetEndRow
                 For colnum = collow To colhi
-                    coltype = Val(CType(current_xg.Columns.GetColumnAtDisplayableIndex(colnum).Tag, aqtdbinterface.aqtcolinfo).coltype)
+                    coltype = Conversion.Val(CType(current_xg.Columns.GetColumnAtDisplayableIndex(colnum).Tag, aqtdbinterface.aqtcolinfo).coltype)
                     r = rows.Item(row)
                     c = CType(r, Xceed.Grid.CellRow).Cells.Item(current_xg.Columns.GetColumnAtDisplayableIndex(colnum).Index)
                     If c.Value Is Nothing Then

@@ -593,7 +593,7 @@ Partial Friend Class dbatab
             If displayfont IsNot Nothing Then
                 displayfont = New Font(displayfont.FontFamily, displayfont.Size + amount_to_inc)
             Else
-                displayfont = New Font(opt.db_fontname.value, opt.db_fontsize.value + amount_to_inc)
+                displayfont = New Font(CStr(opt.db_fontname.value), CSng(opt.db_fontsize.value + amount_to_inc))
             End If
 
             grid_increase_fontsize(xgtab, amount_to_inc, True, True)

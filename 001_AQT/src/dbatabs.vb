@@ -355,7 +355,7 @@ get_out:
     End Sub
 
     Public Sub setfont()
-        tv.Font = New Font(opt.db_fontname(db), opt.db_fontsize(db))
+        tv.Font = New Font(CStr(opt.db_fontname(db)), CSng(opt.db_fontsize(db)))
     End Sub
 
     ''' <summary>

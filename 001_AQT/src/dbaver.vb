@@ -196,7 +196,7 @@ Public Class dbaver
 
             If opt.activation_proxy.value = "" Then
             Else
-                Dim myProxy As New WebProxy(opt.activation_proxy.value, False)
+                Dim myProxy As New WebProxy(CStr(opt.activation_proxy.value), False)
                 Dim pcoll As Collection
                 If opt.activation_proxy_credentials.value = "" Then
                 Else

@@ -293,7 +293,7 @@ exit_function:
         err_global(m)
 
     End Sub
-    Sub err_msg_simple(ByRef place As String, ByRef e As ErrObject, Optional ByVal errdata As String = "")
+    Sub err_msg_simple(ByRef place As String, Optional ByRef e As ErrObject = Nothing, Optional ByVal errdata As String = "")
         ' The e argument is not read; the description comes from the global Err object.
         err_msg_simple(place, Err.Description, errdata)
     End Sub
