@@ -180,7 +180,9 @@ Partial Module ModGrid
 
     ' True when the value passes the highlight's test.
     Private Function highlight_matches(ByVal h As CellHighlight, ByVal v As Object) As Boolean
-        If v Is Nothing OrElse IsDBNull(v) Then Return False
+        Dim isnull As Boolean = v Is Nothing OrElse IsDBNull(v)
+        If LCase(Trim(h.op)) = "is null" Then Return isnull
+        If isnull Then Return False
         Dim s As String = CStr(v)
         Dim c As Integer
         If IsNumeric(s) And IsNumeric(h.value) Then
@@ -190,13 +192,13 @@ Partial Module ModGrid
         End If
         Select Case LCase(Trim(h.op))
             Case "=" : Return c = 0
-            Case "<>", "!=" : Return c <> 0
+            Case "<>" : Return c <> 0
             Case ">" : Return c > 0
             Case "<" : Return c < 0
             Case ">=" : Return c >= 0
             Case "<=" : Return c <= 0
-            Case "like" : Return LCase(s) Like LCase(h.value)
             Case "contains" : Return InStr(s, h.value, CompareMethod.Text) > 0
+            Case "starts with" : Return s.StartsWith(h.value, StringComparison.CurrentCultureIgnoreCase)
         End Select
         Return False
     End Function
@@ -208,6 +210,11 @@ Partial Module ModGrid
         If cellhigh Is Nothing Then Return 0
         For Each r As DataRow In xg.DataRows
             Dim hit As Boolean = False
+            ' Cells that a removed rule or a changed value no longer matches lose their colours.
+            For Each c As Cell In r.Cells
+                c.ResetBackColor()
+                c.ResetForeColor()
+            Next
             For Each h As CellHighlight In cellhigh
                 For Each c As Cell In r.Cells
                     If (h.colname = "" OrElse StrComp(c.FieldName, h.colname, CompareMethod.Text) = 0 OrElse StrComp(c.ParentColumn.Title, h.colname, CompareMethod.Text) = 0) _
