@@ -809,7 +809,7 @@ erret:
                     Case 31
                         base_loadopt.use_bulk_insert = is_yes(val)
                     Case 32
-                        base_loadopt.bulk_statement_limit = Val(val)
+                        base_loadopt.bulk_statement_limit = Conversion.Val(val)
                     Case 33
                         base_loadopt.truncate_strings = is_yes(val)
                     Case 34

@@ -1119,7 +1119,7 @@ err_:
             Else
                 local = True
             End If
-            f.flextab_populate_new(db, do_refresh, query_no, xgNewTab, comabort, txtsearch.Text, newtab_creator, newtab_creator_id, objtype, showpref, ToolStripStatusLabel1, , cmbtab, , nd, newdbs, local:=local)
+            f.flextab_populate_new(db, do_refresh, query_no, xgNewTab, comabort, txtsearch.Text, newtab_creator, newtab_creator_id, objtype, showpref, ToolStripStatusLabel1, , cmbtab, , nd, newdbs, use_cache:=local)
 
             ' The selection is cleared so that rows picked before the refill are not taken as
             ' picks in the new list.

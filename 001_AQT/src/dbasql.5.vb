@@ -162,7 +162,7 @@ Partial Friend Class dbasql
                     do_expl_parm(db.db_group, pn, s, planno_subst, tab_subst, parm_alt_vals)
                 Next
                 sql_gotsomeparms = True
-                do_sql_new(db, comm, maxrows, opt.maxcol.value, Nothing, "N", exp, expl_result, rows_affected, True, statsql, comabort, Nothing, False, False, False, True, True, Nothing, Nothing, False, False, 1, False, 1, False, False, False, True, False, False, False, Nothing, False, False, Nothing, "", Nothing, parm_alt_vals, Nothing, Nothing, Nothing, "", Nothing)
+                do_sql_new(db, comm, maxrows, opt.maxcol.value, Nothing, "N", exp, expl_result, rows_affected, True, statsql, comabort, Nothing, False, False, False, True, True, Nothing, Nothing, False, False, 1, False, 1, False, False, False, False, True, False, False, False, Nothing, False, False, Nothing, "", Nothing, parm_alt_vals, Nothing, Nothing, Nothing, "", Nothing)
                 ' A successful run clears the message so the procedure's own return code decides
                 ' the outcome.
                 If exp Then expl_result = ""
