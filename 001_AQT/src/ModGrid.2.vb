@@ -8,13 +8,14 @@ Partial Module ModGrid
 
     ''' <summary>
     ''' The style sheet of a name: "&lt;file&gt;" and a file name (in the default directory when it
-    ''' has no path) is a saved style sheet; any other name is one of the built-in styles, where
-    ''' AQT1 stripes alternate rows. An empty name takes defaultname. Nothing when the file can't be read.
+    ''' has no path), or the path of an .xml file, is a saved style sheet; any other name is one of
+    ''' the built-in styles, where AQT1 stripes alternate rows. An empty name takes defaultname.
+    ''' Nothing when the file can't be read.
     ''' </summary>
     Public Function GridStyleSheet(ByVal stylesheetname As String, Optional ByVal defaultname As String = "simple") As StyleSheet
         If stylesheetname = "" Then stylesheetname = defaultname
-        If Left(stylesheetname, 1) = "<" Then
-            Dim fname As String = Mid(stylesheetname, 7)
+        If Left(stylesheetname, 1) = "<" Or LCase(Right(stylesheetname, 4)) = ".xml" Then
+            Dim fname As String = If(Left(stylesheetname, 1) = "<", Mid(stylesheetname, 7), stylesheetname)
             If InStr(fname, "\") = 0 And InStr(fname, "/") = 0 Then fname = opt.defdir.value & "\" & fname
             Try
                 Return StyleSheet.Load(fname)
@@ -31,6 +32,20 @@ Partial Module ModGrid
         End If
         Return ss
     End Function
+
+    ''' <summary>Fills a list with the style sheets: the built-in ones, then the saved style_*.xml
+    ''' files of the default directory as "&lt;file&gt;" and their names.</summary>
+    Public Sub load_styles(ByVal cmb As ComboBox, Optional ByVal db As AQTDatabase = Nothing)
+        cmb.Items.Clear()
+        cmb.Items.Add("simple")
+        cmb.Items.Add("AQT1")
+        Try
+            For Each f As String In IO.Directory.GetFiles(opt.defdir.value, "style_*.xml")
+                cmb.Items.Add("<file>" & IO.Path.GetFileName(f))
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
 
     ''' <summary>Applies the named style sheet to the grid, or defaultname's when the name gives none.</summary>
     Public Sub GridApplyStyle(ByVal xg As GridControl, ByVal stylesheetname As String, Optional ByVal defaultname As String = "simple")
@@ -373,6 +388,32 @@ Partial Module ModGrid
         Next
         Return coll
     End Function
+
+    ' The setting that keeps a grid's ticked rows: one a window and grid.
+    Private Function checked_items_key(ByVal xg As GridControl) As String
+        Return "CheckedItems " & If(xg.FindForm() Is Nothing, "", xg.FindForm().Name & ".") & xg.Name
+    End Function
+
+    ''' <summary>Keeps the names (cell 1) of the ticked rows in the settings, for SetCheckedItems
+    ''' to tick again ("the tables of the last run").</summary>
+    Public Sub SaveCheckedItems(ByVal xg As GridControl)
+        Dim l As New List(Of String)
+        For Each r As DataRow In xg.DataRows
+            If is_ticked(r) Then l.Add(CStr(r.Cells(1).Value))
+        Next
+        Save_Setting("Settings", checked_items_key(xg), Join(l.ToArray, vbTab), False, False, False)
+    End Sub
+
+    ''' <summary>Ticks the rows that SaveCheckedItems kept and clears the others; with nothing kept
+    ''' the ticks stay.</summary>
+    Public Sub SetCheckedItems(ByVal xg As GridControl)
+        Dim s As String = Get_Setting("Settings", checked_items_key(xg), "", False, False)
+        If s = "" Then Exit Sub
+        Dim names As New HashSet(Of String)(Split(s, vbTab))
+        For Each r As DataRow In xg.DataRows
+            r.Cells(0).Value = names.Contains(CStr(r.Cells(1).Value))
+        Next
+    End Sub
 
     ''' <summary>Shows how many rows are ticked in the status text.</summary>
     Public Sub GridSelectedMsg(ByVal statmsg As ToolStripStatusLabel, ByVal xg As GridControl)
