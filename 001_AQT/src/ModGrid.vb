@@ -95,7 +95,8 @@ Partial Module ModGrid
     ''' <summary>
     ''' Sets up the grid's columns from a comma list of field names. Each list below gives one
     ''' entry a column, in the same order: widths, type letters, visible (t/f), read only (t/f),
-    ''' titles (when the title is not the field name). With append the columns are added to those
+    ''' titles (when the title is not the field name). readonly_grid makes the grid (or the columns
+    ''' the read only list leaves out) read only. With append the columns are added to those
     ''' already there, else the grid's rows and columns are cleared first.
     ''' </summary>
     Public Sub grid_setcols_xg(ByVal xg As GridControl, ByVal fields As String, Optional ByVal widths As String = "", _
@@ -119,15 +120,15 @@ Partial Module ModGrid
                 Dim col As New Column(fname, grid_set_coltype(list_item(t, i)))
                 If Val(list_item(w, i)) > 0 Then col.Width = CInt(Val(list_item(w, i)))
                 If LCase(list_item(v, i)) = "f" Then col.Visible = False
-                Select Case LCase(list_item(r, i))
-                    Case "t" : col.ReadOnly = True
-                    Case "f" : col.ReadOnly = False
-                End Select
+                ' A column the list leaves out is as read only as the grid.
+                If Trim(readonly_cols) <> "" Then col.ReadOnly = If(list_item(r, i) = "", readonly_grid, LCase(list_item(r, i)) = "t")
                 If list_item(ti, i) <> "" Then col.Title = list_item(ti, i)
                 If col.DataType Is GetType(Boolean) Then col.CellEditorManager = New Editors.CheckBoxEditor
                 xg.Columns.Add(col)
             Next
-            xg.ReadOnly = readonly_grid
+            ' With a read only list every column has its own setting; else the grid holds it, for the
+            ' caller to open the grid or its columns to edits.
+            If Trim(readonly_cols) = "" Then xg.ReadOnly = readonly_grid
         Catch ex As Exception
             err_msg_simple("grid_setcols_xg", ex.Message, "")
         End Try
