@@ -186,6 +186,7 @@ Partial Friend Class dbadata
             ' The current text is read before the joins are rebuilt, so load_cmbrel can select the
             ' same table again.
             Tname = cmbrel.Text
+            tab.gotudrjoins = False
             tab.GetAllJoinsForTable()
             load_cmbrel(Tname)
         End If
