@@ -77,7 +77,7 @@ Partial Module Module1
         Do
             p = findstring(s, p, l, kw, True, "", False, "", ignore_in_square_brak, ignorecase, False)
             If p = 0 Then Return 0
-            Dim before As String = IIf(p > 1, Mid(s, p - 1, 1), " ")
+            Dim before As String = If(p > 1, Mid(s, p - 1, 1), " ")
             Dim after As String = Mid(s, p + Len(kw), 1)
             If Not (before Like "[A-Za-z0-9_#$@]") And Not (after Like "[A-Za-z0-9_#$@]") Then Return p
             p += 1
