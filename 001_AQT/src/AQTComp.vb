@@ -10,7 +10,7 @@ Friend Class AQTComp
     Public tabname1 As String = ""
     Public tabname2 As String = ""
     Public dbname2 As String = ""
-    Public compareby As Short ' 0 by column name, 1 by position
+    Public compareby As Short ' 0 by column number, 1 by column name
     Public xg As Xceed.Grid.GridControl ' the grid the comparison is shown in, if any
 End Class
 

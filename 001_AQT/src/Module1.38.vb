@@ -12,7 +12,7 @@ Imports System.ComponentModel
 Partial Module Module1
 
 
-    Public Sub OpenDbarowWindow(ByRef upmoden As Short, ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, dbarow_window As dbarownew, ByVal f As Form, Optional ByVal tabname As String = "")
+    Public Sub OpenDbarowWindow(ByRef upmoden As Short, ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByRef dbarow_window As dbarownew, ByVal f As Form, Optional ByVal tabname As String = "")
 
         On Error GoTo ErrHandler
 
