@@ -1,0 +1,96 @@
+' The rules the general helpers (ModString, ModFile) hold for the jobs, through the program's own callers:
+' splitting and quoting of SQL text, file names and paths, yes/no settings.
+Public Class RulesTests
+
+    Private Shared mariadb As AQTDatabase
+
+    Private Shared Function Connect() As AQTDatabase
+        If mariadb IsNot Nothing Then Return mariadb
+        init_Options()
+        Module1.init()
+        If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
+        batchmode = True
+        Dim n As Integer = Databases.Databases.Count
+        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
+        mariadb = Databases.Databases(n + 1)
+        Return mariadb
+    End Function
+
+    ' A recent connection is saved as one line: a connection string with ";" in quotes, a description
+    ' whose ";" would split it, and the connect-at-start flag as Y/N; read back, each field is as it was.
+    <Fact>
+    Public Sub RecentConnectionLineKeepsQuotedFieldsAndYesNoFlag()
+        Dim d As New DB_list_type
+        d.dbs = "AQT_MARIADB" : d.uid = "aqt" : d.Desc = "test; main"
+        d.connect_string = "Driver={MariaDB Unicode};Server=localhost;Database=aqttest;"
+        d.connect_on_start = True : d.entrytype = "X"
+        Dim r As New DB_list_type
+        r.FromString(d.ToString())
+        Assert.Equal("aqt", r.uid)
+        Assert.Equal("test  main", r.Desc)
+        Assert.Equal(d.connect_string, r.connect_string)
+        Assert.True(r.connect_on_start)
+        Assert.Equal("X", r.entrytype)
+        d.connect_on_start = False : d.connect_string = "" : d.database = "aqttest" : d.prompt_type = 2
+        r.FromString(d.ToString())
+        Assert.False(r.connect_on_start)
+        Assert.Equal("aqttest", r.database)
+        Assert.Equal(2, r.prompt_type)
+    End Sub
+
+    ' A batch script is read statement by statement as the batch job reads it: the delimiter inside a
+    ' quoted string does not split, comment lines are dropped, a --aqt line comes alone, and the last
+    ' statement needs no delimiter.
+    <Fact>
+    Public Sub ScriptSplitsOnDelimiterOutsideQuotesAndComments()
+        Dim db As AQTDatabase = Connect()
+        Dim s As String = "-- a comment" & vbLf & "select 'a;b' from dual;" & vbLf & "--aqt export,file=x.txt" & vbLf &
+            "select 2" & vbLf & "from dual; select 3"
+        Dim r As Integer = 1, sl As Integer = 1, i As Integer = 0, eof As Boolean = False, msg As String = ""
+        Dim comm As Boolean
+        Dim got As New List(Of String)
+        While Not (eof And Len(msg) = 0)
+            Dim m As String = Trim(get_next_sql_stmt_Net(db, s, ";", r, True, eof, Nothing, 0, msg, sl, i, 0, 0, 0, 0, comm, Nothing, Nothing))
+            If m <> "" Then got.Add(IIf(comm, "aqt:", "") & Replace(m, vbCrLf, " "))
+        End While
+        Assert.Equal(New String() {"select 'a;b' from dual", "aqt:--aqt export,file=x.txt", "select 2 from dual", "select 3"}, got.ToArray())
+    End Sub
+
+    ' A query is split into its clauses; a keyword inside a quoted string or a comment is no clause.
+    <Fact>
+    Public Sub QueryIsSplitIntoClausesIgnoringQuotedKeywords()
+        Dim db As AQTDatabase = Connect()
+        Dim q As New query_info
+        splitsql_queryinfo(db, "/* top */ select a, 'from x where' as b from t1 x -- where" & vbCrLf & "where a = 'order by' order by a;", q)
+        Assert.Equal("a, 'from x where' as b", Trim(q.collist))
+        Assert.Equal("t1 x", Trim(q.tablist))
+        Assert.Equal("where a = 'order by'", Trim(q.Where))
+        Assert.Equal("a", Trim(q.order))
+        Assert.Equal("t1", q.tab1)
+        Assert.Equal("SEL", q.type)
+    End Sub
+
+    ' A parameter's value: a list read from a file's column, each item a quoted SQL literal (or not,
+    ' with quote=n), and the running script's name and folder.
+    <Fact>
+    Public Sub ParameterValueListFromFileAndScriptName()
+        Dim db As AQTDatabase = Connect()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtrules" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim f As String = IO.Path.Combine(dir, "names.csv")
+        IO.File.WriteAllText(f, "1,O'Brien" & vbLf & "2,Smith" & vbLf & "3,Jones" & vbLf)
+        Try
+            Dim pm As Boolean, em As String = ""
+            Assert.Equal("in ('O''Brien','Smith','Jones')", interpret_aqtcomm_parmvalue(db, "in ($list(file=" & f & ",colno=2))", pm, em))
+            Assert.Equal("", em)
+            Assert.Equal("2|3", interpret_aqtcomm_parmvalue(db, "$list(file=" & f & ",quote=no,delim=|,startrow=2)", pm, em))
+            batch_script_file = "C:\jobs\daily.run.sql"
+            Assert.Equal("daily.run", interpret_aqtcomm_parmvalue(db, "<SCRIPTNAME>", pm, em))
+            Assert.Equal("C:\jobs", interpret_aqtcomm_parmvalue(db, "<SCRIPTPATH>", pm, em))
+        Finally
+            batch_script_file = ""
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+End Class
