@@ -4,7 +4,7 @@ Public Class RulesTests
 
     Private Shared mariadb As AQTDatabase
 
-    Private Shared Function Connect() As AQTDatabase
+    Friend Shared Function Connect() As AQTDatabase
         If mariadb IsNot Nothing Then Return mariadb
         init_Options()
         Module1.init()

@@ -1,0 +1,112 @@
+' The jobs of the windows that need no running explorer, each window opened as its caller opens it.
+Public Class WindowTests
+
+    Private Shared ReadOnly Property Forms As Global.AQT.My.MyProject.MyForms
+        Get
+            Return Global.AQT.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' Tools > Environment Variables lists a variable of the process with its value.
+    <Fact>
+    Public Sub EnvironmentWindowShowsAVariable()
+        Environment.SetEnvironmentVariable("AQT_WINDOWTESTS", "on display")
+        Dim f As dbaenv = Forms.dbaenv
+        f.Show()
+        Dim item As ListViewItem = f.lvenv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "AQT_WINDOWTESTS")
+        Assert.Equal("on display", item.SubItems(1).Text)
+        f.comclose.PerformClick()
+    End Sub
+
+    ' Tools > Unicode Character Map: 16 characters a row from the start code, control codes blank.
+    <Fact>
+    Public Sub UnicodeMapShowsCharactersFromTheStartCode()
+        Dim f As frmunicode = Forms.frmunicode
+        f.Show()
+        f.nudstart.Value = &H3A0
+        Assert.Equal("Σ", f.gridchars.Rows(0).Cells(3).Value)
+        Assert.Equal("03B0", f.gridchars.Rows(1).HeaderCell.Value)
+        f.nudstart.Value = 0
+        Assert.Equal("", f.gridchars.Rows(0).Cells(9).Value)
+        Assert.Equal("A", f.gridchars.Rows(4).Cells(1).Value)
+        f.comclose.PerformClick()
+    End Sub
+
+    ' Tools > Generate Encrypted Password: the text it gives is read back by the program's own decryption.
+    <Fact>
+    Public Sub EncryptedPasswordIsReadBackByTheProgram()
+        init_Options()
+        Dim f As dbap = Forms.dbap
+        f.Show()
+        f.txtpwd.Text = "s3cret;pw"
+        f.comgen.PerformClick()
+        Assert.StartsWith("&", f.txtenc.Text)
+        Assert.Equal("s3cret;pw", do_dec(f.txtenc.Text))
+        f.comclose.PerformClick()
+    End Sub
+
+    ' Tools > Display Active Queries lists a query open on the connection, with its state and SQL.
+    <Fact>
+    Public Sub ActiveQueriesWindowListsAnOpenQuery()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        Dim q As aqtdbinterface.aqtquery = db.dbobj.CreateQuery()
+        Dim sql As String = "select 42 as answer"
+        q.ExecDirect(sql)
+        Dim f As dbaqueries = Forms.dbaqueries
+        f.Show()
+        Try
+            Dim item As ListViewItem = f.lvq.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(3).Text = sql)
+            Assert.Equal(db.Name, item.Text)
+            Assert.Equal(q.GetStatus(), item.SubItems(2).Text)
+        Finally
+            f.comclose.PerformClick()
+            q.CloseQuery("test")
+        End Try
+    End Sub
+
+    ' A cell's full text: shown whole, edited, and handed back to the caller with OK.
+    <Fact>
+    Public Sub TextDetailShowsAndHandsBackTheFullText()
+        txtdetail = "line one" & vbCrLf & New String("x"c, 3000)
+        flag1 = False
+        Dim f As dbatxtdetail = Forms.dbatxtdetail
+        f.Show()
+        Assert.Equal(txtdetail, f.txtvalue.Text)
+        f.txtvalue.Text = "changed"
+        f.comok.PerformClick()
+        Assert.Equal("changed", txtdetail)
+        Assert.True(flag1)
+    End Sub
+
+    ' User defined relationships: one added in the window and saved with OK is a join the query
+    ' builder's table reads.
+    <Fact>
+    Public Sub RelationshipSavedIsReadAsAJoinOfTheTable()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        Dim keep As String = db.udr_filename
+        db.udr_filename = IO.Path.Combine(IO.Path.GetTempPath(), "aqtudr" & Guid.NewGuid().ToString("N") & ".udr")
+        Try
+            Dim f As dbaudr = Forms.dbaudr
+            f.db = db : f.Tname = "aqttest.orders" : f.called_from_dbagui = False : f.addmode = True
+            f.Show()
+            f.txtreltab.Text = "aqttest.customers"
+            f.txtcols.Text = "cust_id, region"
+            f.txtrelcols.Text = "id, region"
+            f.txtdesc.Text = "who ordered; where"
+            f.comadd.PerformClick()
+            f.comok.PerformClick()
+            Dim t As New QTab
+            t.db = db : t.Schema = "aqttest" : t.tname = "orders"
+            t.GetAllJoinsForTable()
+            Dim j As QTabJoin = t.TabJoins.Cast(Of QTabJoin).First(Function(x) x.join_source = "udr")
+            Assert.Equal("customers", j.rel_tname)
+            Assert.Equal("cust_id,region", j.get_collist(True))
+            Assert.Equal("id,region", j.get_collist(False))
+            Assert.Equal("who ordered; where", j.Desc)
+        Finally
+            IO.File.Delete(db.udr_filename)
+            db.udr_filename = keep
+        End Try
+    End Sub
+
+End Class
