@@ -109,4 +109,57 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' Options, opened on its SQL page as the SQL window opens it: the controls show the options; what is
+    ' changed and saved with OK is read back after the options are loaded again; Cancel keeps nothing.
+    <Fact>
+    Public Sub OptionSavedInTheOptionsWindowIsReadBackAfterARestart()
+        init_Options()
+        Dim recent As Integer = opt.SQLNumRecentEntries.value, rtrim As Boolean = opt.right_trim.value
+        Dim f As dbaoptions = Forms.dbaoptions
+        Try
+            f.start_tab = "sql" : f.db = Nothing
+            f.Show()
+            Assert.Equal("Run SQL", f.lblcaption.Text)
+            Assert.Equal(CStr(recent), f.txtsqlrecent.Text)
+            Assert.Equal(rtrim, f.chkrtrim.Checked)
+            f.txtsqlrecent.Text = CStr(recent + 7)
+            f.chkrtrim.Checked = Not rtrim
+            f.comsave.PerformClick()
+            init_Options()
+            Assert.Equal(recent + 7, CInt(opt.SQLNumRecentEntries.value))
+            Assert.Equal(Not rtrim, CBool(opt.right_trim.value))
+            f = Forms.dbaoptions
+            f.Show()
+            f.txtsqlrecent.Text = "3"
+            f.comcancel.PerformClick()
+            init_Options()
+            Assert.Equal(recent + 7, CInt(opt.SQLNumRecentEntries.value))
+        Finally
+            opt.SQLNumRecentEntries.value = recent : opt.SQLNumRecentEntries.SaveValue(OPTIONS)
+            opt.right_trim.value = rtrim : opt.right_trim.SaveValue(OPTIONS)
+        End Try
+    End Sub
+
+    ' Admin Component, opened on a connection as the explorer opens it: the object types of the
+    ' database's profile, and for tables the actions and queries of mariadb_adm.cfg.
+    <Fact>
+    Public Sub AdminComponentShowsTheProfilesEntries()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        If Not db.db_group.actions.loaded_cfg Then load_admin_info(db.db_group, db.adm_inifile, db, False)
+        Dim f As admconfig = Forms.admconfig
+        f.db = db
+        f.Show()
+        Try
+            Dim types = f.cmbotype.Items.Cast(Of ListItemObj)().ToList()
+            f.cmbotype.SelectedItem = types.First(Function(i) TypeOf i.Data Is AQTCfgObjectTypes AndAlso CType(i.Data, AQTCfgObjectTypes).type = "T")
+            Dim xgact As Xceed.Grid.GridControl = f.Controls.Find("xgact", True)(0)
+            Dim titles = xgact.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(2).Value)).ToList()
+            Assert.Equal(New String() {"New Table", "Drop Table", "Rename Table", "Table Authorities", "Table DDL"}, titles.ToArray())
+            Dim xgquery As Xceed.Grid.GridControl = f.Controls.Find("xgquery", True)(0)
+            Assert.StartsWith("select grantee", CStr(xgquery.DataRows(0).Cells(2).Value))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
