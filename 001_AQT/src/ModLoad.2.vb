@@ -381,8 +381,10 @@ Partial Module ModLoad
                     Else
                         result = run_load_stmt(uq, vals, sqlstate, parm_xref, rows_updated)
                     End If
+                    ' A row that the insert found already there counts as updated even where the
+                    ' database reports no row changed (the values were the same).
                     If result = "" Then
-                        If rows_updated = 0 Then
+                        If rows_updated = 0 And lo.Mode = 2 Then
                             numnotupd = numnotupd + 1
                             load_print_reportline(lo, "Row=" & lo.rows_read & ". Row not found for update")
                         Else
@@ -403,7 +405,7 @@ Partial Module ModLoad
                     End If
                 End If
                 If ran And lo.insert_mode Then lv.insert_statement_count = 0
-                If trans_set And lo.rows_before_commit > 1 And lo.rows_read Mod lo.rows_before_commit = 0 Then db_commit(db, False)
+                If trans_set AndAlso lo.rows_before_commit > 1 AndAlso lo.rows_read Mod lo.rows_before_commit = 0 Then db_commit(db, False)
 
                 If lo.rows_read Mod 10 = 0 Then
                     If stat IsNot Nothing Then stat.Text = lo.rows_read & " rows processed so far"
@@ -504,7 +506,7 @@ Partial Module ModLoad
         Dim n As Integer = q.Parms.Count
         Dim pv(n) As String
         For k As Integer = 1 To n
-            pv(k) = IIf(xref Is Nothing, vals(k), vals(xref(k)))
+            pv(k) = If(xref Is Nothing, vals(k), vals(xref(k)))
         Next
         sqlstate = ""
         Dim rc As Integer = q.SetParms(pv)

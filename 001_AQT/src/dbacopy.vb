@@ -90,7 +90,7 @@ Partial Friend Class dbacopy
             For i As Integer = 0 To outer - 1
                 For j As Integer = 0 To inner - 1
                     If j > 0 Then sb.Append(coldelim)
-                    sb.Append(IIf(copyoptions_transpose, cells(j, i), cells(i, j)))
+                    sb.Append(If(copyoptions_transpose, cells(j, i), cells(i, j)))
                 Next
                 sb.Append(rowdelim)
             Next
