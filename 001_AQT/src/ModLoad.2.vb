@@ -520,8 +520,8 @@ Partial Module ModLoad
     End Function
 
     ''' <summary>
-    ''' Runs (or writes to the script) the INSERT statement of the rows gathered in lv, then starts
-    ''' a new one. numok counts the rows of a statement that ran.
+    ''' Runs (or writes to the script) the INSERT statement of the rows gathered in lv; the caller
+    ''' starts the next one once an error is recorded. numok counts the rows of a statement that ran.
     ''' </summary>
     Private Function run_load_insert(ByVal db As AQTDatabase, ByVal lo As AQTLoadOptions, ByVal lv As load_runvars, ByVal gen_script As Boolean,
                                      ByVal scriptfile As String, ByVal stat As ToolStripStatusLabel, ByVal ca As Button,
@@ -540,7 +540,7 @@ Partial Module ModLoad
         Return result
     End Function
 
-    ''' <summary>The text between the statements of a script: the connection's delimiter and a new line.</summary>
+    ''' <summary>The text after each statement of a script: a semicolon and a new line.</summary>
     Private Function get_stmt_delim(ByVal db As AQTDatabase) As String
         Return ";" & vbCrLf
     End Function
