@@ -46,7 +46,7 @@ namespace Xceed.Grid
         public System.Drawing.ContentAlignment BackgroundImageAlignment { get; set; } = System.Drawing.ContentAlignment.MiddleLeft;
         public void ResetErrorDescription() => ErrorDescription = "";
 
-        public CellEditorManager CellEditorManager { get => editor ?? column?.CellEditorManager; set => editor = value; }
+        public CellEditorManager CellEditorManager { get => editor ?? column?.OwnEditor; set => editor = value; }
         internal CellEditorManager OwnEditor => editor;
         public void ResetCellEditorManager() => editor = null;
         public CellViewerManager CellViewerManager { get => viewer ?? column?.CellViewerManager; set => viewer = value; }

@@ -31,7 +31,10 @@ namespace Xceed.Grid
         public string NullText { get; set; } = "";
         public new bool ReadOnly { get; set; }
         public bool CanBeSorted { get; set; } = true;
-        public CellEditorManager CellEditorManager { get; set; }
+        CellEditorManager editorManager;
+        // Every column has a text editor unless the program gives it another.
+        public CellEditorManager CellEditorManager { get => editorManager ?? (editorManager = new TextEditor()); set => editorManager = value; }
+        internal CellEditorManager OwnEditor => editorManager;
         public CellViewerManager CellViewerManager { get; set; }
         public int Index => grid?.Columns.IndexOf(this) ?? -1;
 
