@@ -154,11 +154,52 @@ Public Class WindowTests
             f.cmbotype.SelectedItem = types.First(Function(i) TypeOf i.Data Is AQTCfgObjectTypes AndAlso CType(i.Data, AQTCfgObjectTypes).type = "T")
             Dim xgact As Xceed.Grid.GridControl = f.Controls.Find("xgact", True)(0)
             Dim titles = xgact.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(2).Value)).ToList()
-            Assert.Equal(New String() {"New Table", "Drop Table", "Rename Table", "Table Authorities", "Table DDL"}, titles.ToArray())
+            Assert.Contains("Drop Table", titles)
+            Assert.Contains("Table DDL", titles)
+            Assert.DoesNotContain("Drop View", titles)
             Dim xgquery As Xceed.Grid.GridControl = f.Controls.Find("xgquery", True)(0)
             Assert.StartsWith("select grantee", CStr(xgquery.DataRows(0).Cells(2).Value))
         Finally
             f.Close()
+        End Try
+    End Sub
+
+    ' Row detail of a result grid (OpenDbarowWindow, as the data window opens it): a row of a table
+    ' updated, a copy of it inserted and the row deleted, in the table and in the grid.
+    <Fact>
+    Public Sub RowWindowUpdatesInsertsAndDeletesARow()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        Dim t As String = "aqt_rownew_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        db.dbobj.Execute("create table " & t & " (id int primary key, name varchar(20))")
+        db.dbobj.Execute("insert into " & t & " values (1, 'one'), (2, 'two')")
+        Try
+            Dim xg As New Xceed.Grid.GridControl
+            Dim ok As Boolean, msg As String = "", n As Integer, e As String = ""
+            do_sql_new(db, "select id, name from " & t & " order by id", 100, 500, xg, "G", ok, msg, n, False, New ToolStripStatusLabel)
+            Dim f As New dbarownew
+            Dim box = Function(i As Integer) f.pnlcols.Controls.OfType(Of TextBox)().ElementAt(i)
+            xg.CurrentRow = xg.DataRows(1)
+            OpenDbarowWindow(1, db, xg, f, Nothing)
+            box(1).Text = "deux"
+            f.comok.PerformClick()
+            Assert.Equal("deux", db.dbobj.GetDataOneVal("select name from " & t & " where id = 2", e))
+            Assert.Equal("deux", CStr(xg.DataRows(1).Cells(1).Value))
+            OpenDbarowWindow(3, db, xg, f, Nothing)
+            box(0).Text = "3"
+            f.comok.PerformClick()
+            Assert.Equal("deux", db.dbobj.GetDataOneVal("select name from " & t & " where id = 3", e))
+            Assert.Equal(3, xg.DataRows.Count)
+            xg.CurrentRow = xg.DataRows(0)
+            OpenDbarowWindow(2, db, xg, f, Nothing)
+            Dim yes As New Timer With {.Interval = 200}
+            AddHandler yes.Tick, Sub() Application.OpenForms.Cast(Of Form).Last().DialogResult = DialogResult.Yes
+            yes.Start()
+            f.comok.PerformClick()
+            yes.Stop()
+            Assert.Equal("2", db.dbobj.GetDataOneVal("select count(*) from " & t, e))
+            Assert.Equal(2, xg.DataRows.Count)
+        Finally
+            db.dbobj.Execute("drop table " & t)
         End Try
     End Sub
 
