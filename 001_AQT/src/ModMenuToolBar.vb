@@ -274,6 +274,7 @@ Module ModMenuToolBar
                     Case "r" : b = New ToolStripSplitButton
                     Case "l" : b = New ToolStripLabel
                     Case "c" : b = New ToolStripComboBox
+                    Case "t" : b = New ToolStripTextBox
                     Case Else : b = New ToolStripButton
                 End Select
                 b.Name = key
