@@ -324,7 +324,7 @@ Partial Module Module1
     Public Sub Set_CMB_Width(ByVal cmb As Object)
         Dim w As Integer = cmb.Width
         For Each it As Object In cmb.Items
-            w = Math.Max(w, TextRenderer.MeasureText(CStr(it), cmb.Font).Width + SystemInformation.VerticalScrollBarWidth)
+            w = Math.Max(w, TextRenderer.MeasureText(it.ToString(), cmb.Font).Width + SystemInformation.VerticalScrollBarWidth)
         Next
         cmb.DropDownWidth = w
     End Sub
