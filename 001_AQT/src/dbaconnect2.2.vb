@@ -214,7 +214,8 @@ Partial Friend Class dbaconnect2
         If dbamdi_subform Then
             btnsignon.Left = txtpwd.Left
         Else
-            btnsignon.Left = btncan.Left
+            ' Connect to the left of Cancel, where the designer puts it.
+            btnsignon.Left = btncan.Left - btnsignon.Width - 15
         End If
         menupd.Visible = opt.EnableCheckForUpdates.value
 
@@ -386,6 +387,14 @@ abc:
         Exit Sub
 abc:
         Call err_msg_simple("load_recent", Err.Description, "")
+    End Sub
+
+    ' The recent list and the list filters are kept for the next start, as the older sign-on window
+    ' (dbasign) keeps them when it closes; entries removed from the list are dropped from the settings.
+    Private Sub dbaconnect2_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        save_recent(True)
+        Save_Setting("Signon", "Filter", txtfilter.Text, False, False, False)
+        Save_Setting("Signon", "Driver", txtfilterD.Text, False, False, False)
     End Sub
 
     Private Sub btncan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncan.Click

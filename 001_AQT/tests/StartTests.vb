@@ -1,0 +1,184 @@
+' The start-up, connecting and registration jobs, each from the window where a user starts it.
+Public Class StartTests
+
+    Private Shared ReadOnly Property Forms As Global.AQT.My.MyProject.MyForms
+        Get
+            Return Global.AQT.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' The program as started: options, the ODBC environment, the open databases and the recent list. The
+    ' windows a connection opens are MDI children of the main window, which shows them without its Load:
+    ' that is the start-up, which reads the command line (here the test runner's, which it would take for
+    ' a batch job and end the process); StartUpShowsTheLicenceThenTheConnectWindow runs the start-up in a
+    ' process of its own.
+    Private Shared Sub Init()
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim key As Object = GetType(Form).GetField("LoadEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim events = CType(GetType(System.ComponentModel.Component).GetProperty("Events", flags).GetValue(Forms.dbamdi), System.ComponentModel.EventHandlerList)
+        If events(key) IsNot Nothing Then events.RemoveHandler(key, events(key))
+        init_Options()
+        ' the profiles in the cfg folder beside AQT.exe, where the build puts them (a setting left by an
+        ' earlier run elsewhere would point at another copy)
+        opt.inidir.value = Global.AQT.My.MyProject.Application.Info.DirectoryPath
+        If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
+        If Databases Is Nothing Then init_var()
+        If recentdbs Is Nothing Then recentdbs = New Collection
+        If opt_num_recent_databases < 1 Then opt_num_recent_databases = 10 ' as the start-up reads it when unset
+    End Sub
+
+    ' The text of a message box that Mono shows (its MessageBoxForm keeps it in msgbox_text), else the title.
+    Private Shared Function MessageText(f As Form) As String
+        Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If fi Is Nothing Then Return f.Text
+        Return CStr(fi.GetValue(f))
+    End Function
+
+    ' Runs action (which opens a window) while two timers work: each tick of the first reads the message
+    ' boxes and error windows that are open (the program's own error window, dbaerr, too) and answers
+    ' them OK; the second calls act once per tick until it returns True (a timer does not tick again
+    ' while its own tick runs, so the windows that act opens are answered by the first). After 60
+    ' seconds act is called with giveup True. Gives the messages read.
+    Private Shared Function Answering(action As Action, act As Func(Of Boolean, Boolean)) As List(Of String)
+        Dim messages As New List(Of String)
+        Dim started As Date = Now, finished As Boolean = False
+        Dim answer As New Timer With {.Interval = 100}, actor As New Timer With {.Interval = 100}
+        AddHandler answer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                        messages.Add(MessageText(f))
+                        f.Close()
+                    ElseIf TypeOf f Is dbaerr AndAlso f.Visible Then
+                        messages.Add(CType(f, dbaerr).lbltext.Text)
+                        CType(f, dbaerr).comok.PerformClick()
+                    End If
+                Next
+            End Sub
+        AddHandler actor.Tick,
+            Sub()
+                If finished Then Return
+                finished = act((Now - started).TotalSeconds > 60)
+            End Sub
+        answer.Start() : actor.Start()
+        Try
+            action()
+        Finally
+            answer.Stop() : actor.Stop()
+        End Try
+        Return messages
+    End Function
+
+    ' Opens the Connect window as the Conn button of the main window does (a dialog), picks the DSN in its
+    ' list, types the user and password and clicks Connect. When the click is done and the window is still
+    ' open (the connection was refused), it is closed with Cancel. Gives the messages shown.
+    Private Shared Function ConnectFromWindow(dsn As String, pwd As String) As List(Of String)
+        Dim clicked As Boolean = False
+        Dim messages = Answering(
+            Sub() Forms.dbamdi.database_connect(Nothing, False, False),
+            Function(giveup)
+                Dim c As dbaconnect2 = Application.OpenForms.OfType(Of dbaconnect2).FirstOrDefault(Function(x) x.Visible)
+                If c Is Nothing Then Return False
+                If clicked Or giveup Then
+                    c.btncan.PerformClick()
+                    Return True
+                End If
+                c.lvwall.Items.Cast(Of ListViewItem).First(Function(i) i.Text = dsn).Selected = True
+                c.txtuser.Text = "aqt"
+                c.txtpwd.Text = pwd
+                c.btnsignon.PerformClick()
+                clicked = True
+                Return False
+            End Function)
+        Assert.True(clicked, "the Connect window did not open")
+        Return messages
+    End Function
+
+    ' Issue 17 (and the evaluation's limit): a click on Connect in the Connect window connects to the DSN
+    ' picked there and opens its Database Explorer window, for MariaDB and PostgreSQL; the connection is
+    ' kept in the recent list. A third connection is refused in the evaluation. The connections other
+    ' tests hold are set aside meanwhile, as at a fresh start.
+    <Fact>
+    Public Sub ConnectClickConnectsAndOpensTheExplorer()
+        Init()
+        batchmode = False
+        Dim others As List(Of AQTDatabase) = Databases.Databases.Cast(Of AQTDatabase).ToList()
+        For Each d In others : Databases.Remove(d) : Next
+        Dim mine As New List(Of AQTDatabase)
+        Try
+            For Each dsn In {"AQT_MARIADB", "AQT_POSTGRES"}
+                Dim messages = ConnectFromWindow(dsn, "aqtpw")
+                ' what the explorer reports as it fills its lists is its own job's
+                For Each m In messages : Console.WriteLine("StartTests: " & dsn & ": " & m) : Next
+                Assert.DoesNotContain(messages, Function(m) m.StartsWith("Signon"))
+                Dim db As AQTDatabase = Databases.GetLastDB()
+                Assert.NotNull(db)
+                Assert.Equal(dsn, db.dsn_name)
+                mine.Add(db)
+                Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
+                Assert.NotNull(tb)
+                Assert.True(tb.Visible)
+                Dim recent As DB_list_type = recentdbs(1)
+                Assert.Equal(dsn, recent.dbs)
+                Assert.Equal("aqt", recent.uid)
+            Next
+            Dim refused = ConnectFromWindow("AQT_MARIADB", "aqtpw")
+            Assert.Contains(refused, Function(m) m.Contains("In the Evaluation version you can only sign onto 2 databases"))
+            Assert.Equal(2, Databases.Databases.Count)
+        Finally
+            For Each tb In Application.OpenForms.OfType(Of dbatab).ToList()
+                If mine.Contains(tb.db) Then tb.Close()
+            Next
+            For Each d In mine : Databases.Remove(d) : Next
+            For Each d In others : Databases.Add(d) : Next
+            batchmode = True
+        End Try
+    End Sub
+
+    ' Issue 12: the AQTDatabase that a connection fills, from a real MariaDB and PostgreSQL server: the
+    ' type flags, the name quoting, casing and formats of the profile in the cfg folder, not ODBC mode.
+    <Fact>
+    Public Sub ConnectionFillsTheDatabaseFromItsProfile()
+        Init()
+        batchmode = True
+        Dim mariadb As AQTDatabase = Nothing, postgres As AQTDatabase = Nothing
+        Try
+            Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
+            mariadb = Databases.GetLastDB()
+            Assert.Equal("", do_connect("", "AQT_POSTGRES", "aqt", "aqtpw", "", 0, Nothing))
+            postgres = Databases.GetLastDB()
+
+            Assert.Equal("MariaDB", mariadb.dbms_name)
+            Assert.True(mariadb.MySQLType)
+            Assert.False(mariadb.PostgreSQLType)
+            Assert.False(mariadb.useodbc)
+            Assert.Equal("mariadb.cfg", IO.Path.GetFileName(mariadb.inifile.Replace("\", "/")))
+            Assert.Equal("mariadb_adm.cfg", IO.Path.GetFileName(mariadb.adm_inifile.Replace("\", "/")))
+            Assert.Equal("`", mariadb.dbms_char_left)
+            Assert.Equal("`", mariadb.dbms_char_right)
+            Assert.Equal(3, mariadb.casenames)
+            Assert.Equal("yyyy-MM-dd", mariadb.dformat)
+            Assert.Equal("HH:mm:ss", mariadb.tformat)
+            Assert.Equal(" ", mariadb.tsdelim)
+            Assert.NotNull(mariadb.db_group)
+
+            Assert.Equal("PostgreSQL", postgres.dbms_name)
+            Assert.True(postgres.PostgreSQLType)
+            Assert.False(postgres.MySQLType)
+            Assert.False(postgres.useodbc)
+            Assert.Equal("postgresql.cfg", IO.Path.GetFileName(postgres.inifile.Replace("\", "/")))
+            Assert.Equal("postgresql_adm.cfg", IO.Path.GetFileName(postgres.adm_inifile.Replace("\", "/")))
+            Assert.Equal("""", postgres.dbms_char_left)
+            Assert.Equal("""", postgres.dbms_char_right)
+            Assert.Equal(2, postgres.casenames)
+            Assert.Equal("ctid", postgres.rowid_name)
+            Assert.Equal("yyyy-MM-dd", postgres.dformat)
+            Assert.NotNull(postgres.db_group)
+        Finally
+            For Each db In {mariadb, postgres}
+                If db IsNot Nothing Then db.dbobj.Disconnect() : Databases.Remove(db)
+            Next
+        End Try
+    End Sub
+
+End Class
