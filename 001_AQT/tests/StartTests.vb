@@ -181,4 +181,22 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' Issue 7: the start-up reads the temp folder through kernel32's GetTempPath (the stand-in in stubs/win32
+    ' that AQT.exe.config maps it to), with the separator the program joins file names to.
+    <Fact>
+    Public Sub StartUpReadsTheTempFolderThroughGetTempPath()
+        Init()
+        Dim keep As String = Environment.GetEnvironmentVariable("TMPDIR")
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtstart" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Try
+            Environment.SetEnvironmentVariable("TMPDIR", dir)
+            get_options()
+            Assert.Equal(dir & "/", wintempdir)
+        Finally
+            Environment.SetEnvironmentVariable("TMPDIR", keep)
+            IO.Directory.Delete(dir)
+        End Try
+    End Sub
+
 End Class
