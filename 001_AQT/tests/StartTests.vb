@@ -199,4 +199,86 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' The repository's folder, from where this file was compiled.
+    Private Shared Function RepoRoot(<Runtime.CompilerServices.CallerFilePath> Optional file As String = "") As String
+        Return IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(file), "..", ".."))
+    End Function
+
+    Private Shared Function FreePort() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Return port
+    End Function
+
+    ' Starts the licence stand-in (stubs/LicenceService) on this machine with the current version given,
+    ' and points the program at it: the activation proxy option, through which the program sends its
+    ' calls to the service's address, names the stand-in's web port; the licence server option its TCP
+    ' port. Gives the process, which the caller ends.
+    Private Shared Function StartLicenceService(version As String) As Process
+        Dim exe As String = IO.Path.Combine(RepoRoot(), "stubs", "LicenceService", "bin", "Debug", "net48", "LicenceService.exe")
+        Assert.True(IO.File.Exists(exe), exe & " is not built")
+        Dim http As Integer = FreePort(), tcp As Integer = FreePort()
+        Dim psi As New ProcessStartInfo("mono", """" & exe & """ --version " & version & " --http " & http & " --tcp " & tcp)
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        Dim p As Process = Process.Start(psi)
+        Dim line As String = p.StandardOutput.ReadLine() ' its line when it listens
+        Assert.Contains("licence stand-in", line)
+        opt.ActivationUseSSL.value = False
+        opt.activation_proxy.value = "http://127.0.0.1:" & http
+        opt.activation_proxy_credentials.value = ""
+        opt.LicenseServer.value = "localhost:" & tcp
+        Return p
+    End Function
+
+    ' Issue 7: Help > Check for Updates asks the licence service for the current version and shows the
+    ' version the stand-in was started with, newer than this one.
+    <Fact>
+    Public Sub CheckForUpdatesShowsTheVersionOfTheService()
+        Init()
+        Dim svc As Process = StartLicenceService("10.9.9")
+        Try
+            Dim f As New dbaver
+            Dim msg As String = "", current As String = ""
+            Answering(Sub() f.ShowDialog(),
+                      Function(giveup)
+                          If Not f.Visible Then Return False
+                          If Not f.btnok.Enabled And Not giveup Then Return False
+                          msg = f.lblmsg.Text
+                          current = f.txtcurr.Text
+                          f.btnok.PerformClick()
+                          Return True
+                      End Function)
+            Console.WriteLine("StartTests: version check: " & msg)
+            Assert.Equal("AQT v10.9.9", current)
+            Assert.StartsWith("A newer version of AQT is available", msg)
+        Finally
+            svc.Kill()
+            opt.activation_proxy.value = ""
+        End Try
+    End Sub
+
+    ' Issue 7: an activation sent to the licence service is refused by the stand-in, and the program
+    ' reports it as failed; nothing is activated.
+    <Fact>
+    Public Sub ActivationIsRefused()
+        Init()
+        Dim svc As Process = StartLicenceService("10.9.9")
+        Try
+            Dim datain As New aqtservice.actin, dataout As aqtservice.actout = Nothing
+            Dim r As String = Activation(True, "Test User", "AQT-TEST-KEY", "k", "tester", "", New aqtservice.aqtserv, datain, dataout, "")
+            Assert.Equal("", r)
+            Assert.NotNull(dataout)
+            Assert.False(dataout.activated_ok)
+            Dim msg As String = ActivationResponse(True, datain, dataout, "k", False)
+            Assert.StartsWith("Activation failed for reason: Refused", msg)
+            Assert.False(dataout.activated_ok)
+        Finally
+            svc.Kill()
+            opt.activation_proxy.value = ""
+        End Try
+    End Sub
+
 End Class

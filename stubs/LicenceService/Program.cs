@@ -70,8 +70,8 @@ static class Program
         string result;
         switch (op)
         {
-            case "checkCurrentVersion":
-                result = El("currentversion", version) + El("response_text", "The current version is " + version + ".") +
+            case "checkCurrentVersion": // an empty response_text is the program's sign of a good answer
+                result = El("currentversion", version) + El("response_text", "") +
                          El("regname", Arg("regname")) + El("error_text", "");
                 break;
             case "Activate":
