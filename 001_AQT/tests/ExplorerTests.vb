@@ -58,4 +58,30 @@ Public Class ExplorerTests
         End Try
     End Sub
 
+    ' The Administer menu's Rename Table on a table of the list: its window (mode "rename", as the profile's action
+    ' 3 names it) gets the table from the explorer, a new name typed in, and Run renames the table.
+    <Fact>
+    Public Sub AdminActionRenamesATableWithTheSqlBuiltFromTheProfile()
+        Dim db As AQTDatabase = Connect("AQT_MARIADB")
+        Dim t As String = MakeTable(db)
+        sysadmin.load_admin_info(db.db_group, db.adm_inifile, db, False) ' as the explorer loads it
+        Dim act As admactionobj = sysadmin.adm_get_action(db.db_group, 3)
+        Dim parms() As String = Nothing
+        Dim full As String = get_tabname(db, "aqttest", t, True, "", False, False, "")
+        sysadmin.adm_set_passparms(parms, "aqttest", t, full, "aqttest", t, "Select * from " & full)
+        sysadmin.admin_show_object(db.db_group, db, parms, 3, sysadmin.adm_get_one_parm_obj(act, "mode"), "T")
+        Dim f As admsing = Application.OpenForms.OfType(Of admsing).Last()
+        Try
+            Dim pg As Control = f.Controls.OfType(Of TabControl).First().TabPages(0)
+            Dim lbl As Control = pg.Controls.OfType(Of Label).First(Function(l) l.Text.StartsWith("New name"))
+            pg.Controls(pg.Controls.IndexOf(lbl) + 1).Text = t & "r"
+            f.tsed.Items(0).PerformClick()
+            Assert.Equal("1", db.dbobj.GetDataOneVal("select count(*) from information_schema.tables where table_schema = 'aqttest' and table_name = '" & t & "r'", ""))
+        Finally
+            f.Close()
+            db.dbobj.Execute("drop table if exists " & t & "r")
+            db.dbobj.Execute("drop table if exists " & t)
+        End Try
+    End Sub
+
 End Class
