@@ -233,6 +233,13 @@ Public Class StartTests
         Return p
     End Function
 
+    Private Shared Sub StopLicenceService(p As Process)
+        p.Kill()
+        p.WaitForExit()
+        opt.activation_proxy.value = ""
+        opt.LicenseServer.value = ""
+    End Sub
+
     ' Issue 7: Help > Check for Updates asks the licence service for the current version and shows the
     ' version the stand-in was started with, newer than this one.
     <Fact>
@@ -255,8 +262,7 @@ Public Class StartTests
             Assert.Equal("AQT v10.9.9", current)
             Assert.StartsWith("A newer version of AQT is available", msg)
         Finally
-            svc.Kill()
-            opt.activation_proxy.value = ""
+            StopLicenceService(svc)
         End Try
     End Sub
 
@@ -276,8 +282,24 @@ Public Class StartTests
             Assert.StartsWith("Activation failed for reason: Refused", msg)
             Assert.False(dataout.activated_ok)
         Finally
-            svc.Kill()
-            opt.activation_proxy.value = ""
+            StopLicenceService(svc)
+        End Try
+    End Sub
+
+    ' Issue 7: the message that the start-up sends to the licence server named in the LicenseServer option
+    ' is refused by the stand-in, and the program says so (with the enforcement "warn", it goes on).
+    <Fact>
+    Public Sub LicenceServerRefusesTheMessage()
+        Init()
+        Dim svc As Process = StartLicenceService("10.9.9")
+        Dim keep As String = opt.LicenseEnforcement.value
+        Try
+            opt.LicenseEnforcement.value = "WW"
+            Dim messages = Answering(Sub() Forms.dbamdi.ContactLicenseServer(), Function(giveup) True)
+            Assert.Equal("License Server rejected your activation. AQT will continue to function normally", String.Join(vbLf, messages))
+        Finally
+            StopLicenceService(svc)
+            opt.LicenseEnforcement.value = keep
         End Try
     End Sub
 
