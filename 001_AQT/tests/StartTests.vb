@@ -303,4 +303,83 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' xdotool on the test's display: its output, or "" when it finds nothing.
+    Private Shared Function Xdo(args As String) As String
+        Dim psi As New ProcessStartInfo("xdotool", args)
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        psi.RedirectStandardError = True
+        Using p As Process = Process.Start(psi)
+            Dim out As String = p.StandardOutput.ReadToEnd()
+            p.WaitForExit(10000)
+            Return out.Trim()
+        End Using
+    End Function
+
+    ' The first shown window whose name matches (a regular expression), waiting up to 60 seconds; "" if none.
+    Private Shared Function WaitWindow(name As String, Optional seconds As Integer = 60) As String
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            Dim found As String = Xdo("search --onlyvisible --name """ & name & """")
+            If found <> "" Then Return found.Split(ChrW(10))(0)
+            Threading.Thread.Sleep(500)
+        Loop While Now < until
+        Return ""
+    End Function
+
+    ' A click at a point of a window given as fractions of its size (the designer's place of a button
+    ' over the designer's size of its window, which Mono scales as a whole).
+    Private Shared Sub ClickAt(window As String, x As Double, y As Double)
+        Dim geometry As String = Xdo("getwindowgeometry --shell " & window)
+        Dim w As Integer = CInt(geometry.Split(ChrW(10)).First(Function(l) l.StartsWith("WIDTH=")).Substring(6))
+        Dim h As Integer = CInt(geometry.Split(ChrW(10)).First(Function(l) l.StartsWith("HEIGHT=")).Substring(7))
+        Xdo("mousemove --window " & window & " " & CInt(w * x) & " " & CInt(h * y) & " click 1")
+    End Sub
+
+    ' Job 1: the program's first start, as a user starts it (AQT.exe in a process of its own, with a home
+    ' folder of its own, so no settings yet): the licence agreement, then on Accept the evaluation notice
+    ' (day 1 of 30), then on OK the main window with its Connect window, in the evaluation version. The
+    ' first start is recorded in the settings. The program runs from a copy of its folder, since the
+    ' first start moves the profiles into a cfg folder.
+    <Fact>
+    Public Sub StartUpShowsTheLicenceThenTheConnectWindow()
+        Dim root As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtstart" & Guid.NewGuid().ToString("N"))
+        Dim prog As String = IO.Path.Combine(root, "prog"), home As String = IO.Path.Combine(root, "home")
+        IO.Directory.CreateDirectory(prog)
+        IO.Directory.CreateDirectory(home)
+        For Each f In IO.Directory.GetFiles(Global.AQT.My.MyProject.Application.Info.DirectoryPath)
+            IO.File.Copy(f, IO.Path.Combine(prog, IO.Path.GetFileName(f)))
+        Next
+        Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(prog, "AQT.exe") & """")
+        psi.UseShellExecute = False
+        psi.WorkingDirectory = prog
+        psi.EnvironmentVariables("HOME") = home
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim p As Process = Process.Start(psi)
+        Try
+            Dim licence As String = WaitWindow("^License Agreement$")
+            Assert.NotEqual("", licence)
+            Threading.Thread.Sleep(2000)
+            ClickAt(licence, (118 + 97 / 2) / 506, (435 + 33 / 2) / 480) ' Accept
+            Dim welcome As String = WaitWindow("^Welcome$")
+            Assert.NotEqual("", welcome)
+            Assert.NotEqual("", WaitWindow("^day 1 of 30$", 10))
+            For i = 1 To 10 ' OK, once the window takes clicks
+                Threading.Thread.Sleep(2000)
+                ClickAt(welcome, (635 + 136 / 2) / 776, (345 + 25 / 2) / 415)
+                If WaitWindow("^Welcome$", 1) = "" Then Exit For
+            Next
+            Assert.Equal("", WaitWindow("^Welcome$", 1))
+            Assert.NotEqual("", WaitWindow("^Connect to a Database$"))
+            Assert.NotEqual("", WaitWindow("Evaluation Version$", 10))
+            Assert.False(p.HasExited)
+            Dim settings As String = String.Join("", IO.Directory.GetFiles(IO.Path.Combine(home, ".mono", "registry"), "values.xml", IO.SearchOption.AllDirectories).Select(Function(f) IO.File.ReadAllText(f)))
+            Assert.Contains("name=""LastDate""", settings)
+        Finally
+            If Not p.HasExited Then p.Kill()
+            p.WaitForExit()
+            IO.Directory.Delete(root, True)
+        End Try
+    End Sub
+
 End Class
