@@ -401,13 +401,11 @@ Module ModString
         Return s
     End Function
 
-    '--Drops a trailing word (any case), setting removed when it did.
+    '--Drops a trailing word (any case); removed tells whether it did.
     Public Function removefromend(ByVal s As String, ByVal word As String, ByRef removed As Boolean) As String
         Dim t As String = RTrim(s)
-        If LCase(Right(t, Len(word) + 1)) = " " & LCase(word) Or LCase(t) = LCase(word) Then
-            removed = True
-            Return RTrim(Left(t, Len(t) - Len(word)))
-        End If
+        removed = LCase(Right(t, Len(word) + 1)) = " " & LCase(word) Or LCase(t) = LCase(word)
+        If removed Then Return RTrim(Left(t, Len(t) - Len(word)))
         Return s
     End Function
 
