@@ -1,3 +1,4 @@
+Imports System.Text.RegularExpressions
 ' The Database Explorer, admin, query builder, chart and data compare jobs on the databases of this machine,
 ' connected through the program's do_connect with their profiles.
 Public Class ExplorerTests
@@ -81,6 +82,41 @@ Public Class ExplorerTests
             f.Close()
             db.dbobj.Execute("drop table if exists " & t & "r")
             db.dbobj.Execute("drop table if exists " & t)
+        End Try
+    End Sub
+
+    ' The query builder: two tables joined on id, t1.v and t2.v shown, a condition on t1.id and an order on t2.v give
+    ' the SQL that runs; reopening that SQL (as a saved query is reopened) gives the same query again.
+    <Fact>
+    Public Sub QueryBuilderJoinsTwoTablesWithAWhereAndAnOrderAndReopensTheQuery()
+        Dim db As AQTDatabase = Connect("AQT_MARIADB")
+        Dim t1 As String = MakeTable(db, "1, 'a'", "2, 'b'", "3, 'c'")
+        Dim t2 As String = MakeTable(db, "1, 'z'", "2, 'y'", "3, 'x'")
+        Try
+            Dim qb As New aqtQB
+            Dim q1 As QTab = qb.AddTable(db, t1)
+            Dim q2 As QTab = qb.AddTable(db, t2)
+            Dim j As QJoin = qb.AddJoin(q1, q2, "", "def")
+            Dim jc As QJoinCol = j.AddJoinCol()
+            jc.TabCol1 = q1.FindCol("id")
+            jc.TabCol2 = q2.FindCol("id")
+            qb.AddCol(New QCol(qb) With {.TabCol = q1.FindCol("v")})
+            qb.AddCol(New QCol(qb) With {.TabCol = q2.FindCol("v"), .SortOrder = 1})
+            qb.AddWhere(New QWhere With {.tabcol = q1.FindCol("id"), .op = ">", .value1 = "1"})
+            Dim sql As String = qb.GenSQL(db, "")
+            Dim expect As String = "select a.v, b.v from " & t1 & " a inner join " & t2 & " b on a.id = b.id where a.id > 1 order by b.v"
+            Assert.Equal(expect.ToLower(), Regex.Replace(sql, "\s+", " ").ToLower())
+            Dim errmsg As String = "", cols As New Collection
+            Dim rows As Collection = db.dbobj.GetData(sql, errmsg, cols)
+            Assert.Equal("", errmsg)
+            Assert.Equal("c", rows(1)(1))
+            Assert.Equal("b", rows(2)(1))
+            Dim all As New aqtQBall
+            splitsql_union(sql, db, all, qb.Qopt)
+            Assert.Equal(sql, all.GetQB(1).GenSQL(db, ""))
+        Finally
+            db.dbobj.Execute("drop table " & t1)
+            db.dbobj.Execute("drop table " & t2)
         End Try
     End Sub
 
