@@ -279,7 +279,7 @@ Partial Module ModExport
         If c.o.xml_node_name <> "" Then Return xml_name(c.o.xml_node_name)
         Dim t As String = unformat_name(c.tname)
         If InStr(t, ".") > 0 Then t = text_after(t, ".")
-        If t = "" Or t.StartsWith("(") Then t = "row"
+        If t = "" OrElse t.StartsWith("(") Then t = "row"
         Return xml_name(t)
     End Function
 
