@@ -120,4 +120,25 @@ Public Class ExplorerTests
         End Try
     End Sub
 
+    ' A chart from its script, as "--aqt chart" draws it: the query's rows fill the series and label the x axis.
+    <Fact>
+    Public Sub ChartSeriesFilledFromAQueryResult()
+        Dim db As AQTDatabase = Connect("AQT_MARIADB")
+        Dim t As String = MakeTable(db, "1, 'a'", "2, 'b'", "3, 'c'")
+        Try
+            Dim ch As New Xceed.Chart.ChartControl
+            Dim acl As New AQTChart(ch)
+            acl.FromScript("--aqt chart,series=(col=n,type=bar),labelcol=v,sql=""select v, id * 10 as n from " & t & " order by id"",dbs=" & db.Name, True)
+            acl.get_data_from_sql = True
+            Assert.Equal("", acl.get_data(ch, Nothing, Nothing, Nothing, Nothing, False))
+            acl.DrawChart(ch)
+            Dim sr As Xceed.Chart.Core.Series = ch.Charts(0).Series(0)
+            Assert.Equal({10.0, 20.0, 30.0}, Enumerable.Range(0, sr.Values.Count).Select(Function(i) CDbl(sr.Values(i))))
+            Dim ax As Xceed.Chart.Core.Axis = ch.Charts(0).Axes(Xceed.Chart.Core.StandardAxis.PrimaryX)
+            Assert.Equal({"a", "b", "c"}, ax.Labels.Cast(Of Object).Select(Function(o) CStr(o)))
+        Finally
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
