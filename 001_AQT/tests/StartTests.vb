@@ -382,4 +382,39 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' Job 4: a batch script (as "AQT sqlfile logfile" runs it) connects with --aqt connect, sets the
+    ' output with --aqt export, and its query's rows land in the file, read back from it.
+    <Fact>
+    Public Sub BatchScriptConnectsAndExportsAQuery()
+        Init()
+        batchmode = True
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtbatch" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim script As String = IO.Path.Combine(dir, "job.sql"), out As String = IO.Path.Combine(dir, "fruit.csv")
+        Dim keeplog As String = batchlog
+        Dim before As List(Of AQTDatabase) = Databases.Databases.Cast(Of AQTDatabase).ToList()
+        Try
+            batchlog = IO.Path.Combine(dir, "job.log")
+            IO.File.WriteAllText(script,
+                "--aqt connect,dbs=AQT_MARIADB,user=aqt,pwd=aqtpw" & vbLf &
+                "--aqt export,file=" & out & ",type=csv" & vbLf &
+                "select 1 as n, 'apple' as fruit union all select 2, 'pear';" & vbLf)
+            Dim eo As New export_options_type(False)
+            eo.GetSavedOptions(False)
+            Dim ok As Boolean = process_batch_file(Nothing, script, ";", 1, eo, False)
+            Dim log As String = If(IO.File.Exists(batchlog), IO.File.ReadAllText(batchlog), "")
+            Assert.True(IO.File.Exists(out), "no export file; log:" & vbLf & log)
+            Dim lines As String() = IO.File.ReadAllLines(out).Where(Function(l) l.Trim() <> "").ToArray()
+            Assert.Contains(lines, Function(l) l.Contains("1") And l.Contains("apple"))
+            Assert.Contains(lines, Function(l) l.Contains("2") And l.Contains("pear"))
+            Assert.True(ok, log)
+        Finally
+            For Each db In Databases.Databases.Cast(Of AQTDatabase).ToList()
+                If Not before.Contains(db) Then db.dbobj.Disconnect() : Databases.Remove(db)
+            Next
+            batchlog = keeplog
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class
