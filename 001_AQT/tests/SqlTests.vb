@@ -73,4 +73,36 @@ Public Class SqlTests
         f.Close()
     End Sub
 
+    ' A batch script's --aqt export commands write the next query's rows in each format; each file is read back.
+    <Fact>
+    Public Sub ExportWritesEachFormat()
+        Dim db As AQTDatabase = Connect()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "sqlexp" & Process.GetCurrentProcess().Id)
+        IO.Directory.CreateDirectory(dir)
+        Dim script As String = ""
+        For Each t As String In {"csv,delim=;,stringdelim=yes,inc_colheaders=yes", "fixed,gen_ctl_file=yes,ctlfile_name=" & dir & "/r.ctl",
+                                 "insert,insert_tabname=t1", "html", "xml", "json", "excel"}
+            script &= "--aqt export,file=" & dir & "/r." & Replace(Split(t, ",")(0), "excel", "xlsx") & ",type=" & t & vbCrLf &
+                      "select 1 as n, 'a;b' as s union select 22, null;" & vbCrLf
+        Next
+        IO.File.WriteAllText(dir & "/run.sql", script)
+        Try
+            Assert.True(process_batch_file(db, dir & "/run.sql", ";", 1, New ModExport.export_options_type(False), False))
+            Dim r = Function(ext As String) String.Join("|", IO.File.ReadAllLines(dir & "/r." & ext))
+            Assert.Equal("""n"";""s""|1;""a;b""|22;", r("csv"))
+            Assert.Equal("n           s|           1a;b|          22   ", r("fixed"))
+            Assert.True(IO.File.Exists(dir & "/r.ctl"))
+            Assert.Equal("insert into t1 values (1,'a;b');|insert into t1 values (22,NULL);", r("insert"))
+            Assert.Contains("<tr class=""odd""><td>1</td><td>a;b</td></tr>", r("html"))
+            Assert.Contains("<dataset>|  <row n=""1"" s=""a;b""/>|  <row n=""22""/>|</dataset>", r("xml"))
+            Assert.Equal("[|{""n"": 1, ""s"": ""a;b""},|{""n"": 22, ""s"": null}|]", r("json"))
+            Using wb As New ClosedXML.Excel.XLWorkbook(dir & "/r.xlsx")
+                Assert.Equal("a;b", wb.Worksheet(1).Cell(2, 2).GetString())
+                Assert.Equal(22, wb.Worksheet(1).Cell(3, 1).GetDouble())
+            End Using
+        Finally
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class
