@@ -105,4 +105,21 @@ Public Class SqlTests
         End Try
     End Sub
 
+    ' A query run in the SQL window is kept in the SQL history, which the window's History shows.
+    <Fact>
+    Public Sub RunQueryIsShownInTheHistory()
+        Dim db As AQTDatabase = Connect()
+        Dim sql As String = "select " & Now.Ticks & " as hist"
+        Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
+        f.setvars(sql, db)
+        f.menrunall.PerformClick()
+        Results()
+        f.menhist.PerformClick()
+        Dim xg As Xceed.Grid.GridControl = Forms.dbahist.Controls.Find("xgHist", True)(0)
+        Dim texts = xg.DataRows.Cast(Of Xceed.Grid.DataRow).SelectMany(Function(r) r.Cells.Cast(Of Xceed.Grid.Cell).Select(Function(c) CStr(c.Value & ""))).ToList()
+        Forms.dbahist.Close()
+        f.Close()
+        Assert.Contains(sql, texts)
+    End Sub
+
 End Class
