@@ -122,4 +122,27 @@ Public Class SqlTests
         Assert.Contains(sql, texts)
     End Sub
 
+    ' An export to a "dl:" name is saved in the shared-file repository folder (the DL profile option) and read
+    ' back from it through the repository's local copy.
+    <Fact>
+    Public Sub ExportToTheRepositoryIsReadBack()
+        Dim db As AQTDatabase = Connect()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "sqldl" & Process.GetCurrentProcess().Id)
+        IO.Directory.CreateDirectory(dir)
+        opt.DLProfileName.value = dir
+        Try
+            IO.File.WriteAllText(dir & "/run.sql", "--aqt export,file=dl:\out\r.csv,type=csv" & vbCrLf & "select 7 as n;" & vbCrLf)
+            Assert.True(process_batch_file(db, dir & "/run.sql", ";", 1, New ModExport.export_options_type(False), False))
+            Assert.Equal("""n""|7", String.Join("|", IO.File.ReadAllLines(dir & "/out/r.csv")))
+            Dim err As String = ""
+            Dim local As String = DLGetFile("dl:\out\r.csv", err)
+            Assert.Equal("", err)
+            Assert.NotEqual(dir & "/out/r.csv", local)
+            Assert.Equal("""n""|7", String.Join("|", IO.File.ReadAllLines(local)))
+        Finally
+            opt.DLProfileName.value = ""
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class
