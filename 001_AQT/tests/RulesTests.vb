@@ -4,15 +4,19 @@ Public Class RulesTests
 
     Private Shared mariadb As AQTDatabase
 
+    ' A connection to MariaDB in batch mode (set again after each test's init_Options, which clears
+    ' it), where errors are logged and not shown in a box.
     Friend Shared Function Connect() As AQTDatabase
-        If mariadb IsNot Nothing Then Return mariadb
-        init_Options()
-        Module1.init()
-        If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
+        If mariadb Is Nothing Then
+            init_Options()
+            Module1.init()
+            If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
+            batchmode = True
+            Dim n As Integer = Databases.Databases.Count
+            Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
+            mariadb = Databases.Databases(n + 1)
+        End If
         batchmode = True
-        Dim n As Integer = Databases.Databases.Count
-        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
-        mariadb = Databases.Databases(n + 1)
         Return mariadb
     End Function
 

@@ -192,7 +192,10 @@ Public Class WindowTests
             xg.CurrentRow = xg.DataRows(0)
             OpenDbarowWindow(2, db, xg, f, Nothing)
             Dim yes As New Timer With {.Interval = 200}
-            AddHandler yes.Tick, Sub() Application.OpenForms.Cast(Of Form).Last().DialogResult = DialogResult.Yes
+            AddHandler yes.Tick, Sub()
+                                     Dim m As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Modal)
+                                     If m IsNot Nothing Then m.DialogResult = DialogResult.Yes
+                                 End Sub
             yes.Start()
             f.comok.PerformClick()
             yes.Stop()
