@@ -141,4 +141,47 @@ Public Class ExplorerTests
         End Try
     End Sub
 
+    ' The results window's File > Open XML and Open JSON read a file into its grid as OpenXMLFile and OpenJSONFile
+    ' do: the repeated elements (or the array's objects) are the rows, their members the columns.
+    <Fact>
+    Public Sub XmlAndJsonShownInAGrid()
+        Dim xg As New Xceed.Grid.GridControl, tab As String = ""
+        XML_ShowInGrid("<fruits><fruit><name>apple</name><n>3</n></fruit><fruit><name>pear</name><n>5</n></fruit></fruits>", xg, tab)
+        Assert.Equal("fruit", tab)
+        Assert.Equal({"name", "n"}, xg.Columns.Cast(Of Xceed.Grid.Column).Select(Function(c) c.Title))
+        Assert.Equal("pear", xg.DataRows(1).Cells(0).Value)
+        JSON_ShowInGrid("{""rows"": [{""a"": ""x"", ""b"": 1}, {""a"": ""y"", ""b"": 2}, {""a"": ""z"", ""b"": 3}]}", xg)
+        Assert.Equal(3, xg.DataRows.Count)
+        Assert.Equal("z", xg.DataRows(2).Cells(0).Value)
+    End Sub
+
+    ' A results grid's totals row sums its numeric column; its layout (with the totals row and a column's width) and its
+    ' widths alone (as the run window keeps them) are saved and put back on a new grid of the same columns.
+    <Fact>
+    Public Sub GridTotalsAndLayoutAndWidthsSavedAndRestored()
+        Dim grids(1) As Xceed.Grid.GridControl
+        For g As Integer = 0 To 1
+            grids(g) = New Xceed.Grid.GridControl
+            grids(g).Columns.Add(New Xceed.Grid.Column("a", GetType(String)))
+            grids(g).Columns.Add(New Xceed.Grid.Column("n", GetType(Integer)))
+        Next
+        Dim xg As Xceed.Grid.GridControl = grids(0)
+        For Each v As Integer In {2, 5}
+            Dim r As Xceed.Grid.DataRow = xg.DataRows.AddNew()
+            r.Cells(1).Value = v
+            r.EndEdit()
+        Next
+        grid_show_totals(xg, True)
+        Assert.Equal(7, CInt(grid_get_total_row(xg).Cells(1).Value))
+        xg.Columns(1).Width = 123
+        Dim state As String = grid_save_state_net(xg, New Collection, False, "", "", False, True, False, False, New Collection, False)
+        Dim totals, showfilter, varh, gscw, cho, gtr As Boolean, gc As New Collection, ch As New Collection, gt As String = "", ss As String = ""
+        grid_set_state_net(grids(1), state, Nothing, gc, gt, gtr, totals, showfilter, ss, False, varh, Nothing, False, True, gscw, ch, cho)
+        Assert.True(totals)
+        Assert.Equal(123, grids(1).Columns(1).Width)
+        xg.Columns(0).Width = 77
+        grid_set_colwidths(grids(1), grid_save_colwidths(xg))
+        Assert.Equal({77, 123}, grids(1).Columns.Cast(Of Xceed.Grid.Column).Select(Function(c) c.Width))
+    End Sub
+
 End Class
