@@ -206,4 +206,34 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' A query with a parameter marker asks for its value in the parameters window before it runs.
+    <Fact>
+    Public Sub ParametersWindowGivesTheQueryItsValue()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        Dim t As String = "aqt_parms_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        db.dbobj.Execute("create table " & t & " (id int, name varchar(20))")
+        db.dbobj.Execute("insert into " & t & " values (1, 'one'), (2, 'two')")
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim m As dbaparms = Application.OpenForms.OfType(Of dbaparms).FirstOrDefault(Function(x) x.Modal)
+                                    If m Is Nothing Then Exit Sub
+                                    m.pnlparms.Controls.OfType(Of ComboBox).First().Text = "2"
+                                    m.comok.PerformClick()
+                                End Sub
+        Try
+            Dim xg As New Xceed.Grid.GridControl
+            Dim ok As Boolean, msg As String = "", n As Integer
+            sql_gotsomeparms = False
+            answer.Start()
+            do_sql_new(db, "select name from " & t & " where id = ?", 100, 500, xg, "G", ok, msg, n, False, New ToolStripStatusLabel)
+            answer.Stop()
+            Assert.Equal("y", parms_done)
+            Assert.Equal(1, xg.DataRows.Count)
+            Assert.Equal("two", CStr(xg.DataRows(0).Cells(0).Value))
+        Finally
+            answer.Stop()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
