@@ -236,4 +236,24 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' New Database (from the Connect window): a data source added for a driver is listed with that driver.
+    <Fact>
+    Public Sub NewDatabaseWindowAddsADataSource()
+        RulesTests.Connect()
+        Dim dsn As String = "AQT_NEW_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim f As dbadbsnew = Forms.dbadbsnew
+        f.Show()
+        Try
+            f.lstdrivers.SelectedItem = "MariaDB Unicode"
+            f.txtdsn.Text = dsn
+            f.txtattr.Text = "Server=localhost" & vbCrLf & "Database=aqttest"
+            f.optuser.Checked = True
+            f.comok.PerformClick()
+            Assert.Contains(dsn, dbenv.GetDataSources().Cast(Of aqtdbinterface.aqtdb_DataSource).Select(Function(d) d.DataSourceName))
+            Assert.Equal("MariaDB Unicode", get_driver_for_dbs(dsn))
+        Finally
+            aqtdbinterface.ODBC.SQLConfigDataSource(IntPtr.Zero, aqtdbinterface.ODBC.ODBC_REMOVE_DSN, "MariaDB Unicode", "DSN=" & dsn)
+        End Try
+    End Sub
+
 End Class
