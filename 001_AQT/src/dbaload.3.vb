@@ -304,6 +304,10 @@ Partial Friend Class dbaload
             cmbencoding.Text = load_options.file_encoding
             txtnumrows.Text = load_options.create_scan_rows
 
+            If coltypes Is Nothing Then
+                coltypes = New Collection From {txtcoltype1, txtcoltype2, txtcoltype3, txtcoltype4, txtcoltype5}
+                colfuncs = New Collection From {txtcolfunc1, txtcolfunc2, txtcolfunc3, txtcolfunc4, txtcolfunc5}
+            End If
             For Each col As TextBox In coltypes
                 col.Text = ""
             Next
