@@ -290,6 +290,7 @@ Module ModFile
     '--to go on, and continue_ok is the answer; it is True otherwise.
     Public Function DeleteFile(ByVal f As String, Optional ByVal prompt_continue As Boolean = False, Optional ByRef continue_ok As Boolean = True) As Boolean
         continue_ok = True
+        If f = "" Then Return True ' no file named, as the loader's unset report, error and duplicate files
         Try
             File.Delete(format_filename(f))
             Return True
