@@ -145,4 +145,41 @@ Public Class SqlTests
         End Try
     End Sub
 
+    ' The first cell of a query's result, through the program's query routine.
+    Private Shared Function Value(db As AQTDatabase, sql As String) As String
+        disp_colinfo_array_new(db, sql, Nothing, Nothing, True, "", "", "", Nothing, Nothing, -1, "", False)
+        Return query_results(1, 1)
+    End Function
+
+    ' Issue 17: the data loader, opened on a table as the explorer opens it, loads a CSV file (first row the
+    ' column names) into the table with Load Data.
+    <Fact>
+    Public Sub LoadDataLoadsAFileIntoTheTable()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = "load" & Process.GetCurrentProcess().Id
+        Dim csv As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".csv")
+        IO.File.WriteAllText(csv, "a,b" & vbCrLf & "1,x" & vbCrLf & "2,y" & vbCrLf)
+        batchlog = csv & ".log"
+        IO.File.WriteAllText(csv & ".sql", "create table " & t & " (a int, b varchar(10));")
+        process_batch_file(db, csv & ".sql", ";", 1, Nothing, False)
+        Try
+            Forms.dbaload.setvars(db, "aqttest", t, False)
+            Forms.dbaload.Show()
+            Forms.dbaload.tvsource.SelectedNode = Forms.dbaload.tvsource.Nodes(0).Nodes("F")
+            Forms.dbaload._cmbfile_0.Text = csv
+            Forms.dbaload.chkrowflag.Checked = True
+            Forms.dbaload._txtoutfile_2.Text = csv & ".txt"
+            Forms.dbaload._comload_0.PerformClick()
+            Forms.dbaload.Close()
+            Assert.Equal("2 y", Value(db, "select concat(count(*), ' ', max(b)) from " & t))
+        Finally
+            IO.File.WriteAllText(csv & ".sql", "drop table " & t & ";")
+            process_batch_file(db, csv & ".sql", ";", 1, Nothing, False)
+            IO.File.Delete(csv)
+            IO.File.Delete(csv & ".sql")
+            IO.File.Delete(csv & ".txt")
+            IO.File.Delete(csv & ".log")
+        End Try
+    End Sub
+
 End Class
