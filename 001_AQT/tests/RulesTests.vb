@@ -97,4 +97,16 @@ Public Class RulesTests
         End Try
     End Sub
 
+    ' A name in generated SQL is quoted with the database's own quote characters when it holds a space
+    ' or starts with a digit; a plain name, or one quoted already, is left as it is.
+    <Fact>
+    Public Sub NamesAreQuotedAsTheDatabaseQuotesThem()
+        Dim db As AQTDatabase = Connect()
+        Assert.Equal("`order date`", format_col_name(db, "order date"))
+        Assert.Equal("`2nd`", format_col_name(db, "2nd"))
+        Assert.Equal("name", format_col_name(db, "name"))
+        Assert.Equal("""a b""", format_col_name(db, """a b"""))
+        Assert.Equal("""a b""", format_col_name(Nothing, "a b"))
+    End Sub
+
 End Class
