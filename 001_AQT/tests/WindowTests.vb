@@ -256,4 +256,37 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' Tools > Base64 / Hex: text encoded and decoded in Base64 and in hex, and a file encoded to another
+    ' file and decoded back.
+    <Fact>
+    Public Sub Base64ToolEncodesAndDecodesTextAndFiles()
+        Dim f As dbabase64 = Forms.dbabase64
+        f.Show()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtb64" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Try
+            f._txtenc_0.Text = "Hello, AQT"
+            f._comencode_0.PerformClick()
+            Assert.Equal("SGVsbG8sIEFRVA==", f._txtenc_1.Text)
+            f._txtenc_1.Text = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("Grüße; 1"))
+            f._comencode_1.PerformClick()
+            Assert.Equal("Grüße; 1", f._txtenc_0.Text)
+            f._comencode_4.PerformClick()
+            Assert.Equal("4772FCDF653B2031", Replace(f._txtenc_1.Text, " ", ""))
+            f._comencode_5.PerformClick()
+            Assert.Equal("Grüße; 1", f._txtenc_0.Text)
+            f._txtfile_0.Text = IO.Path.Combine(dir, "plain.txt")
+            f._txtfile_1.Text = IO.Path.Combine(dir, "plain.enc")
+            IO.File.WriteAllText(f._txtfile_0.Text, "line 1" & vbCrLf & "line 2")
+            f._comfileenc_0.PerformClick()
+            Assert.Equal("line 1" & vbCrLf & "line 2", Base64Decode(Trim(IO.File.ReadAllText(f._txtfile_1.Text)).TrimEnd(vbCr, vbLf)))
+            IO.File.Delete(f._txtfile_0.Text)
+            f._comfileenc_1.PerformClick()
+            Assert.Equal("line 1" & vbCrLf & "line 2", IO.File.ReadAllText(f._txtfile_0.Text).TrimEnd(vbCr, vbLf))
+        Finally
+            f.comclose.PerformClick()
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class
