@@ -26,12 +26,10 @@ Public Class SqlTests
         answer.Dispose()
     End Sub
 
-    ' Starts the main window as the program does (the test runner's command line, which the start reads as a
-    ' batch job, set aside when the Connect window opens); then connects to MariaDB through do_connect.
+    ' Starts the main window once, as the program starts (its Load runs init_Options and init_AQT; the test
+    ' runner's command line, which the start reads as a batch job, is set aside when the Connect window opens);
+    ' then connects to MariaDB through do_connect.
     Private Shared Function Connect() As AQTDatabase
-        init_Options()
-        If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
-        If Databases Is Nothing Then init_var()
         If Not Forms.dbamdi.Visible Then
             AddHandler Forms.dbaconnect2.Load, Sub() batchmode = False
             Forms.dbamdi.Show()
@@ -179,6 +177,29 @@ Public Class SqlTests
             IO.File.Delete(csv & ".sql")
             IO.File.Delete(csv & ".txt")
             IO.File.Delete(csv & ".log")
+        End Try
+    End Sub
+
+    ' Issue 17: Save Session then Open Session closes the windows and opens the SQL window again with its text.
+    <Fact>
+    Public Sub OpenSessionRestoresTheSavedSqlWindow()
+        Dim db As AQTDatabase = Connect()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "sqlsess" & Process.GetCurrentProcess().Id)
+        Dim defdir As String = opt.defdir.value
+        opt.defdir.value = dir
+        Try
+            Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
+            f.setvars("select 42 as answer", db)
+            Forms.dbamdi.SaveSession(True)
+            f.Close()
+            Forms.dbamdi.OpenSession(True)
+            Dim g As dbasql = Forms.dbamdi.MdiChildren.OfType(Of dbasql)().Single()
+            Assert.Equal("select 42 as answer", g.ec.Text.Trim())
+            Assert.Same(db, g.db)
+            g.Close()
+        Finally
+            opt.defdir.value = defdir
+            IO.Directory.Delete(dir, True)
         End Try
     End Sub
 
