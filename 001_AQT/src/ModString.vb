@@ -655,13 +655,14 @@ Module ModString
         Return res
     End Function
 
-    '--The items of a collection whose text holds filter (any case); "*" and "?" match as in Like.
+    '--The items of a collection whose text (a row's first value) holds filter (any case); "*" and "?" match as
+    '--in Like. The schema filter box's prompt, "Filter schemas", filters nothing.
     Public Function collection_filter2(ByVal c As Collection, ByVal filter As String) As Collection
-        If Len(filter) = 0 Then Return c
+        If Len(filter) = 0 Or filter = "Filter schemas" Then Return c
         Dim res As New Collection
         Dim patt As String = IIf(InStr(filter, "*") > 0 Or InStr(filter, "?") > 0, LCase(filter), "*" & LCase(filter) & "*")
         For Each o As Object In c
-            If LCase(o.ToString) Like patt Then res.Add(o)
+            If LCase(If(TypeOf o Is Collection, CStr(CType(o, Collection)(1)), o.ToString)) Like patt Then res.Add(o)
         Next
         Return res
     End Function
