@@ -44,6 +44,19 @@ Public Class ExplorerTests
         End Try
     End Sub
 
+    ' The explorer's schema tree under Tables, with the filter box showing its prompt and with a typed filter.
+    <Fact>
+    Public Sub ExplorerSchemaTreeFilteredByTheFilterBox()
+        Dim db As AQTDatabase = Connect("AQT_MARIADB")
+        For Each f As String In {"Filter schemas", "aqtt"}
+            Dim node As TreeNode = New TreeView().Nodes.Add("Tables")
+            get_system_info_xg(New Xceed.Grid.GridControl, 1, db.db_group.schema_query, db, "", "", "", "", False, New ToolStripStatusLabel, Nothing, Nothing, "", "", "T", node, f)
+            Dim names = node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text)
+            Assert.Contains("aqttest", names)
+            Assert.Equal(f <> "aqtt", names.Contains("information_schema"))
+        Next
+    End Sub
+
     <Fact>
     Public Sub DataCompareFindsRowsOnlyInOneTableAndChangedValues()
         Dim db As AQTDatabase = Connect("AQT_MARIADB")
