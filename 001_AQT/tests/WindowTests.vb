@@ -289,4 +289,30 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' Tools > Excel Viewer: a workbook chosen shows its sheets, each in the grid, cell by cell.
+    <Fact>
+    Public Sub ExcelViewerShowsEachSheetOfAWorkbook()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtxl" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim wb As Syncfusion.XlsIO.IWorkbook = New Syncfusion.XlsIO.ExcelEngine().Excel.Workbooks.Create(2)
+        wb.Worksheets(0).Range(1, 1).Value = "name" : wb.Worksheets(0).Range(1, 2).Value = "qty"
+        wb.Worksheets(0).Range(2, 1).Value = "apple" : wb.Worksheets(0).Range(2, 2).Value = "3"
+        wb.Worksheets(1).Range(1, 1).Value = "second"
+        wb.SaveAs(file) : wb.Close()
+        Dim f As dbaxl = Forms.dbaxl
+        f.Show()
+        Try
+            f.txtfname.Text = file
+            Assert.Equal(New Object() {"Sheet1", "Sheet2"}, f.cmbsheets.Items.Cast(Of Object).ToArray())
+            Dim xgex As Xceed.Grid.GridControl = f.Controls.Find("xgex", True)(0)
+            Assert.Equal(2, xgex.DataRows.Count)
+            Assert.Equal("apple", CStr(xgex.DataRows(1).Cells(0).Value))
+            Assert.Equal("3", CStr(xgex.DataRows(1).Cells(1).Value))
+            f.btnnext.PerformClick()
+            Assert.Equal("second", CStr(xgex.DataRows(0).Cells(0).Value))
+        Finally
+            f.Close()
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
