@@ -40,9 +40,19 @@ Module ModMenuToolBar
         End Sub
     End Class
 
+    '--The items named name, the drop-downs searched too (Mono's Items.Find does not look into them).
+    Private Function find_items(ByVal items As ToolStripItemCollection, ByVal name As String) As ToolStripItem()
+        Dim l As New List(Of ToolStripItem)
+        For Each it As ToolStripItem In items
+            If StrComp(it.Name, name, CompareMethod.Text) = 0 Then l.Add(it)
+            If TypeOf it Is ToolStripDropDownItem Then l.AddRange(find_items(CType(it, ToolStripDropDownItem).DropDownItems, name))
+        Next
+        Return l.ToArray()
+    End Function
+
     Private Function find_item(ByVal ts As ToolStrip, ByVal name As String) As ToolStripItem
         If ts Is Nothing Then Return Nothing
-        Dim found() As ToolStripItem = ts.Items.Find(name, True)
+        Dim found() As ToolStripItem = find_items(ts.Items, name)
         If found.Length = 0 Then Return Nothing
         Return found(0)
     End Function
@@ -233,7 +243,7 @@ Module ModMenuToolBar
     Private Function menu_text_for(ByVal frm As Form, ByVal key As String) As String
         If frm Is Nothing Then Return ""
         For Each ms As MenuStrip In frm.Controls.OfType(Of MenuStrip)()
-            Dim found() As ToolStripItem = ms.Items.Find("men" & key, True)
+            Dim found() As ToolStripItem = find_items(ms.Items, "men" & key)
             If found.Length > 0 Then Return Replace(Replace(found(0).Text, "&", ""), "...", "").Trim
         Next
         Return ""
@@ -322,7 +332,7 @@ Module ModMenuToolBar
         For Each pair As String In Split(keys, ";")
             If pair = "" Then Continue For
             split_two(pair, "=", n, v, True)
-            Dim found() As ToolStripItem = items.Find(n, True)
+            Dim found() As ToolStripItem = find_items(items, n)
             If found.Length > 0 AndAlso TypeOf found(0) Is ToolStripMenuItem AndAlso IsNumeric(v) Then
                 Try
                     CType(found(0), ToolStripMenuItem).ShortcutKeys = CType(CInt(v), Keys)
