@@ -423,7 +423,7 @@ namespace Xceed.Grid
                 if (el?.ParentRow != hoverRow)
                 {
                     hoverRow = el?.ParentRow;
-                    hoverRow?.Raise("MouseEnter", hoverRow, EventArgs.Empty);
+                    hoverRow?.Raise("MouseEnter", hoverRow, Translate(e));   // the mouse's arguments: the explorer takes them as MouseEventArgs
                 }
                 Element(e.Location, "MouseMove", Translate(e), false);
                 OnMouseMove(Translate(e));
