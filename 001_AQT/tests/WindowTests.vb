@@ -315,4 +315,31 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' Shortcut keys (as the SQL window opens it, on the main menu): keys pressed for a menu item and set
+    ' with OK are the item's shortcut, and saved for the window they are applied again when it opens.
+    <Fact>
+    Public Sub ShortcutKeysSetForAMenuItemAreSavedAndApplied()
+        Dim menu As ToolStripItemCollection = Forms.dbamdi.MainMenu1.Items
+        Dim f As New dbaShortcutKeys
+        f.menuname = "aqttest" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        f.tsCol = menu
+        f.Show()
+        Dim lvi As ListViewItem = f.lvitems.Items(0)
+        Dim mi As ToolStripMenuItem = lvi.Tag
+        Dim keep As Keys = mi.ShortcutKeys
+        Try
+            lvi.Selected = True
+            GetType(dbaShortcutKeys).GetMethod("txtkey_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {f.txtkey, New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.F9)})
+            f.btnset.PerformClick()
+            f.comok.PerformClick()
+            Assert.Equal(Keys.Control Or Keys.Shift Or Keys.F9, mi.ShortcutKeys)
+            mi.ShortcutKeys = Keys.None
+            ApplyMenuShortCutKeys(menu, Get_Setting("Menu", f.menuname, "", False, False), False)
+            Assert.Equal(Keys.Control Or Keys.Shift Or Keys.F9, mi.ShortcutKeys)
+        Finally
+            mi.ShortcutKeys = keep
+            Save_Setting("Menu", f.menuname, "")
+        End Try
+    End Sub
+
 End Class
