@@ -18,9 +18,11 @@ Partial Module ModGrid
     End Function
 
     ''' <summary>Shows the tab image of the key at the left of a cell. image caches it: when it is
-    ''' Nothing the image is looked up and handed back for the next rows of the same key.</summary>
+    ''' Nothing the image is looked up and handed back for the next rows of the same key. The cell's
+    ''' text moves four spaces right, clear of the image, as the explorer's readers take it (Mid 5, Trim).</summary>
     Public Sub grid_set_image(ByVal cell As Cell, ByVal imagekey As String, ByRef image As Bitmap)
         If image Is Nothing AndAlso dbamdi.imagetab.Images.ContainsKey(imagekey) Then image = CType(dbamdi.imagetab.Images(imagekey), Bitmap)
+        If TypeOf cell.Value Is String AndAlso Not CStr(cell.Value).StartsWith(" ") Then cell.Value = "    " & CStr(cell.Value)
         cell.BackgroundImage = image
         cell.BackgroundImageAlignment = ContentAlignment.MiddleLeft
     End Sub
