@@ -38,7 +38,7 @@ Public Class ExplorerTests
             Dim msg As String = ""
             get_system_info_xg(xg, 2, db.db_group.table_query, db, msg, schema, "", "", False, New ToolStripStatusLabel, Nothing, Nothing, schema, "", "T")
             Assert.Equal("", msg)
-            Assert.Contains(t, xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            Assert.Contains("    " & t, xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value)))
         Finally
             db.dbobj.Execute("drop table " & t)
         End Try
