@@ -66,6 +66,7 @@ Public Class ExplorerTests
             Dim res As String = ""
             Assert.Equal("", interpret_aqtcomm("--aqt datacomp,dbs1=(" & db.Name & "),table1=" & t1 & ",dbs2=(" & db.Name & "),table2=" & t2 & ",pk1=id,pk2=id,report=n", db, Nothing, res))
             Assert.Contains("Same=1, different=1, only in table1=1, only in table2=1", res)
+            Assert.Equal("Unknown parameter: table3", interpret_aqtcomm("--aqt datacomp,table3=" & t1, db, Nothing, res))
         Finally
             db.dbobj.Execute("drop table " & t1)
             db.dbobj.Execute("drop table " & t2)
