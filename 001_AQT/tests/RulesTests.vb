@@ -4,19 +4,20 @@ Public Class RulesTests
 
     Private Shared mariadb As AQTDatabase
 
-    ' A connection to MariaDB in batch mode (set again after each test's init_Options, which clears
-    ' it), where errors are logged and not shown in a box.
+    ' A connection to MariaDB, made again when a test's init_Options has emptied the program's list of
+    ' connections; in batch mode (init_Options clears it), where errors are logged and not shown in a box.
     Friend Shared Function Connect() As AQTDatabase
         If mariadb Is Nothing Then
             init_Options()
             Module1.init()
             If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
-            batchmode = True
+        End If
+        batchmode = True
+        If mariadb Is Nothing OrElse Not Databases.Databases.Cast(Of AQTDatabase).Contains(mariadb) Then
             Dim n As Integer = Databases.Databases.Count
             Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
             mariadb = Databases.Databases(n + 1)
         End If
-        batchmode = True
         Return mariadb
     End Function
 

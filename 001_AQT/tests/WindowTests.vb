@@ -54,6 +54,7 @@ Public Class WindowTests
         q.ExecDirect(sql)
         Dim f As dbaqueries = Forms.dbaqueries
         f.Show()
+        f.comref.PerformClick()
         Try
             Dim item As ListViewItem = f.lvq.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(3).Text = sql)
             Assert.Equal(db.Name, item.Text)
