@@ -33,6 +33,7 @@ Public Class SqlTests
         If Not Forms.dbamdi.Visible Then
             AddHandler Forms.dbaconnect2.Load, Sub() batchmode = False
             Forms.dbamdi.Show()
+            Forms.dbaconnect2.Close() ' the Connect window the start shows in the main window; tests connect below
         End If
         batchmode = True
         Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
