@@ -158,7 +158,6 @@ Public Class SqlTests
         Dim t As String = "load" & Process.GetCurrentProcess().Id
         Dim csv As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".csv")
         IO.File.WriteAllText(csv, "a,b" & vbCrLf & "1,x" & vbCrLf & "2,y" & vbCrLf)
-        batchlog = csv & ".log"
         IO.File.WriteAllText(csv & ".sql", "create table " & t & " (a int, b varchar(10));")
         process_batch_file(db, csv & ".sql", ";", 1, Nothing, False)
         Try
@@ -177,7 +176,6 @@ Public Class SqlTests
             IO.File.Delete(csv)
             IO.File.Delete(csv & ".sql")
             IO.File.Delete(csv & ".txt")
-            IO.File.Delete(csv & ".log")
         End Try
     End Sub
 
