@@ -7,20 +7,21 @@ Public Class StartTests
         End Get
     End Property
 
-    ' The program as started: options, the ODBC environment, the open databases and the recent list. The
-    ' windows a connection opens are MDI children of the main window, which shows them without its Load:
-    ' that is the start-up, which reads the command line (here the test runner's, which it would take for
-    ' a batch job and end the process); StartUpShowsTheLicenceThenTheConnectWindow runs the start-up in a
-    ' process of its own.
+    ' The program as started: the main window shown once, its Load running the start-up as SqlTests starts it
+    ' (the test runner's command line, which the start-up reads as a batch job, is set aside when the Connect
+    ' window opens), the licence agreement accepted and the evaluation notice answered OK as a user would;
+    ' its options kept as the start-up read them.
     Private Shared Sub Init()
-        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Dim key As Object = GetType(Form).GetField("LoadEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        Dim events = CType(GetType(System.ComponentModel.Component).GetProperty("Events", flags).GetValue(Forms.dbamdi), System.ComponentModel.EventHandlerList)
-        If events(key) IsNot Nothing Then events.RemoveHandler(key, events(key))
-        init_Options()
-        ' the profiles in the cfg folder beside AQT.exe, where the build puts them (a setting left by an
-        ' earlier run elsewhere would point at another copy)
-        opt.inidir.value = Global.AQT.My.MyProject.Application.Info.DirectoryPath
+        If Not Forms.dbamdi.Visible Then
+            AddHandler Forms.dbaconnect2.Load, Sub() batchmode = False
+            Answering(Sub() Forms.dbamdi.Show(), Function(giveup) True)
+        End If
+        ' the profiles beside AQT.exe, where the build puts them, or in its cfg folder once a start-up has
+        ' moved them there (a setting left by an earlier run elsewhere would point at another copy)
+        Dim appdir As String = Global.AQT.My.MyProject.Application.Info.DirectoryPath
+        opt.inidir.value = If(IO.File.Exists(IO.Path.Combine(appdir, "cfg", "mariadb.cfg")), IO.Path.Combine(appdir, "cfg"), appdir)
+        ' the error window as at a start (a test that ended while it was shown may have left it modal)
+        Forms.dbaerr = Nothing
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         If Databases Is Nothing Then init_var()
         If recentdbs Is Nothing Then recentdbs = New Collection
@@ -52,6 +53,10 @@ Public Class StartTests
                     ElseIf TypeOf f Is dbaerr AndAlso f.Visible Then
                         messages.Add(CType(f, dbaerr).lbltext.Text)
                         CType(f, dbaerr).comok.PerformClick()
+                    ElseIf TypeOf f Is dbalic AndAlso f.Visible Then
+                        CType(f, dbalic).Command1.PerformClick() ' Accept
+                    ElseIf TypeOf f Is dbashare AndAlso f.Visible AndAlso CType(f, dbashare).comok.Enabled Then
+                        CType(f, dbashare).comok.PerformClick()
                     End If
                 Next
             End Sub
@@ -74,18 +79,26 @@ Public Class StartTests
     ' open (the connection was refused), it is closed with Cancel. Gives the messages shown.
     Private Shared Function ConnectFromWindow(dsn As String, pwd As String) As List(Of String)
         Dim clicked As Boolean = False
+        ' a Connect window that a start-up in this process left in the main window is closed first
+        If Forms.dbaconnect2.Visible Then Forms.dbaconnect2.Close()
         Dim messages = Answering(
             Sub() Forms.dbamdi.database_connect(Nothing, False, False),
             Function(giveup)
-                Dim c As dbaconnect2 = Application.OpenForms.OfType(Of dbaconnect2).FirstOrDefault(Function(x) x.Visible)
+                Dim c As dbaconnect2 = Application.OpenForms.OfType(Of dbaconnect2).FirstOrDefault(Function(x) x.Visible And x.Modal)
                 If c Is Nothing Then Return False
                 If clicked Or giveup Then
                     c.btncan.PerformClick()
                     Return True
                 End If
-                c.lvwall.Items.Cast(Of ListViewItem).First(Function(i) i.Text = dsn).Selected = True
+                Assert.Contains(c.lvwall.Items.Cast(Of ListViewItem), Function(i) i.Text = dsn)
+                c.lvrecent.SelectedItems.Clear() ' a click picks the one DSN alone
+                For Each i As ListViewItem In c.lvwall.Items
+                    i.Selected = (i.Text = dsn)
+                Next
+                Assert.Equal("d", c.lbltype.Text)
                 c.txtuser.Text = "aqt"
                 c.txtpwd.Text = pwd
+                c.chkpass.Checked = False ' Advanced > No Password, which an earlier run may have left ticked
                 c.btnsignon.PerformClick()
                 clicked = True
                 Return False
@@ -135,6 +148,16 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' What a connection took from its profile: the server's name, MySQLType, PostgreSQLType, ODBC mode, the cfg
+    ' and admin cfg files, the quotes around names, the casing of names, the date and time formats, the
+    ' separator of a timestamp's date and time, and whether it has its database group.
+    Private Shared Function Profile(db As AQTDatabase) As String
+        Return String.Join(";", {db.dbms_name, CStr(db.MySQLType), CStr(db.PostgreSQLType), CStr(db.useodbc),
+                                 IO.Path.GetFileName(db.inifile.Replace("\", "/")), IO.Path.GetFileName(db.adm_inifile.Replace("\", "/")),
+                                 db.dbms_char_left, db.dbms_char_right, CStr(db.casenames), db.dformat, db.tformat, db.tsdelim,
+                                 CStr(db.db_group IsNot Nothing)})
+    End Function
+
     ' Issue 12: the AQTDatabase that a connection fills, from a real MariaDB and PostgreSQL server: the
     ' type flags, the name quoting, casing and formats of the profile in the cfg folder, not ODBC mode.
     <Fact>
@@ -148,32 +171,9 @@ Public Class StartTests
             Assert.Equal("", do_connect("", "AQT_POSTGRES", "aqt", "aqtpw", "", 0, Nothing))
             postgres = Databases.GetLastDB()
 
-            Assert.Equal("MariaDB", mariadb.dbms_name)
-            Assert.True(mariadb.MySQLType)
-            Assert.False(mariadb.PostgreSQLType)
-            Assert.False(mariadb.useodbc)
-            Assert.Equal("mariadb.cfg", IO.Path.GetFileName(mariadb.inifile.Replace("\", "/")))
-            Assert.Equal("mariadb_adm.cfg", IO.Path.GetFileName(mariadb.adm_inifile.Replace("\", "/")))
-            Assert.Equal("`", mariadb.dbms_char_left)
-            Assert.Equal("`", mariadb.dbms_char_right)
-            Assert.Equal(3, mariadb.casenames)
-            Assert.Equal("yyyy-MM-dd", mariadb.dformat)
-            Assert.Equal("HH:mm:ss", mariadb.tformat)
-            Assert.Equal(" ", mariadb.tsdelim)
-            Assert.NotNull(mariadb.db_group)
-
-            Assert.Equal("PostgreSQL", postgres.dbms_name)
-            Assert.True(postgres.PostgreSQLType)
-            Assert.False(postgres.MySQLType)
-            Assert.False(postgres.useodbc)
-            Assert.Equal("postgresql.cfg", IO.Path.GetFileName(postgres.inifile.Replace("\", "/")))
-            Assert.Equal("postgresql_adm.cfg", IO.Path.GetFileName(postgres.adm_inifile.Replace("\", "/")))
-            Assert.Equal("""", postgres.dbms_char_left)
-            Assert.Equal("""", postgres.dbms_char_right)
-            Assert.Equal(2, postgres.casenames)
+            Assert.Equal("MariaDB;True;False;False;mariadb.cfg;mariadb_adm.cfg;`;`;3;yyyy-MM-dd;HH:mm:ss; ;True", Profile(mariadb))
+            Assert.Equal("PostgreSQL;False;True;False;postgresql.cfg;postgresql_adm.cfg;"";"";2;yyyy-MM-dd;HH:mm:ss; ;True", Profile(postgres))
             Assert.Equal("ctid", postgres.rowid_name)
-            Assert.Equal("yyyy-MM-dd", postgres.dformat)
-            Assert.NotNull(postgres.db_group)
         Finally
             For Each db In {mariadb, postgres}
                 If db IsNot Nothing Then db.dbobj.Disconnect() : Databases.Remove(db)
