@@ -108,6 +108,7 @@ Public Class SqlTests
     <Fact>
     Public Sub RunQueryIsShownInTheHistory()
         Dim db As AQTDatabase = Connect()
+        get_options_hist() ' the history file as the start-up sets it; another test's init_Options clears it
         Dim sql As String = "select " & Now.Ticks & " as hist"
         Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
         f.setvars(sql, db)
