@@ -5,7 +5,7 @@ Public Class ExplorerTests
 
     Private Shared Function Connect(dsn As String) As AQTDatabase
         init_Options()
-        opt.inidir.value = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
+        opt.inidir.value = StartTests.CfgDir()
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         If Databases Is Nothing Then init_var()
         init()

@@ -5,7 +5,7 @@ Public Class MonitorTests
     <Fact>
     Public Sub MonitorShowsTheSessionCountOfTheServer()
         init_Options()
-        opt.inidir.value = AppDomain.CurrentDomain.BaseDirectory
+        opt.inidir.value = StartTests.CfgDir()
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         batchmode = True
         Assert.Equal("", do_connect("", "AQT_POSTGRES", "aqt", "aqtpw", "", 0, Nothing))

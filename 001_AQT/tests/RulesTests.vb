@@ -9,6 +9,7 @@ Public Class RulesTests
     Friend Shared Function Connect() As AQTDatabase
         If mariadb Is Nothing Then
             init_Options()
+            opt.inidir.value = StartTests.CfgDir()
             Module1.init()
             If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         End If

@@ -18,8 +18,7 @@ Public Class StartTests
         End If
         ' the profiles beside AQT.exe, where the build puts them, or in its cfg folder once a start-up has
         ' moved them there (a setting left by an earlier run elsewhere would point at another copy)
-        Dim appdir As String = Global.AQT.My.MyProject.Application.Info.DirectoryPath
-        opt.inidir.value = If(IO.File.Exists(IO.Path.Combine(appdir, "cfg", "mariadb.cfg")), IO.Path.Combine(appdir, "cfg"), appdir)
+        opt.inidir.value = CfgDir()
         ' the error window as at a start (a test that ended while it was shown may have left it modal)
         Forms.dbaerr = Nothing
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
@@ -27,6 +26,12 @@ Public Class StartTests
         If recentdbs Is Nothing Then recentdbs = New Collection
         If opt_num_recent_databases < 1 Then opt_num_recent_databases = 10 ' as the start-up reads it when unset
     End Sub
+
+    ' The profiles beside AQT.exe, or in its cfg folder once a first start-up (init_newuser) has moved them there.
+    Friend Shared Function CfgDir() As String
+        Dim appdir As String = Global.AQT.My.MyProject.Application.Info.DirectoryPath
+        Return If(IO.File.Exists(IO.Path.Combine(appdir, "cfg", "mariadb.cfg")), IO.Path.Combine(appdir, "cfg"), appdir)
+    End Function
 
     ' The text of a message box that Mono shows (its MessageBoxForm keeps it in msgbox_text), else the title.
     Private Shared Function MessageText(f As Form) As String
