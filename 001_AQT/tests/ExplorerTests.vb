@@ -6,6 +6,7 @@ Public Class ExplorerTests
     Private Shared Function Connect(dsn As String) As AQTDatabase
         init_Options()
         opt.inidir.value = StartTests.CfgDir()
+        config_get_options(False) ' the profiles of each database product, as the start-up's get_options seeds them
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         If Databases Is Nothing Then init_var()
         init()

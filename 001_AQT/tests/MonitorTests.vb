@@ -6,6 +6,7 @@ Public Class MonitorTests
     Public Sub MonitorShowsTheSessionCountOfTheServer()
         init_Options()
         opt.inidir.value = StartTests.CfgDir()
+        config_get_options(False) ' the profiles of each database product, as the start-up's get_options seeds them
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         batchmode = True
         Assert.Equal("", do_connect("", "AQT_POSTGRES", "aqt", "aqtpw", "", 0, Nothing))

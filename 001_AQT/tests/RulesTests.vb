@@ -10,6 +10,7 @@ Public Class RulesTests
         If mariadb Is Nothing Then
             init_Options()
             opt.inidir.value = StartTests.CfgDir()
+            config_get_options(False) ' the profiles of each database product, as the start-up's get_options seeds them
             Module1.init()
             If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         End If
