@@ -34,7 +34,7 @@ Module modunicode
                     e += 1
                 End While
                 Dim lit As String = Mid(sql, i, e - i + 1)
-                Dim prev As String = IIf(i > 1, Mid(sql, i - 1, 1), " ")
+                Dim prev As String = If(i > 1, Mid(sql, i - 1, 1), " ")
                 If is_unicode(lit, Len(lit)) And UCase(prev) <> "N" Then res.Append("N")
                 res.Append(lit)
                 i = e + 1
