@@ -11,7 +11,7 @@ Public Class StartTests
     ' (the test runner's command line, which the start-up reads as a batch job, is set aside when the Connect
     ' window opens), the licence agreement accepted and the evaluation notice answered OK as a user would;
     ' its options kept as the start-up read them.
-    Private Shared Sub Init()
+    Friend Shared Sub Init()
         If Not Forms.dbamdi.Visible Then
             AddHandler Forms.dbaconnect2.Load, Sub() batchmode = False
             Answering(Sub() Forms.dbamdi.Show(), Function(giveup) True)

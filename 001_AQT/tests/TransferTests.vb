@@ -1,0 +1,146 @@
+' The data-movement jobs (export and load of all tables, the data loader, export history, batch jobs) and
+' the query builder's table box, each from the menu of the Database Explorer or SQL window on MariaDB.
+Public Class TransferTests
+
+    Private Shared ReadOnly Property Forms As Global.AQT.My.MyProject.MyForms
+        Get
+            Return Global.AQT.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' Runs action while a timer answers the modal windows that it opens: each is handed to answer first,
+    ' and closed as a user closes it with OK when answer leaves it open. Gives the titles and texts seen.
+    Private Shared Function Answering(action As Action, Optional answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If f.Visible AndAlso f.Modal Then
+                        Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                        seen.Add(f.Text & If(fi Is Nothing, "", ": " & CStr(fi.GetValue(f))))
+                        If answer IsNot Nothing Then answer(f)
+                        If f.Visible Then f.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    ' The Database Explorer window of the MariaDB connection, opened as do_connect opens it after a sign-on,
+    ' with the schema aqttest clicked in its tree.
+    Private Shared Function Explorer() As dbatab
+        StartTests.Init()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
+        If tb Is Nothing Then
+            tb = New dbatab With {.MdiParent = Forms.dbamdi, .db = db, .db_group = db.db_group}
+            Forms.dbamdi.newtab = tb
+            Answering(Sub()
+                          tb.Show()
+                          tb.After_Load()
+                      End Sub)
+        End If
+        tb.tv.SelectedNode = AllNodes(tb.tv.Nodes).First(Function(n) n.Text = "aqttest")
+        Return tb
+    End Function
+
+    Private Shared Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
+    ' Makes a table with a unique name in aqttest, (id int, v varchar(10)) holding the rows given, and reads the
+    ' schema's table list again (the program keeps the list from its first read).
+    Private Shared Function MakeTable(db As AQTDatabase, ParamArray rows() As String) As String
+        Dim t As String = "e" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int, v varchar(10))"))
+        For Each r As String In rows
+            Assert.Equal("", db.dbobj.Execute("insert into " & t & " values (" & r & ")"))
+        Next
+        GetTableCollection(db, "aqttest", True)
+        Return t
+    End Function
+
+    Private Shared Function NewDir() As String
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "e" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        IO.Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    ' Tools > Load all Tables in Schema: the files of a folder picked with its folder button are loaded each
+    ' into the table of its name.
+    <Fact>
+    Public Sub LoadAllTablesLoadsEachFileOfAFolderIntoItsTable()
+        Dim tb As dbatab = Explorer()
+        Dim t As String = MakeTable(tb.db)
+        Dim dir As String = NewDir()
+        IO.File.WriteAllText(IO.Path.Combine(dir, t & ".csv"), "id,v" & vbCrLf & "1,a" & vbCrLf & "2,b" & vbCrLf)
+        Try
+            Answering(Sub() tb.menloadM.PerformClick())
+            Dim f As dbaloadM = Forms.dbaloadM
+            f.tv.SelectedNode = AllNodes(f.tv.Nodes).First(Function(n) CStr(n.Tag) = "F")
+            f.txtdir.Text = dir
+            Answering(Sub() f.btnseldir.PerformClick(), Sub(d) d.DialogResult = DialogResult.OK)
+            f.chknames1.Checked = True
+            f.txtfilter.Text = t
+            Dim seen = Answering(Sub() f.btnload.PerformClick())
+            For Each s In seen : Console.WriteLine("TransferTests: " & s) : Next
+            f.Close()
+            Assert.Equal("2", tb.db.dbobj.GetDataOneVal("select count(*) from " & t, ""))
+        Finally
+            tb.db.dbobj.Execute("drop table " & t)
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Tools > Export all Tables in Schema: each ticked table of the schema is exported to a file of its name,
+    ' in the format picked in the window's tree.
+    <Fact>
+    Public Sub ExportAllTablesWritesEachTableToItsFile()
+        Dim tb As dbatab = Explorer()
+        Dim t As String = MakeTable(tb.db, "1, 'a'", "2, 'b'")
+        Dim dir As String = NewDir()
+        Try
+            Answering(Sub() tb.menexportall.PerformClick())
+            Dim f As dbaoutput = Forms.dbaoutput
+            f.tvopt.SelectedNode = AllNodes(f.tvopt.Nodes).First(Function(n) n.Name = "del")
+            f.cmbfile.Text = IO.Path.Combine(dir, "<table>.csv")
+            f.txtfilter.Text = t
+            Dim seen = Answering(Sub() f.comrun.PerformClick())
+            For Each s In seen : Console.WriteLine("TransferTests: " & s) : Next
+            f.comclose.PerformClick()
+            Assert.Equal({"""id"",""v""", "1,""a""", "2,""b"""}, IO.File.ReadAllLines(IO.Path.Combine(dir, t & ".csv")))
+        Finally
+            tb.db.dbobj.Execute("drop table " & t)
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Tools > Show Export History lists an export with its file, database and number of rows.
+    <Fact>
+    Public Sub ExportHistoryListsAnExport()
+        Dim tb As dbatab = Explorer()
+        get_options_hist() ' the history files as the start-up sets them; another test's init_Options clears them
+        Dim dir As String = NewDir()
+        Dim file As String = IO.Path.Combine(dir, "hist.csv")
+        IO.File.WriteAllText(IO.Path.Combine(dir, "run.sql"), "--aqt export,file=" & file & ",type=csv" & vbCrLf & "select 1 as n union select 2;" & vbCrLf)
+        Try
+            Assert.True(process_batch_file(tb.db, IO.Path.Combine(dir, "run.sql"), ";", 1, New ModExport.export_options_type(False), False))
+            tb.menexphist.PerformClick()
+            Dim f As dbaexporthist = Forms.dbaexporthist
+            Dim row As Xceed.Grid.DataRow = f.xgHist.DataRows.Cast(Of Xceed.Grid.DataRow).Last(Function(r) CStr(r.Cells(4).Value) = file)
+            Assert.Equal(tb.db.Name, row.Cells(2).Value)
+            Assert.Equal(2, CInt(row.Cells(7).Value))
+            f.comexit.PerformClick()
+        Finally
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+End Class
