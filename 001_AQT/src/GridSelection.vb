@@ -193,13 +193,13 @@ Friend Class GridSelection
     End Function
 
     ''' <summary>
-    ''' The text in column colno of each selected row.
+    ''' The text in column colno of each selected row, without the spaces that grid_set_image puts before a name.
     ''' </summary>
     Public Function GetSelectedItems(ByVal colno As Integer) As Collection
         Dim c As New Collection
         For Each dr As Xceed.Grid.DataRow In GetRows()
             Dim v As Object = dr.Cells(colno).Value
-            c.Add(IIf(v Is Nothing, "", CStr(v)))
+            c.Add(IIf(v Is Nothing, "", Trim(CStr(v))))
         Next
         Return c
     End Function

@@ -45,7 +45,7 @@ Public Class StartTests
     ' them OK; the second calls act once per tick until it returns True (a timer does not tick again
     ' while its own tick runs, so the windows that act opens are answered by the first). After 60
     ' seconds act is called with giveup True. Gives the messages read.
-    Private Shared Function Answering(action As Action, act As Func(Of Boolean, Boolean)) As List(Of String)
+    Friend Shared Function Answering(action As Action, act As Func(Of Boolean, Boolean)) As List(Of String)
         Dim messages As New List(Of String)
         Dim started As Date = Now, finished As Boolean = False
         Dim answer As New Timer With {.Interval = 100}, actor As New Timer With {.Interval = 100}

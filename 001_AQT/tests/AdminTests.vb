@@ -1,0 +1,177 @@
+Imports System.Text.RegularExpressions
+' The DDL and admin jobs of the Database Explorer on MariaDB, each window opened as the explorer opens it,
+' with the actions of mariadb_adm.cfg.
+Public Class AdminTests
+
+    Private Shared ReadOnly Property Forms As Global.AQT.My.MyProject.MyForms
+        Get
+            Return Global.AQT.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' MariaDB with its admin profile loaded as the explorer loads it.
+    Private Shared Function Connect() As AQTDatabase
+        Dim db As AQTDatabase = RulesTests.Connect()
+        If Not db.db_group.actions.loaded_cfg Then load_admin_info(db.db_group, db.adm_inifile, db, False)
+        msgflag(4) = False ' the Extended Edition notice, which a user answers once
+        DLIM = 1000 ' the row limit an evaluation start sets
+        Return db
+    End Function
+
+    ' A table with a unique name, (id int primary key, v varchar(10)).
+    Private Shared Function MakeTable(db As AQTDatabase) As String
+        Dim t As String = "c" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int primary key, v varchar(10))"))
+        Return t
+    End Function
+
+    ' The explorer's table list of aqttest, with the table's row picked as a click picks it.
+    Private Shared Function TableList(db As AQTDatabase, t As String, ByRef picked As Collection) As Xceed.Grid.GridControl
+        Dim xg As New Xceed.Grid.GridControl
+        get_system_info_xg(xg, 2, db.db_group.table_query, db, "", "aqttest", "", "", False, New ToolStripStatusLabel, Nothing, Nothing, "aqttest", "", "T")
+        xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = t)
+        Dim sel As New GridSelection(False)
+        sel.SetGrid(xg)
+        sel.StartSel()
+        picked = sel.GetSelectedItems(0)
+        Return xg
+    End Function
+
+    ' The Database Explorer of the connection, opened as do_connect opens it, with schema aqttest clicked in its tree
+    ' and the table's row made current in its list.
+    Private Shared Function Explorer(db As AQTDatabase, t As String) As dbatab
+        StartTests.Init()
+        Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
+        If tb Is Nothing Then
+            tb = New dbatab With {.MdiParent = Forms.dbamdi, .db = db, .db_group = db.db_group}
+            Forms.dbamdi.newtab = tb
+            StartTests.Answering(Sub()
+                                     tb.Show()
+                                     tb.After_Load()
+                                 End Sub, Function(giveup) True)
+        End If
+        Dim nodes = tb.tv.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode))
+        tb.tv.SelectedNode = Nothing
+        tb.tv.SelectedNode = nodes.First(Function(n) n.Text = "aqttest")
+        Dim xg As Xceed.Grid.GridControl = tb.getxgtab()
+        xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = t)
+        Return tb
+    End Function
+
+    ' Runs click while the text window that shows a result (dbamsgbox) is answered; gives its text.
+    Private Shared Function ShownText(click As Action) As String
+        Dim text As String = Nothing
+        Dim messages = StartTests.Answering(click, Function(giveup)
+                                        Dim m As dbamsgbox = Application.OpenForms.OfType(Of dbamsgbox).FirstOrDefault(Function(x) x.Visible)
+                                        If m Is Nothing Then Return giveup
+                                        text = m.txtmsg.Text
+                                        m.Close()
+                                        Return True
+                                    End Function)
+        Assert.Empty(messages)
+        Return text
+    End Function
+
+    ' Administer > Generate DDL on a table of the list (gen_ddl, the profile's action 5, Table DDL): the table
+    ' picked in the list comes ticked, and Generate shows its create table statement.
+    <Fact>
+    Public Sub AdminDdlWindowGeneratesTheCreateTableOfThePickedTable()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = MakeTable(db)
+        Dim f As admddl = Forms.admddl
+        Try
+            Dim picked As Collection = Nothing
+            Dim xg As Xceed.Grid.GridControl = TableList(db, t, picked)
+            f.db = db : f.dbg = db.db_group : f.actno = 5 : f.creator = "aqttest" : f.objtype = "T"
+            f.pass_xg = xg : f.pass_filter = "" : f.pass_selected_item = picked
+            f.pass_displaying_favorites = False : f.grid_has_schema = False
+            f.setvars()
+            Dim ddl As String = ShownText(Sub() f.comgen.PerformClick())
+            Assert.Contains("create table aqttest." & t & " (" & vbCrLf & "  `id` int(11) not null," & vbCrLf & "  `v` varchar(10) default NULL," & vbCrLf & "  primary key (`id`)" & vbCrLf & ")", ddl)
+        Finally
+            f.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' Tools > Simple DDL Generator: the table current in the explorer's list comes ticked, and Generate shows its
+    ' create table statement.
+    <Fact>
+    Public Sub SimpleDdlGeneratesTheTableCurrentInTheExplorer()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = MakeTable(db)
+        Try
+            Dim tb As dbatab = Explorer(db, t)
+            tb.menddl.PerformClick()
+            Dim f As dbaddl = Forms.dbaddl
+            Dim ddl As String = ShownText(Sub() f.comgen.PerformClick())
+            Assert.Matches("Create Table aqttest." & t & "\(\r\nid +int +NOT NULL,\r\nv +VARCHAR\(10\) +Default NULL\)\r\n;", ddl)
+            f.Close()
+        Finally
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' The batch command "--aqt genddl": the DDL of the tables of a schema that the filter lets through, written to
+    ' the file named; an unknown option is refused.
+    <Fact>
+    Public Sub BatchGenddlWritesTheDdlOfTheFilteredTablesToAFile()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = MakeTable(db)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        Try
+            Dim res As String = ""
+            Assert.Equal("", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=table,output=1,file=""" & file & """", db, Nothing, res))
+            Dim ddl As String = IO.File.ReadAllText(file)
+            Assert.Contains("create table aqttest." & t & " (", ddl)
+            Assert.Equal(1, Regex.Matches(ddl, "create table").Count)
+            Assert.Equal("***ERROR: Unknown DDL option tables", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",tables=" & t, db, Nothing, res))
+        Finally
+            IO.File.Delete(file)
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' Administer > Administer Authorities on a PostgreSQL table (the profile's action 4, mode auth): a row added for
+    ' the user postgres with Select ticked, Preview shows the grant (Run stays off in the evaluation); once it has run,
+    ' Refresh shows the user's Select, and Select unticked, Preview shows the revoke.
+    <Fact>
+    Public Sub AuthoritiesWindowGrantsAndRevokesATablePrivilegeOfAUser()
+        Dim db As AQTDatabase = Connect()
+        Dim n As Integer = Databases.Databases.Count
+        Assert.Equal("", do_connect("", "AQT_POSTGRES", "aqt", "aqtpw", "", 0, Nothing))
+        Dim pg As AQTDatabase = Databases.Databases(n + 1)
+        load_admin_info(pg.db_group, pg.adm_inifile, pg, False)
+        Dim t As String = MakeTable(pg)
+        Dim granted As String = "select count(*) from information_schema.table_privileges where table_name = '" & t & "' and grantee = 'postgres' and privilege_type = 'SELECT'"
+        Dim f As admauth = Nothing
+        Try
+            Dim parms() As String = Nothing
+            Dim full As String = get_tabname(pg, "public", t, True, "", False, False, "")
+            sysadmin.adm_set_passparms(parms, "public", t, full, "public", t, "Select * from " & full)
+            sysadmin.admin_show_object(pg.db_group, pg, parms, 4, "auth", "T")
+            f = Application.OpenForms.OfType(Of admauth).Last()
+            Assert.False(f.comrun.Enabled)
+            Dim r As Xceed.Grid.DataRow = f.xg.DataRows.AddNew()
+            r.Cells(0).Value = "postgres"
+            r.Cells(1).Value = True
+            r.EndEdit()
+            Dim sql As String = ShownText(Sub() f.comprev.PerformClick())
+            Assert.Equal("grant SELECT on public." & t & " to postgres;", sql.Trim())
+            Assert.Equal("", pg.dbobj.Execute(sql.TrimEnd(";"c, vbCr, vbLf)))
+            Assert.Equal("1", pg.dbobj.GetDataOneVal(granted, ""))
+            f.comref.PerformClick()
+            r = f.xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(x) CStr(x.Cells(0).Value) = "postgres")
+            Assert.Equal({True, False}, {CBool(r.Cells(1).Value), CBool(r.Cells(2).Value)})
+            r.Cells(1).Value = False
+            sql = ShownText(Sub() f.comprev.PerformClick())
+            Assert.Equal("revoke SELECT on public." & t & " from postgres;", sql.Trim())
+        Finally
+            If f IsNot Nothing Then f.Close()
+            pg.dbobj.Execute("drop table " & t)
+            pg.dbobj.Disconnect()
+            Databases.Remove(pg)
+        End Try
+    End Sub
+
+End Class
