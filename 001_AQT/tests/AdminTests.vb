@@ -37,9 +37,9 @@ Public Class AdminTests
         Return xg
     End Function
 
-    ' The Database Explorer of the connection, opened as do_connect opens it, with schema aqttest clicked in its tree
-    ' and the table's row made current in its list.
-    Private Shared Function Explorer(db As AQTDatabase, t As String) As dbatab
+    ' The Database Explorer of the connection, opened as do_connect opens it, with schema aqttest clicked under the
+    ' folder of its tree and the object's row made current in its list.
+    Private Shared Function Explorer(db As AQTDatabase, t As String, Optional folder As String = "Tables") As dbatab
         StartTests.Init()
         Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
         If tb Is Nothing Then
@@ -50,9 +50,10 @@ Public Class AdminTests
                                      tb.After_Load()
                                  End Sub, Function(giveup) True)
         End If
-        Dim nodes = tb.tv.Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode))
-        tb.tv.SelectedNode = Nothing
-        tb.tv.SelectedNode = nodes.First(Function(n) n.Text = "aqttest")
+        Dim node As TreeNode = tb.tv.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = folder)
+        tb.tv.SelectedNode = node ' a click on the folder lists its schemas
+        tb.tv.SelectedNode = node.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "aqttest")
+        tb.menrefm.PerformClick() ' View > Refresh, since an earlier visit's list is kept
         Dim xg As Xceed.Grid.GridControl = tb.getxgtab()
         xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = t)
         Return tb
@@ -119,6 +120,7 @@ Public Class AdminTests
         Dim db As AQTDatabase = Connect()
         Dim t As String = MakeTable(db)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        GetTableCollection(db, "aqttest", True) ' the schema's tables as a batch run reads them at its start, not as an explorer listed them before
         Try
             Dim res As String = ""
             Assert.Equal("", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=table,output=1,file=""" & file & """", db, Nothing, res))
@@ -171,6 +173,91 @@ Public Class AdminTests
             pg.dbobj.Execute("drop table " & t)
             pg.dbobj.Disconnect()
             Databases.Remove(pg)
+        End Try
+    End Sub
+
+    ' Tools > Generate Text: the table current in the explorer's list comes ticked, and Generate fills the template
+    ' with its schema ($1) and name ($2).
+    <Fact>
+    Public Sub GenerateTextFillsTheTemplateForTheTableCurrentInTheExplorer()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = MakeTable(db)
+        Try
+            Explorer(db, t).mengensource.PerformClick()
+            Dim f As dbasource = Forms.dbasource
+            f.txttemplate.Text = "select count(*) from $1.$2;"
+            f.comgen.PerformClick()
+            Assert.Equal("select count(*) from aqttest." & t & ";" & vbCrLf, f.txtout.Text)
+            f.Close()
+        Finally
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' Tools > Run Procedure on a MariaDB procedure current in the explorer's procedure list: the window lists its
+    ' parameter; a value for it and Run call the procedure, which adds a row of that value to a table.
+    <Fact>
+    Public Sub RunProcedureCallsAProcedureWithTheValueGiven()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = MakeTable(db)
+        Dim p As String = "c" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.Equal("", db.dbobj.Execute("create procedure " & p & "(in a int) begin insert into " & t & " values (a, 'proc'); end"))
+        Try
+            Explorer(db, p, "Procedures").menrunproc.PerformClick()
+            Dim f As dbarunproc = Forms.dbarunproc
+            Dim xg As Xceed.Grid.GridControl = f.Controls.Find("xgParms", True)(0)
+            Assert.Equal({"a"}, xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            xg.DataRows(0).Cells(1).Value = "21"
+            f.comrun.PerformClick()
+            Assert.Equal("proc", db.dbobj.GetDataOneVal("select v from " & t & " where id = 21", ""))
+            f.Close()
+        Finally
+            db.dbobj.Execute("drop procedure " & p)
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' The window of the profile's action on an object of aqttest, opened as the explorer's Administer menu opens it.
+    Private Shared Function AdminAction(db As AQTDatabase, actno As Short, name As String) As admsing
+        Dim parms() As String = Nothing
+        Dim full As String = get_tabname(db, "aqttest", name, True, "", False, False, "")
+        sysadmin.adm_set_passparms(parms, "aqttest", name, full, "aqttest", name, "Select * from " & full)
+        sysadmin.admin_show_object(db.db_group, db, parms, actno, sysadmin.adm_get_one_parm_obj(sysadmin.adm_get_action(db.db_group, actno), "mode"), "T")
+        Return Application.OpenForms.OfType(Of admsing).Last()
+    End Function
+
+    ' The field of the window beside the label that starts with the text given.
+    Private Shared Function Field(f As admsing, label As String) As Control
+        Dim pg As Control = f.Controls.OfType(Of TabControl).First().TabPages(0)
+        Dim lbl As Control = pg.Controls.OfType(Of Label).First(Function(l) l.Text.StartsWith(label))
+        Return pg.Controls(pg.Controls.IndexOf(lbl) + 1)
+    End Function
+
+    ' Create > New Table, Administer > Drop Table and Drop View (the profile's actions 1, 2 and 7): a table made from
+    ' the name and columns typed in, then dropped with a view on it.
+    <Fact>
+    Public Sub AdminActionsCreateATableAndDropItAndAView()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = "c" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim exists = Function(name As String) db.dbobj.GetDataOneVal("select count(*) from information_schema.tables where table_schema = 'aqttest' and table_name = '" & name & "'", "")
+        Try
+            Dim f As admsing = AdminAction(db, 1, "")
+            Field(f, "Database").Text = "aqttest"
+            Field(f, "Table name").Text = t
+            Field(f, "Columns").Text = "id int primary key, v varchar(10)"
+            f.tsed.Items(0).PerformClick()
+            f.Close()
+            Assert.Equal("1", exists(t))
+            Assert.Equal("", db.dbobj.Execute("create view " & t & "v as select id from " & t))
+            For Each a In {New With {.actno = 7S, .name = t & "v"}, New With {.actno = 2S, .name = t}}
+                f = AdminAction(db, a.actno, a.name)
+                f.tsed.Items(0).PerformClick()
+                f.Close()
+                Assert.Equal("0", exists(a.name))
+            Next
+        Finally
+            db.dbobj.Execute("drop view if exists " & t & "v")
+            db.dbobj.Execute("drop table if exists " & t)
         End Try
     End Sub
 
