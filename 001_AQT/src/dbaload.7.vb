@@ -18,6 +18,7 @@ Partial Friend Class dbaload
         Try
             abortflag = False
             err_level = 0
+            load_options.preview_mode = PreviewMode ' a query source is read only for a preview
 
             If doing_xgtab = True Then
                 MsgBox("Cannot run the load now as query in currently in process. Please try again.", MsgBoxStyle.Information)

@@ -390,6 +390,10 @@ L1:
             ' A later bat file is dropped when its job name matches an earlier one, or, when it
             ' has no job name, its SQL file does. The first one found wins.
             orig_files = GetFilesInDir(d, "*.bat")
+            ' SaveJob keeps each job in a folder of its name
+            For Each jobdir As String In GetDirectoriesInDir(d)
+                For Each f In GetFilesInDir(jobdir, "*.bat") : orig_files.Add(f) : Next
+            Next
             lk = Nothing
             If GetLastRun Then lk = ModFile.read_file_lines(JobHistoryFilename)
             r = New Collection
@@ -497,9 +501,10 @@ L1:
                     w1 = ""
                     w2 = ""
                     split_two(line, " ", w1, w2, False)
-                    ' Only the first line whose first word names an aqtv .exe is parsed. setparms
-                    ' is False, so listing jobs never adds batch parameters.
-                    If w1.Contains(".exe") And w1.Contains("aqtv") Then
+                    ' Only the first line whose first word names an aqtv .exe (or this program, as
+                    ' JobGenBatch writes it) is parsed. setparms is False, so listing jobs never adds
+                    ' batch parameters.
+                    If w1.Contains(".exe") And (w1.Contains("aqtv") Or w1.Contains(Application.ExecutablePath)) Then
                         ParseBatFile.interpret_command_line(w2, False)
                         Exit Try
                     End If

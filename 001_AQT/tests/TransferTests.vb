@@ -38,6 +38,7 @@ Public Class TransferTests
     Private Shared Function Explorer() As dbatab
         StartTests.Init()
         Dim db As AQTDatabase = RulesTests.Connect()
+        DLIM = 1000 ' the row limit an evaluation start sets (another test's init clears it)
         Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
         If tb Is Nothing Then
             tb = New dbatab With {.MdiParent = Forms.dbamdi, .db = db, .db_group = db.db_group}
@@ -50,6 +51,13 @@ Public Class TransferTests
         tb.tv.SelectedNode = AllNodes(tb.tv.Nodes).First(Function(n) n.Text = "aqttest")
         Return tb
     End Function
+
+    ' The table clicked in the explorer's list (refreshed first, as a user refreshes it to see a new table).
+    Private Shared Sub Pick(tb As dbatab, t As String)
+        Dim xgtab As Xceed.Grid.GridControl = tb.Controls.Find("xgtab", True)(0)
+        tb.menrefm.PerformClick()
+        xgtab.CurrentRow = xgtab.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = t)
+    End Sub
 
     Private Shared Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
@@ -139,6 +147,89 @@ Public Class TransferTests
             Assert.Equal(2, CInt(row.Cells(7).Value))
             f.comexit.PerformClick()
         Finally
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Tools > Data Loader on a table of the explorer, loading from a query, from another table and from an
+    ' Excel worksheet (loading from a file is SqlTests' test): the rows of the source are loaded into the table.
+    <Theory>
+    <InlineData("Q")>
+    <InlineData("T")>
+    <InlineData("X")>
+    Public Sub DataLoaderLoadsTheTableFromAQueryATableAndAWorksheet(source As String)
+        Dim tb As dbatab = Explorer()
+        Dim src As String = MakeTable(tb.db, "1, 'a'", "2, 'b'")
+        Dim t As String = MakeTable(tb.db)
+        Dim dir As String = NewDir()
+        Dim xl As String = IO.Path.Combine(dir, "src.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.AddWorksheet("src")
+            ws.Cell(1, 1).Value = "id" : ws.Cell(1, 2).Value = "v"
+            ws.Cell(2, 1).Value = 1 : ws.Cell(2, 2).Value = "a"
+            ws.Cell(3, 1).Value = 2 : ws.Cell(3, 2).Value = "b"
+            wb.SaveAs(xl)
+        End Using
+        Try
+            Pick(tb, t)
+            Answering(Sub() tb.menload.PerformClick())
+            Dim f As dbaload = Forms.dbaload
+            f.tvsource.SelectedNode = f.tvsource.Nodes(0).Nodes(source)
+            Select Case source
+                Case "Q"
+                    f._cmbdbs_2.Text = tb.db.Name
+                    f.txtquery.Text = "select id, v from " & src
+                    Answering(Sub() f._comload_1.PerformClick()) ' Preview reads the query's columns
+                Case "T"
+                    f._cmbdbs_1.Text = tb.db.Name
+                    f._cmbtable_1.Text = src
+                Case "X"
+                    f._cmbfile_1.Text = xl
+                    f.cmbsheet.Text = "src"
+                    f.chkrowflag_xl.Checked = True
+            End Select
+            f._txtoutfile_2.Text = IO.Path.Combine(dir, "load.txt")
+            Dim seen = Answering(Sub() f._comload_0.PerformClick())
+            For Each s In seen : Console.WriteLine("TransferTests: " & s) : Next
+            f.Close()
+            Assert.Equal("2 b", tb.db.dbobj.GetDataOneVal("select concat(count(*), ' ', coalesce(max(v), '')) from " & t, ""))
+        Finally
+            tb.db.dbobj.Execute("drop table " & t)
+            tb.db.dbobj.Execute("drop table " & src)
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' SQL window > Create Batch Job saves the window's SQL, after the connection's connect command, as a job of
+    ' the job folder; Tools > Display Batch Jobs lists it with its SQL file.
+    <Fact>
+    Public Sub BatchJobCreatedFromTheSqlWindowIsListed()
+        Dim tb As dbatab = Explorer()
+        Dim dir As String = NewDir()
+        Dim jobdir As String = opt.job_directory.value
+        Dim name As String = IO.Path.GetFileName(dir)
+        opt.job_directory.value = dir
+        Try
+            Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
+            f.setvars("select 7 as n;", tb.db)
+            Answering(Sub() f.menbatch.PerformClick(),
+                      Sub(d)
+                          Dim b = TryCast(d, dbabatchadd)
+                          If b Is Nothing Then Return
+                          b.txtname.Text = name
+                          b.btnsave.PerformClick()
+                      End Sub)
+            f.Close()
+            Dim sql As String = IO.File.ReadAllText(IO.Path.Combine(dir, name, name & ".sql"))
+            Assert.StartsWith("--aqt connect,dbs=AQT_MARIADB,user=aqt,", sql)
+            Assert.EndsWith("select 7 as n;", sql.Trim())
+            tb.menbatch.PerformClick()
+            Dim j As dbajobs = Forms.dbajobs
+            Dim row As Xceed.Grid.DataRow = j.xgJobs.DataRows.Cast(Of Xceed.Grid.DataRow).Single(Function(r) CStr(r.Cells(0).Value) = name)
+            Assert.Equal(name, row.Cells(2).Value) ' the SQL file read from the job's command line
+            j.btnclose.PerformClick()
+        Finally
+            opt.job_directory.value = jobdir
             IO.Directory.Delete(dir, True)
         End Try
     End Sub
