@@ -261,4 +261,38 @@ Public Class AdminTests
         End Try
     End Sub
 
+    ' Administer > Tools > Drop Tables on two tables picked in the explorer's list (the profile's action 9, mode mult):
+    ' the window lists the schema's tables with the picked ones ticked, and Preview shows the script for them (Run
+    ' stays off in the evaluation).
+    <Fact>
+    Public Sub MultiObjectScriptForTheTablesPickedInTheExplorer()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = MakeTable(db)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & "b (id int)"))
+        Dim f As admmult = Nothing
+        Try
+            Dim picked As Collection = Nothing
+            Dim xg As Xceed.Grid.GridControl = TableList(db, t, picked)
+            Dim sel As New GridSelection(False)
+            sel.SetGrid(xg)
+            sel.StartSel()
+            xg.CurrentRow = xg.DataRows(xg.DataRows.IndexOf(xg.CurrentRow) + 1)
+            sel.EndSelection()
+            picked = sel.GetSelectedItems(0)
+            Dim parms() As String = Nothing
+            sysadmin.adm_set_passparms(parms, "aqttest", t, "aqttest." & t, "aqttest", t, "")
+            sysadmin.admin_show_object(db.db_group, db, parms, 9, "mult", "T", picked)
+            f = Application.OpenForms.OfType(Of admmult).Last()
+            Assert.False(f.comrun.Enabled)
+            Dim list As Xceed.Grid.GridControl = f.Controls.Find("xg", True)(0)
+            Dim ticked = list.DataRows.Cast(Of Xceed.Grid.DataRow).Where(Function(r) CBool(r.Cells(0).Value)).Select(Function(r) CStr(r.Cells(1).Value))
+            Assert.Equal({t, t & "b"}, ticked)
+            Assert.Equal("drop table aqttest." & t & ";" & vbCrLf & "drop table aqttest." & t & "b;" & vbCrLf, ShownText(Sub() f.comprev.PerformClick()))
+        Finally
+            If f IsNot Nothing Then f.Close()
+            db.dbobj.Execute("drop table " & t & "b")
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
