@@ -234,4 +234,29 @@ Public Class TransferTests
         End Try
     End Sub
 
+    ' Build Query on a table of the explorer opens the query builder with the table's box; ticking and
+    ' unticking a column's box in it puts the column in the query's select list and takes it out.
+    <Fact>
+    Public Sub QueryBuilderTableBoxTicksAColumnIntoTheQuery()
+        Dim tb As dbatab = Explorer()
+        Dim t As String = MakeTable(tb.db)
+        Try
+            Pick(tb, t)
+            Answering(Sub() tb.menqueryb.PerformClick())
+            Dim g As dbagui = Forms.dbamdi.MdiChildren.OfType(Of dbagui)().Last()
+            Dim box As dbaguitab = Application.OpenForms.OfType(Of dbaguitab).Last(Function(x) x.Text.Contains(t))
+            Dim chk As CheckBox = box.Controls.Find("Panel2", True)(0).Controls.OfType(Of CheckBox).First(Function(c) CType(c.Tag, QTabCol).Colname = "v")
+            Dim sql = Function() Replace(Replace(g.txtsql.Text, vbCr, ""), vbLf, " ").ToLower()
+            Assert.True(chk.Checked)
+            Assert.Equal("select * from aqttest." & t, sql())
+            chk.Checked = False
+            Assert.Equal("select id from aqttest." & t, sql())
+            chk.Checked = True
+            Assert.Equal("select * from aqttest." & t, sql())
+            g.Close()
+        Finally
+            tb.db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
