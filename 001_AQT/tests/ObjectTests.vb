@@ -1,0 +1,215 @@
+' The Database Explorer's object jobs on MariaDB: favourites, related tables, find text, the query assistant's tip,
+' each from the explorer's menu as a user starts it, on tables the test makes.
+Public Class ObjectTests
+
+    Private Shared ReadOnly Property Forms As Global.AQT.My.MyProject.MyForms
+        Get
+            Return Global.AQT.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' The explorer of the MariaDB connection, opened as do_connect opens it after a sign-on, its list of schema
+    ' aqttest refreshed and, when a table is named, that table clicked in the list.
+    Private Shared Function Explorer(Optional table As String = "") As dbatab
+        StartTests.Init()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
+        If tb Is Nothing Then
+            tb = New dbatab With {.MdiParent = Forms.dbamdi, .db = db, .db_group = db.db_group}
+            Forms.dbamdi.newtab = tb
+            StartTests.Answering(Sub()
+                                     tb.Show()
+                                     tb.After_Load()
+                                 End Sub, Function(giveup) True)
+        End If
+        Dim tables As TreeNode = tb.tv.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = "Tables")
+        tb.tv.SelectedNode = tables ' a click on the folder lists its schemas
+        tb.tv.SelectedNode = tables.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = "aqttest")
+        tb.menrefm.PerformClick() ' View > Refresh, since an earlier visit's list is kept
+        If table <> "" Then tb.getxgtab().CurrentRow = tb.getxgtab().DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = table)
+        Return tb
+    End Function
+
+    ' Runs the SQL given, each statement on MariaDB.
+    Private Shared Sub Run(ParamArray sql() As String)
+        For Each s As String In sql
+            Assert.Equal("", RulesTests.Connect().dbobj.Execute(s))
+        Next
+    End Sub
+
+    ' Runs action, which opens a dialog, while fill (called on a timer until it returns True) works in the dialog.
+    Private Shared Sub InDialog(action As Action, fill As Func(Of Boolean))
+        StartTests.Answering(action, Function(giveup) giveup OrElse fill())
+    End Sub
+
+    ' A favourites file of the test's own, in place of the connection's while the test runs.
+    Private Shared Function FavFile(db As AQTDatabase, ParamArray lines() As String) As String
+        Dim f As String = IO.Path.Combine(IO.Path.GetTempPath(), "favd" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".txt")
+        IO.File.WriteAllLines(f, lines)
+        db.fav_fname = f
+        Return f
+    End Function
+
+    ' Favorites > Add to Favorites on a table of the list: its window takes a description, and OK keeps the table
+    ' in the root folder of the connection's favourites file.
+    <Fact>
+    Public Sub AddToFavoritesKeepsTheTableClickedInTheList()
+        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & " (id int)")
+        Dim tb As dbatab = Explorer(t)
+        Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
+        Try
+            InDialog(Sub() tb.menfavadd.PerformClick(),
+                     Function()
+                         If Not Forms.dbafavadd.Visible Then Return False
+                         Assert.Equal("aqttest." & t, Forms.dbafavadd.txtname.Text)
+                         Forms.dbafavadd.txtdesc.Text = "mine"
+                         Forms.dbafavadd.comok.PerformClick()
+                         Return True
+                     End Function)
+            Assert.Contains("obj;;db;aqttest." & t & ";T;mine;" & t & ";", IO.File.ReadAllText(file))
+        Finally
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+            Run("drop table " & t)
+        End Try
+    End Sub
+
+    ' Favorites > Add Multiple Objects to Favorites: the tables that the window's filter leaves, all ticked, are
+    ' added to the root folder with OK; the others are not.
+    <Fact>
+    Public Sub AddMultipleObjectsAddsTheFilteredTables()
+        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & "a (id int)", "create table " & t & "b (id int)")
+        Dim tb As dbatab = Explorer()
+        Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
+        Try
+            InDialog(Sub() tb.menfavmult.PerformClick(),
+                     Function()
+                         Dim f As dbafavmult = Application.OpenForms.OfType(Of dbafavmult).FirstOrDefault(Function(x) x.Visible)
+                         If f Is Nothing Then Return False
+                         f.txtfilter.Text = t
+                         f.comok.PerformClick()
+                         Return True
+                     End Function)
+            Dim names = IO.File.ReadAllLines(file).Select(Function(l) l.Split(";"c)(3))
+            Assert.Equal({"aqttest." & t & "a", "aqttest." & t & "b"}, names.OrderBy(Function(n) n))
+        Finally
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+            Run("drop table " & t & "a", "drop table " & t & "b")
+        End Try
+    End Sub
+
+    ' Favorites > Organize Favorites: New Folder asks for the folder's name, and OK writes the folder under the root
+    ' with the favourite already there kept.
+    <Fact>
+    Public Sub OrganizeFavoritesAddsAFolder()
+        Dim tb As dbatab = Explorer()
+        Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db, "obj;;db;aqttest.x;T;kept;x;;aqttest;0;N;N;")
+        Try
+            Dim named As Boolean = False
+            InDialog(Sub() tb.menfavp.PerformClick(),
+                     Function()
+                         Dim f As dbafavorg = Application.OpenForms.OfType(Of dbafavorg).FirstOrDefault(Function(x) x.Visible)
+                         If f Is Nothing Then Return False
+                         Dim ask As New Timer With {.Interval = 200}
+                         AddHandler ask.Tick,
+                             Sub()
+                                 Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible And x.Modal And x IsNot f)
+                                 If box Is Nothing Then Return
+                                 ask.Stop()
+                                 box.Controls.OfType(Of TextBox).First().Text = "Reports"
+                                 CType(box.AcceptButton, Button).PerformClick()
+                                 named = True
+                             End Sub
+                         ask.Start()
+                         f.comnew.PerformClick()
+                         ask.Dispose()
+                         f.comok.PerformClick()
+                         Return True
+                     End Function)
+            Assert.True(named)
+            Assert.Equal({"node;;db\Reports;", "obj;;db;aqttest.x;T;kept;x;;aqttest;0;N;N;"}, IO.File.ReadAllLines(file).Where(Function(l) l <> "").OrderBy(Function(l) l))
+        Finally
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' Table > Display Table on a table that two others reference with foreign keys, then Link: the related tables'
+    ' button lists both relationships, and the one picked with OK becomes the related table shown.
+    <Fact>
+    Public Sub SelectRelatedTableShowsThePickedRelationship()
+        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & "p (pid int primary key)", "insert into " & t & "p values (1)",
+            "create table " & t & "c1 (id int, pid int, foreign key (pid) references " & t & "p (pid))",
+            "create table " & t & "c2 (id int, pid int, foreign key (pid) references " & t & "p (pid))")
+        Dim tb As dbatab = Explorer(t & "p")
+        Dim data As dbadata = Nothing
+        Try
+            StartTests.Answering(Sub() tb.mendisp.PerformClick(), Function(giveup) True)
+            data = Application.OpenForms.OfType(Of dbadata).Last()
+            data.menlinkb.PerformClick()
+            Assert.Equal({t & "c1", t & "c2"}, data.cmbrel.Items.Cast(Of QTabJoin).Select(Function(j) j.rel_tabname).OrderBy(Function(n) n))
+            Dim rows As Integer = 0
+            InDialog(Sub() data.comsel.PerformClick(),
+                     Function()
+                         If Not Forms.dbaselrel.Visible Then Return False
+                         Dim xg As Xceed.Grid.GridControl = Forms.dbaselrel.xgrel
+                         rows = xg.DataRows.Count
+                         xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = t & "c2")
+                         Forms.dbaselrel.comok.PerformClick()
+                         Return True
+                     End Function)
+            Assert.Equal(2, rows)
+            Assert.Equal(t & "c2", CType(data.cmbrel.SelectedItem, QTabJoin).rel_tabname)
+        Finally
+            If data IsNot Nothing Then data.Close()
+            Run("drop table " & t & "c1", "drop table " & t & "c2", "drop table " & t & "p")
+        End Try
+    End Sub
+
+    ' Table > Find Text in Table on a table of the list: the text is searched in its character columns, and the row
+    ' that holds it is shown in a tab of the table's name.
+    <Fact>
+    Public Sub FindTextInTableShowsTheRowsThatHoldTheText()
+        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & " (id int, v varchar(10))", "insert into " & t & " values (1, 'apple'), (2, 'pear')")
+        Dim tb As dbatab = Explorer(t)
+        Try
+            tb.menfindtext.PerformClick()
+            Dim f As dbafind = Forms.dbafind
+            f.txtsearch.Text = "PEA"
+            f.comsearch.PerformClick()
+            Dim page As TabPage = f.tc.TabPages.Cast(Of TabPage).Single()
+            Assert.Equal("aqttest." & t, Trim(page.Text))
+            Dim found As Xceed.Grid.GridControl = page.Controls.OfType(Of Xceed.Grid.GridControl).Single()
+            Assert.Equal({"pear"}, found.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(1).Value)))
+            f.Close()
+        Finally
+            Run("drop table " & t)
+        End Try
+    End Sub
+
+    ' Build Query from the explorer, then Help > Show Query Assistant: the assistant's tip window shows the next
+    ' step when the query changes.
+    <Fact>
+    Public Sub QueryAssistantShowsItsTipWindow()
+        Dim tb As dbatab = Explorer()
+        Dim keep As Boolean = showhelper
+        Try
+            StartTests.Answering(Sub() tb.menqueryb.PerformClick(), Function(giveup) True)
+            Dim gui As dbagui = Application.OpenForms.OfType(Of dbagui).Last()
+            gui.menassist_Click(gui.menassist, EventArgs.Empty) ' as the toolbar's assistant button calls it (its menu item is hidden)
+            gui.chkcomm.Checked = Not gui.chkcomm.Checked
+            Assert.True(Forms.dbattip.Visible)
+            Assert.StartsWith("DOUBLE CLICK to add a new table", Forms.dbattip.lblmsg.Text)
+            gui.Close()
+        Finally
+            showhelper = keep
+            Forms.dbattip.Hide()
+        End Try
+    End Sub
+
+End Class
