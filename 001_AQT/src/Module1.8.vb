@@ -163,9 +163,9 @@ L1:
             If syncmode Then rval = WaitForSingleObject(hand, -1&)
             CloseHandle(hand)
             If stat IsNot Nothing Then stat.Text = ""
-            ' Returns "0" when not waiting, the wait result when waiting, and the exception text
-            ' if the launch fails. Callers can tell these apart only by parsing the value.
-            run_command = rval
+            ' Returns "" when the command started (and, when waiting, ended), else the wait result
+            ' or the exception text, which the caller reports as the error.
+            If rval <> 0 Then run_command = rval Else run_command = ""
         Catch ex As Exception
             run_command = ex.Message
         End Try

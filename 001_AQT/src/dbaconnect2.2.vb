@@ -424,6 +424,7 @@ abc:
             For Each rdb As DB_list_type In recentdbs
                 If rdb.dbs = db Then
                     set_recent(rdb)
+                    selectiontype = "d" : lbltype.Text = selectiontype ' set_recent's clearing of the connection string set them to "c"
                     Exit Sub
                 End If
             Next

@@ -111,7 +111,7 @@ Partial Friend Class dbaconnect2
                 'UID = userid , PWD = password
                 'DATABASE=database : database=databasename
                 ret_string = "Driver={" & odbcdriver & "};SERVER=" & txtmysqlhost.Text _
-                & IIf(txtsqldbs.Text <> "", ";DATABASE=" & txtsqldbs.Text, "") &
+                & IIf(txtmysqldbs.Text <> "", ";DATABASE=" & txtmysqldbs.Text, "") &
                 IIf(txtmysqlport.Text <> "", ";PORT=" & txtmysqlport.Text, "") &
                 ";OPTION=3;"
                 adduserpwd = Not (chksqltrust.Checked)

@@ -241,7 +241,7 @@ Partial Friend Class dbamdi
                     End If
                     Dim s3 As String = get_file_text(startupfile, errmsg)
                     Dim sqlf As dbasql = getsqlform(False, True)
-                    sqlf.setvars(s3, mydb, "", "", "", batchfile, FileDateTimeS(startupfile), False, True, True, 0, False, True)
+                    sqlf.setvars(s3, mydb, "", "", "", startupfile, FileDateTimeS(startupfile), False, True, True, 0, False, True)
                     If mdimax Then
                         sqlf.WindowState = FormWindowState.Maximized
                     End If

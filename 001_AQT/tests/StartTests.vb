@@ -309,7 +309,7 @@ Public Class StartTests
     End Sub
 
     ' xdotool on the test's display: its output, or "" when it finds nothing.
-    Private Shared Function Xdo(args As String) As String
+    Friend Shared Function Xdo(args As String) As String
         Dim psi As New ProcessStartInfo("xdotool", args)
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
@@ -322,7 +322,7 @@ Public Class StartTests
     End Function
 
     ' The first shown window whose name matches (a regular expression), waiting up to 60 seconds; "" if none.
-    Private Shared Function WaitWindow(name As String, Optional seconds As Integer = 60) As String
+    Friend Shared Function WaitWindow(name As String, Optional seconds As Integer = 60) As String
         Dim until As Date = Now.AddSeconds(seconds)
         Do
             Dim found As String = Xdo("search --onlyvisible --name """ & name & """")
@@ -334,7 +334,7 @@ Public Class StartTests
 
     ' A click at a point of a window given as fractions of its size (the designer's place of a button
     ' over the designer's size of its window, which Mono scales as a whole).
-    Private Shared Sub ClickAt(window As String, x As Double, y As Double)
+    Friend Shared Sub ClickAt(window As String, x As Double, y As Double)
         Dim geometry As String = Xdo("getwindowgeometry --shell " & window)
         Dim w As Integer = CInt(geometry.Split(ChrW(10)).First(Function(l) l.StartsWith("WIDTH=")).Substring(6))
         Dim h As Integer = CInt(geometry.Split(ChrW(10)).First(Function(l) l.StartsWith("HEIGHT=")).Substring(7))
