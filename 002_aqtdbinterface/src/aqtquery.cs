@@ -347,17 +347,19 @@ namespace aqtdbinterface
                 string v = p.parmvalue;
                 bool output = p.parmptype != ODBC.SQL_PARAM_INPUT;
                 int chars = Math.Max(v == null ? 0 : v.Length, output ? Math.Min(Math.Max(p.parmprec, 255), 32000) : 0) + 1;
-                parmBufferBytes[i] = chars * 2;
+                // an output parameter's buffer is UTF-8 text: the MariaDB driver writes single bytes into a wide one
+                Encoding enc = output ? Encoding.UTF8 : Encoding.Unicode;
+                parmBufferBytes[i] = chars * (output ? 4 : 2);
                 parmBuffers[i] = Marshal.AllocHGlobal(parmBufferBytes[i]);
                 parmLengths[i] = Marshal.AllocHGlobal(IntPtr.Size);
-                byte[] bytes = Encoding.Unicode.GetBytes((v ?? "") + "\0");
+                byte[] bytes = enc.GetBytes((v ?? "") + "\0");
                 Marshal.Copy(bytes, 0, parmBuffers[i], bytes.Length);
-                Marshal.WriteIntPtr(parmLengths[i], (IntPtr)(v == null ? ODBC.SQL_NULL_DATA : (bytes.Length - 2)));
+                Marshal.WriteIntPtr(parmLengths[i], (IntPtr)(v == null ? ODBC.SQL_NULL_DATA : (bytes.Length - (output ? 1 : 2))));
                 short sqltype = p.parmtype == 0 ? ODBC.SQL_VARCHAR : p.parmtype;
                 long size = p.parmprec > 0 ? p.parmprec : Math.Max(v == null ? 1 : v.Length, 1);
                 if (IsText(sqltype) || IsBinary(sqltype)) size = Math.Max(size, v == null ? 1 : v.Length);
                 short ptype = p.parmptype == ODBC.SQL_RETURN_VALUE ? ODBC.SQL_PARAM_OUTPUT : p.parmptype;
-                int rc = Check(ODBC.SQLBindParameter(stmt, (ushort)(i + 1), ptype, ODBC.SQL_C_WCHAR, sqltype, (IntPtr)size, p.parmscale,
+                int rc = Check(ODBC.SQLBindParameter(stmt, (ushort)(i + 1), ptype, output ? ODBC.SQL_C_CHAR : ODBC.SQL_C_WCHAR, sqltype, (IntPtr)size, p.parmscale,
                     parmBuffers[i], (IntPtr)parmBufferBytes[i], parmLengths[i]), "BindParms");
                 if (rc < 0) return rc;
             }
@@ -371,7 +373,9 @@ namespace aqtdbinterface
             long len = (long)Marshal.ReadIntPtr(parmLengths[n - 1]);
             if (len == ODBC.SQL_NULL_DATA) return null;
             int bytes = len < 0 || len > parmBufferBytes[n - 1] - 2 ? parmBufferBytes[n - 1] - 2 : (int)len;
-            string v = Marshal.PtrToStringUni(parmBuffers[n - 1], bytes / 2);
+            byte[] buf = new byte[bytes];
+            Marshal.Copy(parmBuffers[n - 1], buf, 0, bytes);
+            string v = (((aqtparminfo)mvarParms[n]).parmptype != ODBC.SQL_PARAM_INPUT ? Encoding.UTF8 : Encoding.Unicode).GetString(buf);
             int nul = v.IndexOf('\0');
             return nul >= 0 ? v.Substring(0, nul) : v;
         }

@@ -203,6 +203,34 @@ namespace aqtdbinterface.tests
             }
         }
 
+        /// <summary>A procedure's output parameter, bound as the program binds a stored procedure's parameters, gives back its value.</summary>
+        [Fact]
+        public void A_procedures_output_parameter_comes_back()
+        {
+            aqtdb db = Connect("AQT_MARIADB");
+            string proc = NewTableName();
+            try
+            {
+                Assert.Equal("", Run(db, "create procedure " + proc + " (in a int, out b varchar(20)) set b = concat('x', a * 2)"));
+                aqtquery q = db.CreateQuery();
+                string sql = "call " + proc + "(?, ?)";
+                Assert.Equal(0, q.Prepare(ref sql));
+                q.AddParm("a", ODBC.SQL_INTEGER, 10, 0, 1, ODBC.SQL_PARAM_INPUT);
+                q.AddParm("b", ODBC.SQL_VARCHAR, 20, 0, 1, ODBC.SQL_PARAM_OUTPUT);
+                Assert.Equal(0, q.SetParmValue(1, "21"));
+                Assert.Equal(0, q.BindParms(true));
+                bool nowait = false;
+                Assert.True(q.Execute(ref nowait) >= 0, q.GetError());
+                Assert.Equal("x42", q.GetParmValue(2));
+                Assert.Equal("21", q.GetParmValue(1));
+            }
+            finally
+            {
+                Run(db, "drop procedure " + proc);
+                db.Disconnect();
+            }
+        }
+
         [Theory]
         [MemberData(nameof(Dsns))]
         public void A_wrong_password_fails_with_the_drivers_message(string dsn)
