@@ -401,6 +401,8 @@ L1:
                 bj = New Batch_Job
                 bj.bat_filename = f
                 bi = ParseBatFile(bj.bat_filename, bj.jobdesc, bj.has_set_cmd)
+                ' SaveJob keeps a job's description beside its bat file
+                If bj.jobdesc = "" Then bj.jobdesc = Trim(read_file(IO.Path.ChangeExtension(f, "txt")))
                 bj.jobname = bi.jobname
                 bj.sql_filename = bi.sqlfile
                 bj.log_filename = bi.logfile

@@ -201,35 +201,47 @@ Public Class TransferTests
     End Sub
 
     ' SQL window > Create Batch Job saves the window's SQL, after the connection's connect command, as a job of
-    ' the job folder; Tools > Display Batch Jobs lists it with its SQL file.
+    ' the job folder; Tools > Display Batch Jobs lists it with its description and SQL file; its bat file's command, run under
+    ' Mono, runs the job.
     <Fact>
-    Public Sub BatchJobCreatedFromTheSqlWindowIsListed()
+    Public Sub BatchJobCreatedFromTheSqlWindowIsListedAndRuns()
         Dim tb As dbatab = Explorer()
+        Dim t As String = MakeTable(tb.db)
         Dim dir As String = NewDir()
         Dim jobdir As String = opt.job_directory.value
         Dim name As String = IO.Path.GetFileName(dir)
         opt.job_directory.value = dir
+        realuser = Environment.UserName ' as the start-up sets it (another test's init clears it); passwords are encrypted with it
         Try
             Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
-            f.setvars("select 7 as n;", tb.db)
+            f.setvars("insert into " & t & " values (7, 'job');", tb.db)
             Answering(Sub() f.menbatch.PerformClick(),
                       Sub(d)
                           Dim b = TryCast(d, dbabatchadd)
                           If b Is Nothing Then Return
                           b.txtname.Text = name
+                          b.txtdesc.Text = "a test job"
                           b.btnsave.PerformClick()
                       End Sub)
             f.Close()
-            Dim sql As String = IO.File.ReadAllText(IO.Path.Combine(dir, name, name & ".sql"))
-            Assert.StartsWith("--aqt connect,dbs=AQT_MARIADB,user=aqt,", sql)
-            Assert.EndsWith("select 7 as n;", sql.Trim())
             tb.menbatch.PerformClick()
             Dim j As dbajobs = Forms.dbajobs
             Dim row As Xceed.Grid.DataRow = j.xgJobs.DataRows.Cast(Of Xceed.Grid.DataRow).Single(Function(r) CStr(r.Cells(0).Value) = name)
+            Assert.Equal("a test job", row.Cells(1).Value)
             Assert.Equal(name, row.Cells(2).Value) ' the SQL file read from the job's command line
             j.btnclose.PerformClick()
+            ' the bat file's command (which names the program that wrote it, here the test runner) run by AQT.exe
+            Dim run As Batch_Run_Info = ParseBatFile(IO.Path.Combine(dir, name, name & ".bat"), "", False)
+            Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(Global.AQT.My.MyProject.Application.Info.DirectoryPath, "AQT.exe") & """ """ & run.sqlfile & """ """ & run.logfile & """") With {.UseShellExecute = False}
+            psi.EnvironmentVariables("MONO_IOMAP") = "all"
+            Using p As Process = Process.Start(psi)
+                Assert.True(p.WaitForExit(120000), "the job did not end")
+            End Using
+            Assert.Equal("7 job", tb.db.dbobj.GetDataOneVal("select concat(id, ' ', v) from " & t, ""))
+            Assert.Single(IO.Directory.GetFiles(IO.Path.Combine(dir, name, "log")))
         Finally
             opt.job_directory.value = jobdir
+            tb.db.dbobj.Execute("drop table " & t)
             IO.Directory.Delete(dir, True)
         End Try
     End Sub
