@@ -226,6 +226,7 @@ Module ModComp
                 actual_gen_filename(i) = load_data_replace_tname(gen_filename(i), tn, "", dbname(0))
             Next
             actual_reportfile = load_data_replace_tname(report_filename, tn, "", dbname(0))
+            Create_Dir_If_Doesnt_Exist(file_dir(actual_reportfile))
             actual_diff_file = load_data_replace_tname(diff_file, tn, "", dbname(0))
             xl_rpt_filename_actual = load_data_replace_tname(xl_rpt_filename, tn, "", dbname(0))
         End Sub
@@ -811,6 +812,7 @@ Module ModComp
             End If
             Dim base As New datacomp_options_type(True)
             If mult.compopts <> "" Then base.FromString(mult.compopts)
+            Create_Dir_If_Doesnt_Exist(file_dir(mult.report_filename))
             If reset_required Or Not retain Then msg = mult.InitializeReport(base)
             If msg <> "" Then Return msg
             ' One script file for every table is emptied once, then each table appends to it.

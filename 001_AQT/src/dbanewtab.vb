@@ -668,6 +668,15 @@ err_:
 
     Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
         'hands the selected table(s) back to the window that opened this one, through seltabs / seljoins and the dbanewtab_ values
+        If dbanewtab_schemaonly Then
+            'a schema compare takes the schema picked in the tree, and the title of its list
+            dbanewtab_db = db
+            dbanewtab_dbname = newdbs
+            dbanewtab_tabname = newtab_creator
+            dbanewtab_query = Replace(ObjTree.title, "&", "")
+            Me.Close()
+            Exit Sub
+        End If
         get_selection_xg()
         If seltabsnum = 0 And seljoins.Count = 0 Then
             MsgBox("You have not selected a table")

@@ -238,7 +238,7 @@ Partial Friend Class dbatab
             'if last one then remove db group object
             DB_Groups.Remove(db_group)
         End If
-        If db Is Nothing Then
+        If db_comp Is db Then
             db_comp = Nothing
         End If
 
