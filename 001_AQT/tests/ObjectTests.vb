@@ -13,6 +13,7 @@ Public Class ObjectTests
     Private Shared Function Explorer(Optional table As String = "") As dbatab
         StartTests.Init()
         Dim db As AQTDatabase = RulesTests.Connect()
+        DLIM = 1000 ' the row limit an evaluation start sets (another test's start may have left none)
         Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
         If tb Is Nothing Then
             tb = New dbatab With {.MdiParent = Forms.dbamdi, .db = db, .db_group = db.db_group}
@@ -209,6 +210,71 @@ Public Class ObjectTests
         Finally
             showhelper = keep
             Forms.dbattip.Hide()
+        End Try
+    End Sub
+
+    ' A table of the test's own with the rows given, (id int, v varchar(10)).
+    Private Shared Function MakeTable(ParamArray rows() As String) As String
+        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & " (id int, v varchar(10))")
+        For Each r As String In rows
+            Run("insert into " & t & " values (" & r & ")")
+        Next
+        Return t
+    End Function
+
+    ' The rows of the grid of the newest results window, each as its cells' text joined by ",".
+    Private Shared Function ResultRows() As String()
+        Dim data As dbadata = Application.OpenForms.OfType(Of dbadata).Last()
+        Dim xg As Xceed.Grid.GridControl = CType(data.Controls.Find("xgData", True)(0), Xceed.Grid.GridControl)
+        Dim rows = xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) String.Join(",", r.Cells.Cast(Of Xceed.Grid.Cell).Select(Function(c) Trim(CStr(c.Value))))).ToArray()
+        data.Close()
+        Return rows
+    End Function
+
+    ' Table > Summarize Table: v picked as the column to summarize by and the number of rows as the statistic, Run
+    ' shows each value of v with its count.
+    <Fact>
+    Public Sub SummarizeTableCountsTheRowsOfEachValue()
+        Dim t As String = MakeTable("1, 'a'", "2, 'a'", "3, 'b'")
+        Dim tb As dbatab = Explorer(t)
+        Try
+            tb.mensumm.PerformClick()
+            Dim f As dbasumm = Forms.dbasumm
+            Dim by As Xceed.Grid.GridControl = CType(f.Controls.Find("xgsumm", True)(0), Xceed.Grid.GridControl)
+            by.CurrentRow = by.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "v")
+            f.btnadd1.PerformClick()
+            Dim stats As Xceed.Grid.GridControl = CType(f.Controls.Find("xgstat", True)(0), Xceed.Grid.GridControl)
+            stats.CurrentRow = stats.DataRows(0) ' Number of Rows, count(*)
+            f.btnadd2.PerformClick()
+            f.btnrun.PerformClick()
+            f.Close()
+            Assert.Equal({"a,2", "b,1"}, ResultRows().OrderBy(Function(r) r))
+        Finally
+            Run("drop table " & t)
+        End Try
+    End Sub
+
+    ' Table > Search Table: a value typed into the Search1 cell of a column makes the condition, and Search shows
+    ' only the rows that meet it.
+    <Fact>
+    Public Sub SearchTableShowsTheRowsThatMeetTheCondition()
+        Dim t As String = MakeTable("1, 'apple'", "2, 'pear'", "3, 'plum'")
+        Dim tb As dbatab = Explorer(t)
+        Try
+            InDialog(Sub() tb.mentabfilt.PerformClick(),
+                     Function()
+                         If Not Forms.frmquery.Visible Then Return False
+                         Dim xg As Xceed.Grid.GridControl = Forms.frmquery.xg
+                         Dim cell As Xceed.Grid.Cell = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "id").Cells("Search1")
+                         cell.EnterEdit()
+                         CType(cell.CellEditorManager.TemplateControl, Xceed.Editors.WinTextBox).TextBoxArea.Text = ">1"
+                         Forms.frmquery.comok.PerformClick()
+                         Return True
+                     End Function)
+            Assert.Equal({"2,pear", "3,plum"}, ResultRows().OrderBy(Function(r) r))
+        Finally
+            Run("drop table " & t)
         End Try
     End Sub
 

@@ -38,7 +38,7 @@ namespace Xceed.Grid
         public string NullText { get => nullText ?? column?.NullText ?? ""; set { nullText = value; Changed(); } }
         public new bool ReadOnly
         {
-            get => readOnly ?? ((column?.ReadOnly ?? false) || (row?.ReadOnly ?? false) || (grid?.ReadOnly ?? false));
+            get => readOnly ?? ((row?.ReadOnly ?? false) || (column?.OwnReadOnly ?? grid?.ReadOnly ?? false));
             set => readOnly = value;
         }
         public string ErrorDescription { get; set; } = "";

@@ -29,7 +29,9 @@ namespace Xceed.Grid
         public void ResetFormatSpecifier() { FormatSpecifier = ""; Changed(); }
         public IFormatProvider FormatProvider { get; set; }
         public string NullText { get; set; } = "";
-        public new bool ReadOnly { get; set; }
+        bool? readOnly;
+        public new bool ReadOnly { get => readOnly ?? false; set => readOnly = value; }
+        internal bool? OwnReadOnly => readOnly;   // set on the column, it stands over the grid's
         public bool CanBeSorted { get; set; } = true;
         CellEditorManager editorManager;
         // Every column has a text editor unless the program gives it another.
