@@ -35,18 +35,20 @@ Public Class CommandLineTests
         Return Global.AQT.My.MyProject.Application.Info.DirectoryPath
     End Function
 
-    ' A one-shot command (AQT -cmd,command=...,sync=Y) runs the command, waits for it, says it was
-    ' processed and ends with exit code 0, without opening a window.
+    ' A one-shot command (AQT -cmd,command=...,sync=Y) runs the command (a script that takes a moment, then
+    ' makes a file), waits for it, says it was processed and ends with exit code 0, without opening a window.
     <Fact>
     Public Sub OneShotCommandRunsTheCommandAndEnds()
-        Dim made As String = IO.Path.Combine(IO.Path.GetTempPath(), "fcmd" & Guid.NewGuid().ToString("N"))
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "fcmd" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
         Try
-            Dim r = RunAQT(AppDir(), "-cmd,command=touch", made & ",sync=Y")
-            Assert.True(IO.File.Exists(made), r.Item2)
+            IO.File.WriteAllText(IO.Path.Combine(dir, "make.sh"), "sleep 1; touch " & IO.Path.Combine(dir, "made") & vbLf)
+            Dim r = RunAQT(AppDir(), "-cmd,command=sh", IO.Path.Combine(dir, "make.sh") & ",sync=Y")
+            Assert.True(IO.File.Exists(IO.Path.Combine(dir, "made")), r.Item2)
             Assert.Equal("Command Processed OK", r.Item2.Trim())
             Assert.Equal(0, r.Item1)
         Finally
-            IO.File.Delete(made)
+            IO.Directory.Delete(dir, True)
         End Try
     End Sub
 
@@ -85,20 +87,69 @@ Public Class CommandLineTests
         End Try
     End Sub
 
-    ' AQT -e file: after the evaluation notice, the file opens in a SQL window under its own name. The
-    ' program runs from a copy of its folder, with a home of its own holding this one's settings, in which
-    ' the licence agreement was accepted.
+    ' Batch mode in its positional form (AQT sqlfile logfile noappend): --aqt load loads a CSV file into a
+    ' table, whose rows the script then exports; the log starts anew.
+    <Fact>
+    Public Sub PositionalBatchRunLoadsAFileIntoATable()
+        Started()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "fload" & Guid.NewGuid().ToString("N"))
+        Dim table As String = "f" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        IO.Directory.CreateDirectory(dir)
+        Try
+            IO.File.WriteAllText(IO.Path.Combine(dir, "fruit.csv"), "n,fruit" & vbLf & "1,apple" & vbLf & "2,pear" & vbLf)
+            IO.File.WriteAllText(IO.Path.Combine(dir, "job.log"), "an earlier run" & vbLf)
+            IO.File.WriteAllText(IO.Path.Combine(dir, "job.sql"),
+                "--aqt connect,dbs=AQT_MARIADB,user=aqt,pwd=aqtpw" & vbLf &
+                "create table " & table & " (n int, fruit varchar(20));" & vbLf &
+                "--aqt load,dbs=AQT_MARIADB,tab=" & table & ",source=file,filename=" & IO.Path.Combine(dir, "fruit.csv") & ",fileheader=y,delim=comma" & vbLf &
+                "--aqt export,file=" & IO.Path.Combine(dir, "loaded.csv") & ",type=csv" & vbLf &
+                "select n, fruit from " & table & " order by n;" & vbLf &
+                "drop table " & table & ";" & vbLf)
+            Dim r = RunAQT(AppDir(), IO.Path.Combine(dir, "job.sql"), IO.Path.Combine(dir, "job.log"), "noappend")
+            Dim log As String = IO.File.ReadAllText(IO.Path.Combine(dir, "job.log"))
+            Assert.Equal({"""n"",""fruit""", "1,""apple""", "2,""pear"""}, IO.File.ReadAllLines(IO.Path.Combine(dir, "loaded.csv")))
+            Assert.DoesNotContain("an earlier run", log)
+            Assert.Equal(0, r.Item1)
+        Finally
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' The first shown window whose name matches (a regular expression) and that was not among those shown
+    ' before (the windows this process shows), waiting up to 60 seconds; "" if none.
+    Private Shared Function NewWindow(name As String, before As String(), Optional seconds As Integer = 60) As String
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            Dim found = StartTests.Xdo("search --onlyvisible --name """ & name & """").Split(ChrW(10)).Where(Function(w) w <> "" And Not before.Contains(w))
+            If found.Any() Then Return found.First()
+            Threading.Thread.Sleep(500)
+        Loop While Now < until
+        Return ""
+    End Function
+
+    ' Clicks a point of window (as StartTests.ClickAt) until it is gone, once it takes clicks.
+    Private Shared Sub ClickUntilGone(window As String, name As String, before As String(), x As Double, y As Double)
+        For i = 1 To 10
+            Threading.Thread.Sleep(2000)
+            StartTests.Xdo("windowraise " & window) ' above the windows this process shows
+            StartTests.ClickAt(window, x, y)
+            If NewWindow(name, before, 1) = "" Then Exit For
+        Next
+    End Sub
+
+    ' AQT -e file: after the licence agreement and the evaluation notice, the file opens in a SQL window under
+    ' its own name. The program runs from a copy of its folder with a home of its own, as at a first start.
     <Fact>
     Public Sub FileGivenWithEOpensInASqlWindowUnderItsName()
-        Started()
         Dim root As String = IO.Path.Combine(IO.Path.GetTempPath(), "fopen" & Guid.NewGuid().ToString("N"))
         Dim prog As String = IO.Path.Combine(root, "prog"), home As String = IO.Path.Combine(root, "home")
         IO.Directory.CreateDirectory(prog)
+        IO.Directory.CreateDirectory(home)
         For Each f In IO.Directory.GetFiles(AppDir())
             IO.File.Copy(f, IO.Path.Combine(prog, IO.Path.GetFileName(f)))
         Next
-        My.Computer.FileSystem.CopyDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), ".mono"), IO.Path.Combine(home, ".mono"))
         IO.File.WriteAllText(IO.Path.Combine(prog, "fruitquery.sql"), "select 42 as answer;")
+        Dim before As String() = StartTests.Xdo("search --onlyvisible --name .").Split(ChrW(10))
         Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(prog, "AQT.exe") & """ -e fruitquery.sql")
         psi.UseShellExecute = False
         psi.WorkingDirectory = prog
@@ -106,15 +157,13 @@ Public Class CommandLineTests
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         Dim p As Process = Process.Start(psi)
         Try
-            Dim welcome As String = StartTests.WaitWindow("^Welcome$")
+            Dim licence As String = NewWindow("^License Agreement$", before)
+            Assert.True(licence <> "", "no licence agreement")
+            ClickUntilGone(licence, "^License Agreement$", before, (118 + 97 / 2) / 506, (435 + 33 / 2) / 480) ' Accept
+            Dim welcome As String = NewWindow("^Welcome$", before)
             Assert.True(welcome <> "", "no evaluation notice")
-            For i = 1 To 10 ' OK, once the window takes clicks
-                Threading.Thread.Sleep(2000)
-                StartTests.Xdo("windowraise " & welcome) ' above the windows this process shows
-                StartTests.ClickAt(welcome, (635 + 136 / 2) / 776, (345 + 25 / 2) / 415)
-                If StartTests.WaitWindow("^Welcome$", 1) = "" Then Exit For
-            Next
-            Assert.True(StartTests.WaitWindow("Run SQL - fruitquery") <> "", "no SQL window named after the file")
+            ClickUntilGone(welcome, "^Welcome$", before, (635 + 136 / 2) / 776, (345 + 25 / 2) / 415) ' OK
+            Assert.True(NewWindow("Run SQL - fruitquery", before) <> "", "no SQL window named after the file")
         Finally
             If Not p.HasExited Then p.Kill()
             p.WaitForExit()
