@@ -213,6 +213,27 @@ Public Class CompareTests
         End Try
     End Sub
 
+    ' "--aqt objcomp" in a batch script compares the tables of two schemas as the admin profile defines a table (its
+    ' definition among them), and writes its report.
+    <Fact>
+    Public Sub BatchObjcompReportsTheTablesThatDiffer()
+        Dim db As AQTDatabase = Connect("AQT_POSTGRES")
+        Dim s As String() = MakeSchemas(db)
+        Dim file As String = IO.Path.GetTempFileName()
+        Try
+            Dim res As String = ""
+            Assert.Equal("", interpret_aqtcomm("--aqt objcomp,dbs1=" & db.Name & ",dbs2=" & db.Name & ",schema1=" & s(0) & ",schema2=" & s(1) & ",objname=table,reportfile=" & file & ",showreportfile=n", db, Nothing, res))
+            Dim report As String = IO.File.ReadAllText(file)
+            Assert.Contains("v character varying(10)", report)
+            Assert.Contains("t " & s(0) & ".t: 1 item different", report)
+            Assert.Contains("only0 is only in", report)
+            Assert.Contains("only1 is only in", report)
+        Finally
+            IO.File.Delete(file)
+            DropSchemas(db, s)
+        End Try
+    End Sub
+
     ' Tools > Compare all Tables in Schema: the Extended Edition notice answered, the compare-to schema picked, the
     ' table ticked and compared; its counts are shown in the list and the report is written.
     <Fact>
