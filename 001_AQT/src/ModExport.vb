@@ -303,7 +303,7 @@ Partial Module ModExport
             k = LCase(Trim(k))
             v = Trim(v)
             If v.StartsWith("""") And v.EndsWith("""") And Len(v) > 1 Then v = Replace(Mid(v, 2, Len(v) - 2), """""", """")
-            v = Replace(v, "<tab>", vbTab)
+            v = Replace(v, "<tab>", vbTab) & "" ' Replace gives Nothing for an empty value
             With export_options
                 Select Case k
                     Case "file"
