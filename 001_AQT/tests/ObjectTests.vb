@@ -278,4 +278,79 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Help > Database Details: the connection's server version, data source, user and profile, and its connection
+    ' string without the password.
+    <Fact>
+    Public Sub DatabaseDetailsShowTheConnection()
+        Dim tb As dbatab = Explorer()
+        Dim shown As String = Nothing
+        InDialog(Sub() tb.mendbshelp.PerformClick(),
+                 Function()
+                     Dim f As dbadbs = Application.OpenForms.OfType(Of dbadbs).FirstOrDefault(Function(x) x.Visible)
+                     If f Is Nothing Then Return False
+                     shown = String.Join("|", {f.lbldsn.Text, f.lbluser.Text, IO.Path.GetFileName(f.lblconfig.Text.Replace("\", "/")), f.txtconn.Text})
+                     Assert.NotEqual("", f.lblver.Text)
+                     f.Close()
+                     Return True
+                 End Function)
+        Assert.StartsWith("AQT_MARIADB|aqt|mariadb.cfg|", shown)
+        Assert.Contains("DSN=AQT_MARIADB", shown)
+        Assert.DoesNotContain("aqtpw", shown)
+    End Sub
+
+    ' Tools > View System Queries: a query's number typed in shows its type, title and SQL as the profile holds them.
+    <Fact>
+    Public Sub SystemQueriesShowTheProfilesQuery()
+        Dim tb As dbatab = Explorer()
+        tb.menconfig.PerformClick()
+        Dim f As dbaconfig = Forms.dbaconfig
+        f.txtqueryno.Text = "2"
+        Assert.Equal("L", f.txtqtype.Text)
+        Assert.Equal("Tables in", f.txttitle.Text)
+        Assert.StartsWith("select table_name, 'TABLE', table_comment", f.txtsql.Text)
+        f.Close()
+    End Sub
+
+    ' View > Object Search: the tables whose names contain the text typed are listed from every schema with their
+    ' schema; the Explorer button then shows the explorer again.
+    <Fact>
+    Public Sub ObjectSearchFindsTablesByName()
+        Dim t As String = MakeTable()
+        Dim tb As dbatab = Explorer()
+        Try
+            tb.menobjsearch.PerformClick()
+            tb.txtsearch.Text = t.Substring(2)
+            tb.btnsearch.PerformClick()
+            Assert.Equal({"aqttest." & t}, tb.getxgtab().DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) Trim(CStr(r.Cells(0).Value)) & "." & Trim(CStr(r.Cells(1).Value))))
+        Finally
+            tb.mendbex.PerformClick()
+            Run("drop table " & t)
+        End Try
+    End Sub
+
+    ' Table > Display Table, then the results window's Find with "rows that contain": the rows holding the text stay
+    ' shown and the others are hidden.
+    <Fact>
+    Public Sub FindInTheResultsKeepsTheRowsThatContainTheText()
+        Dim t As String = MakeTable("1, 'apple'", "2, 'pear'", "3, 'plum'")
+        Dim tb As dbatab = Explorer(t)
+        Try
+            StartTests.Answering(Sub() tb.mendisp.PerformClick(), Function(giveup) True)
+            Dim data As dbadata = Application.OpenForms.OfType(Of dbadata).Last()
+            InDialog(Sub() data.menfindtext.PerformClick(),
+                     Function()
+                         If Not Forms.dbadatafind.Visible Then Return False
+                         Forms.dbadatafind._optsearch_1.Checked = True
+                         Forms.dbadatafind.txtsearch.Text = "pear"
+                         Forms.dbadatafind.comok.PerformClick()
+                         Return True
+                     End Function)
+            Dim xg As Xceed.Grid.GridControl = CType(data.Controls.Find("xgData", True)(0), Xceed.Grid.GridControl)
+            Assert.Equal({"pear"}, xg.DataRows.Cast(Of Xceed.Grid.DataRow).Where(Function(r) r.Visible).Select(Function(r) Trim(CStr(r.Cells(1).Value))))
+            data.Close()
+        Finally
+            Run("drop table " & t)
+        End Try
+    End Sub
+
 End Class
