@@ -14,6 +14,7 @@ Public Class RulesTests
             Module1.init()
             If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         End If
+        opt.inidir.value = StartTests.CfgDir() ' not the folder another test's init_Options read from the settings
         batchmode = True
         If mariadb Is Nothing OrElse Not Databases.Databases.Cast(Of AQTDatabase).Contains(mariadb) Then
             Dim n As Integer = Databases.Databases.Count

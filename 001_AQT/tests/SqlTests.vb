@@ -9,14 +9,14 @@ Public Class SqlTests
     End Property
 
     ' Modal windows (the start's notices, the SQL window's first note) are answered as a user would while a
-    ' test runs; the evaluation notice's OK waits for its count-down.
+    ' test runs; the evaluation notice's OK waits for its count-down; the licence agreement is Connect's.
     Private ReadOnly answer As New Timer With {.Interval = 100}
 
     Public Sub New()
         AddHandler answer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                         Dim share = TryCast(f, dbashare)
-                                        If f.Visible AndAlso f.Modal AndAlso (share Is Nothing OrElse share.comok.Enabled) Then f.Close()
+                                        If f.Visible AndAlso f.Modal AndAlso Not TypeOf f Is dbalic AndAlso (share Is Nothing OrElse share.comok.Enabled) Then f.Close()
                                     Next
                                 End Sub
         answer.Start()
@@ -30,11 +30,9 @@ Public Class SqlTests
     ' runner's command line, which the start reads as a batch job, is set aside when the Connect window opens);
     ' then connects to MariaDB through do_connect.
     Private Shared Function Connect() As AQTDatabase
-        If Not Forms.dbamdi.Visible Then
-            AddHandler Forms.dbaconnect2.Load, Sub() batchmode = False
-            Forms.dbamdi.Show()
-            Forms.dbaconnect2.Close() ' the Connect window the start shows in the main window; tests connect below
-        End If
+        Dim first As Boolean = Not Forms.dbamdi.Visible
+        StartTests.Init() ' its start's licence agreement accepted, the profiles of this build
+        If first Then Forms.dbaconnect2.Close() ' the Connect window the start shows in the main window; tests connect below
         batchmode = True
         Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
         Return Databases.GetLastDB()

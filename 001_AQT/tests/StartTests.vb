@@ -191,7 +191,7 @@ Public Class StartTests
     <Fact>
     Public Sub StartUpReadsTheTempFolderThroughGetTempPath()
         Init()
-        Dim keep As String = Environment.GetEnvironmentVariable("TMPDIR")
+        Dim keep As String = Environment.GetEnvironmentVariable("TMPDIR"), keepdir As String = wintempdir
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtstart" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(dir)
         Try
@@ -200,6 +200,7 @@ Public Class StartTests
             Assert.Equal(dir & "/", wintempdir)
         Finally
             Environment.SetEnvironmentVariable("TMPDIR", keep)
+            wintempdir = keepdir ' the temp folder others write to, not the one deleted here
             IO.Directory.Delete(dir)
         End Try
     End Sub
