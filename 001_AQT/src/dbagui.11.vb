@@ -468,7 +468,7 @@ Partial Friend Class dbagui
                     End If
                     n_col = CShort(n_col + 1)
                     If n_col > xgunioncols.Columns.Count Then
-                        grid_setcols_xg(xgunioncols, "Column" & n_col, "80")
+                        grid_setcols_xg(xgunioncols, "Column" & n_col, "80", append:=True)
                     End If
                     ' Cell text is the name and the type on two lines.
                     CType(dr, Xceed.Grid.CellRow).Cells(n_col - 1).Value = cn & Chr(13) & Chr(10) & cti

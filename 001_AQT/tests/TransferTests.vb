@@ -258,6 +258,7 @@ Public Class TransferTests
         Dim t As String = MakeTable(tb.db)
         Try
             Pick(tb, t)
+            global_errors = ""
             Answering(Sub() tb.menqueryb.PerformClick())
             Dim g As dbagui = Forms.dbamdi.MdiChildren.OfType(Of dbagui)().Last()
             Dim box As dbaguitab = Application.OpenForms.OfType(Of dbaguitab).Last(Function(x) x.Text.Contains(t))
@@ -269,6 +270,7 @@ Public Class TransferTests
             Assert.Equal("select id from aqttest." & t, sql())
             chk.Checked = True
             Assert.Equal("select * from aqttest." & t, sql())
+            Assert.DoesNotContain("Processing error", global_errors) ' the builder's union columns grid follows without an error
             g.Close()
         Finally
             tb.db.dbobj.Execute("drop table " & t)
