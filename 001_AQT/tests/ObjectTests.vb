@@ -353,4 +353,28 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Edit > Filter on the explorer's list, with "Start of Entry": only the tables whose names start with the text
+    ' stay shown, not one that holds it further on.
+    <Fact>
+    Public Sub FilterKeepsTheTablesThatStartWithTheText()
+        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & "a (id int)", "create table " & t & "b (id int)", "create table x" & t & " (id int)")
+        Dim tb As dbatab = Explorer()
+        Try
+            InDialog(Sub() tb.menfilt.PerformClick(),
+                     Function()
+                         If Not Forms.dbatabfilt.Visible Then Return False
+                         Forms.dbatabfilt.txtfilt.Text = t
+                         Forms.dbatabfilt.optmode1.Checked = True
+                         Forms.dbatabfilt.comok.PerformClick()
+                         Return True
+                     End Function)
+            Dim shown = tb.getxgtab().DataRows.Cast(Of Xceed.Grid.DataRow).Where(Function(r) r.Visible).Select(Function(r) Trim(CStr(r.Cells(0).Value)))
+            Assert.Equal({t & "a", t & "b"}, shown.OrderBy(Function(n) n))
+        Finally
+            tb.txtfilter.Text = ""
+            Run("drop table " & t & "a", "drop table " & t & "b", "drop table x" & t)
+        End Try
+    End Sub
+
 End Class
