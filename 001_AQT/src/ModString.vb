@@ -727,7 +727,7 @@ Module ModString
         System.Array.Copy(part, 0, a, 1, num)
     End Sub
 
-    '--Sorts items 1..num of txt, moving seq along with them (seq keeps where each came from).
+    '--Orders items 1..num of seq as their texts in txt sort (seq(j) is then where the j-th text stands); txt is left as it is.
     Public Sub do_sort(ByVal num As Integer, ByRef txt() As String, ByRef seq As Array, ByVal numeric As Boolean, Optional ByVal ignorecase As Boolean = True)
         If num < 2 Then Exit Sub
         Dim keys(num - 1) As String
@@ -744,7 +744,6 @@ Module ModString
                         Return r
                     End Function)
         For i As Integer = 0 To num - 1
-            txt(i + 1) = keys(sorted(i))
             seq.SetValue(idx(sorted(i)), i + 1)
         Next
     End Sub

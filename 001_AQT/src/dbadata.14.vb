@@ -728,7 +728,7 @@ L0:
         mencellsum.Visible = True
     End Sub
 
-    Private Sub ColumnShowAll(ByVal sender As Object, ByVal e As System.EventArgs) Handles menundoha2.Click
+    Private Sub ColumnShowAll(ByVal sender As Object, ByVal e As System.EventArgs) Handles menundoha2.Click, menunhideall.Click, ConColHUndoAll.Click
         On Error GoTo L0
 
         Dim col As Xceed.Grid.Column
@@ -744,7 +744,7 @@ L0:
 L0:
         err_msg_simple("hide_undo", Err.Description, "")
     End Sub
-    Private Sub ColumnShowLast(ByVal sender As Object, ByVal e As System.EventArgs) Handles menundoh2.Click
+    Private Sub ColumnShowLast(ByVal sender As Object, ByVal e As System.EventArgs) Handles menundoh2.Click, menunhideL.Click, ConColHUndoLast.Click
         On Error GoTo L0
         If hidden_cols.Count < 1 Then
             Exit Sub
@@ -767,7 +767,7 @@ L0:
         err_msg_simple("hide_undo", Err.Description, "")
     End Sub
 
-    Private Sub ColumnHide(ByVal sender As Object, ByVal e As System.EventArgs) Handles menhidecol.Click
+    Private Sub ColumnHide(ByVal sender As Object, ByVal e As System.EventArgs) Handles menhidecol.Click, ConColH.Click
         HideColumn(xgData.CurrentColumn, True)
 
         ColVisibleChanged()

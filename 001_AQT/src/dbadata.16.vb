@@ -541,11 +541,11 @@ loc_err:
         SelectRow(xgData, gridsel)
     End Sub
 
-    Private Sub menhiderow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menhiderow.Click
+    Private Sub menhiderow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menhiderow.Click, HideCurrentRowToolStripMenuItem.Click
         HideRows()
     End Sub
 
-    Private Sub menunhiderow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menunhiderow.Click
+    Private Sub menunhiderow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menunhiderow.Click, UnHideAllRowsToolStripMenuItem.Click
         UnHideRows()
     End Sub
 End Class

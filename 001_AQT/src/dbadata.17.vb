@@ -48,7 +48,7 @@ Partial Friend Class dbadata
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub menrowhigh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menrowhigh.Click
+    Private Sub menrowhigh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menrowhigh.Click, HighlightCurrentRowToolStripMenuItem.Click
         Try
             gridsel.ResetSelection()
             If xgData.CurrentRow IsNot Nothing Then
@@ -63,7 +63,7 @@ Partial Friend Class dbadata
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub menrowunhighA_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menrowunhighA.Click
+    Private Sub menrowunhighA_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menrowunhighA.Click, UnHighlightAllRowsToolStripMenuItem.Click
         Try
             Dim dr As DataRow
             For Each dr In xgData.DataRows

@@ -29,7 +29,7 @@ Public Class SqlTests
     ' Starts the main window once, as the program starts (its Load runs init_Options and init_AQT; the test
     ' runner's command line, which the start reads as a batch job, is set aside when the Connect window opens);
     ' then connects to MariaDB through do_connect.
-    Private Shared Function Connect() As AQTDatabase
+    Friend Shared Function Connect() As AQTDatabase
         Dim first As Boolean = Not Forms.dbamdi.Visible
         StartTests.Init() ' its start's licence agreement accepted, the profiles of this build
         If first Then Forms.dbaconnect2.Close() ' the Connect window the start shows in the main window; tests connect below

@@ -23,7 +23,8 @@ namespace Xceed.Grid
 
         internal void AddHandler(string name, Delegate d) { handlers.TryGetValue(name, out var old); handlers[name] = Delegate.Combine(old, d); }
         internal void RemoveHandler(string name, Delegate d) { if (handlers.TryGetValue(name, out var old)) handlers[name] = Delegate.Remove(old, d); }
-        internal Delegate Handler(string name) { handlers.TryGetValue(name, out var d); return d; }
+        // A data row made from a template raises the template's handlers too, those subscribed after it was made as well.
+        internal Delegate Handler(string name) { handlers.TryGetValue(name, out var d); return this is DataRow r && r.template != null ? Delegate.Combine(r.template.Handler(name), d) : d; }
         internal void Raise(string name, object sender, EventArgs e)
         {
             switch (Handler(name))
@@ -258,13 +259,12 @@ namespace Xceed.Grid
         public DataRow(RowSelector rowSelector) : base(rowSelector) { }
         public override int Index => grid != null ? grid.DataRows.IndexOf(this) : -1;
 
-        // A data row made from the grid's template takes its looks, its handlers and its cells' handlers and editors.
+        // A data row made from the grid's template takes its looks and its cells' handlers and editors (its own handlers are the template's).
         internal DataRow CreateFromTemplate(GridControl g)
         {
             var r = new DataRow();
             r.template = this;
             r.grid = g;
-            r.CopyHandlersFrom(this);
             r.BackColor = OwnBackColor; r.ForeColor = OwnForeColor;
             if (OwnFont != null) r.Font = OwnFont;
             r.HorizontalAlignment = HorizontalAlignment; r.VerticalAlignment = VerticalAlignment;
