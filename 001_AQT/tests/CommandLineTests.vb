@@ -36,7 +36,8 @@ Public Class CommandLineTests
     End Function
 
     ' A one-shot command (AQT -cmd,command=...,sync=Y) runs the command (a script that takes a moment, then
-    ' makes a file), waits for it, says it was processed and ends with exit code 0, without opening a window.
+    ' makes a file), waits for it, says it was processed and ends with exit code 0, without opening a window;
+    ' a command it does not know ends with its message and exit code 12.
     <Fact>
     Public Sub OneShotCommandRunsTheCommandAndEnds()
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "fcmd" & Guid.NewGuid().ToString("N"))
@@ -47,6 +48,9 @@ Public Class CommandLineTests
             Assert.True(IO.File.Exists(IO.Path.Combine(dir, "made")), r.Item2)
             Assert.Equal("Command Processed OK", r.Item2.Trim())
             Assert.Equal(0, r.Item1)
+            Dim unknown = RunAQT(AppDir(), "-nosuchcommand")
+            Assert.StartsWith("Function NOSUCHCOMMAND not found", unknown.Item2.Trim())
+            Assert.Equal(12, unknown.Item1)
         Finally
             IO.Directory.Delete(dir, True)
         End Try
@@ -338,7 +342,8 @@ Public Class CommandLineTests
     End Sub
 
     ' A data source picked with user and password connects and is kept in the recent list; File > Reconnect
-    ' of its explorer opens a new session; from the recent list it connects again with the saved password;
+    ' of its explorer opens a new session, File > Close connection ends it; from the recent list it connects
+    ' again with the saved password;
     ' Delete selected Datasource removes it, and Purge recent list then drops its recent entry.
     <Fact>
     Public Sub DataSourceConnectsReconnectsAndOnceDeletedIsPurgedFromTheRecentList()
@@ -364,8 +369,8 @@ Public Class CommandLineTests
                     tb.menreconn.PerformClick()
                     Assert.Equal("Signon to " & db.Name & " successful", tb.ToolStripStatusLabel1.Text)
                     Assert.NotEqual(session, Value(db, "select connection_id()"))
-                    tb.Close()
-                    If Databases.Databases.Cast(Of AQTDatabase).Contains(db) Then db.dbobj.Disconnect() : Databases.Remove(db)
+                    tb.menexit.PerformClick() ' File > Close connection
+                    Assert.DoesNotContain(db, Databases.Databases.Cast(Of AQTDatabase))
 
                     InConnectWindow(
                         Sub(c)
