@@ -43,6 +43,14 @@ Public Class ObjectTests
         StartTests.Answering(action, Function(giveup) giveup OrElse fill())
     End Sub
 
+    ' A click on an item of the explorer's Favorites menu, the menu opened first as a user opens it (its opening
+    ' enables the items that the list shown allows).
+    Private Shared Sub FavoritesMenu(tb As dbatab, item As ToolStripMenuItem)
+        tb.menfavt.ShowDropDown()
+        item.PerformClick()
+        tb.menfavt.HideDropDown()
+    End Sub
+
     ' A favourites file of the test's own, in place of the connection's while the test runs.
     Private Shared Function FavFile(db As AQTDatabase, ParamArray lines() As String) As String
         Dim f As String = IO.Path.Combine(IO.Path.GetTempPath(), "favd" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".txt")
@@ -60,7 +68,7 @@ Public Class ObjectTests
         Dim tb As dbatab = Explorer(t)
         Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
         Try
-            InDialog(Sub() tb.menfavadd.PerformClick(),
+            InDialog(Sub() FavoritesMenu(tb, tb.menfavadd),
                      Function()
                          If Not Forms.dbafavadd.Visible Then Return False
                          Assert.Equal("aqttest." & t, Forms.dbafavadd.txtname.Text)
@@ -85,7 +93,7 @@ Public Class ObjectTests
         Dim tb As dbatab = Explorer()
         Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
         Try
-            InDialog(Sub() tb.menfavmult.PerformClick(),
+            InDialog(Sub() FavoritesMenu(tb, tb.menfavmult),
                      Function()
                          Dim f As dbafavmult = Application.OpenForms.OfType(Of dbafavmult).FirstOrDefault(Function(x) x.Visible)
                          If f Is Nothing Then Return False
@@ -110,7 +118,7 @@ Public Class ObjectTests
         Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db, "obj;;db;aqttest.x;T;kept;x;;aqttest;0;N;N;")
         Try
             Dim named As Boolean = False
-            InDialog(Sub() tb.menfavp.PerformClick(),
+            InDialog(Sub() FavoritesMenu(tb, tb.menfavp),
                      Function()
                          Dim f As dbafavorg = Application.OpenForms.OfType(Of dbafavorg).FirstOrDefault(Function(x) x.Visible)
                          If f Is Nothing Then Return False
@@ -374,6 +382,29 @@ Public Class ObjectTests
         Finally
             tb.txtfilter.Text = ""
             Run("drop table " & t & "a", "drop table " & t & "b", "drop table x" & t)
+        End Try
+    End Sub
+
+    ' The Favorites button shows the root folder's favourites in the list; Delete from Favorites on the one clicked
+    ' there takes it out of the favourites file and leaves the other.
+    <Fact>
+    Public Sub DeleteFromFavoritesTakesOutTheFavouriteClicked()
+        Dim t As String = MakeTable()
+        Dim tb As dbatab = Explorer()
+        Dim keep As String = tb.db.fav_fname
+        Dim file As String = FavFile(tb.db, "obj;;db;aqttest." & t & ";T;;" & t & ";aqttest;aqttest;0;N;N;", "obj;;db;aqttest.other;T;;other;aqttest;aqttest;0;N;N;")
+        Try
+            tb.menfav.PerformClick()
+            Dim xg As Xceed.Grid.GridControl = tb.getxgtab()
+            Assert.Equal(2, xg.DataRows.Count)
+            xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = "aqttest." & t)
+            FavoritesMenu(tb, tb.menfavd)
+            Assert.Equal({"obj;;db;aqttest.other;T;;other;aqttest;aqttest;0;N;N;"}, IO.File.ReadAllLines(file).Where(Function(l) l <> ""))
+        Finally
+            tb.mendbex.PerformClick()
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+            Run("drop table " & t)
         End Try
     End Sub
 
