@@ -242,6 +242,37 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' File > Print Data: the print window names the default printer (CUPS's PDF queue, as .ci/run adds it), and its Print
+    ' Preview shows the grid's pages with no message.
+    <Fact>
+    Public Sub PrintWindowNamesThePrinterAndPreviews()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim d As dbadata = Run(db, "select 1 as x, 'abc' as y")
+        Dim printer As String = "", previewed As Boolean = False
+        Try
+            Dim msgs = Modal(Of dbaxgprint)(Sub() d.menprint.PerformClick(),
+                                            Sub(w)
+                                                printer = w.txtprinter.Text
+                                                Dim closer As New Timer With {.Interval = 1000}
+                                                AddHandler closer.Tick, Sub()
+                                                                            Dim pv = Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault(Function(x) x.Visible)
+                                                                            If pv Is Nothing Then Return
+                                                                            closer.Stop()
+                                                                            previewed = True
+                                                                            pv.Close()
+                                                                        End Sub
+                                                closer.Start()
+                                                w.btnprev.PerformClick()
+                                                w.btnclose.PerformClick()
+                                            End Sub)
+            Assert.Equal("PDF", printer)
+            Assert.True(previewed)
+            Assert.Empty(msgs)
+        Finally
+            d.Close()
+        End Try
+    End Sub
+
     ' File > Generate Report is refused in the evaluation.
     <Fact>
     Public Sub ReportIsRefusedInTheEvaluation()
