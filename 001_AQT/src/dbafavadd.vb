@@ -103,6 +103,8 @@ Partial Friend Class dbafavadd
                 MsgBox(m)
                 Exit Sub
             End If
+            ' A schema entry stands in the favourites tree, which the explorers then rebuild.
+            If AddSchema Then favourites_changed_folders(db.fav_fname)
             Me.Close()
         Catch ex As Exception
             err_msg_simple("dbafavadd > comok_Click: ", ex.Message, "")

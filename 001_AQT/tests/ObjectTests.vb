@@ -408,4 +408,31 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Favorites > Add Schema to Favorites with the schema's tables listed: the favourites tree gets the entry, and a
+    ' click on it lists that schema's tables.
+    <Fact>
+    Public Sub SchemaAddedToFavoritesListsItsTables()
+        Dim t As String = MakeTable()
+        Dim tb As dbatab = Explorer()
+        Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
+        Try
+            Dim title As String = Nothing
+            InDialog(Sub() FavoritesMenu(tb, tb.menfavaddschema),
+                     Function()
+                         If Not Forms.dbafavadd.Visible Then Return False
+                         title = Forms.dbafavadd.txtname.Text
+                         Forms.dbafavadd.comok.PerformClick()
+                         Return True
+                     End Function)
+            tb.menfav.PerformClick()
+            tb.tvfav.SelectedNode = tb.tvfav.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = title)
+            Assert.Contains(t, tb.getxgtab().DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) Trim(CStr(r.Cells(0).Value))))
+        Finally
+            tb.mendbex.PerformClick()
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+            Run("drop table " & t)
+        End Try
+    End Sub
+
 End Class
