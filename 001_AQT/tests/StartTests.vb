@@ -19,6 +19,7 @@ Public Class StartTests
         ' the profiles beside AQT.exe, where the build puts them, or in its cfg folder once a start-up has
         ' moved them there (a setting left by an earlier run elsewhere would point at another copy)
         opt.inidir.value = CfgDir()
+        If sql_fontsize = 0 Then Module1.init() ' the SQL window's font, which another test's init_Options cleared, as the start-up reads it
         ' the error window as at a start (a test that ended while it was shown may have left it modal)
         Forms.dbaerr = Nothing
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
