@@ -255,7 +255,7 @@ Partial Module Module1
         'look for from
         q.pos_from = findstring(kwd, q.pos_sel, outlen, " FROM ", True, "", False, "", found, True, False)
         ' Without FROM, the from position goes to the end so it still sorts after the SELECT.
-        If q.pos_from = 0 Then q.pos_from = Len(kwd)
+        If q.pos_from = 0 Then q.pos_from = Len(kwd) + 1
 
         p(0) = q.pos_sel
         p(1) = q.pos_from

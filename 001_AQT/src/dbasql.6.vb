@@ -144,10 +144,10 @@ Partial Friend Class dbasql
                             smode = "S"
                         End If
 
-                        ' For aqt_type "Y" or "R", explain runs as an ordinary query so its result
+                        ' For MySQL types or "R", explain runs as an ordinary query so its result
                         ' lands in the grid. smode stays "S", so later statements in the loop run
                         ' unexplained.
-                        If smode = "X" And (DisplayDB.aqt_type = "Y" Or DisplayDB.aqt_type = "R") Then
+                        If smode = "X" And (DisplayDB.MySQLType Or DisplayDB.aqt_type = "R") Then
                             w = "explain " & w
                             smode = "S"
                         End If

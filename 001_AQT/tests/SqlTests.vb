@@ -39,7 +39,7 @@ Public Class SqlTests
     End Function
 
     ' The values of the results window (dbadata) that the last run opened, rows by ";" and cells by ","; it is closed.
-    Private Shared Function Results() As String
+    Friend Shared Function Results() As String
         Dim d As dbadata = Forms.dbamdi.MdiChildren.OfType(Of dbadata)().Last()
         Dim rows = String.Join(";", d.GetXG().DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) String.Join(",", r.Cells.Cast(Of Xceed.Grid.Cell).Select(Function(c) c.Value))))
         d.Close()

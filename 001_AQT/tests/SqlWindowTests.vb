@@ -1,0 +1,262 @@
+' The SQL window's jobs on MariaDB and PostgreSQL, each through the menu item or button a user clicks:
+' format, run the selected text, explain (plan in a grid) and visual explain, the where / IN / subselect /
+' CASE builders, transactions, and save (refused in the evaluation) and open.
+Public Class SqlWindowTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Property Forms As Global.AQT.My.MyProject.MyForms
+        Get
+            Return Global.AQT.My.MyProject.Forms
+        End Get
+    End Property
+
+    ' The tests that follow run in batch mode, as the others set it.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        batchmode = True
+    End Sub
+
+    Private Shared mariadb As AQTDatabase
+
+    ' The SQL window on MariaDB (the main window started and connected once as SqlTests starts it, its
+    ' notices answered), or on a new connection to the DSN given, with the text given; messages are shown
+    ' as to a user.
+    Private Shared Function SqlWindow(sql As String, Optional dsn As String = Nothing) As dbasql
+        If mariadb Is Nothing OrElse Not Databases.Databases.Cast(Of AQTDatabase).Contains(mariadb) Then
+            StartTests.Answering(Sub() mariadb = SqlTests.Connect(), Function(giveup) True)
+        End If
+        Dim db As AQTDatabase = mariadb
+        If dsn IsNot Nothing Then
+            Assert.Equal("", do_connect("", dsn, "aqt", "aqtpw", "", 0, Nothing))
+            db = Databases.GetLastDB()
+        End If
+        batchmode = False
+        Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
+        f.setvars(sql, db)
+        Return f
+    End Function
+
+    ' Edit > Format SQL lays the statement out a clause a line, a select without FROM (here the derived
+    ' table's) kept whole.
+    <Fact>
+    Public Sub FormatSqlLaysOutEachClause()
+        Dim f As dbasql = SqlWindow("select a, 'x' as b from (select 1 as a) t where a > 0 order by 1")
+        Try
+            StartTests.Answering(Sub() f.menformat.PerformClick(), Function(giveup) True)
+            Assert.Equal({"SELECT   a,", "         'x' as b", "FROM     (SELECT   1 as a) t", "WHERE    a > 0", "ORDER BY 1"},
+                         f.ec.Text.Trim().Split({vbCrLf, vbLf}, StringSplitOptions.None))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' Run SQL with text selected runs the selection alone.
+    <Fact>
+    Public Sub RunSqlRunsTheSelectedText()
+        Dim f As dbasql = SqlWindow("select 1 as a;" & vbCrLf & "select 2 as b;")
+        Try
+            f.ec.SetSelection(1, 2, 14, 2)
+            StartTests.Answering(Sub() f.menrunquery.PerformClick(), Function(giveup) True)
+            Assert.Equal("2", SqlTests.Results())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' Explain SQL on MariaDB runs EXPLAIN and shows the plan's rows in the results grid.
+    <Fact>
+    Public Sub ExplainOnMariaDBShowsThePlanInTheGrid()
+        Dim f As dbasql = SqlWindow("select * from information_schema.tables where table_name = 'x'")
+        Try
+            Assert.True(f.menexpl.Available)
+            StartTests.Answering(Sub() f.menexpl.PerformClick(), Function(giveup) True)
+            Assert.StartsWith("1,SIMPLE,tables,", SqlTests.Results())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' Explain SQL on PostgreSQL opens the Visual Explain window: the plan the server gives as a tree of
+    ' steps, the details of the step chosen beside it.
+    <Fact>
+    Public Sub ExplainOnPostgreSQLShowsThePlanAsATree()
+        Dim f As dbasql = SqlWindow("select * from pg_class where relname = 'x'", "AQT_POSTGRES")
+        Dim pg As AQTDatabase = f.db
+        Try
+            StartTests.Answering(Sub() f.menexpl.PerformClick(), Function(giveup) True)
+            Dim v As dbavisexplain = Application.OpenForms.OfType(Of dbavisexplain).Single()
+            Assert.Contains("on pg_class", v.tvplan.Nodes(0).Text)
+            Assert.Equal("Step", v.lvdet.Items(0).Text)
+            v.comclose.PerformClick()
+        Finally
+            f.Close()
+            pg.dbobj.Disconnect() : Databases.Remove(pg)
+        End Try
+    End Sub
+
+    ' Runs action while act works in the modal window of type T that it opens (once it is shown), the
+    ' message boxes answered; act returns when its window is done. Gives the messages shown.
+    Private Shared Function InDialog(Of T As Form)(action As Action, act As Action(Of T)) As List(Of String)
+        Dim done As Boolean = False
+        Dim messages = StartTests.Answering(action, Function(giveup)
+                                         Dim w As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible And x.Modal)
+                                         If w Is Nothing Then Return giveup
+                                         act(w)
+                                         done = True
+                                         Return True
+                                     End Function)
+        Assert.True(done, GetType(T).Name & " did not open: " & String.Join("|", messages))
+        Return messages
+    End Function
+
+    ' Makes a MariaDB table with a unique name holding (1, 'one'), (2, 'two'), (3, 'three'); gives its name.
+    Private Shared Function MakeTable(db As AQTDatabase) As String
+        Dim t As String = "g" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int, name varchar(10))"))
+        Assert.Equal("", db.dbobj.Execute("insert into " & t & " values (1, 'one'), (2, 'two'), (3, 'three')"))
+        Return t
+    End Function
+
+    ' Insert > Where Clause: the column picked, "is in a list of values", Build IN Clause with the values the
+    ' column holds (Get Values), two of them added; OK puts the condition at the caret and the query runs
+    ' with it.
+    <Fact>
+    Public Sub WhereBuilderWithInListAddsTheCondition()
+        Dim f As dbasql = SqlWindow("")
+        Dim t As String = MakeTable(f.db)
+        Try
+            Dim sql = "select name from " & t & " where  order by id"
+            f.setvars(sql, f.db)
+            f.ec.SetSelection(sql.IndexOf("where") + 7, 1, sql.IndexOf("where") + 7, 1)
+            InDialog(Of dbawhere)(Sub() f.menw.PerformClick(),
+                Sub(w)
+                    w.cmbcols.SelectedIndex = 0
+                    w.optin.Checked = True
+                    InDialog(Of dbawherein)(Sub() w.comin.PerformClick(),
+                        Sub(x)
+                            x.comvals0.PerformClick()
+                            Assert.Equal({"one", "three", "two"}, x.lstvals.Items.Cast(Of String))
+                            x.lstvals.SetSelected(0, True) : x.lstvals.SetSelected(1, True)
+                            x.comadd.PerformClick()
+                            x.comsave.PerformClick()
+                        End Sub)
+                    w.comok.PerformClick()
+                End Sub)
+            Assert.Equal("select name from " & t & " where name IN ('one','three') order by id", f.ec.Text.Trim())
+            f.menrunall.PerformClick()
+            Assert.Equal("one;three", SqlTests.Results())
+        Finally
+            f.db.dbobj.Execute("drop table " & t)
+            f.Close()
+        End Try
+    End Sub
+
+    ' Insert > Column SubSelect: the table, column and function given give the subselect put at the caret.
+    <Fact>
+    Public Sub ColumnSubSelectIsPutAtTheCaret()
+        Dim f As dbasql = SqlWindow("")
+        Dim t As String = MakeTable(f.db)
+        Try
+            f.setvars("select id,  from " & t, f.db)
+            f.ec.SetSelection(12, 1, 12, 1)
+            InDialog(Of dbawheresub)(Sub() f.mensubs.PerformClick(),
+                Sub(w)
+                    w.txtstab.Text = t
+                    w.cmbscol.Text = "name"
+                    w.cmbsfunc.Text = "max(:)"
+                    w.comsave.PerformClick()
+                End Sub)
+            Assert.Equal("select id, (select max(name) from " & t & ") from " & t, f.ec.Text.Trim())
+            f.menrunall.PerformClick()
+            Assert.Equal("1,two;2,two;3,two", SqlTests.Results())
+        Finally
+            f.db.dbobj.Execute("drop table " & t)
+            f.Close()
+        End Try
+    End Sub
+
+    ' Insert > Column Case statement: a WHEN / THEN row and an ELSE on the query's column give the CASE
+    ' expression put at the caret.
+    <Fact>
+    Public Sub CaseStatementIsBuiltOnTheQueryColumn()
+        Dim f As dbasql = SqlWindow("")
+        Dim t As String = MakeTable(f.db)
+        Try
+            f.setvars("select id,  from " & t, f.db)
+            f.ec.SetSelection(12, 1, 12, 1)
+            InDialog(Of dbasqlcase)(Sub() f.mencasestmt.PerformClick(),
+                Sub(w)
+                    Dim xg As Xceed.Grid.GridControl = GetType(dbasqlcase).GetProperty("xg", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w)
+                    w.chkcase.Checked = True
+                    xg.DataRows(0).Cells(0).Value = "1"
+                    xg.DataRows(0).Cells(1).Value = "'first'"
+                    w.txtelse.Text = "'later'"
+                    w.comsave.PerformClick()
+                End Sub)
+            Assert.Equal({"select id, CASE id", "   WHEN 1 THEN 'first'", "   ELSE 'later'", "END from " & t}, f.ec.Text.Trim().Split({vbCrLf, vbLf}, StringSplitOptions.None))
+            f.menrunall.PerformClick()
+            Assert.Equal("1,first;2,later;3,later", SqlTests.Results())
+        Finally
+            f.db.dbobj.Execute("drop table " & t)
+            f.Close()
+        End Try
+    End Sub
+
+    ' Transaction > Begin Trans, an insert run, Rollback Trans: the row is gone; Begin, the insert, Commit
+    ' Trans: the row is kept (read on a connection of its own).
+    <Fact>
+    Public Sub RollbackUndoesAndCommitKeepsTheInsert()
+        Dim f As dbasql = SqlWindow("")
+        Dim t As String = MakeTable(f.db)
+        batchmode = True
+        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
+        Dim other As AQTDatabase = Databases.GetLastDB()
+        batchmode = False
+        Try
+            For Each finish In {f.menroll, f.mencom}
+                Assert.Contains("System put into Transaction mode.", StartTests.Answering(Sub() f.menbegin.PerformClick(), Function(giveup) True)(0))
+                Assert.True(f.stattran.Available)
+                f.setvars("insert into " & t & " values (4, 'four')", f.db)
+                StartTests.Answering(Sub() f.menrunall.PerformClick(), Function(giveup) True)
+                Assert.Equal("4", f.db.dbobj.GetDataOneVal("select count(*) from " & t, ""))
+                StartTests.Answering(Sub() finish.PerformClick(), Function(giveup) True)
+                Assert.Equal(If(finish Is f.mencom, "4", "3"), other.dbobj.GetDataOneVal("select count(*) from " & t, ""))
+            Next
+        Finally
+            f.db.dbobj.Execute("drop table " & t)
+            other.dbobj.Disconnect() : Databases.Remove(other)
+            f.Close()
+        End Try
+    End Sub
+
+    ' File > Save Query As: the name given in the save window is refused in the evaluation (its limit stays in
+    ' force) and no file is written; File > Open Query reads a query file into the window.
+    <Fact>
+    Public Sub SaveIsRefusedInTheEvaluationAndOpenReadsTheQuery()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "gq" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        IO.Directory.CreateDirectory(dir)
+        Dim f As dbasql = SqlWindow("select 7 as seven")
+        Try
+            Dim messages = InDialog(Of dbasave)(Sub() f.mensaveas.PerformClick(),
+                Sub(w)
+                    w.txtdirname.Text = dir & "\"
+                    w.txtfname.Text = "saved.sql"
+                    w.comok.PerformClick()
+                    w.comcancel.PerformClick()
+                End Sub)
+            Assert.Equal({"This function is disabled in the Evaluation version. Sorry."}, messages)
+            Assert.Empty(IO.Directory.GetFiles(dir))
+            IO.File.WriteAllText(IO.Path.Combine(dir, "q.sql"), "select 8 as eight")
+            InDialog(Of dbasave)(Sub() f.menget.PerformClick(),
+                Sub(w)
+                    w.txtdirname.Text = dir & "\"
+                    w.txtfname.Text = "q.sql"
+                    w.comok.PerformClick()
+                End Sub)
+            Assert.Equal("select 8 as eight", f.ec.Text.Trim())
+        Finally
+            f.Close()
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+End Class
