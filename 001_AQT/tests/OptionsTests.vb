@@ -5,6 +5,7 @@ Public Class OptionsTests
     <Fact>
     Public Sub SavedOptionIsReadBackAndTheOptionsFileOverridesIt()
         init_Options()
+        Dim maxrows As Object = opt.maxrows.value, timeout As Object = opt.timeout.value ' as saved, to save back
         opt.maxrows.value = 77
         opt.timeout.value = 45
         opt.SaveOptions()
@@ -17,6 +18,8 @@ Public Class OptionsTests
             Assert.Equal(12, CInt(opt.timeout.value))
         Finally
             System.IO.File.Delete(optfile)
+            opt.maxrows.value = maxrows : opt.maxrows.SaveValue(OPTIONS)
+            opt.timeout.value = timeout : opt.timeout.SaveValue(OPTIONS)
         End Try
     End Sub
 
