@@ -244,8 +244,17 @@ Public Class CommandLineTests
         batchmode = False
         If Forms.dbaconnect2.Visible Then Forms.dbaconnect2.Close()
         Try
-            Dim messages = InDialog(Of dbaconnect2)(Sub() Forms.dbamdi.database_connect(Nothing, False, False), act,
-                                                    Sub(c) If c.Visible Then c.btncan.PerformClick())
+            ' Advanced > No Password unticked, as StartTests.ConnectFromWindow does (an earlier run may have left it
+            ' ticked); Cancel clicked again when the first only left the connection-string panel
+            Dim messages = InDialog(Of dbaconnect2)(Sub() Forms.dbamdi.database_connect(Nothing, False, False),
+                                                    Sub(c)
+                                                        c.chkpass.Checked = False
+                                                        act(c)
+                                                    End Sub,
+                                                    Sub(c)
+                                                        If c.Visible Then c.btncan.PerformClick()
+                                                        If c.Visible Then c.btncan.PerformClick()
+                                                    End Sub)
             For Each m In messages : Console.WriteLine("CommandLineTests: " & m) : Next
             Return messages
         Finally

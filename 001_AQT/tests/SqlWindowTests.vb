@@ -19,7 +19,8 @@ Public Class SqlWindowTests
 
     ' The SQL window on MariaDB (the main window started and connected once as SqlTests starts it, its
     ' notices answered), or on a new connection to the DSN given, with the text given; messages are shown
-    ' as to a user.
+    ' as to a user. The tests close it in batch mode, as the other tests close theirs: closing the last window
+    ' otherwise shows the Connect window again, whose saved recent entries may ask for an answer.
     Private Shared Function SqlWindow(sql As String, Optional dsn As String = Nothing) As dbasql
         If mariadb Is Nothing OrElse Not Databases.Databases.Cast(Of AQTDatabase).Contains(mariadb) Then
             StartTests.Answering(Sub() mariadb = SqlTests.Connect(), Function(giveup) True)
@@ -45,7 +46,7 @@ Public Class SqlWindowTests
             Assert.Equal({"SELECT   a,", "         'x' as b", "FROM     (SELECT   1 as a) t", "WHERE    a > 0", "ORDER BY 1"},
                          f.ec.Text.Trim().Split({vbCrLf, vbLf}, StringSplitOptions.None))
         Finally
-            f.Close()
+            batchmode = True : f.Close()
         End Try
     End Sub
 
@@ -58,7 +59,7 @@ Public Class SqlWindowTests
             StartTests.Answering(Sub() f.menrunquery.PerformClick(), Function(giveup) True)
             Assert.Equal("2", SqlTests.Results())
         Finally
-            f.Close()
+            batchmode = True : f.Close()
         End Try
     End Sub
 
@@ -71,7 +72,7 @@ Public Class SqlWindowTests
             StartTests.Answering(Sub() f.menexpl.PerformClick(), Function(giveup) True)
             Assert.StartsWith("1,SIMPLE,tables,", SqlTests.Results())
         Finally
-            f.Close()
+            batchmode = True : f.Close()
         End Try
     End Sub
 
@@ -88,7 +89,7 @@ Public Class SqlWindowTests
             Assert.Equal("Step", v.lvdet.Items(0).Text)
             v.comclose.PerformClick()
         Finally
-            f.Close()
+            batchmode = True : f.Close()
             pg.dbobj.Disconnect() : Databases.Remove(pg)
         End Try
     End Sub
@@ -146,7 +147,7 @@ Public Class SqlWindowTests
             Assert.Equal("one;three", SqlTests.Results())
         Finally
             f.db.dbobj.Execute("drop table " & t)
-            f.Close()
+            batchmode = True : f.Close()
         End Try
     End Sub
 
@@ -170,7 +171,7 @@ Public Class SqlWindowTests
             Assert.Equal("1,two;2,two;3,two", SqlTests.Results())
         Finally
             f.db.dbobj.Execute("drop table " & t)
-            f.Close()
+            batchmode = True : f.Close()
         End Try
     End Sub
 
@@ -197,7 +198,7 @@ Public Class SqlWindowTests
             Assert.Equal("1,first;2,later;3,later", SqlTests.Results())
         Finally
             f.db.dbobj.Execute("drop table " & t)
-            f.Close()
+            batchmode = True : f.Close()
         End Try
     End Sub
 
@@ -224,7 +225,7 @@ Public Class SqlWindowTests
         Finally
             f.db.dbobj.Execute("drop table " & t)
             other.dbobj.Disconnect() : Databases.Remove(other)
-            f.Close()
+            batchmode = True : f.Close()
         End Try
     End Sub
 
@@ -254,7 +255,7 @@ Public Class SqlWindowTests
                 End Sub)
             Assert.Equal("select 8 as eight", f.ec.Text.Trim())
         Finally
-            f.Close()
+            batchmode = True : f.Close()
             IO.Directory.Delete(dir, True)
         End Try
     End Sub
