@@ -67,7 +67,7 @@ namespace Xceed.Grid
                 var c = cols[i]; var vc = view.Columns[i];
                 vc.HeaderText = c.Title;
                 vc.Visible = c.Visible;
-                vc.Width = Math.Max(2, c.Width);
+                vc.Width = Math.Max(vc.MinimumWidth, c.Width);
                 vc.HeaderCell.SortGlyphDirection = c.SortDirection == SortDirection.Ascending ? SortOrder.Ascending : c.SortDirection == SortDirection.Descending ? SortOrder.Descending : SortOrder.None;
                 if (!c.OwnBackColor.IsEmpty) vc.DefaultCellStyle.BackColor = c.OwnBackColor;
                 if (!c.OwnForeColor.IsEmpty) vc.DefaultCellStyle.ForeColor = c.OwnForeColor;
