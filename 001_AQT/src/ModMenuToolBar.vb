@@ -288,8 +288,10 @@ Module ModMenuToolBar
                     Case Else : b = New ToolStripButton
                 End Select
                 b.Name = key
+                '--Once the window is shown its menu's items are merged into the main window's menu: the
+                '--caption found when the bar was first built is kept.
                 Dim desc As String = menu_text_for(frm, key)
-                If desc = "" Then desc = StrConv(key, VbStrConv.ProperCase)
+                If desc = "" AndAlso Not tool_captions.TryGetValue(toolbar_id & ":" & key, desc) Then desc = StrConv(key, VbStrConv.ProperCase)
                 tool_captions(toolbar_id & ":" & key) = desc
                 If Not TypeOf b Is ToolStripComboBox Then
                     b.Image = get_image(key)

@@ -340,7 +340,7 @@ err_:
 				
 			End If
 			
-			toollist = toollist & menu_status & IIf(rv < xg.DataRows.Count, ",", "")
+			toollist = toollist & menu_status & IIf(i < xg.DataRows.Count - 1, ",", "")
 			
 		Next 
 		

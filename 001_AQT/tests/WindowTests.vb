@@ -343,4 +343,43 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' View > Toolbar > Customize Main toolbar in the SQL window lists the toolbar's buttons: one unticked and
+    ' kept with OK is off the window's toolbar (the others keep their menu items' captions) and saved; Revert to
+    ' default and OK bring it back.
+    <Fact>
+    Public Sub ToolbarButtonUntickedInCustomizeLeavesTheSqlToolbar()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim keep As String = Get_Setting("Toolbars", "sql", "", False, False)
+        Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
+        f.setvars("", db)
+        Dim customise = Sub(change As Action(Of Xceed.Grid.GridControl, dbatoolbar))
+                            StartTests.Answering(Sub() f._mentbcust_0.PerformClick(),
+                                Function(giveup)
+                                    Dim t As dbatoolbar = Application.OpenForms.OfType(Of dbatoolbar).FirstOrDefault(Function(x) x.Visible)
+                                    If t Is Nothing Then Return giveup
+                                    change(t.Controls.Find("xg", True)(0), t)
+                                    t.comok.PerformClick()
+                                    Return True
+                                End Function)
+                        End Sub
+        Try
+            customise(Sub(xg, t)
+                          t.comdef.PerformClick()
+                          For Each row In xg.DataRows.Cast(Of Xceed.Grid.DataRow).Where(Function(r) CStr(r.Cells(5).Value) = "history")
+                              row.Cells(0).Value = False
+                          Next
+                      End Sub)
+            Assert.False(butt_isvis(f.ts, "history"))
+            Assert.Equal("Save Query", f.ts.Items("save").Text)
+            Dim saved As String = get_toolbar_info("sql", "", 0)
+            Assert.Contains(",history:d:0,", saved)
+            Assert.False(saved.EndsWith(","), saved)
+            customise(Sub(xg, t) t.comdef.PerformClick())
+            Assert.True(butt_isvis(f.ts, "history"))
+        Finally
+            batchmode = True : f.Close()
+            Save_Setting("Toolbars", "sql", keep)
+        End Try
+    End Sub
+
 End Class
