@@ -85,6 +85,7 @@ Partial Class admcompare
                 End If
             End If
             compare_objects_list = adm_load_compare_options(adm, db, objname)
+            set_compare_xref(adm(0), adm(1))
             lstcomp.Items.Clear()
             k = compare_objects_list.Count
             ' The options list is read from index 1 through Count.

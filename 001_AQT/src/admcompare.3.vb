@@ -513,6 +513,7 @@ next_asrel:
 
             'which items have been checked?
             j = 0
+            ReDim compare_obj(compare_objects_list.Count + 1)
             ' compare_obj is filled from index 1 in list order, and the slot after the last
             ' checked item is set to Nothing. The array needs room for one entry past the checked
             ' count.

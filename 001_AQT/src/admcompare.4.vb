@@ -19,7 +19,7 @@ Partial Class admcompare
     Public WithEvents mened As System.Windows.Forms.ToolStripMenuItem
 #End Region
 
-    Private Sub comsel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub comsel_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles _comsel_0.Click, _comsel_1.Click
         Dim Index As Short = CShort(Val(eventSender.tag))
         Dim pkg As String
         Dim schemaname As String
@@ -505,7 +505,7 @@ err_exit:
         End Select
     End Sub
 
-    Private Sub optcomp_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optcomp_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _optcomp_0.CheckedChanged, _optcomp_1.CheckedChanged
         Try
 
             ' The handler runs for the button being cleared as well as the one being set. Only the

@@ -80,15 +80,15 @@ Partial Friend Class admcompare
 	Dim disp_objname As String
 	Dim objname_plural As String
 	
-	Dim adm() As admobj
+	Dim adm(1) As admobj
 	
-	Dim db() As AQTDatabase
-	Dim dbg() As AQTDBGroup
-	Dim action_number() As Short
-	Dim creator() As String
-	Dim Tname() As String
-	Dim creator_id() As String
-	Dim tname_id() As String
+	Dim db(1) As AQTDatabase
+	Dim dbg(1) As AQTDBGroup
+	Dim action_number(1) As Short
+	Dim creator(1) As String
+	Dim Tname(1) As String
+	Dim creator_id(1) As String
+	Dim tname_id(1) As String
 	
 	
 	Dim schemamode As Boolean

@@ -1108,7 +1108,8 @@ Module sysadmin
     ''' Adds the statements that make the object on the side the compare resyncs (schema 1 with
     ''' resync_schema1, else schema 2) like the other side's to the resync script: "create" the
     ''' object the other side has, "drop" the one only this side has, "redef" (drop and create
-    ''' again) one that differs. A name in the other schema is written with this side's schema.
+    ''' again) one that differs. A name in the other schema is written with this side's schema, an
+    ''' object compared with one of another name with this side's name.
     ''' </summary>
     Private Sub adm_resync(ByVal db() As AQTDatabase, ByVal adm() As admobj, ByVal objcomp As aqtobjcomp, ByVal kind As String)
         If objcomp Is Nothing OrElse Not objcomp.gen_resync OrElse objcomp.resync_file_actual = "" Then Exit Sub
@@ -1132,6 +1133,7 @@ Module sysadmin
                 Dim ddlopt As ddl_options = IIf(objcomp.resync_ddl_opt Is Nothing, New ddl_options, objcomp.resync_ddl_opt)
                 ddlopt.delim = delim
                 Dim ddl As String = adm_unreplace_ctl_chars(adm_gen_ddl_obj(db(s), db(s).db_group, adm(s).objname, 0, adm(s), "dbs", ddlopt, False, False, adm(s).Schema, adm(s).Tname, "", "", Nothing, Nothing, True, 0, "", db(t)))
+                If adm(s).Tname <> adm(t).Tname Then ddl = Replace(ddl, adm(s).fullname, adm(t).fullname, 1, -1, CompareMethod.Text)
                 If adm(s).Schema <> "" And adm(t).Schema <> "" And Not objcomp.ignore_schema_names Then ddl = Replace(ddl, adm(s).Schema & ".", adm(t).Schema & ".", 1, -1, CompareMethod.Text)
                 If Trim(ddl) = "" Then objcomp.genned_failed += 1 : Exit Sub
                 sb.Append(ddl)

@@ -295,4 +295,56 @@ Public Class AdminTests
         End Try
     End Sub
 
+    ' Administer > Compare Objects on a table of the list (the profile's action 10, mode comp), in an explorer opened
+    ' with the Admin Component shown (Options): the second table picked with the window's "..." button, Compare lists
+    ' the pair with its definition marked different, its detail marks the columns that differ and not the keys, and the
+    ' resync script drops the second table and creates it again as the first.
+    <Fact>
+    Public Sub CompareObjectsShowsWhereTheDefinitionsOfTwoTablesDiffer()
+        StartTests.Init()
+        Connect()
+        Dim hide As Boolean = opt.adm_hide_adm.value, batch As Boolean = batchmode
+        Dim n As Integer = Databases.Databases.Count
+        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
+        Dim db As AQTDatabase = Databases.Databases(n + 1)
+        Dim t1 As String = MakeTable(db), t2 As String = t1 & "x"
+        Assert.Equal("", db.dbobj.Execute("create table " & t2 & " (id int primary key, v varchar(20))"))
+        Dim script As String = IO.Path.Combine(IO.Path.GetTempPath(), t1 & ".sql")
+        opt.adm_hide_adm.value = False ' Options: Hide the Admin Component unticked
+        batchmode = False ' errors shown in a box, as a user sees them
+        Dim tb As dbatab = Explorer(db, t:=t1), f As admcompare = Nothing
+        Try
+            Dim item As ToolStripItem = tb.menadmn.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Compare Objects")
+            tb.menadmn.ShowDropDown()
+            Dim messages = StartTests.Answering(Sub() item.PerformClick(), Function(giveup) True)
+            f = Application.OpenForms.OfType(Of admcompare).Last()
+            messages.AddRange(StartTests.Answering(Sub() f._comsel_1.PerformClick(), Function(giveup) CompareTests.PickInNewTab(t2) Or giveup))
+            f.fprpt.Checked = False ' no report file
+            f.optresync3.Checked = True
+            f.chkredef.Checked = True
+            f.txtresync.Text = script
+            messages.AddRange(StartTests.Answering(Sub() f.comcomp.PerformClick(), Function(giveup) True))
+            Assert.Empty(messages)
+            Dim res As Xceed.Grid.GridControl = f.Controls.Find("xgresults", True)(0)
+            Dim row As Xceed.Grid.DataRow = res.DataRows.Cast(Of Xceed.Grid.DataRow).Single()
+            Assert.Equal({"aqttest." & t1, "aqttest." & t2}, {CStr(row.Cells(0).Value), CStr(row.Cells(1).Value)})
+            Assert.Same(sysadmin.BMnotok, row.Cells(2).Value)
+            res.CurrentCell = row.Cells(2)
+            Dim detail As Xceed.Grid.GridControl = f.Controls.Find("xgdetail", True)(0)
+            Dim rows = detail.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value) & "|" & (r.Cells(3).Value Is sysadmin.BMnotok))
+            Assert.Equal({"columns|True", "keys|False", "foreignkeys|False"}, rows)
+            Dim sql As String = IO.File.ReadAllText(script)
+            Assert.Contains("drop table aqttest." & t2 & ";", sql)
+            Assert.Contains("create table aqttest." & t2 & " (", sql)
+        Finally
+            If f IsNot Nothing Then f.Close()
+            IO.File.Delete(script)
+            db.dbobj.Execute("drop table " & t2)
+            db.dbobj.Execute("drop table " & t1)
+            tb.Close() ' which ends the connection
+            opt.adm_hide_adm.value = hide
+            batchmode = batch
+        End Try
+    End Sub
+
 End Class

@@ -41,7 +41,7 @@ Public Class CompareTests
 
     ' Answers the table / schema window (dbanewtab) the way a user does: the table picked in its list, or the schema
     ' picked in its tree, then OK. False while it is not shown.
-    Private Shared Function PickInNewTab(Optional table As String = "", Optional schema As String = "") As Boolean
+    Friend Shared Function PickInNewTab(Optional table As String = "", Optional schema As String = "") As Boolean
         Dim nt As dbanewtab = Application.OpenForms.OfType(Of dbanewtab).FirstOrDefault(Function(x) x.Visible)
         If nt Is Nothing Then Return False
         If schema <> "" Then ' (a pick is refused while the window is still filling its lists: tried again)
