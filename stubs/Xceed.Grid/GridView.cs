@@ -366,7 +366,7 @@ namespace Xceed.Grid
                 var cell = (shown[e.RowIndex] as CellRow)?.Cells[ModelColumn(e.ColumnIndex)];
                 if (cell != null && !cell.ReadOnly && (cell.ParentRow is DataRow || cell.ParentRow is InsertionRow)) BeginCellEdit(cell);
             };
-            // A cell's image is drawn at its alignment, and its text after it.
+            // A cell's image (its background image or its value) is drawn at its alignment, and its text after it.
             view.CellPainting += (s, e) =>
             {
                 if (e.RowIndex < 0 || e.RowIndex >= shown.Count || e.ColumnIndex < 0) return;
@@ -378,14 +378,15 @@ namespace Xceed.Grid
                     e.Handled = true;
                     return;
                 }
-                var img = ((shown[e.RowIndex] as CellRow)?.Cells[ModelColumn(e.ColumnIndex)])?.BackgroundImage;
+                var cell = (shown[e.RowIndex] as CellRow)?.Cells[ModelColumn(e.ColumnIndex)];
+                var img = cell?.BackgroundImage ?? cell?.Value as Image;   // an image value is drawn, not named
                 if (img == null) return;
                 e.Paint(e.ClipBounds, DataGridViewPaintParts.Background | DataGridViewPaintParts.Border | DataGridViewPaintParts.SelectionBackground);
                 var b = e.CellBounds;
                 int h = Math.Min(img.Height, b.Height - 2), w = img.Height > 0 ? img.Width * h / img.Height : 0;
                 e.Graphics.DrawImage(img, new Rectangle(b.Left + 2, b.Top + (b.Height - h) / 2, w, h));
                 var selected = (e.State & DataGridViewElementStates.Selected) != 0;
-                TextRenderer.DrawText(e.Graphics, Convert.ToString(e.FormattedValue), e.CellStyle.Font, new Rectangle(b.Left + w + 4, b.Top, b.Width - w - 4, b.Height),
+                TextRenderer.DrawText(e.Graphics, cell.Value is Image ? "" : Convert.ToString(e.FormattedValue), e.CellStyle.Font, new Rectangle(b.Left + w + 4, b.Top, b.Width - w - 4, b.Height),
                     selected ? e.CellStyle.SelectionForeColor : e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter | TextFormatFlags.Left | TextFormatFlags.EndEllipsis);
                 e.Handled = true;
             };
