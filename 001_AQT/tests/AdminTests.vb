@@ -37,10 +37,12 @@ Public Class AdminTests
         Return xg
     End Function
 
-    ' The Database Explorer of the connection, opened as do_connect opens it, with schema aqttest clicked under the
-    ' folder of its tree and the object's row made current in its list.
-    Private Shared Function Explorer(db As AQTDatabase, t As String, Optional folder As String = "Tables") As dbatab
+    ' The Database Explorer of the connection (MariaDB's when none is given), opened as do_connect opens it, with the
+    ' schema clicked under the folder of its tree, its list refreshed and, when an object is named, its row made current.
+    Friend Shared Function Explorer(Optional db As AQTDatabase = Nothing, Optional schema As String = "aqttest", Optional t As String = "", Optional folder As String = "Tables") As dbatab
         StartTests.Init()
+        If db Is Nothing Then db = RulesTests.Connect()
+        DLIM = 1000 ' the row limit an evaluation start sets (another test's start may have left none)
         Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
         If tb Is Nothing Then
             tb = New dbatab With {.MdiParent = Forms.dbamdi, .db = db, .db_group = db.db_group}
@@ -50,12 +52,12 @@ Public Class AdminTests
                                      tb.After_Load()
                                  End Sub, Function(giveup) True)
         End If
-        Dim node As TreeNode = tb.tv.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = folder)
+        Dim node As TreeNode = tb.tv.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = folder)
         tb.tv.SelectedNode = node ' a click on the folder lists its schemas
-        tb.tv.SelectedNode = node.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "aqttest")
+        tb.tv.SelectedNode = node.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = schema)
         tb.menrefm.PerformClick() ' View > Refresh, since an earlier visit's list is kept
         Dim xg As Xceed.Grid.GridControl = tb.getxgtab()
-        xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = t)
+        If t <> "" Then xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = t)
         Return tb
     End Function
 
@@ -102,7 +104,7 @@ Public Class AdminTests
         Dim db As AQTDatabase = Connect()
         Dim t As String = MakeTable(db)
         Try
-            Dim tb As dbatab = Explorer(db, t)
+            Dim tb As dbatab = Explorer(db, t:=t)
             tb.menddl.PerformClick()
             Dim f As dbaddl = Forms.dbaddl
             Dim ddl As String = ShownText(Sub() f.comgen.PerformClick())
@@ -183,7 +185,7 @@ Public Class AdminTests
         Dim db As AQTDatabase = Connect()
         Dim t As String = MakeTable(db)
         Try
-            Explorer(db, t).mengensource.PerformClick()
+            Explorer(db, t:=t).mengensource.PerformClick()
             Dim f As dbasource = Forms.dbasource
             f.txttemplate.Text = "select count(*) from $1.$2;"
             f.comgen.PerformClick()
@@ -203,7 +205,7 @@ Public Class AdminTests
         Dim p As String = "c" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Assert.Equal("", db.dbobj.Execute("create procedure " & p & "(in a int) begin insert into " & t & " values (a, 'proc'); end"))
         Try
-            Explorer(db, p, "Procedures").menrunproc.PerformClick()
+            Explorer(db, t:=p, folder:="Procedures").menrunproc.PerformClick()
             Dim f As dbarunproc = Forms.dbarunproc
             Dim xg As Xceed.Grid.GridControl = f.Controls.Find("xgParms", True)(0)
             Assert.Equal({"a"}, xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value)))

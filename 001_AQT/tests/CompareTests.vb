@@ -19,26 +19,6 @@ Public Class CompareTests
         Return Databases.GetLastDB()
     End Function
 
-    ' The explorer window as do_connect opens it, with the schema under Tables picked in its tree and the table
-    ' picked in its list, as a user clicks them.
-    Private Shared Function Explorer(db As AQTDatabase, schema As String, Optional table As String = "") As dbatab
-        Dim tb As New dbatab
-        tb.MdiParent = Forms.dbamdi
-        Forms.dbamdi.newtab = tb
-        tb.db = db
-        tb.db_group = db.db_group
-        tb.Show()
-        tb.After_Load()
-        Dim tables As TreeNode = tb.tv.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = "Tables")
-        tables.Expand()
-        tb.tv.SelectedNode = tables.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = schema)
-        If table <> "" Then
-            Dim xg As Xceed.Grid.GridControl = tb.Controls.Find("xgtab", True)(0)
-            xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value).Trim = table)
-        End If
-        Return tb
-    End Function
-
     ' Answers the table / schema window (dbanewtab) the way a user does: the table picked in its list, or the schema
     ' picked in its tree, then OK. False while it is not shown.
     Friend Shared Function PickInNewTab(Optional table As String = "", Optional schema As String = "") As Boolean
@@ -78,7 +58,7 @@ Public Class CompareTests
         Dim t1 As String = "b" & Guid.NewGuid().ToString("N").Substring(0, 8), t2 As String = t1 & "x"
         Assert.Equal("", db.dbobj.Execute("create table " & t1 & " (id int, v varchar(10), n int)"))
         Assert.Equal("", db.dbobj.Execute("create table " & t2 & " (id int, v varchar(20), d date)"))
-        Dim tb As dbatab = Explorer(db, "aqttest", t1)
+        Dim tb As dbatab = AdminTests.Explorer(db, t:=t1)
         Dim byno, byname As String(), stat As String = ""
         Try
             StartTests.Answering(Sub() tb.mencompare.PerformClick(),
@@ -130,7 +110,7 @@ Public Class CompareTests
     Public Sub SchemaCompareListsTheTablesThatDifferAndComparesTheirColumns()
         Dim db As AQTDatabase = Connect("AQT_POSTGRES")
         Dim s As String() = MakeSchemas(db)
-        Dim tb As dbatab = Explorer(db, s(0))
+        Dim tb As dbatab = AdminTests.Explorer(db, s(0))
         Dim cols As String() = Nothing
         Try
             StartTests.Answering(Sub() tb.mencomps.PerformClick(), Function(giveup) PickInNewTab(schema:=s(1)) Or giveup)
@@ -184,7 +164,7 @@ Public Class CompareTests
             Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int primary key, v varchar(10))"))
             Assert.Equal("", db.dbobj.Execute("insert into " & t & " values (1, '" & If(t = t1, "abcd", "abXd") & "'), (2, 'b')"))
         Next
-        Dim tb As dbatab = Explorer(db, "aqttest", t1)
+        Dim tb As dbatab = AdminTests.Explorer(db, t:=t1)
         Dim vals As String = ""
         Try
             StartTests.Answering(Sub() tb.mendatacomp.PerformClick(), Function(giveup) AnswerNotice() Or giveup)
@@ -240,7 +220,7 @@ Public Class CompareTests
     Public Sub CompareAllTablesCountsTheRowsOfEachTable()
         Dim db As AQTDatabase = Connect("AQT_POSTGRES")
         Dim s As String() = MakeSchemas(db)
-        Dim tb As dbatab = Explorer(db, s(0))
+        Dim tb As dbatab = AdminTests.Explorer(db, s(0))
         datacomp_options_mult = Nothing ' as at a start: no compare-to schema yet
         Try
             StartTests.Answering(Sub() tb.mencompM.PerformClick(),

@@ -8,29 +8,6 @@ Public Class ObjectTests
         End Get
     End Property
 
-    ' The explorer of the MariaDB connection, opened as do_connect opens it after a sign-on, its list of schema
-    ' aqttest refreshed and, when a table is named, that table clicked in the list.
-    Private Shared Function Explorer(Optional table As String = "") As dbatab
-        StartTests.Init()
-        Dim db As AQTDatabase = RulesTests.Connect()
-        DLIM = 1000 ' the row limit an evaluation start sets (another test's start may have left none)
-        Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
-        If tb Is Nothing Then
-            tb = New dbatab With {.MdiParent = Forms.dbamdi, .db = db, .db_group = db.db_group}
-            Forms.dbamdi.newtab = tb
-            StartTests.Answering(Sub()
-                                     tb.Show()
-                                     tb.After_Load()
-                                 End Sub, Function(giveup) True)
-        End If
-        Dim tables As TreeNode = tb.tv.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = "Tables")
-        tb.tv.SelectedNode = tables ' a click on the folder lists its schemas
-        tb.tv.SelectedNode = tables.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = "aqttest")
-        tb.menrefm.PerformClick() ' View > Refresh, since an earlier visit's list is kept
-        If table <> "" Then tb.getxgtab().CurrentRow = tb.getxgtab().DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = table)
-        Return tb
-    End Function
-
     ' Runs the SQL given, each statement on MariaDB.
     Private Shared Sub Run(ParamArray sql() As String)
         For Each s As String In sql
@@ -65,7 +42,7 @@ Public Class ObjectTests
     Public Sub AddToFavoritesKeepsTheTableClickedInTheList()
         Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Run("create table " & t & " (id int)")
-        Dim tb As dbatab = Explorer(t)
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
         Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
         Try
             InDialog(Sub() FavoritesMenu(tb, tb.menfavadd),
@@ -90,7 +67,7 @@ Public Class ObjectTests
     Public Sub AddMultipleObjectsAddsTheFilteredTables()
         Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Run("create table " & t & "a (id int)", "create table " & t & "b (id int)")
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
         Try
             InDialog(Sub() FavoritesMenu(tb, tb.menfavmult),
@@ -114,7 +91,7 @@ Public Class ObjectTests
     ' with the favourite already there kept.
     <Fact>
     Public Sub OrganizeFavoritesAddsAFolder()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db, "obj;;db;aqttest.x;T;kept;x;;aqttest;0;N;N;")
         Try
             Dim named As Boolean = False
@@ -154,7 +131,7 @@ Public Class ObjectTests
         Run("create table " & t & "p (pid int primary key)", "insert into " & t & "p values (1)",
             "create table " & t & "c1 (id int, pid int, foreign key (pid) references " & t & "p (pid))",
             "create table " & t & "c2 (id int, pid int, foreign key (pid) references " & t & "p (pid))")
-        Dim tb As dbatab = Explorer(t & "p")
+        Dim tb As dbatab = AdminTests.Explorer(t:=t & "p")
         Dim data As dbadata = Nothing
         Try
             StartTests.Answering(Sub() tb.mendisp.PerformClick(), Function(giveup) True)
@@ -185,7 +162,7 @@ Public Class ObjectTests
     Public Sub FindTextInTableShowsTheRowsThatHoldTheText()
         Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Run("create table " & t & " (id int, v varchar(10))", "insert into " & t & " values (1, 'apple'), (2, 'pear')")
-        Dim tb As dbatab = Explorer(t)
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
         Try
             tb.menfindtext.PerformClick()
             Dim f As dbafind = Forms.dbafind
@@ -205,7 +182,7 @@ Public Class ObjectTests
     ' step when the query changes.
     <Fact>
     Public Sub QueryAssistantShowsItsTipWindow()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim keep As Boolean = showhelper
         Try
             StartTests.Answering(Sub() tb.menqueryb.PerformClick(), Function(giveup) True)
@@ -245,7 +222,7 @@ Public Class ObjectTests
     <Fact>
     Public Sub SummarizeTableCountsTheRowsOfEachValue()
         Dim t As String = MakeTable("1, 'a'", "2, 'a'", "3, 'b'")
-        Dim tb As dbatab = Explorer(t)
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
         Try
             tb.mensumm.PerformClick()
             Dim f As dbasumm = Forms.dbasumm
@@ -268,7 +245,7 @@ Public Class ObjectTests
     <Fact>
     Public Sub SearchTableShowsTheRowsThatMeetTheCondition()
         Dim t As String = MakeTable("1, 'apple'", "2, 'pear'", "3, 'plum'")
-        Dim tb As dbatab = Explorer(t)
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
         Try
             InDialog(Sub() tb.mentabfilt.PerformClick(),
                      Function()
@@ -290,7 +267,7 @@ Public Class ObjectTests
     ' string without the password.
     <Fact>
     Public Sub DatabaseDetailsShowTheConnection()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim shown As String = Nothing
         InDialog(Sub() tb.mendbshelp.PerformClick(),
                  Function()
@@ -309,7 +286,7 @@ Public Class ObjectTests
     ' Tools > View System Queries: a query's number typed in shows its type, title and SQL as the profile holds them.
     <Fact>
     Public Sub SystemQueriesShowTheProfilesQuery()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         tb.menconfig.PerformClick()
         Dim f As dbaconfig = Forms.dbaconfig
         f.txtqueryno.Text = "2"
@@ -324,7 +301,7 @@ Public Class ObjectTests
     <Fact>
     Public Sub ObjectSearchFindsTablesByName()
         Dim t As String = MakeTable()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Try
             tb.menobjsearch.PerformClick()
             tb.txtsearch.Text = t.Substring(2)
@@ -341,7 +318,7 @@ Public Class ObjectTests
     <Fact>
     Public Sub FindInTheResultsKeepsTheRowsThatContainTheText()
         Dim t As String = MakeTable("1, 'apple'", "2, 'pear'", "3, 'plum'")
-        Dim tb As dbatab = Explorer(t)
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
         Try
             StartTests.Answering(Sub() tb.mendisp.PerformClick(), Function(giveup) True)
             Dim data As dbadata = Application.OpenForms.OfType(Of dbadata).Last()
@@ -367,7 +344,7 @@ Public Class ObjectTests
     Public Sub FilterKeepsTheTablesThatStartWithTheText()
         Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Run("create table " & t & "a (id int)", "create table " & t & "b (id int)", "create table x" & t & " (id int)")
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Try
             InDialog(Sub() tb.menfilt.PerformClick(),
                      Function()
@@ -390,7 +367,7 @@ Public Class ObjectTests
     <Fact>
     Public Sub DeleteFromFavoritesTakesOutTheFavouriteClicked()
         Dim t As String = MakeTable()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim keep As String = tb.db.fav_fname
         Dim file As String = FavFile(tb.db, "obj;;db;aqttest." & t & ";T;;" & t & ";aqttest;aqttest;0;N;N;", "obj;;db;aqttest.other;T;;other;aqttest;aqttest;0;N;N;")
         Try
@@ -413,7 +390,7 @@ Public Class ObjectTests
     <Fact>
     Public Sub SchemaAddedToFavoritesListsItsTables()
         Dim t As String = MakeTable()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
         Try
             Dim title As String = Nothing

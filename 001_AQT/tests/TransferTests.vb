@@ -8,56 +8,17 @@ Public Class TransferTests
         End Get
     End Property
 
-    ' Runs action while a timer answers the modal windows that it opens: each is handed to answer first,
-    ' and closed as a user closes it with OK when answer leaves it open. Gives the titles and texts seen.
+    ' Runs action as StartTests.Answering runs it, each other modal window that it opens handed to answer first and
+    ' closed as a user closes it when answer leaves it open. Gives the messages read.
     Private Shared Function Answering(action As Action, Optional answer As Action(Of Form) = Nothing) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If f.Visible AndAlso f.Modal Then
-                        Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                        seen.Add(f.Text & If(fi Is Nothing, "", ": " & CStr(fi.GetValue(f))))
-                        If answer IsNot Nothing Then answer(f)
-                        If f.Visible Then f.Close()
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Dispose()
-        End Try
-        Return seen
+        Return StartTests.Answering(action, Function(giveup)
+                                                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                                    If answer IsNot Nothing Then answer(f)
+                                                    If f.Visible Then f.Close()
+                                                Next
+                                                Return False
+                                            End Function)
     End Function
-
-    ' The Database Explorer window of the MariaDB connection, opened as do_connect opens it after a sign-on,
-    ' with the schema aqttest clicked in its tree.
-    Private Shared Function Explorer() As dbatab
-        StartTests.Init()
-        Dim db As AQTDatabase = RulesTests.Connect()
-        DLIM = 1000 ' the row limit an evaluation start sets (another test's init clears it)
-        Dim tb As dbatab = Application.OpenForms.OfType(Of dbatab).FirstOrDefault(Function(x) x.db Is db)
-        If tb Is Nothing Then
-            tb = New dbatab With {.MdiParent = Forms.dbamdi, .db = db, .db_group = db.db_group}
-            Forms.dbamdi.newtab = tb
-            Answering(Sub()
-                          tb.Show()
-                          tb.After_Load()
-                      End Sub)
-        End If
-        tb.tv.SelectedNode = AllNodes(tb.tv.Nodes).First(Function(n) n.Text = "aqttest")
-        Return tb
-    End Function
-
-    ' The table clicked in the explorer's list (refreshed first, as a user refreshes it to see a new table).
-    Private Shared Sub Pick(tb As dbatab, t As String)
-        Dim xgtab As Xceed.Grid.GridControl = tb.Controls.Find("xgtab", True)(0)
-        tb.menrefm.PerformClick()
-        xgtab.CurrentRow = xgtab.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = t)
-    End Sub
 
     Private Shared Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
@@ -85,7 +46,7 @@ Public Class TransferTests
     ' into the table of its name.
     <Fact>
     Public Sub LoadAllTablesLoadsEachFileOfAFolderIntoItsTable()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim t As String = MakeTable(tb.db)
         Dim dir As String = NewDir()
         IO.File.WriteAllText(IO.Path.Combine(dir, t & ".csv"), "id,v" & vbCrLf & "1,a" & vbCrLf & "2,b" & vbCrLf)
@@ -111,7 +72,7 @@ Public Class TransferTests
     ' in the format picked in the window's tree.
     <Fact>
     Public Sub ExportAllTablesWritesEachTableToItsFile()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim t As String = MakeTable(tb.db, "1, 'a'", "2, 'b'")
         Dim dir As String = NewDir()
         Try
@@ -137,7 +98,7 @@ Public Class TransferTests
     ' Tools > Show Export History lists an export with its file, database and number of rows.
     <Fact>
     Public Sub ExportHistoryListsAnExport()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         get_options_hist() ' the history files as the start-up sets them; another test's init_Options clears them
         Dim dir As String = NewDir()
         Dim file As String = IO.Path.Combine(dir, "hist.csv")
@@ -162,7 +123,7 @@ Public Class TransferTests
     <InlineData("T")>
     <InlineData("X")>
     Public Sub DataLoaderLoadsTheTableFromAQueryATableAndAWorksheet(source As String)
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim src As String = MakeTable(tb.db, "1, 'a'", "2, 'b'")
         Dim t As String = MakeTable(tb.db)
         Dim dir As String = NewDir()
@@ -175,7 +136,7 @@ Public Class TransferTests
             wb.SaveAs(xl)
         End Using
         Try
-            Pick(tb, t)
+            AdminTests.Explorer(tb.db, t:=t) ' the table clicked in the list, refreshed to show it
             Answering(Sub() tb.menload.PerformClick())
             Dim f As dbaload = Forms.dbaload
             f.tvsource.SelectedNode = f.tvsource.Nodes(0).Nodes(source)
@@ -209,7 +170,7 @@ Public Class TransferTests
     ' Mono, runs the job.
     <Fact>
     Public Sub BatchJobCreatedFromTheSqlWindowIsListedAndRuns()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim t As String = MakeTable(tb.db)
         Dim dir As String = NewDir()
         Dim jobdir As String = opt.job_directory.value
@@ -254,10 +215,10 @@ Public Class TransferTests
     ' unticking a column's box in it puts the column in the query's select list and takes it out.
     <Fact>
     Public Sub QueryBuilderTableBoxTicksAColumnIntoTheQuery()
-        Dim tb As dbatab = Explorer()
+        Dim tb As dbatab = AdminTests.Explorer()
         Dim t As String = MakeTable(tb.db)
         Try
-            Pick(tb, t)
+            AdminTests.Explorer(tb.db, t:=t) ' the table clicked in the list, refreshed to show it
             global_errors = ""
             Answering(Sub() tb.menqueryb.PerformClick())
             Dim g As dbagui = Forms.dbamdi.MdiChildren.OfType(Of dbagui)().Last()
