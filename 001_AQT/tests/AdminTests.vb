@@ -18,13 +18,6 @@ Public Class AdminTests
         Return db
     End Function
 
-    ' A table with a unique name, (id int primary key, v varchar(10)).
-    Private Shared Function MakeTable(db As AQTDatabase) As String
-        Dim t As String = "c" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int primary key, v varchar(10))"))
-        Return t
-    End Function
-
     ' The explorer's table list of aqttest, with the table's row picked as a click picks it.
     Private Shared Function TableList(db As AQTDatabase, t As String, ByRef picked As Collection) As Xceed.Grid.GridControl
         Dim xg As New Xceed.Grid.GridControl
@@ -80,7 +73,7 @@ Public Class AdminTests
     <Fact>
     Public Sub AdminDdlWindowGeneratesTheCreateTableOfThePickedTable()
         Dim db As AQTDatabase = Connect()
-        Dim t As String = MakeTable(db)
+        Dim t As String = ExplorerTests.MakeTable(db)
         Dim f As admddl = Forms.admddl
         Try
             Dim picked As Collection = Nothing
@@ -102,7 +95,7 @@ Public Class AdminTests
     <Fact>
     Public Sub SimpleDdlGeneratesTheTableCurrentInTheExplorer()
         Dim db As AQTDatabase = Connect()
-        Dim t As String = MakeTable(db)
+        Dim t As String = ExplorerTests.MakeTable(db)
         Try
             Dim tb As dbatab = Explorer(db, t:=t)
             tb.menddl.PerformClick()
@@ -120,7 +113,7 @@ Public Class AdminTests
     <Fact>
     Public Sub BatchGenddlWritesTheDdlOfTheFilteredTablesToAFile()
         Dim db As AQTDatabase = Connect()
-        Dim t As String = MakeTable(db)
+        Dim t As String = ExplorerTests.MakeTable(db)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
         GetTableCollection(db, "aqttest", True) ' the schema's tables as a batch run reads them at its start, not as an explorer listed them before
         Try
@@ -146,7 +139,7 @@ Public Class AdminTests
         Assert.Equal("", do_connect("", "AQT_POSTGRES", "aqt", "aqtpw", "", 0, Nothing))
         Dim pg As AQTDatabase = Databases.Databases(n + 1)
         load_admin_info(pg.db_group, pg.adm_inifile, pg, False)
-        Dim t As String = MakeTable(pg)
+        Dim t As String = ExplorerTests.MakeTable(pg)
         Dim granted As String = "select count(*) from information_schema.table_privileges where table_name = '" & t & "' and grantee = 'postgres' and privilege_type = 'SELECT'"
         Dim f As admauth = Nothing
         Try
@@ -183,7 +176,7 @@ Public Class AdminTests
     <Fact>
     Public Sub GenerateTextFillsTheTemplateForTheTableCurrentInTheExplorer()
         Dim db As AQTDatabase = Connect()
-        Dim t As String = MakeTable(db)
+        Dim t As String = ExplorerTests.MakeTable(db)
         Try
             Explorer(db, t:=t).mengensource.PerformClick()
             Dim f As dbasource = Forms.dbasource
@@ -201,7 +194,7 @@ Public Class AdminTests
     <Fact>
     Public Sub RunProcedureCallsAProcedureWithTheValueGiven()
         Dim db As AQTDatabase = Connect()
-        Dim t As String = MakeTable(db)
+        Dim t As String = ExplorerTests.MakeTable(db)
         Dim p As String = "c" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Assert.Equal("", db.dbobj.Execute("create procedure " & p & "(in a int) begin insert into " & t & " values (a, 'proc'); end"))
         Try
@@ -269,7 +262,7 @@ Public Class AdminTests
     <Fact>
     Public Sub MultiObjectScriptForTheTablesPickedInTheExplorer()
         Dim db As AQTDatabase = Connect()
-        Dim t As String = MakeTable(db)
+        Dim t As String = ExplorerTests.MakeTable(db)
         Assert.Equal("", db.dbobj.Execute("create table " & t & "b (id int)"))
         Dim f As admmult = Nothing
         Try
@@ -309,7 +302,7 @@ Public Class AdminTests
         Dim n As Integer = Databases.Databases.Count
         Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
         Dim db As AQTDatabase = Databases.Databases(n + 1)
-        Dim t1 As String = MakeTable(db), t2 As String = t1 & "x"
+        Dim t1 As String = ExplorerTests.MakeTable(db), t2 As String = t1 & "x"
         Assert.Equal("", db.dbobj.Execute("create table " & t2 & " (id int primary key, v varchar(20))"))
         Dim script As String = IO.Path.Combine(IO.Path.GetTempPath(), t1 & ".sql")
         opt.adm_hide_adm.value = False ' Options: Hide the Admin Component unticked

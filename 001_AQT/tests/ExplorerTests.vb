@@ -17,7 +17,7 @@ Public Class ExplorerTests
     End Function
 
     ' Makes a table with a unique name, (id int primary key, v varchar(10)) holding the rows given.
-    Private Shared Function MakeTable(db As AQTDatabase, ParamArray rows() As String) As String
+    Friend Shared Function MakeTable(db As AQTDatabase, ParamArray rows() As String) As String
         Dim t As String = "xt" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int primary key, v varchar(10))"))
         For Each r As String In rows

@@ -198,14 +198,9 @@ Public Class ObjectTests
         End Try
     End Sub
 
-    ' A table of the test's own with the rows given, (id int, v varchar(10)).
+    ' ExplorerTests' table of the rows given, on MariaDB.
     Private Shared Function MakeTable(ParamArray rows() As String) As String
-        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Run("create table " & t & " (id int, v varchar(10))")
-        For Each r As String In rows
-            Run("insert into " & t & " values (" & r & ")")
-        Next
-        Return t
+        Return ExplorerTests.MakeTable(RulesTests.Connect(), rows)
     End Function
 
     ' The rows of the grid of the newest results window, each as its cells' text joined by ",".

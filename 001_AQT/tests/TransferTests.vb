@@ -24,14 +24,10 @@ Public Class TransferTests
         Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
-    ' Makes a table with a unique name in aqttest, (id int, v varchar(10)) holding the rows given, and reads the
-    ' schema's table list again (the program keeps the list from its first read).
+    ' ExplorerTests' table of the rows given, with the schema's table list read again (the program keeps the list
+    ' from its first read).
     Private Shared Function MakeTable(db As AQTDatabase, ParamArray rows() As String) As String
-        Dim t As String = "e" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int, v varchar(10))"))
-        For Each r As String In rows
-            Assert.Equal("", db.dbobj.Execute("insert into " & t & " values (" & r & ")"))
-        Next
+        Dim t As String = ExplorerTests.MakeTable(db, rows)
         GetTableCollection(db, "aqttest", True)
         Return t
     End Function
