@@ -135,12 +135,14 @@ Public Class TransferTests
             AdminTests.Explorer(tb.db, t:=t) ' the table clicked in the list, refreshed to show it
             Answering(Sub() tb.menload.PerformClick())
             Dim f As dbaload = Forms.dbaload
+            f._txtoutfile_2.Text = IO.Path.Combine(dir, "load.txt") ' the report file, which the settings of a test's start may leave blank
+            Dim seen As New List(Of String)
             f.tvsource.SelectedNode = f.tvsource.Nodes(0).Nodes(source)
             Select Case source
                 Case "Q"
                     f._cmbdbs_2.Text = tb.db.Name
                     f.txtquery.Text = "select id, v from " & src
-                    Answering(Sub() f._comload_1.PerformClick()) ' Preview reads the query's columns
+                    seen = Answering(Sub() f._comload_1.PerformClick()) ' Preview reads the query's columns
                 Case "T"
                     f._cmbdbs_1.Text = tb.db.Name
                     f._cmbtable_1.Text = src
@@ -149,10 +151,10 @@ Public Class TransferTests
                     f.cmbsheet.Text = "src"
                     f.chkrowflag_xl.Checked = True
             End Select
-            f._txtoutfile_2.Text = IO.Path.Combine(dir, "load.txt")
-            Dim seen = Answering(Sub() f._comload_0.PerformClick())
+            seen.AddRange(Answering(Sub() f._comload_0.PerformClick()))
             For Each s In seen : Console.WriteLine("TransferTests: " & s) : Next
             f.Close()
+            Assert.DoesNotContain(seen, Function(s) s.Contains("Processing error"))
             Assert.Equal("2 b", tb.db.dbobj.GetDataOneVal("select concat(count(*), ' ', coalesce(max(v), '')) from " & t, ""))
         Finally
             tb.db.dbobj.Execute("drop table " & t)
