@@ -7,6 +7,7 @@ Public Class ExplorerTests
         init_Options()
         opt.inidir.value = StartTests.CfgDir()
         config_get_options(False) ' the profiles of each database product, as the start-up's get_options seeds them
+        get_options_load() ' the load options, as the start-up reads them
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         If Databases Is Nothing Then init_var()
         init()

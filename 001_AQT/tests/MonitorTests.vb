@@ -7,6 +7,7 @@ Public Class MonitorTests
         init_Options()
         opt.inidir.value = StartTests.CfgDir()
         config_get_options(False) ' the profiles of each database product, as the start-up's get_options seeds them
+        get_options_load() ' the load options, as the start-up reads them
         If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         batchmode = True
         Assert.Equal("", do_connect("", "AQT_POSTGRES", "aqt", "aqtpw", "", 0, Nothing))

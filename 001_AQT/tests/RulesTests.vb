@@ -15,6 +15,7 @@ Public Class RulesTests
             If dbenv Is Nothing Then dbenv = New aqtdbinterface.aqtdbenv()
         End If
         opt.inidir.value = StartTests.CfgDir() ' not the folder another test's init_Options read from the settings
+        get_options_load() ' the load options as the start-up reads them (init_Options leaves their file names blank, and a closing explorer saves them)
         batchmode = True
         If mariadb Is Nothing OrElse Not Databases.Databases.Cast(Of AQTDatabase).Contains(mariadb) Then
             Dim n As Integer = Databases.Databases.Count
