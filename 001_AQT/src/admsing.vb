@@ -76,7 +76,7 @@ Friend Class admsing
             modeindex = CShort(Math.Max(1, Array.IndexOf(New String() {"", "prop", "new", "alt", "redef"}, mode)))
             Dim ignore1, ignore2 As Boolean
             Text = db.Name & " - " & sysadmin.adm_gen_sql_obj(db, adm.title, adm, ignore1, ignore2)
-            If mode <> "new" Then load_values(adm)
+            If mode <> "new" Then sysadmin.adm_load_values(db, adm, statmsg, comabort)
             For Each p As admparm In adm.Parameters
                 If mode = "new" And p.Value = "" Then p.Value = p.DefaultVal
             Next
@@ -86,32 +86,6 @@ Friend Class admsing
         Catch ex As Exception
             err_msg_simple("admsing > setvars: ", ex.Message, "")
         End Try
-    End Sub
-
-    ''' <summary>The parameters' values from the first row of the object's first query.</summary>
-    Protected Sub load_values(ByVal obj As admobj)
-        If obj.queries.Count = 0 Then Exit Sub
-        Dim q As admquery = obj.queries.Item(1)
-        Dim sql As String = q.get_sql(db, dbg)
-        If sql = "" Then Exit Sub
-        Dim m1, m2 As Boolean
-        For i As Short = 1 To 4
-            If q(i) <> "" Then sql_parms_value(i) = sysadmin.adm_gen_sql_obj(db, q(i), obj, m1, m2)
-        Next
-        Dim numrows As Integer, numcols As Short, procok As Boolean, qcols As Collection = Nothing, emsg As String = ""
-        Dim rows As Collection = disp_colinfo_collection(db, sql, statmsg, comabort, numrows, numcols, procok, True, qcols, emsg)
-        If Not procok OrElse rows.Count = 0 Then
-            statmsg.Text = emsg
-            Exit Sub
-        End If
-        Dim vals(numcols) As String, names(numcols) As String
-        For c As Integer = 1 To numcols
-            vals(c) = If(rows(1)(c), "")
-            names(c) = CType(qcols(c), aqtdbinterface.aqtcolinfo).colname
-        Next
-        For Each p As admparm In obj.Parameters
-            If p.source <> "" Then p.Value = sysadmin.adm_gen_sql_obj(db, p.source, obj, m1, m2, 0, Nothing, Nothing, False, False, 1, vals, names, numcols)
-        Next
     End Sub
 
     Private Function shown_in_mode(ByVal flags As String) As Boolean

@@ -863,8 +863,8 @@ Module sysadmin
         Return res
     End Function
 
-    ''' <summary>Reads the object's parameter values from the first row of its query.</summary>
-    Private Sub adm_load_values(ByVal db As AQTDatabase, ByVal adm As admobj, ByVal stat As ToolStripStatusLabel, ByVal ca As Button)
+    ''' <summary>Reads the object's parameter values from the first row of its query (the passed schema and name kept).</summary>
+    Friend Sub adm_load_values(ByVal db As AQTDatabase, ByVal adm As admobj, ByVal stat As ToolStripStatusLabel, ByVal ca As Button)
         If adm.queries.Count = 0 Then Exit Sub
         Dim q As admquery = adm.queries.Item(1)
         Dim sql As String = q.get_sql(db, db.db_group)
@@ -875,7 +875,10 @@ Module sysadmin
         Next
         Dim numrows As Integer, numcols As Short, procok As Boolean, qcols As Collection = Nothing, emsg As String = ""
         Dim rows As Collection = disp_colinfo_collection(db, sql, stat, ca, numrows, numcols, procok, True, qcols, emsg)
-        If Not procok OrElse rows.Count = 0 Then Exit Sub
+        If Not procok OrElse rows.Count = 0 Then
+            If stat IsNot Nothing Then stat.Text = emsg
+            Exit Sub
+        End If
         Dim vals(numcols) As String, names(numcols) As String
         For c As Integer = 1 To numcols
             vals(c) = If(rows(1)(c), "")
