@@ -1,5 +1,5 @@
 ' The options job: options saved through the registry and read back at the next start, with aqtoptions.txt beside
-' the program overriding the saved value.
+' the program overriding the saved value; the Run SQL page of the Options window, as the SQL window opens it.
 Public Class OptionsTests
 
     <Fact>
@@ -20,6 +20,65 @@ Public Class OptionsTests
             System.IO.File.Delete(optfile)
             opt.maxrows.value = maxrows : opt.maxrows.SaveValue(OPTIONS)
             opt.timeout.value = timeout : opt.timeout.SaveValue(OPTIONS)
+        End Try
+    End Sub
+
+    ' The SQL window's Options menu opens the Options window on its Run SQL page; the settings changed there and
+    ' saved with OK are read back from the settings, and the SQL window acts on them: the statement delimiter
+    ' splits the current statement, a failing statement shows its error in a box, and an update of more rows
+    ' than Safe Update Mode allows is rolled back.
+    <Fact>
+    Public Sub RunSqlSettingsChangedInTheOptionsWindowTakeEffectInTheSqlWindow()
+        Dim db As AQTDatabase = Nothing
+        StartTests.Answering(Sub() db = SqlTests.Connect(), Function(giveup) True)
+        Dim names As String() = {"semidelim", "MsgOnError", "safemode", "safenum", "enforce_safemode"}
+        Dim kept As List(Of String) = names.Select(Function(n) opt.get_option_from_name(n).valueS).ToList()
+        batchmode = False
+        Dim f As dbasql = Global.AQT.My.MyProject.Forms.dbamdi.getsqlform(True, True)
+        f.setvars("", db)
+        Dim t As String = "o" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int, name varchar(10))"))
+        Assert.Equal("", db.dbobj.Execute("insert into " & t & " values (1, 'one'), (2, 'two'), (3, 'three')"))
+        Try
+            Dim page As String = ""
+            StartTests.Answering(Sub() f.menopts.PerformClick(),
+                Function(giveup)
+                    Dim o As dbaoptions = Application.OpenForms.OfType(Of dbaoptions).FirstOrDefault(Function(x) x.Visible And x.Modal)
+                    If o Is Nothing Then Return giveup
+                    page = o.lblcaption.Text
+                    o.cmbdelim.Text = "/"
+                    o.chksqlerr.Checked = True
+                    o.chksafe.Checked = True
+                    o.txtsafe.Text = "2"
+                    o._optsafeo_1.Checked = True ' Rollback change
+                    o.comsave.PerformClick()
+                    Return True
+                End Function)
+            Assert.Equal("Run SQL", page)
+            Dim saved As New AQTGlobalOptions(OPTIONS)
+            saved.LoadOptions()
+            Assert.Equal({"/", "Y", "Y", "2", "Y"}, names.Select(Function(n) saved.get_option_from_name(n).valueS).ToArray())
+
+            f.setvars("select 1 as a" & vbCrLf & "/" & vbCrLf & "select 2 as b" & vbCrLf & "/", db) ' a "/" stands on its own line
+            f.ec.GoTo(3)
+            f.menrunc.PerformClick()
+            StartTests.Answering(Sub() f.comrunnew.PerformClick(), Function(giveup) True)
+            Assert.Equal("2", SqlTests.Results())
+
+            f.setvars("select * from no_such_table_" & t, db)
+            Assert.Contains(StartTests.Answering(Sub() f.menrunall.PerformClick(), Function(giveup) True), Function(m) m.Contains("no_such_table_" & t))
+
+            f.setvars("update " & t & " set name = 'x'", db)
+            Assert.Contains(StartTests.Answering(Sub() f.menrunall.PerformClick(), Function(giveup) True), Function(m) m.Contains("Your change will be rolled back"))
+            f.setvars("select name from " & t & " order by id", db)
+            StartTests.Answering(Sub() f.menrunall.PerformClick(), Function(giveup) True)
+            Assert.Equal("one;two;three", SqlTests.Results())
+        Finally
+            For i = 0 To names.Length - 1
+                opt.get_option_from_name(names(i)).valueS = kept(i) : opt.get_option_from_name(names(i)).SaveValue(OPTIONS)
+            Next
+            db.dbobj.Execute("drop table " & t)
+            batchmode = True : f.Close()
         End Try
     End Sub
 
