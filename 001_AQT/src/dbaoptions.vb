@@ -132,6 +132,7 @@ Partial Class dbaoptions
                 _chkwin_2.Enabled = False
                 chksqlclear.Enabled = False
                 chklink.Enabled = False
+                _chkmorerows_0.Enabled = False ' Get more rows would pass the row limit
             End If
 
             For Each n As TreeNode In tvopt.Nodes

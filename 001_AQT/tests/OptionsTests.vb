@@ -25,13 +25,14 @@ Public Class OptionsTests
 
     ' The SQL window's Options menu opens the Options window on its Run SQL page; the settings changed there and
     ' saved with OK are read back from the settings, and the SQL window acts on them: the statement delimiter
-    ' splits the current statement, a failing statement shows its error in a box, and an update of more rows
-    ' than Safe Update Mode allows is rolled back.
+    ' splits the current statement, a failing statement shows its error in a box, an update of more rows than
+    ' Safe Update Mode allows is rolled back, an update in transaction mode is reported with its rows, and
+    ' clearing changed SQL asks to save it first. Get more rows stays off in the evaluation (its row limit).
     <Fact>
     Public Sub RunSqlSettingsChangedInTheOptionsWindowTakeEffectInTheSqlWindow()
         Dim db As AQTDatabase = Nothing
         StartTests.Answering(Sub() db = SqlTests.Connect(), Function(giveup) True)
-        Dim names As String() = {"semidelim", "MsgOnError", "safemode", "safenum", "enforce_safemode"}
+        Dim names As String() = {"semidelim", "MsgOnError", "safemode", "safenum", "enforce_safemode", "prompt_tran", "SQLAlwaysPromptForSave"}
         Dim kept As List(Of String) = names.Select(Function(n) opt.get_option_from_name(n).valueS).ToList()
         batchmode = False
         Dim f As dbasql = Global.AQT.My.MyProject.Forms.dbamdi.getsqlform(True, True)
@@ -40,7 +41,7 @@ Public Class OptionsTests
         Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int, name varchar(10))"))
         Assert.Equal("", db.dbobj.Execute("insert into " & t & " values (1, 'one'), (2, 'two'), (3, 'three')"))
         Try
-            Dim page As String = ""
+            Dim page As String = "", more As Boolean = True
             StartTests.Answering(Sub() f.menopts.PerformClick(),
                 Function(giveup)
                     Dim o As dbaoptions = Application.OpenForms.OfType(Of dbaoptions).FirstOrDefault(Function(x) x.Visible And x.Modal)
@@ -51,13 +52,17 @@ Public Class OptionsTests
                     o.chksafe.Checked = True
                     o.txtsafe.Text = "2"
                     o._optsafeo_1.Checked = True ' Rollback change
+                    o.chktran.Checked = True
+                    o.chkalwayssave.Checked = True
+                    more = o._chkmorerows_0.Enabled
                     o.comsave.PerformClick()
                     Return True
                 End Function)
             Assert.Equal("Run SQL", page)
+            Assert.False(more) ' Get more rows cannot be ticked in the evaluation
             Dim saved As New AQTGlobalOptions(OPTIONS)
             saved.LoadOptions()
-            Assert.Equal({"/", "Y", "Y", "2", "Y"}, names.Select(Function(n) saved.get_option_from_name(n).valueS).ToArray())
+            Assert.Equal({"/", "Y", "Y", "2", "Y", "Y", "Y"}, names.Select(Function(n) saved.get_option_from_name(n).valueS).ToArray())
 
             f.setvars("select 1 as a" & vbCrLf & "/" & vbCrLf & "select 2 as b" & vbCrLf & "/", db) ' a "/" stands on its own line
             f.ec.GoTo(3)
@@ -73,6 +78,17 @@ Public Class OptionsTests
             f.setvars("select name from " & t & " order by id", db)
             StartTests.Answering(Sub() f.menrunall.PerformClick(), Function(giveup) True)
             Assert.Equal("one;two;three", SqlTests.Results())
+
+            StartTests.Answering(Sub() f.menbegin.PerformClick(), Function(giveup) True)
+            f.setvars("update " & t & " set name = 'x' where id = 1", db)
+            Assert.Contains("You have 1 database update (involving 1 row)." & vbCrLf & "Select Transaction->Commit or Rollback.",
+                            StartTests.Answering(Sub() f.menrunall.PerformClick(), Function(giveup) True))
+            StartTests.Answering(Sub() f.menroll.PerformClick(), Function(giveup) True)
+
+            f.setvars("", db)
+            f.ec.SelectedText = "select 5" ' typed
+            Assert.Contains(StartTests.Answering(Sub() f.menclear.PerformClick(), Function(giveup) True), Function(m) m.StartsWith("Save changes to your SQL?"))
+            Assert.Equal("select 5", f.ec.Text) ' the box closed as Cancel
         Finally
             For i = 0 To names.Length - 1
                 opt.get_option_from_name(names(i)).valueS = kept(i) : opt.get_option_from_name(names(i)).SaveValue(OPTIONS)

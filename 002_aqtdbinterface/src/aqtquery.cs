@@ -187,6 +187,11 @@ namespace aqtdbinterface
                 short rc = call();
                 // A searched UPDATE or DELETE that touches no row ends with SQL_NO_DATA: that is no error.
                 if (rc == ODBC.SQL_NO_DATA) rc = ODBC.SQL_SUCCESS;
+                // a change made in a transaction is counted on its connection until Commit or Rollback
+                short ncols;
+                int rows = ODBC.Succeeded(rc) && QueryDB != null && QueryDB.InTransaction()
+                    && ODBC.Succeeded(ODBC.SQLNumResultCols(stmt, out ncols)) && ncols == 0 ? GetNumRows() : 0;
+                if (rows > 0) { QueryDB.NumUpdates++; QueryDB.NumRowsUpdated += rows; }
                 return Check(rc, place);
             }
             finally
