@@ -98,4 +98,45 @@ Public Class OptionsTests
         End Try
     End Sub
 
+    ' The main window's Options menu opens the Options window on its General page; Auto Commit unticked on its
+    ' Technical page and saved with OK, a new connection starts in transaction mode, and an insert run in its
+    ' SQL window is undone by Rollback.
+    <Fact>
+    Public Sub AutoCommitTurnedOffInTheOptionsWindowStartsConnectionsInATransaction()
+        Dim db As AQTDatabase = Nothing
+        StartTests.Answering(Sub() db = SqlTests.Connect(), Function(giveup) True)
+        Dim kept As String = opt.autocommit.valueS, other As AQTDatabase = Nothing, f As dbasql = Nothing
+        Dim t As String = "o" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int)"))
+        Try
+            Dim page As String = ""
+            StartTests.Answering(Sub() Global.AQT.My.MyProject.Forms.dbamdi.menopt.PerformClick(),
+                Function(giveup)
+                    Dim o As dbaoptions = Application.OpenForms.OfType(Of dbaoptions).FirstOrDefault(Function(x) x.Visible And x.Modal)
+                    If o Is Nothing Then Return giveup
+                    page = o.lblcaption.Text
+                    o.tvopt.SelectedNode = o.tvopt.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Technical")
+                    o.chkautocommit.Checked = False
+                    o.comsave.PerformClick()
+                    Return True
+                End Function)
+            Assert.Equal("General", page)
+            Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
+            other = Databases.GetLastDB()
+            Assert.True(other.dbobj.InTransaction())
+            batchmode = False
+            f = Global.AQT.My.MyProject.Forms.dbamdi.getsqlform(True, True)
+            f.setvars("insert into " & t & " values (1)", other)
+            StartTests.Answering(Sub() f.menrunall.PerformClick(), Function(giveup) True)
+            StartTests.Answering(Sub() f.menroll.PerformClick(), Function(giveup) True)
+            Assert.Equal("0", db.dbobj.GetDataOneVal("select count(*) from " & t, ""))
+        Finally
+            opt.autocommit.valueS = kept : opt.autocommit.SaveValue(OPTIONS)
+            batchmode = True
+            If f IsNot Nothing Then f.Close()
+            If other IsNot Nothing Then other.dbobj.Disconnect() : Databases.Remove(other)
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
