@@ -139,4 +139,40 @@ Public Class OptionsTests
         End Try
     End Sub
 
+    ' The SQL window's Options window, its Syntax Highlighting page picked in the tree: the editor's font size and tab
+    ' size changed there and saved with OK are kept in the settings, and the next SQL window's editor has them.
+    <Fact>
+    Public Sub EditorFontAndTabSizeFromTheOptionsWindowApplyToTheNextSqlWindow()
+        Dim db As AQTDatabase = Nothing
+        StartTests.Answering(Sub() db = SqlTests.Connect(), Function(giveup) True)
+        Dim size As Short = sql_fontsize, tabsize As String = opt.SQL_TabSize.valueS
+        batchmode = False
+        Dim f As dbasql = Global.AQT.My.MyProject.Forms.dbamdi.getsqlform(True, True), g As dbasql = Nothing
+        f.setvars("", db)
+        Try
+            StartTests.Answering(Sub() f.menopts.PerformClick(),
+                Function(giveup)
+                    Dim o As dbaoptions = Application.OpenForms.OfType(Of dbaoptions).FirstOrDefault(Function(x) x.Visible And x.Modal)
+                    If o Is Nothing Then Return giveup
+                    o.tvopt.SelectedNode = o.tvopt.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Syntax Highlighting")
+                    o.txtsynfs.Text = CStr(size + 5)
+                    o.txtsynts.Text = "7"
+                    o.comsave.PerformClick()
+                    Return True
+                End Function)
+            Assert.Equal(CStr(size + 5), Get_Setting(FONTS, "sqlsize", "", False, False))
+            Assert.Equal("7", Get_Setting(OPTIONS, "SQL_TabSize", "", False, False))
+            batchmode = True : f.Close() : batchmode = False
+            g = Global.AQT.My.MyProject.Forms.dbamdi.getsqlform(True, True)
+            g.setvars("", db)
+            Assert.Equal(size + 5, CInt(g.ec.Font.Size))
+            Assert.Equal(7, g.ec.TabSize)
+        Finally
+            sql_fontsize = size : Save_Setting(FONTS, "sqlsize", CStr(size))
+            opt.SQL_TabSize.valueS = tabsize : opt.SQL_TabSize.SaveValue(OPTIONS)
+            batchmode = True : f.Close()
+            If g IsNot Nothing Then g.Close()
+        End Try
+    End Sub
+
 End Class
