@@ -190,14 +190,14 @@ err_rtn:
 
 	End Sub
 
-	Private Sub mencf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencf.Click
+	Private Sub mencf_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		opt_flag = "N"
 		dbaoptions.start_tab = "synt"
 		dbaoptions.db = db
 		dbaoptions.ShowDialog()
 	End Sub
 
-	Private Sub menclear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menclear.Click
+	Private Sub menclear_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		If check_file_save() Then
 			Exit Sub
 		End If

@@ -87,7 +87,7 @@ Public Class OptionsTests
 
             f.setvars("", db)
             f.ec.SelectedText = "select 5" ' typed
-            Assert.Contains(StartTests.Answering(Sub() f.menclear.PerformClick(), Function(giveup) True), Function(m) m.StartsWith("Save changes to your SQL?"))
+            Assert.Single(StartTests.Answering(Sub() f.menclear.PerformClick(), Function(giveup) True), Function(m) m.StartsWith("Save changes to your SQL?"))
             Assert.Equal("select 5", f.ec.Text) ' the box closed as Cancel
         Finally
             For i = 0 To names.Length - 1
@@ -139,8 +139,9 @@ Public Class OptionsTests
         End Try
     End Sub
 
-    ' The SQL window's Options window, its Syntax Highlighting page picked in the tree: the editor's font size and tab
-    ' size changed there and saved with OK are kept in the settings, and the next SQL window's editor has them.
+    ' Edit > Change Font in the SQL window opens the Options window on its Syntax Highlighting page, once (the Edit
+    ' menu's own dispatch opens it; a second handler opened it again after OK): the editor's font size and tab size
+    ' changed there and saved with OK are kept in the settings, and the next SQL window's editor has them.
     <Fact>
     Public Sub EditorFontAndTabSizeFromTheOptionsWindowApplyToTheNextSqlWindow()
         Dim db As AQTDatabase = Nothing
@@ -150,16 +151,21 @@ Public Class OptionsTests
         Dim f As dbasql = Global.AQT.My.MyProject.Forms.dbamdi.getsqlform(True, True), g As dbasql = Nothing
         f.setvars("", db)
         Try
-            StartTests.Answering(Sub() f.menopts.PerformClick(),
+            Dim page As String = "", opened As Integer = 0
+            StartTests.Answering(Sub() f.mencf.PerformClick(),
                 Function(giveup)
                     Dim o As dbaoptions = Application.OpenForms.OfType(Of dbaoptions).FirstOrDefault(Function(x) x.Visible And x.Modal)
                     If o Is Nothing Then Return giveup
-                    o.tvopt.SelectedNode = o.tvopt.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Syntax Highlighting")
+                    opened += 1
+                    If opened > 1 Then o.comcancel.PerformClick() : Return True ' shown again
+                    page = o.lblcaption.Text
                     o.txtsynfs.Text = CStr(size + 5)
                     o.txtsynts.Text = "7"
                     o.comsave.PerformClick()
-                    Return True
+                    Return False ' until the menu's click returns
                 End Function)
+            Assert.Equal("Syntax Highlighting", page)
+            Assert.Equal(1, opened)
             Assert.Equal(CStr(size + 5), Get_Setting(FONTS, "sqlsize", "", False, False))
             Assert.Equal("7", Get_Setting(OPTIONS, "SQL_TabSize", "", False, False))
             batchmode = True : f.Close() : batchmode = False
