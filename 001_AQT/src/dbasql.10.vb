@@ -394,7 +394,7 @@ ErrorHandler:
 		new_form.ShowDialog((Me))
 	End Sub
 	
-	Private Sub menpasteall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpasteall.Click
+	Private Sub menpasteall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		'get the text from the clipboard
 		If Len(My.Computer.Clipboard.GetText) > 0 Then
 			' The editor is emptied first, so the paste replaces all the text.
@@ -434,13 +434,13 @@ ErrorHandler:
 		do_reconnect(db, statsql)
 	End Sub
 	
-	Private Sub menpastepos_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menpastepos.Click
+	Private Sub menpastepos_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		
 		ec.Paste()
 		
 	End Sub
 	
-	Private Sub mencut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencut.Click
+	Private Sub mencut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		ec.Cut()
 	End Sub
 	

@@ -309,7 +309,7 @@ err_rtn:
 		err_msg_simple("Commit", Err.Description)
 	End Sub
 
-	Private Sub mencopysel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencopysel.Click
+	Private Sub mencopysel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         On Error GoTo err_rtn
         ' Where the copy comes from depends on focus: the grid if it last had focus, otherwise the
         ' editor.

@@ -50,6 +50,21 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' Edit > Cut then Edit > Paste (run by the Edit menu from their tags) put the selected text back once.
+    <Fact>
+    Public Sub CutAndPasteFromTheEditMenuRunOnce()
+        Dim f As dbasql = SqlWindow("select 1")
+        Try
+            f.ec.SetSelection(8, 1, 9, 1)
+            f.mencut.PerformClick()
+            Assert.Equal("select ", f.ec.Text)
+            f.menpastepos.PerformClick()
+            Assert.Equal("select 1", f.ec.Text)
+        Finally
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
     ' Run SQL with text selected runs the selection alone.
     <Fact>
     Public Sub RunSqlRunsTheSelectedText()
