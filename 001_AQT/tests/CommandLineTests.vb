@@ -179,12 +179,15 @@ Public Class CommandLineTests
     ' it with close; the message boxes on the way are answered OK. Gives the messages shown; what act
     ' asserted fails the test.
     Private Shared Function InDialog(Of T As Form)(open As Action, act As Action(Of T), close As Action(Of T)) As List(Of String)
-        Dim done As Boolean = False
+        Dim done As Boolean = False, quiet As Integer = 0
         Dim failed As Exception = Nothing
         Dim messages = StartTests.Answering(open,
             Function(giveup)
                 Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
                 If f Is Nothing Then Return giveup
+                ' not while a box that its Load shows (a recent password that fails to decrypt) holds the Load up
+                quiet = If(Application.OpenForms.Cast(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm"), 0, quiet + 1)
+                If quiet < 2 And Not giveup Then Return False
                 Try
                     If Not done And Not giveup Then act(f)
                 Catch ex As Exception
@@ -192,7 +195,7 @@ Public Class CommandLineTests
                 End Try
                 done = True
                 close(f)
-                Return True
+                Return giveup OrElse Not f.Visible ' (shown again, it is closed again on the next tick)
             End Function)
         If failed IsNot Nothing Then Throw failed
         Assert.True(done, GetType(T).Name & " did not open")
