@@ -372,11 +372,10 @@ Module ModMenuToolBar
         mi.ToolTipText = src.ToolTipText
         mi.ShortcutKeyDisplayString = ShortCutName(src)
         mi.Enabled = src.Enabled
-        mi.Visible = src.Visible
+        mi.Available = src.Available ' (Visible reads False while the source's own menu is closed)
         For Each sub_it As ToolStripItem In src.DropDownItems
             mi.DropDownItems.Add(copy_menu_item(sub_it))
         Next
-        If src.DropDownItems.Count = 0 Then AddHandler mi.Click, Sub(sender, e) src.PerformClick()
         Return mi
     End Function
 

@@ -65,6 +65,18 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' The editor's right-click menu offers the Edit menu's commands (they were copied hidden: a closed menu's items
+    ' read Visible False).
+    <Fact>
+    Public Sub RightClickMenuOffersTheEditCommands()
+        Dim f As dbasql = SqlWindow("select 1")
+        Try
+            Assert.Contains(f.cmsql.Items.Cast(Of ToolStripItem), Function(i) i.Name = "menpastepos" AndAlso i.Available)
+        Finally
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
     ' Run SQL with text selected runs the selection alone.
     <Fact>
     Public Sub RunSqlRunsTheSelectedText()
