@@ -464,7 +464,7 @@ Partial Module ModLoad
             If ifr IsNot Nothing Then ifr.Close()
             If culture_set Then CultureReset()
             If trans_set Then db_trans(db, False, False)
-            If db IsNot Nothing AndAlso lo.identity_insert And Not preview And (db.aqt_type = "S" Or db.aqt_type = "E") Then
+            If db IsNot Nothing AndAlso lo.identity_insert AndAlso Not preview AndAlso (db.aqt_type = "S" Or db.aqt_type = "E") Then
                 SQLExecD(db, load_gen_identity(lo.Tname, "off"), True, sqlstate)
             End If
             If lo.reportx <> 0 Then

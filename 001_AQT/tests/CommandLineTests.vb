@@ -58,8 +58,9 @@ Public Class CommandLineTests
 
     ' Batch mode in its name=value form (AQT sqlfile=...,logfile=...,jobdir=...): the script includes a
     ' script that connects and fills a table, sets the output to a file, gives the query's parameter marker
-    ' its value with --aqt parms, and after --aqt options,stoponerror=yes stops at the first failing
-    ' statement; the log lands in the job folder's logs folder.
+    ' its value with --aqt parms, logs the loader's own message for a load of a missing file, and after
+    ' --aqt options,stoponerror=yes stops at the first failing statement; the log lands in the job folder's
+    ' logs folder.
     <Fact>
     Public Sub NamedBatchRunIncludesSetsParametersAndStopsOnError()
         Started()
@@ -76,6 +77,7 @@ Public Class CommandLineTests
                 "--aqt export,file=" & IO.Path.Combine(dir, "pears.csv") & ",type=csv" & vbLf &
                 "--aqt parms,parmno=1,value=pear" & vbLf &
                 "select n, fruit from " & table & " where fruit = ? order by n;" & vbLf &
+                "--aqt load,dbs=AQT_MARIADB,tab=" & table & ",source=file,filename=" & IO.Path.Combine(dir, "none.csv") & ",fileheader=y,delim=comma" & vbLf &
                 "drop table " & table & ";" & vbLf &
                 "--aqt options,stoponerror=yes" & vbLf &
                 "select * from " & table & ";" & vbLf &
@@ -84,6 +86,7 @@ Public Class CommandLineTests
             Dim log As String = IO.File.ReadAllText(IO.Path.Combine(dir, "logs", "job.log"))
             Assert.Equal({"""n"",""fruit""", "2,""pear""", "3,""pear"""}, IO.File.ReadAllLines(IO.Path.Combine(dir, "pears.csv")))
             Assert.Contains("Processing file: " & dir, log)
+            Assert.Contains("File " & IO.Path.Combine(dir, "none.csv") & " does not exist", log)
             Assert.DoesNotContain("not reached", log)
             Assert.NotEqual(0, r.Item1)
         Finally
