@@ -484,7 +484,7 @@ Module ModComp
             If sql = "" Then Return "No table or query given for side " & (c + 1)
             If stat IsNot Nothing Then stat.Text = "Reading " & IIf(o.comp_table(c), o.table(c), "query") & " in " & o.dbname(c)
             Dim numrows As Integer, numcols As Short, procok As Boolean, emsg As String = ""
-            rows(c) = disp_colinfo_collection(db(c), sql, stat, ca, numrows, numcols, procok, True, qcols(c), emsg)
+            rows(c) = disp_colinfo_collection(db(c), sql, stat, ca, numrows, numcols, procok, False, qcols(c), emsg) ' untrimmed, a null stays Nothing
             If Not procok Then Return emsg
             If o.maxrows > 0 Then
                 Do While rows(c).Count > o.maxrows

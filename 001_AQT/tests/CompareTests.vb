@@ -214,6 +214,28 @@ Public Class CompareTests
         End Try
     End Sub
 
+    ' "--aqt datacomp" with a resync script: a row only in the first table is inserted into the second with its
+    ' nulls (a date and a number) written as NULL.
+    <Fact>
+    Public Sub DataCompareResyncScriptWritesNullsAsNull()
+        Dim db As AQTDatabase = Connect("AQT_MARIADB")
+        Dim t1 As String = "b" & Guid.NewGuid().ToString("N").Substring(0, 8), t2 As String = t1 & "x"
+        For Each t As String In {t1, t2}
+            Assert.Equal("", db.dbobj.Execute("create table " & t & " (id int primary key, d date, n decimal(10,2))"))
+        Next
+        Assert.Equal("", db.dbobj.Execute("insert into " & t1 & " values (1, NULL, NULL)"))
+        Dim file As String = IO.Path.GetTempFileName()
+        Try
+            Dim res As String = ""
+            Assert.Equal("", interpret_aqtcomm("--aqt datacomp,dbs1=(" & db.Name & "),table1=" & t1 & ",dbs2=(" & db.Name & "),table2=" & t2 & ",pk1=id,pk2=id,report=n,genscript=2,scriptfile=" & file, db, Nothing, res))
+            Assert.Equal("INSERT INTO " & t2 & " (id, d, n) VALUES (1, NULL, NULL);", IO.File.ReadAllText(file).Trim())
+        Finally
+            IO.File.Delete(file)
+            db.dbobj.Execute("drop table " & t1)
+            db.dbobj.Execute("drop table " & t2)
+        End Try
+    End Sub
+
     ' Tools > Compare all Tables in Schema: the Extended Edition notice answered, the compare-to schema picked, the
     ' table ticked and compared; its counts are shown in the list and the report is written.
     <Fact>
