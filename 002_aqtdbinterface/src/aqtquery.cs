@@ -175,13 +175,12 @@ namespace aqtdbinterface
             numFetches = 0;
             aborted = false;
             paused = false;
-            clock.Reset();
+            clock.Restart();
         }
 
         private int Run(Func<short> call, string place)
         {
             executing = true;
-            clock.Start();
             try
             {
                 short rc = call();
@@ -196,7 +195,6 @@ namespace aqtdbinterface
             }
             finally
             {
-                clock.Stop();
                 executing = false;
             }
         }
@@ -482,31 +480,23 @@ namespace aqtdbinterface
                 int drc = GetColInfo(ref n);
                 if (drc != ODBC.SQL_SUCCESS) return drc;
             }
-            clock.Start();
-            try
+            short rc = ODBC.SQLFetch(stmt);
+            if (rc == ODBC.SQL_NO_DATA) return ODBC.SQL_NO_DATA;
+            int crc = Check(rc, "FetchOne");
+            if (crc < 0) return crc;
+            numFetches++;
+            int cols = mvarColumns.Count;
+            if (data == null || data.Length < cols + 1) data = new string[cols + 1];
+            int limit = maxlen > 0 ? maxlen : maxcollen > 0 ? maxcollen : Options != null ? Options.maxcol : 0;
+            for (int i = 1; i <= cols; i++)
             {
-                short rc = ODBC.SQLFetch(stmt);
-                if (rc == ODBC.SQL_NO_DATA) return ODBC.SQL_NO_DATA;
-                int crc = Check(rc, "FetchOne");
+                string v;
+                crc = GetColumnText(i, limit, out v);
                 if (crc < 0) return crc;
-                numFetches++;
-                int cols = mvarColumns.Count;
-                if (data == null || data.Length < cols + 1) data = new string[cols + 1];
-                int limit = maxlen > 0 ? maxlen : maxcollen > 0 ? maxcollen : Options != null ? Options.maxcol : 0;
-                for (int i = 1; i <= cols; i++)
-                {
-                    string v;
-                    crc = GetColumnText(i, limit, out v);
-                    if (crc < 0) return crc;
-                    if (v != null && rtrim) v = v.TrimEnd(' ');
-                    data[i] = v;
-                }
-                return ODBC.SQL_SUCCESS;
+                if (v != null && rtrim) v = v.TrimEnd(' ');
+                data[i] = v;
             }
-            finally
-            {
-                clock.Stop();
-            }
+            return ODBC.SQL_SUCCESS;
         }
 
         /// <summary>One column of the current row as text, at most limit characters (0: all).</summary>
@@ -645,7 +635,7 @@ namespace aqtdbinterface
             return ODBC.Succeeded(ODBC.SQLRowCount(stmt, out n)) ? (int)(long)n : -1;
         }
 
-        /// <summary>Seconds spent in the driver running the statement and fetching its rows.</summary>
+        /// <summary>Seconds since the statement began.</summary>
         public double GetQueryTime()
         {
             return clock.Elapsed.TotalSeconds;

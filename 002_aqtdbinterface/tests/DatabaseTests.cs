@@ -341,5 +341,29 @@ namespace aqtdbinterface.tests
                 db.Disconnect();
             }
         }
+
+        /// <summary>
+        /// A query's time counts from its start: the program takes the time its dialogs (parameters, export) were
+        /// open between Prepare and the fetch away from it.
+        /// </summary>
+        [Fact]
+        public void A_querys_time_counts_from_its_start_a_wait_before_execute_included()
+        {
+            aqtdb db = Connect("AQT_MARIADB");
+            try
+            {
+                aqtquery q = db.CreateQuery();
+                string sql = "select 1";
+                Assert.Equal(0, q.Prepare(ref sql));
+                System.Threading.Thread.Sleep(1000);
+                bool nowait = false;
+                Assert.Equal(0, q.Execute(ref nowait));
+                Assert.InRange(q.GetQueryTime(), 1.0, 60.0);
+            }
+            finally
+            {
+                db.Disconnect();
+            }
+        }
 }
 }
