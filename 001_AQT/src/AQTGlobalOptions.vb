@@ -145,7 +145,7 @@ Public Class AQTGlobalOptions
     Public RememberSchemaFilters As AQTOptionBase = AddOption("RememberSchemaFilters", False)
     Public use_disk_cache_schemas As AQTOptionBase = AddOption("use_disk_cache_schemas", False)
     Public use_disk_cache_objects As AQTOptionBase = AddOption("use_disk_cache_objects", False)
-    Public num_hist_entries As AQTOptionBase = AddOption("num_hist_entries", 20)
+    Public num_hist_entries As AQTOptionBase = AddOption("num_hist_entries", 10)
     Public NumberTabSearchCols As AQTOptionBase = AddOption("NumberTabSearchCols", 3)
     Public adm_hide_adm As AQTOptionBase = AddOption("adm_hide_adm", True)
     Public DefaultQueryUseAllCols As AQTOptionBase = AddOption("DefaultQueryUseAllCols", False)
@@ -283,9 +283,9 @@ Public Class AQTGlobalOptions
 
     ''' <summary>
     ''' Sets the options named in a file of name=value lines (names in any case) and returns how
-    ''' many were set. Lines that name no option are skipped.
+    ''' many were set, each also added to list when one is given. Lines that name no option are skipped.
     ''' </summary>
-    Public Function LoadOptionsFromFile(ByVal fname As String) As Integer
+    Public Function LoadOptionsFromFile(ByVal fname As String, Optional ByVal list As List(Of AQTOptionBase) = Nothing) As Integer
         Dim n As Integer = 0
         For Each line As String In System.IO.File.ReadAllLines(fname)
             Dim pos As Integer = InStr(line, "=")
@@ -293,6 +293,7 @@ Public Class AQTGlobalOptions
                 Dim o As AQTOptionBase = get_option_from_name(Trim(Left(line, pos - 1)))
                 If o IsNot Nothing Then
                     o.valueS = Trim(Mid(line, pos + 1))
+                    If list IsNot Nothing Then list.Add(o)
                     n += 1
                 End If
             End If

@@ -328,7 +328,7 @@ Partial Module Module1
 		' this assignment, leaving the previous value in place.
 		opt_always_prompt = CShort(Module2.Get_Setting(SETTINGS, "AlwaysPrompt", "1", False, False))
 		opt_use_xp_toolbar = Module2.Get_Setting("Toolbars", "XPStyle", "x", False, False)
-		setting = Module2.Get_Setting(SETTINGS, "CacheSize", "10", False, False)
+		setting = opt.num_hist_entries.valueS ' as the Options window saves it
 		' Clamped to the range 0-100.
 		opt.num_hist_entries.value = CInt(Val(setting))
 		If opt.num_hist_entries.value < 0 Then

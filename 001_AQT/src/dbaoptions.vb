@@ -5,6 +5,8 @@ Partial Class dbaoptions
     Public start_tab As String
     'the database the window was opened for (Nothing when opened without one)
     Public db As AQTDatabase
+    'the options read by File > Import options, saved with the others by OK
+    Private imported As New List(Of AQTOptionBase)
 
     Public Sub New()
         MyBase.New()
@@ -265,6 +267,9 @@ Partial Class dbaoptions
     Private Function save_options() As Boolean
         Try
             show_options("save")
+            For Each o As AQTOptionBase In imported
+                If Not o.locked Then o.SaveValue(OPTIONS)
+            Next
             ' what the program keeps apart from opt is set again from the saved options
             dbug = opt.dbug_mode.value
             set_debug_file()
@@ -293,7 +298,7 @@ Partial Class dbaoptions
             Dim dlg As New OpenFileDialog
             dlg.Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
             If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
-            MsgBox(opt.LoadOptionsFromFile(dlg.FileName) & " options imported")
+            MsgBox(opt.LoadOptionsFromFile(dlg.FileName, imported) & " options imported")
             show_options("show")
         Catch ex As Exception
             err_msg_simple("dbaoptions > menimp_Click: ", ex.Message, "")

@@ -139,6 +139,45 @@ Public Class OptionsTests
         End Try
     End Sub
 
+    ' Options > Database Explorer's number of items in the History cache typed in, and Options > File > Import options
+    ' of a file that sets an option with no control on the window, are saved by OK and read back by the next start-up.
+    <Fact>
+    Public Sub HistoryCacheAndImportedOptionsAreKeptByOK()
+        StartTests.Init()
+        Dim kept As String() = {opt.num_hist_entries.valueS, opt.ActivationUseSSL.valueS}
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "imp" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(file, "ActivationUseSSL=False" & vbLf)
+        Try
+            Dim importing As Boolean = False
+            Dim messages = StartTests.Answering(Sub() Global.AQT.My.MyProject.Forms.dbamdi.menopt.PerformClick(),
+                Function(giveup)
+                    Dim fd As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible And x.GetType().Name = "DialogForm")
+                    If fd IsNot Nothing Then ' the file dialog: the file's name typed in, then Open
+                        Dim all = fd.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c}))
+                        all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                        all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                        Return False
+                    End If
+                    Dim o As dbaoptions = Application.OpenForms.OfType(Of dbaoptions).FirstOrDefault(Function(x) x.Visible And x.Modal)
+                    If o Is Nothing Or giveup Then Return giveup
+                    If Not importing Then importing = True : o.BeginInvoke(Sub() o.menimp.PerformClick()) : Return False
+                    If Not o.CanFocus Then Return False ' the import still running
+                    o.txtcache.Text = "7"
+                    o.comsave.PerformClick()
+                    Return True
+                End Function)
+            Assert.Contains("1 options imported", messages)
+            init_Options() ' as the start-up reads them
+            Module1.init()
+            Assert.Equal(7, CInt(opt.num_hist_entries.value))
+            Assert.False(CBool(opt.ActivationUseSSL.value))
+        Finally
+            IO.File.Delete(file)
+            opt.num_hist_entries.valueS = kept(0) : opt.num_hist_entries.SaveValue(OPTIONS)
+            opt.ActivationUseSSL.valueS = kept(1) : opt.ActivationUseSSL.SaveValue(OPTIONS)
+        End Try
+    End Sub
+
     ' Edit > Change Font in the SQL window opens the Options window on its Syntax Highlighting page, once (the Edit
     ' menu's own dispatch opens it; a second handler opened it again after OK): the editor's font size and tab size
     ' changed there and saved with OK are kept in the settings, and the next SQL window's editor has them.
