@@ -737,7 +737,7 @@ end_ex:
 
                 ' ODBC installer error records are numbered 1 to 8. Reading stops at the first
                 ' record that does not return success.
-                r = SQLInstallerError(i, pcbError, s, 255, cbErrorMsg)
+                r = ODBC.SQLInstallerError(i, pcbError, s, 255, cbErrorMsg)
 
                 If r = SQL_SUCCESS Then
                     ' Only cbErrorMsg characters of the 255-character buffer are kept.

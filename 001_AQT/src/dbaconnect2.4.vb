@@ -112,14 +112,12 @@ dbsfound:       ' Not a new one
 
     End Sub
     ''' <summary>
-    ''' Only the user DSN list under HKEY_CURRENT_USER is checked. Any name not listed there,
-    ''' including one the key doesn't hold at all, counts as a system DSN.
+    ''' Only the user's odbc.ini (where unixODBC keeps the user DSNs) is checked. Any name it
+    ''' doesn't hold counts as a system DSN.
     ''' </summary>
     Function is_sys_dsn(ByRef dsn As String) As Boolean
 
-        Dim [type] As String
-        [type] = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ODBC\ODBC.INI\ODBC Data Sources", dsn, "")
-        Return ([type] Is Nothing) Or [type] = ""
+        Return Not ODBC.DataSourceInIni(dsn, False)
 
     End Function
     Private Sub purge_recent()
@@ -466,6 +464,7 @@ errlabel:
             Else
                 success = ODBC.SQLConfigDataSource(Me.Handle, 3, dbtype, szAttributes)
             End If
+            If success = 0 Then MsgBox("Unable to delete Datasource " & dsn & vbCrLf & SQLInstallErr("lbldeldb_Click"))
 
             load_datasources()
 

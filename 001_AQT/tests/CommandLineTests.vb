@@ -359,11 +359,12 @@ Public Class CommandLineTests
     ' A data source picked with user and password connects and is kept in the recent list; File > Reconnect
     ' of its explorer opens a new session, File > Close connection ends it; from the recent list it connects
     ' again with the saved password;
-    ' Delete selected Datasource removes it, and Purge recent list then drops its recent entry.
+    ' Delete selected Datasource asks to delete it as the user data source it is (as Add new Datasource writes it) and
+    ' removes it from the user's odbc.ini, and Purge recent list then drops its recent entry.
     <Fact>
     Public Sub DataSourceConnectsReconnectsAndOnceDeletedIsPurgedFromTheRecentList()
         Dim dsn As String = "AQT_F_" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Assert.Equal(1, aqtdbinterface.ODBC.SQLConfigDataSource(IntPtr.Zero, aqtdbinterface.ODBC.ODBC_ADD_SYS_DSN, "MariaDB Unicode",
+        Assert.Equal(1, aqtdbinterface.ODBC.SQLConfigDataSource(IntPtr.Zero, aqtdbinterface.ODBC.ODBC_ADD_DSN, "MariaDB Unicode",
                                                                 "DSN=" & dsn & ";Server=localhost;Database=aqttest;Port=3306"))
         Try
             Alone(
@@ -402,11 +403,13 @@ Public Class CommandLineTests
                             Pick(c, c.lvrecent, dsn)
                             ClickLabel(c.lblpurge)
                         End Sub)
+                    Assert.Contains("Delete User-Datasource " & dsn & "?", messages)
+                    Assert.False(aqtdbinterface.ODBC.DataSourceInIni(dsn, False))
                     Assert.Contains("Purged 1 entries", messages)
                     Assert.DoesNotContain(recentdbs.Cast(Of DB_list_type), Function(r) r.dbs = dsn)
                 End Sub)
         Finally
-            aqtdbinterface.ODBC.SQLConfigDataSource(IntPtr.Zero, aqtdbinterface.ODBC.ODBC_REMOVE_SYS_DSN, "MariaDB Unicode", "DSN=" & dsn)
+            aqtdbinterface.ODBC.SQLConfigDataSource(IntPtr.Zero, aqtdbinterface.ODBC.ODBC_REMOVE_DSN, "MariaDB Unicode", "DSN=" & dsn)
         End Try
     End Sub
 

@@ -226,6 +226,8 @@ namespace aqtdbinterface
         private static extern bool SQLRemoveDSNFromIniW(string lpszDSN);
         [DllImport(InstLib, EntryPoint = "SQLWritePrivateProfileStringW", CharSet = CharSet.Unicode)]
         private static extern bool SQLWritePrivateProfileStringW(string lpszSection, string lpszEntry, string lpszString, string lpszFilename);
+        [DllImport(InstLib, EntryPoint = "SQLGetPrivateProfileStringW", CharSet = CharSet.Unicode)]
+        private static extern int SQLGetPrivateProfileStringW(string lpszSection, string lpszEntry, string lpszDefault, [Out] char[] lpszRetBuffer, int cbRetBuffer, string lpszFilename);
         [DllImport(InstLib, EntryPoint = "SQLGetInstalledDriversW", CharSet = CharSet.Unicode)]
         private static extern bool SQLGetInstalledDriversW([Out] char[] lpszBuf, ushort cbBufMax, out ushort pcbBufOut);
         [DllImport(InstLib)]
@@ -401,14 +403,17 @@ namespace aqtdbinterface
         /// named as in odbcinst.ini. attributes: "key=value" pairs separated by NULs (or ";"). Returns 1
         /// when done, 0 when not (the reason in SQLInstallerError). The driver's setup library does the
         /// work where it has one; for a driver without one (most under unixODBC) the pairs are written
-        /// to odbc.ini directly. There is no window for a setup dialog under Mono.
+        /// to odbc.ini directly. A removal is always done here, and fails when the user's odbc.ini (or
+        /// the system's, for ODBC_REMOVE_SYS_DSN) does not hold the DSN. There is no window for a setup
+        /// dialog under Mono.
         /// </summary>
         public static int SQLConfigDataSource(IntPtr hwndParent, int request, string driver, string attributes)
         {
             string a = attributes ?? "";
             if (a.IndexOf('\0') < 0) a = a.Replace(';', '\0');
             a = a.TrimEnd('\0') + "\0\0";
-            if (SQLConfigDataSourceW(IntPtr.Zero, (ushort)request, driver, a)) return 1;
+            bool remove = request == ODBC_REMOVE_DSN || request == ODBC_REMOVE_SYS_DSN;
+            if (!remove && SQLConfigDataSourceW(IntPtr.Zero, (ushort)request, driver, a)) return 1;
             return WriteDataSource(request, driver, a) ? 1 : 0;
         }
 
@@ -429,6 +434,8 @@ namespace aqtdbinterface
             if (!DriverInstalled(driver)) return PostError(6, "The driver '" + driver + "' is not installed"); // ODBC_ERROR_COMPONENT_NOT_FOUND
             bool system = request >= ODBC_ADD_SYS_DSN;
             int action = system ? request - 3 : request;
+            if (action == ODBC_REMOVE_DSN && !DataSourceInIni(dsn, system))
+                return PostError(9, "The DSN '" + dsn + "' is not in the " + (system ? "system" : "user") + " odbc.ini"); // ODBC_ERROR_INVALID_DSN
             SQLSetConfigMode((ushort)(system ? 2 : 1)); // ODBC_SYSTEM_DSN : ODBC_USER_DSN
             try
             {
@@ -437,6 +444,21 @@ namespace aqtdbinterface
                 foreach (string[] kv in pairs)
                     if (!SQLWritePrivateProfileStringW(dsn, kv[0], kv[1], "ODBC.INI")) return false;
                 return true;
+            }
+            finally
+            {
+                SQLSetConfigMode(0); // ODBC_BOTH_DSN
+            }
+        }
+
+        /// <summary>Whether the system odbc.ini (system true) or the user's holds the DSN.</summary>
+        public static bool DataSourceInIni(string dsn, bool system)
+        {
+            SQLSetConfigMode((ushort)(system ? 2 : 1)); // ODBC_SYSTEM_DSN : ODBC_USER_DSN
+            try
+            {
+                var buf = new char[1024];
+                return SQLGetPrivateProfileStringW(dsn, null, "", buf, buf.Length, "ODBC.INI") > 0;
             }
             finally
             {

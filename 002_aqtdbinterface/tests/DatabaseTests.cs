@@ -265,10 +265,13 @@ namespace aqtdbinterface.tests
                 Assert.Equal(1, ODBC.SQLConfigDataSource(IntPtr.Zero, ODBC.ODBC_REMOVE_DSN, driver, "DSN=" + dsn));
             }
             Assert.DoesNotContain(dsn, Env.GetDataSources().Cast<aqtdb_DataSource>().Select(d => d.DataSourceName));
-
-            Assert.Equal(0, ODBC.SQLConfigDataSource(0, ODBC.ODBC_ADD_DSN, "No Such Driver", "DSN=" + dsn));
             int code = 0, length = 0;
             string message = "";
+            Assert.Equal(0, ODBC.SQLConfigDataSource(IntPtr.Zero, ODBC.ODBC_REMOVE_DSN, driver, "DSN=" + dsn)); // no longer there
+            Assert.Equal(0, ODBC.SQLInstallerError(1, ref code, ref message, 255, ref length));
+            Assert.Contains("is not in the user odbc.ini", message);
+
+            Assert.Equal(0, ODBC.SQLConfigDataSource(0, ODBC.ODBC_ADD_DSN, "No Such Driver", "DSN=" + dsn));
             Assert.Equal(0, ODBC.SQLInstallerError(1, ref code, ref message, 255, ref length));
             Assert.Contains("No Such Driver", message);
         }
