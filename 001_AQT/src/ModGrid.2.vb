@@ -435,6 +435,10 @@ Partial Module ModGrid
     ''' <summary>Prints the grid through the print dialog.</summary>
     Public Sub Grid_Print(ByVal xg As GridControl)
         If xg Is Nothing Then Exit Sub
+        If regtype <> "R" And regtype <> "X" Then
+            MsgBox(unreg2)
+            Exit Sub
+        End If
         Dim f As New dbaxgprint
         f.xg = xg
         f.ShowDialog()

@@ -205,6 +205,7 @@ Partial Friend Class dbadata
 		Panel1.BackColor = System.Drawing.Color.FromArgb(244, 244, 244)
 		
 		init_ts(ts)
+		If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler ts.OverflowButton.DropDown.ItemClicked, AddressOf ts_OverflowItemClicked
         default_toollist = "security,,print,export:d:0,copy,find,findnext:d:0,unfind:d:0,edit,link,,rownum,groupbar,varwidth,colsplit:d:0,,totals,,collapse,collapseA:d:0,expand,expandA:d:0,subtotals,,formgrid:r,layout,,rowdisp,rowupd,rowdel,rowdup,rownew,,refresh,search,sqla,query,chart,pivot,more:r,closequery,pause,abort,,help"
 		toolbar_id = "data9"
 		show_toolbar()

@@ -231,6 +231,8 @@ err_renamed:
         Dim tabname As String = ""
 
         Dim f_l As Short
+        ' Edit mode starts from the first cell when none is current, as refresh_data does.
+        If xgData.CurrentCell Is Nothing And xgData.DataRows.Count > 0 Then xgData.CurrentCell = xgData.DataRows(0).Cells(0)
         ' With no current cell only the row selector and the flag are toggled, with no key
         ' lookup or pending-change checks.
         If xgData.CurrentCell Is Nothing Then

@@ -368,6 +368,12 @@ loc_err:
         Catch ex As Exception
         End Try
     End Sub
+    ' Mono raises a click on an item in the toolbar's overflow list on that list only: the list is closed and the
+    ' click run as on the toolbar.
+    Private Sub ts_OverflowItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+        ts.OverflowButton.HideDropDown()
+        ts_ItemClicked(sender, e)
+    End Sub
     Private Sub ts_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ts.ItemClicked
         Dim sb As System.Windows.Forms.ToolStripSplitButton
         ' Items are matched by Name, so toolbar item names must match these cases exactly.

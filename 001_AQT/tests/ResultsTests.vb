@@ -242,45 +242,102 @@ Public Class ResultsTests
         End Try
     End Sub
 
-    ' File > Print Data: the print window names the default printer (CUPS's PDF queue, as .ci/run adds it), and its Print
-    ' Preview shows the grid's pages with no message.
+    ' File > Generate Report and File > Print Data are refused in the evaluation; no print window opens.
     <Fact>
-    Public Sub PrintWindowNamesThePrinterAndPreviews()
+    Public Sub ReportAndPrintAreRefusedInTheEvaluation()
         Dim db As AQTDatabase = SqlTests.Connect()
-        Dim d As dbadata = Run(db, "select 1 as x, 'abc' as y")
-        Dim printer As String = "", previewed As Boolean = False
+        Dim d As dbadata = Run(db, "select 1 as x")
         Try
-            Dim msgs = Modal(Of dbaxgprint)(Sub() d.menprint.PerformClick(),
-                                            Sub(w)
-                                                printer = w.txtprinter.Text
-                                                Dim closer As New Timer With {.Interval = 1000}
-                                                AddHandler closer.Tick, Sub()
-                                                                            Dim pv = Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault(Function(x) x.Visible)
-                                                                            If pv Is Nothing Then Return
-                                                                            closer.Stop()
-                                                                            previewed = True
-                                                                            pv.Close()
-                                                                        End Sub
-                                                closer.Start()
-                                                w.btnprev.PerformClick()
-                                                w.btnclose.PerformClick()
-                                            End Sub)
-            Assert.Equal("PDF", printer)
-            Assert.True(previewed)
-            Assert.Empty(msgs)
+            Assert.Equal({unreg2}, StartTests.Answering(Sub() d.menreport.PerformClick(), Function(giveup) True))
+            Assert.Equal({unreg2}, StartTests.Answering(Sub() d.menprint.PerformClick(), Function(giveup) True))
+            Assert.Empty(Application.OpenForms.OfType(Of dbaxgprint))
         Finally
             d.Close()
         End Try
     End Sub
 
-    ' File > Generate Report is refused in the evaluation.
+    ' Table > Display Table, then Edit Data > Edit Mode with no cell clicked: the table's key is found, and Edit Data >
+    ' Delete Row deletes the current row by its key.
     <Fact>
-    Public Sub ReportIsRefusedInTheEvaluation()
-        Dim db As AQTDatabase = SqlTests.Connect()
-        Dim d As dbadata = Run(db, "select 1 as x")
+    Public Sub EditModeFromDisplayTableDeletesARowByItsKey()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
+        Dim d As dbadata = Nothing
         Try
-            Assert.Equal({unreg2}, StartTests.Answering(Sub() d.menreport.PerformClick(), Function(giveup) True))
+            StartTests.Answering(Sub() tb.mendisp.PerformClick(), Function(giveup) True)
+            d = Application.OpenForms.OfType(Of dbadata).Last()
+            Assert.Empty(StartTests.Answering(Sub() d.menemode.PerformClick(), Function(giveup) True))
+            Dim xg As Xceed.Grid.GridControl = d.GetXG()
+            xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "4")
+            Dim msgs = StartTests.Answering(Sub() d.menerdel.PerformClick(), Function(giveup) True) ' the delete asked for is run
+            Assert.Contains(msgs, Function(m) m.Contains("DELETE FROM aqttest." & t & " WHERE id = 4"))
+            Assert.Equal("0", db.dbobj.GetDataOneVal("select count(*) from " & t & " where id = 4", ""))
+            Assert.Equal("4", db.dbobj.GetDataOneVal("select count(*) from " & t, ""))
         Finally
+            If d IsNot Nothing Then d.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' Table > Summarize Table: region to summarize by, and sum picked in the Function list of amount's row (the cell
+    ' then goes back to its column's editor and the grid has the focus again); Add and Run show each region's sum.
+    <Fact>
+    Public Sub SummarizeTableSumsAColumnPickedInTheFunctionList()
+        Dim db As AQTDatabase = RulesTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
+        Dim f As dbasumm = Nothing
+        Try
+            tb.mensumm.PerformClick()
+            f = Forms.dbasumm
+            Dim by As Xceed.Grid.GridControl = CType(f.Controls.Find("xgsumm", True)(0), Xceed.Grid.GridControl)
+            by.CurrentRow = by.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "region")
+            f.btnadd1.PerformClick()
+            Dim stats As Xceed.Grid.GridControl = CType(f.Controls.Find("xgstat", True)(0), Xceed.Grid.GridControl)
+            stats.CurrentRow = stats.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "amount")
+            Dim cell As Xceed.Grid.Cell = CType(stats.CurrentRow, Xceed.Grid.DataRow).Cells("Function")
+            cell.EnterEdit()
+            CType(cell.CellEditorControl, Xceed.Editors.WinComboBox).SelectedItem = "sum(:)"
+            cell.LeaveEdit(True)
+            stats.Focus()
+            f.btnadd2.PerformClick()
+            f.btnrun.PerformClick()
+            f.Close()
+            Dim data As dbadata = Application.OpenForms.OfType(Of dbadata).Last()
+            Assert.Equal("east,30;north,1;west,12", String.Join(";", Rows(data.GetXG()).Split(";"c).OrderBy(Function(r) r)))
+            data.Close()
+        Finally
+            If f IsNot Nothing Then f.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' Chart, put in the toolbar's overflow list when the window is 1280 pixels wide, opens a chart of the rows when it
+    ' is clicked there.
+    <Fact>
+    Public Sub ChartClickedInTheToolbarOverflowListOpensAChart()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim d As dbadata = Run(db, "select 1 as id, 5 as amount")
+        Try
+            d.WindowState = FormWindowState.Normal
+            d.Width = 1280
+            Dim chart As ToolStripItem = d.ts.Items("chart")
+            Assert.True(chart.IsOnOverflow)
+            d.ts.OverflowButton.ShowDropDown()
+            Dim list As ToolStripDropDown = d.ts.OverflowButton.DropDown
+            Dim at As New Drawing.Point(chart.Bounds.X + 3, chart.Bounds.Y + 3)
+            StartTests.Answering(Sub()
+                                     For Each m As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"} ' the mouse moved onto the item and clicked
+                                         GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New MouseEventArgs(If(m = "OnMouseMove", MouseButtons.None, MouseButtons.Left), 1, at.X, at.Y, 0)})
+                                     Next
+                                 End Sub, Function(giveup) True)
+            Assert.False(list.Visible)
+            Assert.Contains(Application.OpenForms.OfType(Of dbachart), Function(c) c.Visible)
+        Finally
+            For Each c In Application.OpenForms.OfType(Of dbachart).ToList()
+                c.Close()
+            Next
             d.Close()
         End Try
     End Sub

@@ -46,8 +46,10 @@ namespace Xceed.Grid
         public System.Drawing.ContentAlignment BackgroundImageAlignment { get; set; } = System.Drawing.ContentAlignment.MiddleLeft;
         public void ResetErrorDescription() => ErrorDescription = "";
 
-        public CellEditorManager CellEditorManager { get => editor ?? column?.OwnEditor; set => editor = value; }
+        // Without one of its own, a cell has its column's editor (a text editor unless the program gives another).
+        public CellEditorManager CellEditorManager { get => editor ?? column?.CellEditorManager; set => editor = value; }
         internal CellEditorManager OwnEditor => editor;
+        internal CellEditorManager EditorInUse => editor ?? column?.OwnEditor;   // the grid edits in place without one
         public void ResetCellEditorManager() => editor = null;
         public CellViewerManager CellViewerManager { get => viewer ?? column?.CellViewerManager; set => viewer = value; }
 

@@ -329,7 +329,7 @@ namespace Xceed.Grid
                 if (syncing || e.RowIndex >= shown.Count) { e.Cancel = true; return; }
                 var cell = (shown[e.RowIndex] as CellRow)?.Cells[ModelColumn(e.ColumnIndex)];
                 if (cell == null || cell.ReadOnly) { e.Cancel = true; return; }
-                if (cell.CellEditorManager != null && cell.CellEditorManager.TemplateControl != null)
+                if (cell.EditorInUse?.TemplateControl != null)
                 {
                     e.Cancel = true;
                     BeginInvoke((MethodInvoker)(() => BeginCellEdit(cell)));
@@ -437,7 +437,7 @@ namespace Xceed.Grid
             {
                 currentRow?.Raise("KeyDown", currentRow, e);
                 if (!e.Handled) OnKeyDown(e);
-                if (!e.Handled && e.KeyCode == Keys.F2 && CurrentCell != null && CurrentCell.CellEditorManager?.TemplateControl != null) { BeginCellEdit(CurrentCell); e.Handled = true; }
+                if (!e.Handled && e.KeyCode == Keys.F2 && CurrentCell != null && CurrentCell.EditorInUse?.TemplateControl != null) { BeginCellEdit(CurrentCell); e.Handled = true; }
             };
             view.Leave += (s, e) => { if (EditorControl == null && currentRow is InsertionRow ir) ir.EndEdit(); };
             view.KeyUp += (s, e) => OnKeyUp(e);
@@ -564,7 +564,7 @@ namespace Xceed.Grid
             if (cell == null || cell.ReadOnly || EditedCell == cell) return;
             if (EditedCell != null) EndCellEdit(EditedCell, true);
             if (CurrentCell != cell) SetCurrent(cell.ParentRow, cell.ParentColumn);
-            var mgr = cell.CellEditorManager;
+            var mgr = cell.EditorInUse;
             if (dirty) SyncNow();
             int r = shown.IndexOf(cell.ParentRow), c = ViewIndex(cell.ParentColumn);
             if (mgr == null || mgr.TemplateControl == null)
