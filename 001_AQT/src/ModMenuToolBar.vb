@@ -152,6 +152,7 @@ Module ModMenuToolBar
                                               ByVal tooltip As String, ByVal name As String) As ToolStripMenuItem
         Dim mi As New ToolStripMenuItem(text)
         mi.Name = name
+        If name <> "" Then mi.Tag = name
         mi.ToolTipText = tooltip
         menu_set_image(mi, imagekey)
         cm.Items.Add(mi)

@@ -1185,7 +1185,7 @@ L0:
             If CurrentNode IsNot Nothing Then
                 Dim PreviousNode As TreeNode = CurrentNode.PrevNode
                 If PreviousNode Is Nothing = False Then
-                    Me.tv.Nodes.Remove(CurrentNode)
+                    CurrentNode.Remove()
                     If PreviousNode.Parent IsNot Nothing Then
                         ' After CurrentNode is removed, PreviousNode keeps its index, so inserting
                         ' at that index places CurrentNode just before it.
@@ -1218,7 +1218,7 @@ L0:
                 If NextNode IsNot Nothing Then
                     ' Moving down is done by lifting the next sibling out and inserting it at the
                     ' current index, which puts it before the current node.
-                    Me.tv.Nodes.Remove(NextNode)
+                    NextNode.Remove()
                     If CurrentNode.Parent IsNot Nothing Then
                         CurrentNode.Parent.Nodes.Insert(CurrentNode.Index, NextNode)
                     Else

@@ -131,7 +131,7 @@ Partial Friend Class dbamdi
                 Dim f As Form = CType(tsb.Tag, buttontag).f
                 ' Marks this button as checked and brings its form to the front.
                 set_button_checked_ts(f)
-                f.Focus()
+                f.Activate()
             End If
         End If
         Exit Sub
