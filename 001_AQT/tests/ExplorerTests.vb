@@ -59,6 +59,25 @@ Public Class ExplorerTests
         Next
     End Sub
 
+    ' The explorer's button at the foot of the main window brings the explorer to the front over the results window
+    ' that its right-click Display opened.
+    <Fact>
+    Public Sub WindowButtonBringsItsWindowToTheFront()
+        Dim t As String = MakeTable(RulesTests.Connect(), "1, 'a'")
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
+        Dim mdi As dbamdi = Global.AQT.My.MyProject.Forms.dbamdi
+        Try
+            ObjectTests.ClickItem(tb.menObjList.Items("table"))
+            Dim data As Form = mdi.ActiveMdiChild
+            Assert.IsType(Of dbadata)(data)
+            ObjectTests.ClickItem(mdi.GetButtonFromForm(tb))
+            Assert.Same(tb, mdi.ActiveMdiChild)
+            data.Close()
+        Finally
+            tb.db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DataCompareFindsRowsOnlyInOneTableAndChangedValues()
         Dim db As AQTDatabase = Connect("AQT_MARIADB")

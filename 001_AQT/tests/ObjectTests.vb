@@ -28,6 +28,12 @@ Public Class ObjectTests
         tb.menfavt.HideDropDown()
     End Sub
 
+    ' A mouse click on an item of a menu or toolbar, which raises its strip's ItemClicked (Mono's PerformClick gives only
+    ' the item's own Click).
+    Friend Shared Sub ClickItem(item As ToolStripItem)
+        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(item.Owner, {New ToolStripItemClickedEventArgs(item)})
+    End Sub
+
     ' A favourites file of the test's own, in place of the connection's while the test runs.
     Private Shared Function FavFile(db As AQTDatabase, ParamArray lines() As String) As String
         Dim f As String = IO.Path.Combine(IO.Path.GetTempPath(), "favd" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".txt")
@@ -123,6 +129,32 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Organize Favorites: Move Up on the last favourite of the database's folder and Move Down on the first, then OK,
+    ' write the favourites in their new order.
+    <Fact>
+    Public Sub OrganizeFavoritesMovesFavouritesUpAndDown()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim a As String = "obj;;db;aqttest.a;T;;a;;aqttest;0;N;N;", b As String = "obj;;db;aqttest.b;T;;b;;aqttest;0;N;N;", c As String = "obj;;db;aqttest.c;T;;c;;aqttest;0;N;N;"
+        Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db, a, b, c)
+        Try
+            InDialog(Sub() FavoritesMenu(tb, tb.menfavp),
+                     Function()
+                         Dim f As dbafavorg = Application.OpenForms.OfType(Of dbafavorg).FirstOrDefault(Function(x) x.Visible)
+                         If f Is Nothing Then Return False
+                         f.tv.SelectedNode = f.tv.Nodes(0).Nodes(2)
+                         f.btnMoveUp.PerformClick()
+                         f.tv.SelectedNode = f.tv.Nodes(0).Nodes(0)
+                         f.btnMoveDown.PerformClick()
+                         f.comok.PerformClick()
+                         Return True
+                     End Function)
+            Assert.Equal({c, a, b}, IO.File.ReadAllLines(file).Where(Function(l) l <> ""))
+        Finally
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
     ' Table > Display Table on a table that two others reference with foreign keys, then Link: the related tables'
     ' button lists both relationships, and the one picked with OK becomes the related table shown.
     <Fact>
@@ -211,6 +243,29 @@ Public Class ObjectTests
         data.Close()
         Return rows
     End Function
+
+    ' Display on the right-click menu of the table clicked in the list shows the table's rows.
+    <Fact>
+    Public Sub RightClickDisplayShowsTheTablesRows()
+        Dim t As String = MakeTable("1, 'a'", "2, 'b'")
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
+        Try
+            ClickItem(tb.menObjList.Items("table"))
+            Assert.Equal({"1,a", "2,b"}, ResultRows())
+        Finally
+            Run("drop table " & t)
+        End Try
+    End Sub
+
+    ' Users, then a MariaDB user of the list: its Privileges detail lists the privileges granted to it.
+    <Fact>
+    Public Sub UserPrivilegesListWhatTheUserWasGranted()
+        Dim tb As dbatab = AdminTests.Explorer()
+        tb.tv.SelectedNode = tb.tv.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Trim = "Users")
+        Dim xg As Xceed.Grid.GridControl = tb.getxgtab()
+        xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = "'aqt'@'localhost'")
+        Assert.Contains("SELECT", tb.getxgdata().DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) Trim(CStr(r.Cells(2).Value))))
+    End Sub
 
     ' Table > Summarize Table: v picked as the column to summarize by and the number of rows as the statistic, Run
     ' shows each value of v with its count.
