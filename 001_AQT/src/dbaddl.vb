@@ -297,7 +297,7 @@ select_file_err:
 
         ' The column order Select, Name, Type, Desc matches the cell indexes 0 to 3 used in
         ' comgen_Click.
-        ModGrid.grid_setcols_xg(xgSel, "Select,Name,Type,Desc", "40,180,80,200", False, "b,s,s,s")
+        ModGrid.grid_setcols_xg(xgSel, "Select,Name,Type,Desc", "40,180,80,200", False, "b,s,s,s", "", "f,t,t,t")
 
         If max_col_desc Then xgSel.Columns.Item("Desc").Visible = True
 
