@@ -1000,7 +1000,7 @@ ErrorHandler:
 								testpos = c
 							End If
 						Case db.dbms_char_left
-							left_bracket = True
+							left_bracket = Not left_bracket Or db.dbms_char_left <> db.dbms_char_right ' a quote that closes itself (`) toggles
 						Case db.dbms_char_right
 							left_bracket = False
 					End Select

@@ -987,11 +987,11 @@ err_handler:
             If TypeOf nd.Tag Is admrelobj Then
                 Dim admr As admrelobj = nd.Tag
                 If admr.num_genned > 0 Then
-                    ' Node text is rebuilt from the title, so counts from an earlier run are
+                    ' Node text is rebuilt from the name setvars gave it, so counts from an earlier run are
                     ' replaced rather than stacked.
-                    nd.Text = admr.relobj.title & " (" & admr.num_genned & ")"
+                    nd.Text = admr.relobj.objname & " (" & admr.num_genned & ")"
                 Else
-                    nd.Text = admr.relobj.title
+                    nd.Text = admr.relobj.objname
                 End If
             End If
         Next

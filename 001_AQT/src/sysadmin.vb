@@ -801,14 +801,17 @@ Module sysadmin
         adm_set_object_parms_obj(adm, v1, v2, IIf(v1 <> "", v1 & "." & v2, v2), v3, v4, "", "", "")
         adm_load_values(db, adm, stat, ca)
         Dim res As New System.Text.StringBuilder
-        Dim delim As String = If(ddlopt Is Nothing, ";", ddlopt.delim)
+        Dim opts As ddl_options = If(ddlopt, New ddl_options)
+        Dim delim As String = opts.delim
         If gen_comments Then res.Append("-- " & cname & " " & adm.fullname & vbCrLf)
         Dim m1, m2 As Boolean
         If gen_main Then
+            ' The object's drop statement comes first, commented out, as the simple DDL generator writes it.
+            If opts.gendropddl And adm.DelSQL <> "" Then res.Append("--" & adm_gen_sql_obj(db, adm_get_sql_obj(dbg, adm.DelSQL, adm), adm, m1, m2) & ";" & vbCrLf)
             For Each s As admsql In adm.sql
                 If s.GenIf <> "" AndAlso Not adm_showif(db, s.GenIf, adm) Then Continue For
                 Dim skel As String = adm_get_sql_obj(dbg, IIf(s.sqlddl <> "", s.sqlddl, s.sql), adm)
-                Dim stmt As String = adm_gen_sql_obj(db, skel, adm, m1, m2)
+                Dim stmt As String = adm_ddl_apply_options(db, opts, adm_gen_sql_obj(db, skel, adm, m1, m2))
                 If Trim(stmt) <> "" Then res.Append(stmt).Append(delim).Append(vbCrLf)
             Next
         End If
@@ -827,8 +830,29 @@ Module sysadmin
                 Next
             Next
         End If
+        If opts.include_commit And level = 0 Then res.Append("commit").Append(delim).Append(vbCrLf)
         If stat IsNot Nothing Then stat.Text = status & adm.fullname
         Return res.ToString
+    End Function
+
+    ''' <summary>
+    ''' A DDL statement as the options ask: a view definition formatted, the column types of the mapping
+    ''' ("source->target,...", as the load's mapping) replaced where they stand whole, lines broken to less
+    ''' than 72 bytes.
+    ''' </summary>
+    Private Function adm_ddl_apply_options(ByVal db As AQTDatabase, ByVal ddlopt As ddl_options, ByVal stmt As String) As String
+        If ddlopt.format_view_defn AndAlso LCase(LTrim(stmt)) Like "create*view *" Then stmt = format_sql_view(db, stmt)
+        Dim src As String = "", target As String = ""
+        For Each pair As String In splitup_line_coll(ddlopt.typemapping, ",", True, False, True)
+            split_two(pair, "->", src, target, True)
+            If src <> "" Then stmt = System.Text.RegularExpressions.Regex.Replace(stmt, "(?<![\w(])" & System.Text.RegularExpressions.Regex.Escape(src) & "(?![\w(])", Replace(target, "$", "$$"), System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        Next
+        If Not ddlopt.gen72 Then Return stmt
+        Dim lines() As String = Split(stmt, vbCrLf)
+        For i As Integer = 0 To UBound(lines)
+            lines(i) = Replace(wrapline(db, lines(i), 71), vbLf, vbCrLf)
+        Next
+        Return Join(lines, vbCrLf)
     End Function
 
     ''' <summary>

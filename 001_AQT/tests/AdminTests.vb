@@ -90,20 +90,77 @@ Public Class AdminTests
         End Try
     End Sub
 
-    ' Tools > Simple DDL Generator: the table current in the explorer's list comes ticked, and Generate shows its
-    ' create table statement.
+    ' Administer > Generate DDL from the explorer's menu with the window's options, on a table (the profile's action 5):
+    ' a commented-out drop before it, its types mapped and a commit after it, and its related object's node named with
+    ' its count; on a view (action 11): its definition formatted, every line shorter than 72 bytes.
+    <Fact>
+    Public Sub AdminDdlOptionsShapeTheDdlOfATableAndAView()
+        StartTests.Init()
+        Connect()
+        Dim hide As Boolean = opt.adm_hide_adm.value
+        Dim n As Integer = Databases.Databases.Count
+        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
+        Dim db As AQTDatabase = Databases.Databases(n + 1)
+        Dim t As String = ExplorerTests.MakeTable(db)
+        Assert.Equal("", db.dbobj.Execute("create view " & t & "v as select id, v as a_column_name_long_enough_to_wrap from " & t & " where id > 0"))
+        opt.adm_hide_adm.value = False ' Options: Hide the Admin Component unticked
+        Dim tb As dbatab = Nothing
+        Try
+            tb = Explorer(db, t:=t)
+            Dim f As admddl = GenerateDdlWindow(tb)
+            f.chkdrop.Checked = True : f.chkcommit.Checked = True
+            f.txtmapping.Text = "varchar(10)->varchar(20)"
+            Dim ddl As String = ShownText(Sub() f.comgen.PerformClick())
+            Assert.Contains("--drop table aqttest." & t & ";" & vbCrLf & "create table aqttest." & t & " (" & vbCrLf & "  `id` int(11) not null," & vbCrLf & "  `v` varchar(20) default NULL,", ddl)
+            Assert.EndsWith(")" & ";" & vbCrLf & "commit;", ddl.TrimEnd())
+            Assert.Equal("tabledef (1)", f.tv.Nodes(0).Nodes(0).Text)
+            f.Close()
+            tb = Explorer(db, t:=t & "v", folder:="Views")
+            f = GenerateDdlWindow(tb)
+            f.chkdrop.Checked = False : f.chkcommit.Checked = False : f.chkformatview.Checked = True : f.chk72.Checked = True
+            CType(f.Controls.Find("xg", True)(0), Xceed.Grid.GridControl).DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(1).Value) = t & "v").Cells(0).Value = True
+            ddl = ShownText(Sub() f.comgen.PerformClick())
+            f.Close()
+            Assert.Matches("(?im)^create view aqttest\." & t & "v as *\r\nselect +`aqttest`\.`" & t & "`\.`id` AS `id`,\r\n", ddl)
+            Assert.Matches("(?im)^from +`aqttest`\.`" & t & "`", ddl)
+            Assert.All(Split(ddl, vbCrLf), Sub(l) Assert.True(Len(l) < 72, l))
+        Finally
+            ddlopt = Nothing
+            db.dbobj.Execute("drop view " & t & "v")
+            db.dbobj.Execute("drop table " & t)
+            If tb IsNot Nothing Then tb.Close() ' which ends the connection
+            opt.adm_hide_adm.value = hide
+        End Try
+    End Sub
+
+    ' Administer > Generate DDL on the explorer's current object, as its menu opens the window.
+    Private Shared Function GenerateDdlWindow(tb As dbatab) As admddl
+        Dim item As ToolStripItem = tb.menadmn.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Generate DDL")
+        tb.menadmn.ShowDropDown()
+        Assert.Empty(StartTests.Answering(Sub() item.PerformClick(), Function(giveup) True))
+        Return Application.OpenForms.OfType(Of admddl).Last()
+    End Function
+
+    ' Tools > Simple DDL Generator: the table current in the explorer's list comes ticked, a second one is ticked in
+    ' the Select column (the only column open to edits), and Generate shows the create table statement of both.
     <Fact>
     Public Sub SimpleDdlGeneratesTheTableCurrentInTheExplorer()
         Dim db As AQTDatabase = Connect()
         Dim t As String = ExplorerTests.MakeTable(db)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & "b (k int)"))
         Try
             Dim tb As dbatab = Explorer(db, t:=t)
             tb.menddl.PerformClick()
             Dim f As dbaddl = Forms.dbaddl
+            Dim second As Xceed.Grid.DataRow = CType(f.Controls.Find("xgSel", True)(0), Xceed.Grid.GridControl).DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(1).Value) = t & "b")
+            Assert.Equal({False, True}, {second.Cells(0).ReadOnly, second.Cells(1).ReadOnly})
+            second.Cells(0).Value = True
             Dim ddl As String = ShownText(Sub() f.comgen.PerformClick())
             Assert.Matches("Create Table aqttest." & t & "\(\r\nid +int +NOT NULL,\r\nv +VARCHAR\(10\) +Default NULL\)\r\n;", ddl)
+            Assert.Contains("Create Table aqttest." & t & "b(", ddl)
             f.Close()
         Finally
+            db.dbobj.Execute("drop table " & t & "b")
             db.dbobj.Execute("drop table " & t)
         End Try
     End Sub
