@@ -10,6 +10,7 @@ Friend Class dbabase64
 	''' txtenc(1).
 	''' </summary>
 	Private Sub comencode_Click(ByVal index As Short)
+		On Error GoTo err_comencode_Click
 		Select Case index
 			Case 0 'convert text to base64 encoded
                 With txtenc(1)
@@ -28,6 +29,10 @@ Friend Class dbabase64
             Case 5 'convert Hex to text
                 txtenc(0).Text = ModString.HexToStr(txtenc(1).Text)
         End Select
+		Exit Sub
+
+err_comencode_Click: 
+		err_msg_simple("comencode_Click", Err.Description, "")
 	End Sub
 	
 	Private Sub comfileenc_Click(ByVal index As Short)

@@ -114,4 +114,24 @@ Public Class RulesTests
         Assert.Equal("""a b""", format_col_name(Nothing, "a b"))
     End Sub
 
+    ' Tools > Base64 / EBCDIC / Hex Encoding Tool: Base64-Ascii of text that is not Base64 is reported as an error and
+    ' the tool stays open (the exception ended the program).
+    <Fact>
+    Public Sub Base64ToAsciiOfTextThatIsNotBase64IsReported()
+        StartTests.Init()
+        Dim batch As Boolean = batchmode
+        batchmode = False ' errors shown in a box, as a user sees them
+        Dim f As dbabase64 = Global.AQT.My.MyProject.Forms.dbabase64
+        Try
+            f.Show()
+            f._txtenc_1.Text = "abc$%not-base64"
+            Dim messages = StartTests.Answering(Sub() f._comencode_1.PerformClick(), Function(giveup) True)
+            Assert.StartsWith("Processing error at comencode_Click", Assert.Single(messages))
+            Assert.True(f.Visible)
+        Finally
+            f.Close()
+            batchmode = batch
+        End Try
+    End Sub
+
 End Class
