@@ -979,7 +979,7 @@ Module sysadmin
             ddlopt.donefilewrite = False
             Dim n As Integer = 0
             abortddl = False
-            For Each t As String In GetTableCollection2(db, ddlopt.schema, False, False)
+            For Each t As String In GetTableCollection2(db, ddlopt.schema, False, LCase(ddlopt.objname) = "table")
                 If abortddl Then Exit For
                 If Not matches_filter(ddlopt.filter, t) Then Continue For
                 Dim ddl As String = adm_unreplace_ctl_chars(adm_gen_ddl_obj(db, db.db_group, adm.title, actno, adm, "dbs", ddlopt, ddlopt.gen_comments, adm.Auth_Gen_DDL, ddlopt.schema, t, "", "", stat, ca, True, 0, "", db))

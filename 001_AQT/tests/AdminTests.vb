@@ -165,13 +165,14 @@ Public Class AdminTests
         End Try
     End Sub
 
-    ' The batch command "--aqt genddl": the DDL of the tables of a schema that the filter lets through, written to
-    ' the file named; an unknown option is refused.
+    ' The batch command "--aqt genddl": the DDL of the tables of a schema that the filter lets through (not of a view
+    ' it lets through), written to the file named; an unknown option is refused.
     <Fact>
     Public Sub BatchGenddlWritesTheDdlOfTheFilteredTablesToAFile()
         Dim db As AQTDatabase = Connect()
         Dim t As String = ExplorerTests.MakeTable(db)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        Assert.Equal("", db.dbobj.Execute("create view " & t & "v as select id from " & t))
         GetTableCollection(db, "aqttest", True) ' the schema's tables as a batch run reads them at its start, not as an explorer listed them before
         Try
             Dim res As String = ""
@@ -182,13 +183,14 @@ Public Class AdminTests
             Assert.Equal("***ERROR: Unknown DDL option tables", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",tables=" & t, db, Nothing, res))
         Finally
             IO.File.Delete(file)
+            db.dbobj.Execute("drop view " & t & "v")
             db.dbobj.Execute("drop table " & t)
         End Try
     End Sub
 
-    ' Administer > Administer Authorities on a PostgreSQL table (the profile's action 4, mode auth): a row added for
-    ' the user postgres with Select ticked, Preview shows the grant (Run stays off in the evaluation); once it has run,
-    ' Refresh shows the user's Select, and Select unticked, Preview shows the revoke.
+    ' Administer > Administer Authorities on a PostgreSQL table (the profile's action 4, mode auth): Add to grid > Users
+    ' adds a row for each user; the user postgres's row with Select ticked, Preview shows the grant (Run stays off in the
+    ' evaluation); once it has run, Refresh shows the user's Select, and Select unticked, Preview shows the revoke.
     <Fact>
     Public Sub AuthoritiesWindowGrantsAndRevokesATablePrivilegeOfAUser()
         Dim db As AQTDatabase = Connect()
@@ -206,10 +208,10 @@ Public Class AdminTests
             sysadmin.admin_show_object(pg.db_group, pg, parms, 4, "auth", "T")
             f = Application.OpenForms.OfType(Of admauth).Last()
             Assert.False(f.comrun.Enabled)
-            Dim r As Xceed.Grid.DataRow = f.xg.DataRows.AddNew()
-            r.Cells(0).Value = "postgres"
+            Assert.Empty(StartTests.Answering(Sub() f._comshow_0.PerformClick(), Function(giveup) True))
+            Dim r As Xceed.Grid.DataRow = f.xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(x) CStr(x.Cells(0).Value) = "postgres")
+            Assert.Contains("aqt", f.xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(x) CStr(x.Cells(0).Value)))
             r.Cells(1).Value = True
-            r.EndEdit()
             Dim sql As String = ShownText(Sub() f.comprev.PerformClick())
             Assert.Equal("grant SELECT on public." & t & " to postgres;", sql.Trim())
             Assert.Equal("", pg.dbobj.Execute(sql.TrimEnd(";"c, vbCr, vbLf)))
