@@ -709,12 +709,16 @@ Module sysadmin
         adm_fill_rows(db, xg, adm, sqlstring, stat, ca, filter, Nothing, True)
     End Sub
 
-    ''' <summary>Adds a row for each user or group the query lists, its name in the first column.</summary>
+    ''' <summary>
+    ''' Adds a row for each user or group the query lists that the grid does not show yet, its name in the first
+    ''' column; the rows there (the authorities read) stay. With replace the grid is emptied first.
+    ''' </summary>
     Public Sub adm_populate_users_xg(ByVal db As AQTDatabase, ByVal xg As Xceed.Grid.GridControl, ByVal sql As String, ByVal adm As admobj,
-                                     ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal append As Boolean)
-        If Not append Then xg.DataRows.Clear()
+                                     ByVal stat As ToolStripStatusLabel, ByVal ca As Button, ByVal replace As Boolean)
+        If replace Then xg.DataRows.Clear()
         Dim procok As Boolean
         For Each u As String In get_data_into_collection(db, sql, 0, stat, ca, procok)
+            If xg.DataRows.Cast(Of Xceed.Grid.DataRow).Any(Function(r) CStr(r.Cells(0).Value) = u) Then Continue For
             Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew()
             dr.Cells(0).Value = u
             dr.EndEdit()

@@ -189,7 +189,7 @@ Public Class AdminTests
     End Sub
 
     ' Administer > Administer Authorities on a PostgreSQL table (the profile's action 4, mode auth): Add to grid > Users
-    ' adds a row for each user; the user postgres's row with Select ticked, Preview shows the grant (Run stays off in the
+    ' adds a row for each user not listed yet; the user postgres's row with Select ticked, Preview shows the grant (Run stays off in the
     ' evaluation); once it has run, Refresh shows the user's Select, and Select unticked, Preview shows the revoke.
     <Fact>
     Public Sub AuthoritiesWindowGrantsAndRevokesATablePrivilegeOfAUser()
@@ -210,7 +210,7 @@ Public Class AdminTests
             Assert.False(f.comrun.Enabled)
             Assert.Empty(StartTests.Answering(Sub() f._comshow_0.PerformClick(), Function(giveup) True))
             Dim r As Xceed.Grid.DataRow = f.xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(x) CStr(x.Cells(0).Value) = "postgres")
-            Assert.Contains("aqt", f.xg.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(x) CStr(x.Cells(0).Value)))
+            Assert.Equal(1, f.xg.DataRows.Cast(Of Xceed.Grid.DataRow).Count(Function(x) CStr(x.Cells(0).Value) = "aqt" AndAlso CBool(x.Cells(1).Value))) ' the owner's row read, kept once
             r.Cells(1).Value = True
             Dim sql As String = ShownText(Sub() f.comprev.PerformClick())
             Assert.Equal("grant SELECT on public." & t & " to postgres;", sql.Trim())
