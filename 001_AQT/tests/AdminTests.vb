@@ -90,31 +90,89 @@ Public Class AdminTests
         End Try
     End Sub
 
-    ' Tools > Simple DDL Generator: the table current in the explorer's list comes ticked, and Generate shows its
-    ' create table statement.
+    ' Administer > Generate DDL from the explorer's menu with the window's options, on a table (the profile's action 5):
+    ' a commented-out drop before it, its types mapped and a commit after it, and its related object's node named with
+    ' its count; on a view (action 11): its definition formatted, every line shorter than 72 bytes.
+    <Fact>
+    Public Sub AdminDdlOptionsShapeTheDdlOfATableAndAView()
+        StartTests.Init()
+        Connect()
+        Dim hide As Boolean = opt.adm_hide_adm.value
+        Dim n As Integer = Databases.Databases.Count
+        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
+        Dim db As AQTDatabase = Databases.Databases(n + 1)
+        Dim t As String = ExplorerTests.MakeTable(db)
+        Assert.Equal("", db.dbobj.Execute("create view " & t & "v as select id, v as a_column_name_long_enough_to_wrap from " & t & " where id > 0"))
+        opt.adm_hide_adm.value = False ' Options: Hide the Admin Component unticked
+        Dim tb As dbatab = Nothing
+        Try
+            tb = Explorer(db, t:=t)
+            Dim f As admddl = GenerateDdlWindow(tb)
+            f.chkdrop.Checked = True : f.chkcommit.Checked = True
+            f.txtmapping.Text = "varchar(10)->varchar(20)"
+            Dim ddl As String = ShownText(Sub() f.comgen.PerformClick())
+            Assert.Contains("--drop table aqttest." & t & ";" & vbCrLf & "create table aqttest." & t & " (" & vbCrLf & "  `id` int(11) not null," & vbCrLf & "  `v` varchar(20) default NULL,", ddl)
+            Assert.EndsWith(")" & ";" & vbCrLf & "commit;", ddl.TrimEnd())
+            Assert.Equal("tabledef (1)", f.tv.Nodes(0).Nodes(0).Text)
+            f.Close()
+            tb = Explorer(db, t:=t & "v", folder:="Views")
+            f = GenerateDdlWindow(tb)
+            f.chkdrop.Checked = False : f.chkcommit.Checked = False : f.chkformatview.Checked = True : f.chk72.Checked = True
+            CType(f.Controls.Find("xg", True)(0), Xceed.Grid.GridControl).DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(1).Value) = t & "v").Cells(0).Value = True
+            ddl = ShownText(Sub() f.comgen.PerformClick())
+            f.Close()
+            Assert.Matches("(?im)^create view aqttest\." & t & "v as *\r\nselect +`aqttest`\.`" & t & "`\.`id` AS `id`,\r\n", ddl)
+            Assert.Matches("(?im)^from +`aqttest`\.`" & t & "`", ddl)
+            Assert.All(Split(ddl, vbCrLf), Sub(l) Assert.True(Len(l) < 72, l))
+        Finally
+            ddlopt = Nothing
+            db.dbobj.Execute("drop view " & t & "v")
+            db.dbobj.Execute("drop table " & t)
+            If tb IsNot Nothing Then tb.Close() ' which ends the connection
+            opt.adm_hide_adm.value = hide
+        End Try
+    End Sub
+
+    ' Administer > Generate DDL on the explorer's current object, as its menu opens the window.
+    Private Shared Function GenerateDdlWindow(tb As dbatab) As admddl
+        Dim item As ToolStripItem = tb.menadmn.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Generate DDL")
+        tb.menadmn.ShowDropDown()
+        Assert.Empty(StartTests.Answering(Sub() item.PerformClick(), Function(giveup) True))
+        Return Application.OpenForms.OfType(Of admddl).Last()
+    End Function
+
+    ' Tools > Simple DDL Generator: the table current in the explorer's list comes ticked, a second one is ticked in
+    ' the Select column (the only column open to edits), and Generate shows the create table statement of both.
     <Fact>
     Public Sub SimpleDdlGeneratesTheTableCurrentInTheExplorer()
         Dim db As AQTDatabase = Connect()
         Dim t As String = ExplorerTests.MakeTable(db)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & "b (k int)"))
         Try
             Dim tb As dbatab = Explorer(db, t:=t)
             tb.menddl.PerformClick()
             Dim f As dbaddl = Forms.dbaddl
+            Dim second As Xceed.Grid.DataRow = CType(f.Controls.Find("xgSel", True)(0), Xceed.Grid.GridControl).DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(1).Value) = t & "b")
+            Assert.Equal({False, True}, {second.Cells(0).ReadOnly, second.Cells(1).ReadOnly})
+            second.Cells(0).Value = True
             Dim ddl As String = ShownText(Sub() f.comgen.PerformClick())
             Assert.Matches("Create Table aqttest." & t & "\(\r\nid +int +NOT NULL,\r\nv +VARCHAR\(10\) +Default NULL\)\r\n;", ddl)
+            Assert.Contains("Create Table aqttest." & t & "b(", ddl)
             f.Close()
         Finally
+            db.dbobj.Execute("drop table " & t & "b")
             db.dbobj.Execute("drop table " & t)
         End Try
     End Sub
 
-    ' The batch command "--aqt genddl": the DDL of the tables of a schema that the filter lets through, written to
-    ' the file named; an unknown option is refused.
+    ' The batch command "--aqt genddl": the DDL of the tables of a schema that the filter lets through (not of a view
+    ' it lets through), written to the file named; an unknown option is refused.
     <Fact>
     Public Sub BatchGenddlWritesTheDdlOfTheFilteredTablesToAFile()
         Dim db As AQTDatabase = Connect()
         Dim t As String = ExplorerTests.MakeTable(db)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        Assert.Equal("", db.dbobj.Execute("create view " & t & "v as select id from " & t))
         GetTableCollection(db, "aqttest", True) ' the schema's tables as a batch run reads them at its start, not as an explorer listed them before
         Try
             Dim res As String = ""
@@ -125,13 +183,14 @@ Public Class AdminTests
             Assert.Equal("***ERROR: Unknown DDL option tables", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",tables=" & t, db, Nothing, res))
         Finally
             IO.File.Delete(file)
+            db.dbobj.Execute("drop view " & t & "v")
             db.dbobj.Execute("drop table " & t)
         End Try
     End Sub
 
-    ' Administer > Administer Authorities on a PostgreSQL table (the profile's action 4, mode auth): a row added for
-    ' the user postgres with Select ticked, Preview shows the grant (Run stays off in the evaluation); once it has run,
-    ' Refresh shows the user's Select, and Select unticked, Preview shows the revoke.
+    ' Administer > Administer Authorities on a PostgreSQL table (the profile's action 4, mode auth): Add to grid > Users
+    ' adds a row for each user not listed yet; the user postgres's row with Select ticked, Preview shows the grant (Run stays off in the
+    ' evaluation); once it has run, Refresh shows the user's Select, and Select unticked, Preview shows the revoke.
     <Fact>
     Public Sub AuthoritiesWindowGrantsAndRevokesATablePrivilegeOfAUser()
         Dim db As AQTDatabase = Connect()
@@ -149,10 +208,10 @@ Public Class AdminTests
             sysadmin.admin_show_object(pg.db_group, pg, parms, 4, "auth", "T")
             f = Application.OpenForms.OfType(Of admauth).Last()
             Assert.False(f.comrun.Enabled)
-            Dim r As Xceed.Grid.DataRow = f.xg.DataRows.AddNew()
-            r.Cells(0).Value = "postgres"
+            Assert.Empty(StartTests.Answering(Sub() f._comshow_0.PerformClick(), Function(giveup) True))
+            Dim r As Xceed.Grid.DataRow = f.xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(x) CStr(x.Cells(0).Value) = "postgres")
+            Assert.Equal(1, f.xg.DataRows.Cast(Of Xceed.Grid.DataRow).Count(Function(x) CStr(x.Cells(0).Value) = "aqt" AndAlso CBool(x.Cells(1).Value))) ' the owner's row read, kept once
             r.Cells(1).Value = True
-            r.EndEdit()
             Dim sql As String = ShownText(Sub() f.comprev.PerformClick())
             Assert.Equal("grant SELECT on public." & t & " to postgres;", sql.Trim())
             Assert.Equal("", pg.dbobj.Execute(sql.TrimEnd(";"c, vbCr, vbLf)))
