@@ -14,6 +14,7 @@ Partial Friend Class dbamdi
         On Error GoTo L1
 
         Application.EnableVisualStyles()
+        Application.AddMessageFilter(Me)
 
         init_Options()
         read_command_file()

@@ -2,6 +2,7 @@ Imports System.IO
 
 Partial Friend Class dbamdi
     Inherits System.Windows.Forms.Form
+    Implements IMessageFilter
 
 #Region "Windows Form Designer generated code "
 #End Region
@@ -112,6 +113,25 @@ Partial Friend Class dbamdi
 
     Private Sub dbamdi_MdiChildActivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.MdiChildActivate
 
+    End Sub
+
+    ' Windows runs a shortcut key's menu item in the active MDI child or in this window alone; Mono runs
+    ' the first enabled item with the key in any child. While a key is down the other children's menus
+    ' are disabled.
+    Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        If m.Msg = &H100 Or m.Msg = &H104 Or m.Msg = &H101 Or m.Msg = &H105 Then ' WM_(SYS)KEYDOWN, WM_(SYS)KEYUP
+            For Each f As Form In MdiChildren
+                If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, f Is ActiveMdiChild Or m.Msg = &H101 Or m.Msg = &H105)
+            Next
+            enable_dropdowns(MainMenu1.Items, True)
+        End If
+        Return False
+    End Function
+
+    Private Sub enable_dropdowns(ByVal items As ToolStripItemCollection, ByVal enable As Boolean)
+        For Each mi As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()
+            If mi.HasDropDownItems Then mi.DropDown.Enabled = enable : enable_dropdowns(mi.DropDownItems, enable)
+        Next
     End Sub
 	
 	

@@ -77,6 +77,52 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' Issue 24: a right-click in the editor shows the window's own menu (cmsql), not the text box's plain one.
+    <Fact>
+    Public Sub RightClickInTheEditorShowsTheWindowsMenu()
+        Dim f As dbasql = SqlWindow("select 1")
+        ' the text box's own menu, were it shown, keeps the test in its loop until a key closes it
+        Dim escape As New Timer With {.Interval = 5000}
+        AddHandler escape.Tick, Sub() StartTests.Xdo("key Escape")
+        Try
+            Dim p As Drawing.Point = f.ec.PointToScreen(New Drawing.Point(20, 20))
+            escape.Start()
+            StartTests.Xdo("mousemove " & p.X & " " & p.Y & " click 3")
+            Dim until As Date = Now.AddSeconds(10)
+            While Not f.cmsql.Visible And Now < until
+                Application.DoEvents() : Threading.Thread.Sleep(50)
+            End While
+            Assert.True(f.cmsql.Visible)
+        Finally
+            escape.Stop() : f.cmsql.Close()
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
+    ' Issue 24: a shortcut key runs the menu item of the active window: F5 in the SQL window runs its query,
+    ' though the explorer opened before it has F5 (Refresh). The key is handed on as the message loop hands
+    ' it: to the message filters, then to the control that has it; the explorer's menu works again after.
+    <Fact>
+    Public Sub ShortcutKeyRunsTheActiveWindowsOwnItem()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim f As dbasql = SqlWindow("select 3 as c")
+        Dim refreshed As Boolean = False
+        AddHandler tb.menrefm.Click, Sub() refreshed = True
+        Try
+            StartTests.Answering(Sub()
+                                     For Each msg As Integer In {&H100, &H101} ' WM_KEYDOWN, WM_KEYUP
+                                         Dim m As Message = Message.Create(f.ec.Handle, msg, New IntPtr(Keys.F5), IntPtr.Zero)
+                                         If Not Application.FilterMessage(m) Then f.ec.PreProcessMessage(m)
+                                     Next
+                                 End Sub, Function(giveup) True)
+            Assert.False(refreshed)
+            Assert.Equal("3", SqlTests.Results())
+            Assert.True(tb.menrefm.Enabled)
+        Finally
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
     ' Run SQL with text selected runs the selection alone.
     <Fact>
     Public Sub RunSqlRunsTheSelectedText()

@@ -79,6 +79,7 @@ namespace Syncfusion.Windows.Forms.Edit
         {
             SetStyle(ControlStyles.SupportsTransparentBackColor, true);
             box.owner = this;
+            box.ContextMenu = null; // Mono's text box has a menu of its own, shown before any ContextMenuStrip
             box.Multiline = true;
             box.AcceptsTab = true;
             box.AcceptsReturn = true;
