@@ -124,6 +124,8 @@ Partial Friend Class dbamdi
                 If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, f Is ActiveMdiChild Or m.Msg = &H101 Or m.Msg = &H105)
             Next
             enable_dropdowns(MainMenu1.Items, True)
+        ElseIf (m.Msg = &H201 Or m.Msg = &H204) AndAlso Not ContainsFocus AndAlso Contains(Control.FromHandle(m.HWnd)) Then
+            Activate() ' WM_(L/R)BUTTONDOWN: the focus left with a closed window; Windows gives it back to the active child
         End If
         Return False
     End Function

@@ -123,6 +123,26 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' Issue 24: once another window that had the keyboard is closed, a click in the SQL window gives the keys
+    ' back to the main window (Mono leaves them with the closed window).
+    <Fact>
+    Public Sub ClickAfterAnotherWindowClosedGivesTheKeysBack()
+        Dim f As dbasql = SqlWindow("select 1")
+        Try
+            Using other As New TextBox, w As New Form
+                w.Controls.Add(other) : w.Show() : other.Focus() : Application.DoEvents()
+            End Using
+            Application.DoEvents()
+            Assert.False(Forms.dbamdi.ContainsFocus)
+            Dim m As Message = Message.Create(f.ec.Handle, &H201, IntPtr.Zero, IntPtr.Zero) ' WM_LBUTTONDOWN
+            Application.FilterMessage(m)
+            Application.DoEvents()
+            Assert.True(Forms.dbamdi.ContainsFocus)
+        Finally
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
     ' Run SQL with text selected runs the selection alone.
     <Fact>
     Public Sub RunSqlRunsTheSelectedText()
