@@ -598,6 +598,8 @@ Partial Friend Class dbasql
 
 
             If item.Text = "Close" Then
+                ' Mono paints a menu still open while the window closes, and fails once the menu is unmerged.
+                menfilt.DropDown.Close()
                 Me.Close()
             End If
 

@@ -143,6 +143,32 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' Issue 26: File > Close, clicked in the open File menu, closes the SQL window alone; under Mono the menu,
+    ' still open once the window had closed, failed to paint and the failure ended the program.
+    <Fact>
+    Public Sub FileCloseClosesTheSqlWindowAlone()
+        Dim f As dbasql = SqlWindow("select 1")
+        Dim failed As Exception = Nothing
+        Dim handler As Threading.ThreadExceptionEventHandler = Sub(s, e) failed = e.Exception
+        AddHandler Application.ThreadException, handler
+        Try
+            f.menfilt.ShowDropDown() : Application.DoEvents()
+            Dim r As Drawing.Rectangle = f.menfilt.DropDown.RectangleToScreen(f.menexit.Bounds)
+            StartTests.Xdo("mousemove " & r.X + 20 & " " & r.Y + r.Height \ 2 & " click 1")
+            Dim until As Date = Now.AddSeconds(10)
+            While Not f.IsDisposed And Now < until
+                Application.DoEvents() : Threading.Thread.Sleep(50)
+            End While
+            Application.DoEvents()
+            Assert.True(f.IsDisposed)
+            Assert.Null(failed)
+            Assert.False(Forms.dbamdi.IsDisposed)
+        Finally
+            RemoveHandler Application.ThreadException, handler
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
     ' Run SQL with text selected runs the selection alone.
     <Fact>
     Public Sub RunSqlRunsTheSelectedText()
