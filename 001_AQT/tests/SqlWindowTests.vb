@@ -153,7 +153,8 @@ Public Class SqlWindowTests
         AddHandler Application.ThreadException, handler
         Try
             f.menfilt.ShowDropDown() : Application.DoEvents()
-            Dim r As Drawing.Rectangle = f.menfilt.DropDown.RectangleToScreen(f.menexit.Bounds)
+            Dim dd As ToolStripDropDown = f.menfilt.DropDown ' the Close shown, below the recent files
+            Dim r As Drawing.Rectangle = dd.RectangleToScreen(dd.Items.Cast(Of ToolStripItem).Last(Function(i) i.Text = "Close").Bounds)
             StartTests.Xdo("mousemove " & r.X + 20 & " " & r.Y + r.Height \ 2 & " click 1")
             Dim until As Date = Now.AddSeconds(10)
             While Not f.IsDisposed And Now < until
