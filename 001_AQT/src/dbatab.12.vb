@@ -414,6 +414,8 @@ err_itemclick:
 
         ' Items with submenus only open them and do nothing themselves.
         If mnu.DropDownItems.Count > 0 Then Exit Sub
+        ' Mono closes the menu only after this handler; a dialog that the item opens would leave it on screen.
+        menObjList.Close()
 
         If TypeOf mnu.Tag Is AQTCfgObjDetailEntry Then
             ObjectListItemClicked(CType(mnu.Tag, AQTCfgObjDetailEntry), False)

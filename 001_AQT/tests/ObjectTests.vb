@@ -67,6 +67,42 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Add to Favorites clicked in the list's right-click menu: the menu is closed while the dialog shows; under
+    ' Mono it stayed on screen through the dialog and after it.
+    <Fact>
+    Public Sub ListMenuItemClosesTheMenuBeforeItsDialog()
+        Dim t As String = "y" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & " (id int)")
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
+        Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db)
+        Dim menuShown As Boolean = True, answered As Boolean = False
+        Try
+            tb.menObjList.Show(tb.getxgtab(), New Drawing.Point(20, 20)) : Application.DoEvents()
+            Dim r As Drawing.Rectangle = tb.menObjList.RectangleToScreen(tb.menObjList.Items("favadd").Bounds)
+            InDialog(Sub()
+                         StartTests.Xdo("mousemove " & r.X + 20 & " " & r.Y + r.Height \ 2 & " click 1")
+                         Dim until As Date = Now.AddSeconds(10)
+                         While Not answered And Now < until
+                             Application.DoEvents() : Threading.Thread.Sleep(50)
+                         End While
+                     End Sub,
+                     Function()
+                         If Not Forms.dbafavadd.Visible Then Return False
+                         menuShown = tb.menObjList.Visible
+                         Forms.dbafavadd.comcan.PerformClick()
+                         answered = True
+                         Return True
+                     End Function)
+            Assert.True(answered)
+            Assert.False(menuShown)
+        Finally
+            tb.menObjList.Close()
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+            Run("drop table " & t)
+        End Try
+    End Sub
+
     ' Favorites > Add Multiple Objects to Favorites: the tables that the window's filter leaves, all ticked, are
     ' added to the root folder with OK; the others are not.
     <Fact>
