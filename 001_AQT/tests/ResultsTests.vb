@@ -342,4 +342,64 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' Edit Mode, a text typed into a numeric cell: the update fails, and Cancel in its error message cancels the row's
+    ' edit, so the grid shows the table's value again.
+    <Fact>
+    Public Sub FailedUpdateCancelledShowsTheTablesValueAgain()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim d As dbadata = Run(db, "select id, region, amount from " & t & " order by id")
+        Try
+            Dim xg As Xceed.Grid.GridControl = d.GetXG()
+            xg.CurrentCell = xg.DataRows(1).Cells(2)
+            Assert.Empty(StartTests.Answering(Sub() d.menemode.PerformClick(), Function(giveup) True))
+            Dim r As Xceed.Grid.DataRow = xg.DataRows(1)
+            r.BeginEdit()
+            r.Cells(2).Value = "abc"
+            Dim msgs = StartTests.Answering(Sub() r.EndEdit(), Function(giveup) True) ' the error message closed: Cancel
+            Assert.Contains(msgs, Function(m) m.Contains("Unknown column 'abc'"))
+            Assert.False(r.IsBeingEdited)
+            Assert.Equal("20", CStr(r.Cells(2).Value))
+            Assert.Equal("20", db.dbobj.GetDataOneVal("select amount from " & t & " where id = 2", ""))
+        Finally
+            d.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' Edit Mode, values typed in the insertion row: the grid losing the focus inserts nothing, Edit Data > Cancel row
+    ' update clears the row, and Enter inserts it.
+    <Fact>
+    Public Sub InsertionRowIsInsertedOnEnterAndCancelledWithoutInsert()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim d As dbadata = Run(db, "select id, region, amount from " & t & " order by id")
+        Try
+            Dim xg As Xceed.Grid.GridControl = d.GetXG()
+            xg.CurrentCell = xg.DataRows(0).Cells(0)
+            Assert.Empty(StartTests.Answering(Sub() d.menemode.PerformClick(), Function(giveup) True))
+            Dim ir = xg.FixedHeaderRows.Cast(Of Xceed.Grid.Row).Concat(xg.FixedFooterRows.Cast(Of Xceed.Grid.Row)).OfType(Of Xceed.Grid.InsertionRow).First()
+            Dim view As Control = xg.Controls.OfType(Of DataGridView).First()
+            Dim typeIn = Sub()
+                           xg.CurrentCell = ir.Cells(0)
+                           view.Focus()
+                           ir.BeginEdit()
+                           ir.Cells(0).Value = 106
+                           ir.Cells(1).Value = "new"
+                       End Sub
+            typeIn()
+            d.ts.Focus() ' the grid loses the focus
+            Assert.Empty(StartTests.Answering(Sub() d.meneby.PerformClick(), Function(giveup) True))
+            Assert.Equal("5", db.dbobj.GetDataOneVal("select count(*) from " & t, ""))
+            Assert.Null(ir.Cells(0).Value)
+            typeIn()
+            Dim enter = GetType(Control).GetMethod("ProcessCmdKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            StartTests.Answering(Sub() Assert.True(CBool(enter.Invoke(view, {New Message(), Keys.Enter}))), Function(giveup) True)
+            Assert.Equal("new", db.dbobj.GetDataOneVal("select region from " & t & " where id = 106", ""))
+        Finally
+            d.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class

@@ -173,6 +173,7 @@ namespace Xceed.Grid
         int columnsVersion = -1;
         CellList cellList;
         bool editing;
+        Dictionary<Cell, object> valuesBeforeEdit;   // what CancelEdit puts back
 
         protected CellRow() { }
         protected CellRow(RowSelector selector) : base(selector) { }
@@ -213,6 +214,8 @@ namespace Xceed.Grid
             Raise("BeginningEdit", this, ce);
             if (ce.Cancel) return;
             editing = true;
+            valuesBeforeEdit = new Dictionary<Cell, object>();
+            foreach (var c in CellItems) valuesBeforeEdit[c] = c.Value;
             Raise("EditBegun", this, EventArgs.Empty);
         }
         public void EndEdit()
@@ -220,7 +223,14 @@ namespace Xceed.Grid
             if (!editing) return;
             var ce = new CancelEventArgs();
             Raise("EndingEdit", this, ce);
-            if (ce.Cancel) return;
+            if (ce.Cancel)
+            {
+                // a refused edit: the ValidationError handlers say whether the row's edit is cancelled or kept for correction
+                var ve = new RowValidationErrorEventArgs(new InvalidOperationException("The row's edit was refused."));
+                Raise("ValidationError", this, ve);
+                if (ve.CancelEdit) CancelEdit();
+                return;
+            }
             editing = false;
             OnEditEnded();
             Raise("EditEnded", this, EventArgs.Empty);
@@ -230,6 +240,9 @@ namespace Xceed.Grid
         {
             if (!editing) return;
             editing = false;
+            if (grid?.EditedCell?.ParentRow == this) grid.EndCellEdit(grid.EditedCell, false);
+            if (valuesBeforeEdit != null) foreach (var kv in valuesBeforeEdit) kv.Key.Value = kv.Value;
+            grid?.ElementChanged();
             OnEditCanceled();
             Raise("EditCanceled", this, EventArgs.Empty);
         }

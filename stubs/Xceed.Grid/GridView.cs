@@ -439,7 +439,6 @@ namespace Xceed.Grid
                 if (!e.Handled) OnKeyDown(e);
                 if (!e.Handled && e.KeyCode == Keys.F2 && CurrentCell != null && CurrentCell.EditorInUse?.TemplateControl != null) { BeginCellEdit(CurrentCell); e.Handled = true; }
             };
-            view.Leave += (s, e) => { if (EditorControl == null && currentRow is InsertionRow ir) ir.EndEdit(); };
             view.KeyUp += (s, e) => OnKeyUp(e);
             view.KeyPress += (s, e) => OnKeyPress(e);
             view.GotFocus += (s, e) => OnGotFocus(e);
@@ -453,6 +452,18 @@ namespace Xceed.Grid
                 if (el is ColumnManagerCell cmc) cmc.ParentRow.Raise("DragDrop", cmc.ParentRow, e);
                 OnDragDrop(e);
             };
+        }
+
+        // Enter, in the grid or in a cell's editor, adds the insertion row being edited.
+        protected override bool ProcessCmdKey(ref Message msg, Keys keyData)
+        {
+            if (keyData == Keys.Enter && currentRow is InsertionRow ir && ir.IsBeingEdited)
+            {
+                if (EditedCell != null) EndCellEdit(EditedCell, true);
+                ir.EndEdit();
+                return true;
+            }
+            return base.ProcessCmdKey(ref msg, keyData);
         }
 
         // Where a row without cells draws its text: from its first shown cell to the end of the row.
