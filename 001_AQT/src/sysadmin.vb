@@ -983,8 +983,11 @@ Module sysadmin
             ddlopt.donefilewrite = False
             Dim n As Integer = 0
             abortddl = False
-            For Each t As String In GetTableCollection2(db, ddlopt.schema, False, LCase(ddlopt.objname) = "table")
+            For Each st As schematab In If(GetTableCollection(db, ddlopt.schema, False), New Collection)
+                Dim t As String = st.tabname
                 If abortddl Then Exit For
+                ' Only the objects of the type asked for: the list knows a table from a view by its image.
+                If LCase(st.imagename) <> LCase(ddlopt.objname) Then Continue For
                 If Not matches_filter(ddlopt.filter, t) Then Continue For
                 Dim ddl As String = adm_unreplace_ctl_chars(adm_gen_ddl_obj(db, db.db_group, adm.title, actno, adm, "dbs", ddlopt, ddlopt.gen_comments, adm.Auth_Gen_DDL, ddlopt.schema, t, "", "", stat, ca, True, 0, "", db))
                 If ddl <> "" Then

@@ -166,7 +166,8 @@ Public Class AdminTests
     End Sub
 
     ' The batch command "--aqt genddl": the DDL of the tables of a schema that the filter lets through (not of a view
-    ' it lets through), written to the file named; an unknown option is refused.
+    ' it lets through), written to the file named, and with objname=view that of the view alone; an unknown option is
+    ' refused.
     <Fact>
     Public Sub BatchGenddlWritesTheDdlOfTheFilteredTablesToAFile()
         Dim db As AQTDatabase = Connect()
@@ -180,6 +181,8 @@ Public Class AdminTests
             Dim ddl As String = IO.File.ReadAllText(file)
             Assert.Contains("create table aqttest." & t & " (", ddl)
             Assert.Equal(1, Regex.Matches(ddl, "create table").Count)
+            Assert.Equal("", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=view,output=1,file=""" & file & """", db, Nothing, res))
+            Assert.Equal({"create view aqttest." & t & "v "}, Regex.Matches(IO.File.ReadAllText(file), "create \w+ \S+ ").Cast(Of Match).Select(Function(m) m.Value))
             Assert.Equal("***ERROR: Unknown DDL option tables", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",tables=" & t, db, Nothing, res))
         Finally
             IO.File.Delete(file)
