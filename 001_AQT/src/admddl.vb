@@ -575,7 +575,7 @@ err_handler:
                 Next col_num
 
                 'adm_gen_ddl_obj is called from here
-                genned_ddl = adm_gen_ddl_obj(db, db.db_group, cname, actno, adm, "dbs", ddlopt, True, adm.Auth_Gen_DDL, colnum(1), colnum(2), colnum(3), colnum(4), ts1, comabort, gen_main, 0, status & ". ", genddldb, True, False, True)
+                genned_ddl = adm_gen_ddl_obj(db, db.db_group, cname, actno, adm, "dbs", ddlopt, ddlopt.gen_comments, adm.Auth_Gen_DDL, colnum(1), colnum(2), colnum(3), colnum(4), ts1, comabort, gen_main, 0, status & ". ", genddldb, True, False, True)
                 genned_ddl = adm_unreplace_ctl_chars(genned_ddl)
 
                 ts1.Text = status & ". Completed"
