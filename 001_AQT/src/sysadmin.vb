@@ -830,7 +830,7 @@ Module sysadmin
                     rel.genned_object_list.Add(key)
                     Dim ddl As String = adm_gen_ddl_obj(db, dbg, rel.obj_name, 0, rel.relobj, source, ddlopt, gen_comments, gen_auth, p(1), p(2), p(3), p(4), stat, ca, True, level + 1, status, genddldb)
                     rel.num_genned += 1
-                    If rel.gen_inline Then res.Append(ddl) Else rel.genned_sql &= ddl
+                    If rel.gen_inline And Not rel.gen_at_end Then res.Append(ddl) Else rel.genned_sql &= ddl
                 Next
             Next
         End If
