@@ -92,7 +92,8 @@ Public Class AdminTests
 
     ' Administer > Generate DDL from the explorer's menu with the window's options, on a table (the profile's action 5):
     ' a commented-out drop before it, its types mapped and a commit after it, and its related object's node named with
-    ' its count; on a view (action 11): its definition formatted, every line shorter than 72 bytes.
+    ' its count; on a view (action 11): its definition formatted, every line shorter than 72 bytes, no comments, and
+    ' written at the end of the script, after the commit.
     <Fact>
     Public Sub AdminDdlOptionsShapeTheDdlOfATableAndAView()
         StartTests.Init()
@@ -117,13 +118,17 @@ Public Class AdminTests
             f.Close()
             tb = Explorer(db, t:=t & "v", folder:="Views")
             f = GenerateDdlWindow(tb)
-            f.chkdrop.Checked = False : f.chkcommit.Checked = False : f.chkformatview.Checked = True : f.chk72.Checked = True
+            f.chkdrop.Checked = False : f.chkcommit.Checked = True : f.chkformatview.Checked = True : f.chk72.Checked = True : f.chkcomments.Checked = False
+            f.ss.SelectedIndex = 1 : f.tv.SelectedNode = f.tv.Nodes(0).Nodes(0) ' on the Options tab, viewdef, its "Write ... DDL at end of script" ticked
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.chkgenend, {EventArgs.Empty})
             CType(f.Controls.Find("xg", True)(0), Xceed.Grid.GridControl).DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(1).Value) = t & "v").Cells(0).Value = True
             ddl = ShownText(Sub() f.comgen.PerformClick())
             f.Close()
             Assert.Matches("(?im)^create view aqttest\." & t & "v as *\r\nselect +`aqttest`\.`" & t & "`\.`id` AS `id`,\r\n", ddl)
             Assert.Matches("(?im)^from +`aqttest`\.`" & t & "`", ddl)
             Assert.All(Split(ddl, vbCrLf), Sub(l) Assert.True(Len(l) < 72, l))
+            Assert.DoesNotContain("-- ", ddl)
+            Assert.StartsWith("commit;" & vbCrLf, ddl)
         Finally
             ddlopt = Nothing
             db.dbobj.Execute("drop view " & t & "v")
@@ -166,7 +171,8 @@ Public Class AdminTests
     End Sub
 
     ' The batch command "--aqt genddl": the DDL of the tables of a schema that the filter lets through (not of a view
-    ' it lets through), written to the file named; an unknown option is refused.
+    ' it lets through), written to the file named, and with objname=view that of the view alone; an unknown option is
+    ' refused.
     <Fact>
     Public Sub BatchGenddlWritesTheDdlOfTheFilteredTablesToAFile()
         Dim db As AQTDatabase = Connect()
@@ -180,6 +186,8 @@ Public Class AdminTests
             Dim ddl As String = IO.File.ReadAllText(file)
             Assert.Contains("create table aqttest." & t & " (", ddl)
             Assert.Equal(1, Regex.Matches(ddl, "create table").Count)
+            Assert.Equal("", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=view,output=1,file=""" & file & """", db, Nothing, res))
+            Assert.Equal({"create view aqttest." & t & "v "}, Regex.Matches(IO.File.ReadAllText(file), "create \w+ \S+ ").Cast(Of Match).Select(Function(m) m.Value))
             Assert.Equal("***ERROR: Unknown DDL option tables", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",tables=" & t, db, Nothing, res))
         Finally
             IO.File.Delete(file)
