@@ -46,10 +46,11 @@ Partial Module ModGrid
     ' Setting up a grid and its columns
     '----------------------------------------------------------------------------------------
 
-    ''' <summary>Prepares a grid: shown or not, single click editing, and the named style sheet.</summary>
+    ''' <summary>Prepares a grid: shown (with visible False it is left as its window has it, for the caller
+    ''' to show or hide), single click editing, and the named style sheet.</summary>
     Public Sub grid_setup_xg(ByVal xg As GridControl, Optional ByVal visible As Boolean = True, Optional ByVal singleclickedit As Boolean = True, Optional ByVal stylesheet As String = "")
         Try
-            xg.Visible = visible
+            If visible Then xg.Visible = True
             xg.SingleClickEdit = singleclickedit
             If stylesheet <> "" Then GridApplyStyle(xg, stylesheet, "simple")
         Catch ex As Exception

@@ -236,4 +236,50 @@ Public Class TransferTests
         End Try
     End Sub
 
+    ' Query Builder > Enter Table Name adds a second table; New Join shows the join window, where a click on the
+    ' first row of its grid and a column picked in each list enable OK, and OK puts the join in the query's SQL.
+    <Fact>
+    Public Sub QueryBuilderJoinWindowJoinsTheColumnsPickedInItsLists()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim t1 As String = MakeTable(tb.db), t2 As String = MakeTable(tb.db)
+        Try
+            AdminTests.Explorer(tb.db, t:=t1)
+            Answering(Sub() tb.menqueryb.PerformClick())
+            Dim g As dbagui = Forms.dbamdi.MdiChildren.OfType(Of dbagui)().Last()
+            StartTests.Answering(Sub() g.mentabtype.PerformClick(),
+                                 Function(giveup)
+                                     Dim ask As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso f.Controls.OfType(Of TextBox).Any())
+                                     If ask Is Nothing Then Return giveup
+                                     ask.Controls.OfType(Of TextBox).First().Text = t2
+                                     ask.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                                     Return True
+                                 End Function)
+            Dim okEnabled As Boolean = False
+            g.sstab.SelectedTab = g._sstab_TabPage1 ' Tables / Joins
+            StartTests.Answering(Sub() g.comnewjoin.PerformClick(),
+                                 Function(giveup)
+                                     Dim j As dbajoin = Application.OpenForms.OfType(Of dbajoin).FirstOrDefault(Function(f) f.Visible)
+                                     If j Is Nothing Then Return giveup
+                                     Dim y As Integer = Enumerable.Range(1, 80).FirstOrDefault(Function(v) TypeOf j.xgjoin.GetVisualGridElementAtPoint(New Drawing.Point(60, v)) Is Xceed.Grid.DataCell)
+                                     Dim p As Drawing.Point = j.xgjoin.PointToScreen(New Drawing.Point(60, y + 2))
+                                     StartTests.Xdo("mousemove " & p.X & " " & p.Y & " click 1") ' the grid's first row
+                                     Dim until As Date = Now.AddSeconds(5)
+                                     While j.xgjoin.CurrentRow Is Nothing And Now < until
+                                         Application.DoEvents() : Threading.Thread.Sleep(50)
+                                     End While
+                                     j.lsttabfrom.SelectedIndex = 0 ' id
+                                     j.lsttabto.SelectedIndex = 0 ' id
+                                     okEnabled = j.comok.Enabled
+                                     If okEnabled Then j.comok.PerformClick() Else j.comcancel.PerformClick()
+                                     Return True
+                                 End Function)
+            Assert.True(okEnabled)
+            Assert.Matches("(?i)inner join " & t2 & "\s+on aqttest\." & t1 & "\.id = " & t2 & "\.id", g.txtsql.Text)
+            g.Close()
+        Finally
+            tb.db.dbobj.Execute("drop table " & t1)
+            tb.db.dbobj.Execute("drop table " & t2)
+        End Try
+    End Sub
+
 End Class
