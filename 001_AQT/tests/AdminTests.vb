@@ -401,4 +401,39 @@ Public Class AdminTests
         End Try
     End Sub
 
+    ' Administer > Generate DDL: a click on the Select check box of a second table ticks it beside the table picked in the
+    ' list, and Generate gives the DDL of those two tables alone.
+    <Fact>
+    Public Sub AdminDdlWindowGeneratesTheTablesTickedWithAClick()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = ExplorerTests.MakeTable(db)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & "b (k int)"))
+        Dim f As admddl = Forms.admddl
+        Try
+            Dim picked As Collection = Nothing
+            Dim list As Xceed.Grid.GridControl = TableList(db, t, picked)
+            f.db = db : f.dbg = db.db_group : f.actno = 5 : f.creator = "aqttest" : f.objtype = "T"
+            f.pass_xg = list : f.pass_filter = t : f.pass_selected_item = picked
+            f.pass_displaying_favorites = False : f.grid_has_schema = False
+            f.setvars()
+            Dim xg As Xceed.Grid.GridControl = CType(f.Controls.Find("xg", True)(0), Xceed.Grid.GridControl)
+            Dim cell = Function(v As Integer) TryCast(xg.GetVisualGridElementAtPoint(New Drawing.Point(45, v)), Xceed.Grid.DataCell)
+            Dim y As Integer = Enumerable.Range(1, 400).First(Function(v) cell(v) IsNot Nothing AndAlso CStr(cell(v).ParentRow.Cells(1).Value) = t & "b")
+            Dim p As Drawing.Point = xg.PointToScreen(New Drawing.Point(45, y + 2))
+            StartTests.Xdo("mousemove " & p.X & " " & p.Y & " click 1") ' its Select check box
+            Dim until As Date = Now.AddSeconds(5)
+            While Not True.Equals(cell(y).Value) And Now < until
+                Application.DoEvents() : Threading.Thread.Sleep(50)
+            End While
+            Dim ddl As String = ShownText(Sub() f.comgen.PerformClick())
+            Assert.Contains("create table aqttest." & t & " (", ddl)
+            Assert.Contains("create table aqttest." & t & "b (", ddl)
+            Assert.Equal(2, Regex.Matches(ddl, "create table").Count)
+        Finally
+            f.Close()
+            db.dbobj.Execute("drop table " & t & "b")
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class

@@ -17,7 +17,11 @@ namespace Xceed.Grid
         internal int visibleIndex = -1;
 
         public Column(string fieldName) : this(fieldName, typeof(string)) { }
-        public Column(string fieldName, Type dataType) { FieldName = fieldName; DataType = dataType ?? typeof(string); }
+        public Column(string fieldName, Type dataType)
+        {
+            FieldName = fieldName; DataType = dataType ?? typeof(string);
+            if (DataType == typeof(bool)) editorManager = new CheckBoxEditor();   // a Boolean column is edited with a check box
+        }
 
         public string FieldName { get; }
         public string ColumnName => FieldName;
@@ -34,7 +38,7 @@ namespace Xceed.Grid
         internal bool? OwnReadOnly => readOnly;   // set on the column, it stands over the grid's
         public bool CanBeSorted { get; set; } = true;
         CellEditorManager editorManager;
-        // Every column has a text editor unless the program gives it another.
+        // Every other column has a text editor unless the program gives it another.
         public CellEditorManager CellEditorManager { get => editorManager ?? (editorManager = new TextEditor()); set => editorManager = value; }
         internal CellEditorManager OwnEditor => editorManager;
         public CellViewerManager CellViewerManager { get; set; }

@@ -75,7 +75,10 @@ namespace Xceed.Grid.Editors
 
     public class CheckBoxEditor : CellEditorManager
     {
-        public CheckBoxEditor() : base(new WinCheckBox()) { }
+        public CheckBoxEditor() : base(new WinCheckBox())
+        {
+            ((WinCheckBox)TemplateControl).CheckedChanged += (s, e) => End(true);   // a tick goes into the cell at once
+        }
         protected internal override void SetControlValue(Control control, object value)
         {
             bool b = false;

@@ -358,6 +358,7 @@ namespace Xceed.Grid
                 {
                     var cell = cr.Cells[ModelColumn(e.ColumnIndex)];
                     if (cell != null && !cell.ReadOnly && (row is DataRow || row is InsertionRow)) BeginCellEdit(cell);
+                    if (EditedCell == cell && EditorControl is Xceed.Editors.WinCheckBox box) box.Checked = !box.Checked;   // a click on a check box ticks it
                 }
             };
             view.CellDoubleClick += (s, e) =>
@@ -379,6 +380,16 @@ namespace Xceed.Grid
                     return;
                 }
                 var cell = (shown[e.RowIndex] as CellRow)?.Cells[ModelColumn(e.ColumnIndex)];
+                if (cell?.EditorInUse is CheckBoxEditor)
+                {
+                    // a check box cell shows its value as a check box
+                    e.Paint(e.ClipBounds, DataGridViewPaintParts.Background | DataGridViewPaintParts.Border | DataGridViewPaintParts.SelectionBackground);
+                    var size = CheckBoxRenderer.GetGlyphSize(e.Graphics, System.Windows.Forms.VisualStyles.CheckBoxState.UncheckedNormal);
+                    CheckBoxRenderer.DrawCheckBox(e.Graphics, new Point(e.CellBounds.Left + (e.CellBounds.Width - size.Width) / 2, e.CellBounds.Top + (e.CellBounds.Height - size.Height) / 2),
+                        cell.Value is bool ticked && ticked ? System.Windows.Forms.VisualStyles.CheckBoxState.CheckedNormal : System.Windows.Forms.VisualStyles.CheckBoxState.UncheckedNormal);
+                    e.Handled = true;
+                    return;
+                }
                 var img = cell?.BackgroundImage ?? cell?.Value as Image;   // an image value is drawn, not named
                 if (img == null) return;
                 e.Paint(e.ClipBounds, DataGridViewPaintParts.Background | DataGridViewPaintParts.Border | DataGridViewPaintParts.SelectionBackground);
