@@ -531,6 +531,13 @@ L0:
 		dbamsgbox.ShowDialog(frm)
 		
 	End Sub
+	' The program's questions (MsgBox) are asked here: Mono closes a Yes/No box on Escape or its close box with Cancel,
+	' which Windows never gives for Yes/No; it is No.
+	Function MsgBox(ByVal Prompt As Object, Optional ByVal Buttons As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional ByVal Title As Object = Nothing) As MsgBoxResult
+		Dim r As MsgBoxResult = Interaction.MsgBox(Prompt, Buttons, Title)
+		If r = MsgBoxResult.Cancel And (Buttons And 7) = MsgBoxStyle.YesNo Then r = MsgBoxResult.No
+		Return r
+	End Function
     'Parms(1..9)
     Function replace_parms(ByVal sql As String, ByRef Parms() As String, ByRef numparms As Short, Optional ByRef noquote As Boolean = False) As String
         Dim i, j As Integer

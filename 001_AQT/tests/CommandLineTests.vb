@@ -181,7 +181,7 @@ Public Class CommandLineTests
     ' Opens form T as the menu click does (a dialog), and once it is shown calls act on it, then closes
     ' it with close; the message boxes on the way are answered OK. Gives the messages shown; what act
     ' asserted fails the test.
-    Private Shared Function InDialog(Of T As Form)(open As Action, act As Action(Of T), close As Action(Of T)) As List(Of String)
+    Private Shared Function InDialog(Of T As Form)(open As Action, act As Action(Of T), close As Action(Of T), Optional yes As Boolean = False) As List(Of String)
         Dim done As Boolean = False, quiet As Integer = 0
         Dim failed As Exception = Nothing
         Dim messages = StartTests.Answering(open,
@@ -199,7 +199,7 @@ Public Class CommandLineTests
                 done = True
                 close(f)
                 Return giveup OrElse Not f.Visible ' (shown again, it is closed again on the next tick)
-            End Function)
+            End Function, yes)
         If failed IsNot Nothing Then Throw failed
         Assert.True(done, GetType(T).Name & " did not open")
         Return messages
@@ -246,7 +246,7 @@ Public Class CommandLineTests
     ' Opens the Connect window as the Conn button does (a dialog), lets act work in it (act clicks what it
     ' needs), and closes it with Cancel if it is still open; the messages shown on the way go to the test's
     ' output and are given back.
-    Private Shared Function InConnectWindow(act As Action(Of dbaconnect2)) As List(Of String)
+    Private Shared Function InConnectWindow(act As Action(Of dbaconnect2), Optional yes As Boolean = False) As List(Of String)
         batchmode = False
         If Forms.dbaconnect2.Visible Then Forms.dbaconnect2.Close()
         Try
@@ -260,7 +260,7 @@ Public Class CommandLineTests
                                                     Sub(c)
                                                         If c.Visible Then c.btncan.PerformClick()
                                                         If c.Visible Then c.btncan.PerformClick()
-                                                    End Sub)
+                                                    End Sub, yes)
             For Each m In messages : Console.WriteLine("CommandLineTests: " & m) : Next
             Return messages
         Finally
@@ -398,11 +398,11 @@ Public Class CommandLineTests
                     Dim messages = InConnectWindow(
                         Sub(c)
                             Pick(c, c.lvwall, dsn)
-                            ClickLabel(c.lbldeldb) ' its question answered as the test answers boxes, not No
+                            ClickLabel(c.lbldeldb) ' its question answered Yes
                             Assert.DoesNotContain(c.lvwall.Items.Cast(Of ListViewItem), Function(i) i.Text = dsn)
                             Pick(c, c.lvrecent, dsn)
                             ClickLabel(c.lblpurge)
-                        End Sub)
+                        End Sub, yes:=True)
                     Assert.Contains("Delete User-Datasource " & dsn & "?", messages)
                     Assert.False(aqtdbinterface.ODBC.DataSourceInIni(dsn, False))
                     Assert.Contains("Purged 1 entries", messages)

@@ -232,7 +232,7 @@ Public Class ResultsTests
             Dim r As Xceed.Grid.DataRow = xg.DataRows(1)
             r.BeginEdit()
             r.Cells(2).Value = 99
-            Dim msgs = StartTests.Answering(Sub() r.EndEdit(), Function(giveup) True) ' the update asked for is run
+            Dim msgs = StartTests.Answering(Sub() r.EndEdit(), Function(giveup) True, yes:=True) ' the update asked for is run
             Assert.Contains(msgs, Function(m) m.Contains("UPDATE " & t & " SET amount=99 WHERE id = 2"))
             Assert.Equal("99", db.dbobj.GetDataOneVal("select amount from " & t & " where id = 2", ""))
             Assert.Equal("1", db.dbobj.GetDataOneVal("select amount from " & t & " where id = 5", ""))
@@ -257,7 +257,7 @@ Public Class ResultsTests
     End Sub
 
     ' Table > Display Table, then Edit Data > Edit Mode with no cell clicked: the table's key is found, and Edit Data >
-    ' Delete Row deletes the current row by its key.
+    ' Delete Row deletes the current row by its key when its question is answered Yes; Escape on it deletes nothing.
     <Fact>
     Public Sub EditModeFromDisplayTableDeletesARowByItsKey()
         Dim db As AQTDatabase = RulesTests.Connect()
@@ -270,7 +270,15 @@ Public Class ResultsTests
             Assert.Empty(StartTests.Answering(Sub() d.menemode.PerformClick(), Function(giveup) True))
             Dim xg As Xceed.Grid.GridControl = d.GetXG()
             xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "4")
-            Dim msgs = StartTests.Answering(Sub() d.menerdel.PerformClick(), Function(giveup) True) ' the delete asked for is run
+            Dim escape As New Timer With {.Interval = 100} ' Escape pressed on the question (the pointer on it gives it the keys)
+            AddHandler escape.Tick, Sub()
+                                        Dim q As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
+                                        If q IsNot Nothing Then escape.Stop() : StartTests.Xdo("mousemove " & q.Left + 5 & " " & q.Top + 5 & " key Escape")
+                                    End Sub
+            escape.Start()
+            d.menerdel.PerformClick()
+            Assert.Equal("5", db.dbobj.GetDataOneVal("select count(*) from " & t, ""))
+            Dim msgs = StartTests.Answering(Sub() d.menerdel.PerformClick(), Function(giveup) True, yes:=True) ' the delete asked for is run
             Assert.Contains(msgs, Function(m) m.Contains("DELETE FROM aqttest." & t & " WHERE id = 4"))
             Assert.Equal("0", db.dbobj.GetDataOneVal("select count(*) from " & t & " where id = 4", ""))
             Assert.Equal("4", db.dbobj.GetDataOneVal("select count(*) from " & t, ""))

@@ -45,8 +45,9 @@ Public Class StartTests
     ' boxes and error windows that are open (the program's own error window, dbaerr, too) and answers
     ' them OK; the second calls act once per tick until it returns True (a timer does not tick again
     ' while its own tick runs, so the windows that act opens are answered by the first). After 60
-    ' seconds act is called with giveup True. Gives the messages read.
-    Friend Shared Function Answering(action As Action, act As Func(Of Boolean, Boolean)) As List(Of String)
+    ' seconds act is called with giveup True. Gives the messages read. A Yes/No question is closed, as Escape closes
+    ' it (No), or with yes answered Yes.
+    Friend Shared Function Answering(action As Action, act As Func(Of Boolean, Boolean), Optional yes As Boolean = False) As List(Of String)
         Dim messages As New List(Of String)
         Dim started As Date = Now, finished As Boolean = False
         Dim answer As New Timer With {.Interval = 100}, actor As New Timer With {.Interval = 100}
@@ -55,7 +56,8 @@ Public Class StartTests
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                         messages.Add(MessageText(f))
-                        f.Close()
+                        Dim y As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Yes")
+                        If yes And y IsNot Nothing Then y.PerformClick() Else f.Close()
                     ElseIf TypeOf f Is dbaerr AndAlso f.Visible Then
                         messages.Add(CType(f, dbaerr).lbltext.Text)
                         CType(f, dbaerr).comok.PerformClick()
