@@ -111,19 +111,45 @@ Partial Friend Class dbamdi
         dbareg.ShowDialog()
     End Sub
 
-    Private Sub dbamdi_MdiChildActivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.MdiChildActivate
+    ' Windows gives an activated child the focus of its control that last had it; Mono focuses the child's outer
+    ' container, so the control that each child had at the last key or click is kept (PreFilterMessage).
+    Private child_focus As New Runtime.CompilerServices.ConditionalWeakTable(Of Form, Control)
 
+    Private Sub dbamdi_MdiChildActivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.MdiChildActivate
+        Dim c As Control = Nothing
+        If ActiveMdiChild IsNot Nothing AndAlso child_focus.TryGetValue(ActiveMdiChild, c) Then c.Focus()
     End Sub
+
+    Private Sub menwint_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles menwint.DropDownItemClicked
+        ' Mono activates a window list item's child after this, and raises no MdiChildActivate
+        If TypeOf e.ClickedItem Is ToolStripMenuItem AndAlso CType(e.ClickedItem, ToolStripMenuItem).IsMdiWindowListEntry Then BeginInvoke(New EventHandler(AddressOf dbamdi_MdiChildActivate), Me, e)
+    End Sub
+
+    ' The control that has, or last had, the focus in f.
+    Private Function focused_control(ByVal f As Control) As Control
+        Do While TypeOf f Is ContainerControl AndAlso CType(f, ContainerControl).ActiveControl IsNot Nothing
+            f = CType(f, ContainerControl).ActiveControl
+        Loop
+        Return f
+    End Function
 
     ' Windows runs a shortcut key's menu item in the active MDI child or in this window alone; Mono runs
     ' the first enabled item with the key in any child. While a key is down the other children's menus
     ' are disabled.
     Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+        If (m.Msg = &H100 Or m.Msg = &H201) AndAlso ActiveMdiChild IsNot Nothing AndAlso ActiveMdiChild.ContainsFocus Then
+            child_focus.Remove(ActiveMdiChild) : child_focus.Add(ActiveMdiChild, focused_control(ActiveMdiChild))
+        End If
         If m.Msg = &H100 Or m.Msg = &H104 Or m.Msg = &H101 Or m.Msg = &H105 Then ' WM_(SYS)KEYDOWN, WM_(SYS)KEYUP
             For Each f As Form In MdiChildren
                 If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, f Is ActiveMdiChild Or m.Msg = &H101 Or m.Msg = &H105)
             Next
             enable_dropdowns(MainMenu1.Items, True)
+            If m.HWnd = IntPtr.Zero Then ' a key for no window: the focus left with a closed window; Windows gives it back to the active child, key and all
+                Dim c As Control = focused_control(Me)
+                Activate() : c.Focus()
+                If c.Focused Then m.HWnd = c.Handle : If Not c.PreProcessMessage(m) Then c.WindowTarget.OnMessage(m)
+            End If
         ElseIf (m.Msg = &H201 Or m.Msg = &H204) AndAlso Not ContainsFocus AndAlso Contains(Control.FromHandle(m.HWnd)) Then
             Activate() ' WM_(L/R)BUTTONDOWN: the focus left with a closed window; Windows gives it back to the active child
         End If

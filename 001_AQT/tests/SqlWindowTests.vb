@@ -380,4 +380,38 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' Issue 32: a real key right after another window closed reaches the active window (F5 refreshes the explorer),
+    ' and after a switch by the window bar typing reaches the SQL window's editor; Mono left the keys with the
+    ' closed window and gave a window switched to the focus of its outer container.
+    <Fact>
+    Public Sub KeysReachTheActiveWindowAfterACloseAndASwitch()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim f As dbasql = SqlWindow("")
+        Dim refreshed As Boolean = False
+        AddHandler tb.menrefm.Click, Sub() refreshed = True
+        Dim bar = Function(x As Form) Forms.dbamdi.ts.RectangleToScreen(Forms.dbamdi.ts.Items.OfType(Of ToolStripButton).First(Function(b) TypeOf b.Tag Is buttontag AndAlso CType(b.Tag, buttontag).f Is x).Bounds)
+        Dim click = Sub(r As Drawing.Rectangle) StartTests.Xdo("mousemove " & r.X + 10 & " " & r.Y + r.Height \ 2 & " click 1")
+        Dim wait = Sub(done As Func(Of Boolean))
+                       Dim until As Date = Now.AddSeconds(10)
+                       While Not done() And Now < until
+                           Application.DoEvents() : Threading.Thread.Sleep(50)
+                       End While
+                   End Sub
+        Try
+            f.ec.Focus() : Application.DoEvents()
+            click(bar(tb)) : wait(Function() Forms.dbamdi.ActiveMdiChild Is tb)
+            Using other As New TextBox, w As New Form
+                w.Controls.Add(other) : w.Show() : other.Focus() : Application.DoEvents()
+            End Using
+            Application.DoEvents()
+            StartTests.Xdo("key F5") : wait(Function() refreshed)
+            Assert.True(refreshed)
+            click(bar(f)) : wait(Function() Forms.dbamdi.ActiveMdiChild Is f)
+            StartTests.Xdo("type x") : wait(Function() f.ec.Text.Contains("x"))
+            Assert.Contains("x", f.ec.Text)
+        Finally
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
 End Class
