@@ -453,9 +453,9 @@ erend:
                 Case 3 : optjtype_3.Checked = True
             End Select
         End If
-        ' This loads row 0's operator and functions into the combos, the same as selecting that
-        ' row.
-        If xgjoin.DataRows.Count > 0 Then setcol(xgjoin.DataRows(0))
+        ' Row 0 is selected, so CurrentRowChanged loads its operator and functions into the combos
+        ' and the lists fill it at once.
+        If xgjoin.DataRows.Count > 0 Then xgjoin.CurrentRow = xgjoin.DataRows(0)
 tdone:
         Exit Sub
 erend:

@@ -260,16 +260,9 @@ Public Class TransferTests
                                  Function(giveup)
                                      Dim j As dbajoin = Application.OpenForms.OfType(Of dbajoin).FirstOrDefault(Function(f) f.Visible)
                                      If j Is Nothing Then Return giveup
-                                     Dim y As Integer = Enumerable.Range(1, 80).FirstOrDefault(Function(v) TypeOf j.xgjoin.GetVisualGridElementAtPoint(New Drawing.Point(60, v)) Is Xceed.Grid.DataCell)
-                                     Dim p As Drawing.Point = j.xgjoin.PointToScreen(New Drawing.Point(60, y + 2))
-                                     StartTests.Xdo("mousemove " & p.X & " " & p.Y & " click 1") ' the grid's first row
-                                     Dim until As Date = Now.AddSeconds(5)
-                                     While j.xgjoin.CurrentRow Is Nothing And Now < until
-                                         Application.DoEvents() : Threading.Thread.Sleep(50)
-                                     End While
-                                     j.lsttabfrom.SelectedIndex = 0 ' id
+                                     j.lsttabfrom.SelectedIndex = 0 ' id, with no row clicked first
                                      j.lsttabto.SelectedIndex = 0 ' id
-                                     okEnabled = j.comok.Enabled
+                                     okEnabled = j.comok.Enabled And j.xgjoin.Visible
                                      If okEnabled Then j.comok.PerformClick() Else j.comcancel.PerformClick()
                                      Return True
                                  End Function)
