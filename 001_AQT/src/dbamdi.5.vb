@@ -145,6 +145,7 @@ Partial Friend Class dbamdi
                 If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, f Is ActiveMdiChild Or m.Msg = &H101 Or m.Msg = &H105)
             Next
             enable_dropdowns(MainMenu1.Items, True)
+            If m.Msg = &H100 Or m.Msg = &H104 Then BeginInvoke(New MethodInvoker(AddressOf enable_all_dropdowns)) ' once the key is handled: a key-up may never come (a box the key closed)
             If m.HWnd = IntPtr.Zero Then ' a key for no window: the focus left with a closed window; Windows gives it back to the active child, key and all
                 Dim c As Control = focused_control(Me)
                 Activate() : c.Focus()
@@ -155,6 +156,12 @@ Partial Friend Class dbamdi
         End If
         Return False
     End Function
+
+    Private Sub enable_all_dropdowns()
+        For Each f As Form In MdiChildren
+            If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, True)
+        Next
+    End Sub
 
     Private Sub enable_dropdowns(ByVal items As ToolStripItemCollection, ByVal enable As Boolean)
         For Each mi As ToolStripMenuItem In items.OfType(Of ToolStripMenuItem)()

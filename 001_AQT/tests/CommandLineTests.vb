@@ -328,7 +328,7 @@ Public Class CommandLineTests
                         Assert.Equal("d", c.lbltype.Text)
                         Pick(c, c.lvrecent, "MariaDB Unicode")
                         ClickLabel(c.lblrecdel)
-                    End Sub)
+                    End Sub, yes:=True)
                 Assert.DoesNotContain(recentdbs.Cast(Of DB_list_type), Function(r) r.connect_string = conn)
             End Sub)
     End Sub

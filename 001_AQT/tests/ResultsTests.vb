@@ -273,10 +273,11 @@ Public Class ResultsTests
             Dim escape As New Timer With {.Interval = 100} ' Escape pressed on the question (the pointer on it gives it the keys)
             AddHandler escape.Tick, Sub()
                                         Dim q As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
-                                        If q IsNot Nothing Then escape.Stop() : StartTests.Xdo("mousemove " & q.Left + 5 & " " & q.Top + 5 & " key Escape")
+                                        If q IsNot Nothing Then StartTests.Xdo("mousemove " & q.Left + 5 & " " & q.Top + 5 & " key Escape") ' at each tick until it is gone
                                     End Sub
             escape.Start()
             d.menerdel.PerformClick()
+            escape.Stop()
             Assert.Equal("5", db.dbobj.GetDataOneVal("select count(*) from " & t, ""))
             Dim msgs = StartTests.Answering(Sub() d.menerdel.PerformClick(), Function(giveup) True, yes:=True) ' the delete asked for is run
             Assert.Contains(msgs, Function(m) m.Contains("DELETE FROM aqttest." & t & " WHERE id = 4"))
@@ -364,7 +365,7 @@ Public Class ResultsTests
             Dim r As Xceed.Grid.DataRow = xg.DataRows(1)
             r.BeginEdit()
             r.Cells(2).Value = "abc"
-            Dim msgs = StartTests.Answering(Sub() r.EndEdit(), Function(giveup) True) ' the error message closed: Cancel
+            Dim msgs = StartTests.Answering(Sub() r.EndEdit(), Function(giveup) True, yes:=True) ' the update run, its error message closed: Cancel
             Assert.Contains(msgs, Function(m) m.Contains("Unknown column 'abc'"))
             Assert.False(r.IsBeingEdited)
             Assert.Equal("20", CStr(r.Cells(2).Value))
