@@ -345,9 +345,10 @@ Public Class StartTests
 
     ' Job 1: the program's first start, as a user starts it (AQT.exe in a process of its own, with a home
     ' folder of its own, so no settings yet): the licence agreement, then on Accept the evaluation notice
-    ' (day 1 of 30), then on OK the main window with its Connect window, in the evaluation version. The
-    ' first start is recorded in the settings. The program runs from a copy of its folder, since the
-    ' first start moves the profiles into a cfg folder.
+    ' (a day of the 30: the evaluation keeps its first day in the temp folder too, where an earlier day's
+    ' run on this machine left it), then on OK the main window with its Connect window, in the evaluation
+    ' version. The first start is recorded in the settings. The program runs from a copy of its folder,
+    ' since the first start moves the profiles into a cfg folder.
     <Fact>
     Public Sub StartUpShowsTheLicenceThenTheConnectWindow()
         Dim root As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtstart" & Guid.NewGuid().ToString("N"))
@@ -370,7 +371,7 @@ Public Class StartTests
             ClickAt(licence, (118 + 97 / 2) / 506, (435 + 33 / 2) / 480) ' Accept
             Dim welcome As String = WaitWindow("^Welcome$")
             Assert.NotEqual("", welcome)
-            Assert.NotEqual("", WaitWindow("^day 1 of 30$", 10))
+            Assert.NotEqual("", WaitWindow("^day ([1-9]|[12][0-9]|30) of 30$", 10))
             For i = 1 To 10 ' OK, once the window takes clicks
                 Threading.Thread.Sleep(2000)
                 ClickAt(welcome, (635 + 136 / 2) / 776, (345 + 25 / 2) / 415)
