@@ -145,9 +145,10 @@ Partial Friend Class dbamdi
                 If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, f Is ActiveMdiChild Or m.Msg = &H101 Or m.Msg = &H105)
             Next
             enable_dropdowns(MainMenu1.Items, True)
-            If m.HWnd = IntPtr.Zero Then ' a key for no window: the focus left with a closed window; Windows gives it back to the active child, key and all
-                Dim c As Control = focused_control(Me)
-                Activate() : c.Focus()
+            If m.HWnd = IntPtr.Zero Then ' a key for no window: the focus left with a closed window; Windows gives it back to the open modal dialog, else to the active child, key and all
+                Dim w As Form = If(Application.OpenForms.Cast(Of Form).LastOrDefault(Function(d) d.Modal And d.Visible), Me)
+                Dim c As Control = focused_control(w)
+                w.Activate() : c.Focus()
                 If c.Focused Then m.HWnd = c.Handle : If Not c.PreProcessMessage(m) Then c.WindowTarget.OnMessage(m)
             End If
         ElseIf (m.Msg = &H201 Or m.Msg = &H204) AndAlso Not ContainsFocus AndAlso Contains(Control.FromHandle(m.HWnd)) Then

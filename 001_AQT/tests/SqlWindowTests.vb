@@ -399,13 +399,28 @@ Public Class SqlWindowTests
                    End Sub
         Try
             f.ec.Focus() : Application.DoEvents()
+            Dim closeAnother = Sub()
+                                   Using other As New TextBox, w As New Form
+                                       w.Controls.Add(other) : w.Show() : other.Focus() : Application.DoEvents()
+                                   End Using
+                                   Application.DoEvents()
+                               End Sub
             click(bar(tb)) : wait(Function() Forms.dbamdi.ActiveMdiChild Is tb)
-            Using other As New TextBox, w As New Form
-                w.Controls.Add(other) : w.Show() : other.Focus() : Application.DoEvents()
-            End Using
-            Application.DoEvents()
+            closeAnother()
             StartTests.Xdo("key F5") : wait(Function() refreshed)
             Assert.True(refreshed)
+            ' a window closed over an open modal dialog gives the key back to the dialog
+            Dim keyed As Boolean = False
+            Using d As New Form, box As New TextBox
+                d.Controls.Add(box)
+                AddHandler box.KeyDown, Sub(s, e) keyed = keyed Or e.KeyCode = Keys.F5
+                AddHandler d.Shown, Sub()
+                                        box.Focus() : closeAnother()
+                                        StartTests.Xdo("key F5") : wait(Function() keyed) : d.Close()
+                                    End Sub
+                d.ShowDialog()
+            End Using
+            Assert.True(keyed)
             click(bar(f)) : wait(Function() Forms.dbamdi.ActiveMdiChild Is f)
             StartTests.Xdo("type x") : wait(Function() f.ec.Text.Contains("x"))
             Assert.Contains("x", f.ec.Text)
