@@ -400,6 +400,7 @@ Public Class SqlWindowTests
                            Application.DoEvents() : Threading.Thread.Sleep(50)
                        End While
                    End Sub
+        If Forms.dbaconnect2.Visible Then Forms.dbaconnect2.SendToBack() ' as a connection does: the Connect window left by the start-up covers the window bar
         Try
             f.ec.Focus() : Application.DoEvents()
             Dim closeAnother = Sub()
@@ -412,6 +413,9 @@ Public Class SqlWindowTests
             closeAnother()
             StartTests.Xdo("key F5") : wait(Function() refreshed)
             Assert.True(refreshed)
+            click(bar(f)) : wait(Function() Forms.dbamdi.ActiveMdiChild Is f)
+            StartTests.Xdo("type x") : wait(Function() f.ec.Text.Contains("x"))
+            Assert.Contains("x", f.ec.Text)
             ' a window closed over an open modal dialog gives the key back to the dialog
             Dim keyed As Boolean = False
             Using d As New Form, box As New TextBox
@@ -424,9 +428,6 @@ Public Class SqlWindowTests
                 d.ShowDialog()
             End Using
             Assert.True(keyed)
-            click(bar(f)) : wait(Function() Forms.dbamdi.ActiveMdiChild Is f)
-            StartTests.Xdo("type x") : wait(Function() f.ec.Text.Contains("x"))
-            Assert.Contains("x", f.ec.Text)
         Finally
             batchmode = True : f.Close()
         End Try
