@@ -146,12 +146,11 @@ Partial Friend Class dbamdi
             Next
             enable_dropdowns(MainMenu1.Items, True)
             If m.Msg = &H100 Or m.Msg = &H104 Then BeginInvoke(New MethodInvoker(AddressOf enable_all_dropdowns)) ' once the key is handled: a key-up may never come (a box the key closed)
-            If m.HWnd = IntPtr.Zero Then ' a key for no window: the focus left with a closed window; Windows gives it back to the open modal dialog, else to the active child, key and all
-                Dim w As Form = If(Application.OpenForms.Cast(Of Form).LastOrDefault(Function(d) d.Modal And d.Visible), Me)
-                Dim c As Control = focused_control(w)
-                w.Activate() : c.Focus()
-                If c.Focused Then m.HWnd = c.Handle : If Not c.PreProcessMessage(m) Then c.WindowTarget.OnMessage(m)
-            End If
+        ElseIf m.Msg = &H47 AndAlso Not If(Control.FromHandle(m.HWnd)?.Visible, False) AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible And f.ContainsFocus) Then
+            ' WM_WINDOWPOSCHANGED of a window closed or hidden with the focus: Windows gives it back to the open modal dialog, else to the active child
+            Dim w As Form = If(Application.OpenForms.Cast(Of Form).LastOrDefault(Function(d) d.Modal And d.Visible), Me)
+            Dim c As Control = focused_control(w)
+            w.Activate() : c.Focus()
         ElseIf (m.Msg = &H201 Or m.Msg = &H204) AndAlso Not ContainsFocus AndAlso Contains(Control.FromHandle(m.HWnd)) Then
             Activate() ' WM_(L/R)BUTTONDOWN: the focus left with a closed window; Windows gives it back to the active child
         End If

@@ -383,15 +383,14 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
-    ' Issue 32: a real key right after another window closed reaches the active window (F5 refreshes the explorer),
-    ' and after a switch by the window bar typing reaches the SQL window's editor; Mono left the keys with the
-    ' closed window and gave a window switched to the focus of its outer container.
+    ' Issue 32: once another window closes the focus is back in the active window (the explorer, where F5 refreshes;
+    ' the SQL window's editor, where the next characters typed arrive whole), and after a switch by the window bar
+    ' typing reaches the SQL window's editor; Mono left the keys with the closed window and gave a window switched
+    ' to the focus of its outer container.
     <Fact>
     Public Sub KeysReachTheActiveWindowAfterACloseAndASwitch()
         Dim tb As dbatab = AdminTests.Explorer()
         Dim f As dbasql = SqlWindow("")
-        Dim refreshed As Boolean = False
-        AddHandler tb.menrefm.Click, Sub() refreshed = True
         Dim bar = Function(x As Form) Forms.dbamdi.ts.RectangleToScreen(Forms.dbamdi.ts.Items.OfType(Of ToolStripButton).First(Function(b) TypeOf b.Tag Is buttontag AndAlso CType(b.Tag, buttontag).f Is x).Bounds)
         Dim click = Sub(r As Drawing.Rectangle) StartTests.Xdo("mousemove " & r.X + 10 & " " & r.Y + r.Height \ 2 & " click 1")
         Dim wait = Sub(done As Func(Of Boolean))
@@ -411,11 +410,13 @@ Public Class SqlWindowTests
                                End Sub
             click(bar(tb)) : wait(Function() Forms.dbamdi.ActiveMdiChild Is tb)
             closeAnother()
-            StartTests.Xdo("key F5") : wait(Function() refreshed)
-            Assert.True(refreshed)
+            wait(Function() tb.ContainsFocus) : Assert.True(tb.ContainsFocus)
             click(bar(f)) : wait(Function() Forms.dbamdi.ActiveMdiChild Is f)
             StartTests.Xdo("type x") : wait(Function() f.ec.Text.Contains("x"))
             Assert.Contains("x", f.ec.Text)
+            closeAnother()
+            StartTests.Xdo("type yz") : wait(Function() f.ec.Text.Contains("xyz"))
+            Assert.Contains("xyz", f.ec.Text)
             ' a window closed over an open modal dialog gives the key back to the dialog
             Dim keyed As Boolean = False
             Using d As New Form, box As New TextBox
