@@ -134,18 +134,18 @@ Partial Friend Class dbamdi
     End Function
 
     ' Windows runs a shortcut key's menu item in the active MDI child or in this window alone; Mono runs
-    ' the first enabled item with the key in any child. While a key is down the other children's menus
+    ' the first enabled item with the key in any child. While a key is handled the other children's menus
     ' are disabled.
     Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
         If (m.Msg = &H100 Or m.Msg = &H201) AndAlso ActiveMdiChild IsNot Nothing AndAlso ActiveMdiChild.ContainsFocus Then
             child_focus.Remove(ActiveMdiChild) : child_focus.Add(ActiveMdiChild, focused_control(ActiveMdiChild))
         End If
-        If m.Msg = &H100 Or m.Msg = &H104 Or m.Msg = &H101 Or m.Msg = &H105 Then ' WM_(SYS)KEYDOWN, WM_(SYS)KEYUP
+        If m.Msg = &H100 Or m.Msg = &H104 Then ' WM_(SYS)KEYDOWN
             For Each f As Form In MdiChildren
-                If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, f Is ActiveMdiChild Or m.Msg = &H101 Or m.Msg = &H105)
+                If f.MainMenuStrip IsNot Nothing Then enable_dropdowns(f.MainMenuStrip.Items, f Is ActiveMdiChild)
             Next
             enable_dropdowns(MainMenu1.Items, True)
-            If m.Msg = &H100 Or m.Msg = &H104 Then BeginInvoke(New MethodInvoker(AddressOf enable_all_dropdowns)) ' once the key is handled: a key-up may never come (a box the key closed)
+            BeginInvoke(New MethodInvoker(AddressOf enable_all_dropdowns)) ' all again once the key is handled (a key that closes a box has no key-up)
         ElseIf m.Msg = &H47 AndAlso Not If(Control.FromHandle(m.HWnd)?.Visible, False) AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible And f.ContainsFocus) Then
             ' WM_WINDOWPOSCHANGED of a window closed or hidden with the focus: Windows gives it back to the open modal dialog, else to the active child
             Dim w As Form = If(Application.OpenForms.Cast(Of Form).LastOrDefault(Function(d) d.Modal And d.Visible), Me)
