@@ -944,7 +944,7 @@ err_handler:
         If TypeOf nd.Tag Is admrelobj Then
             Dim admrel As admrelobj
             admrel = CType(nd.Tag, admrelobj)
-            chkgenend.Text = "Write " & admrel.relobj.title & " DDL at end of script"
+            chkgenend.Text = "Write " & admrel.relobj.objname & " DDL at end of script"
             chkgenend.Visible = True
             chkgenend.Tag = admrel
             chkgenend.Checked = admrel.gen_at_end

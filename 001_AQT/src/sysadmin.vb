@@ -796,7 +796,7 @@ Module sysadmin
     ''' The DDL of one object: its parameters are read with the object's query for the object named
     ''' by the parameter values given (schema, name ...), then each SQL skeleton of the action (its
     ''' DDL form when it has one) is filled with them. Related objects' DDL is kept in each related
-    ''' object for admddl_get_parent_ddl and admddl_get_child_ddl.
+    ''' object, with its commit, for admddl_get_parent_ddl and admddl_get_child_ddl.
     ''' </summary>
     Public Function adm_gen_ddl_obj(ByVal db As AQTDatabase, ByVal dbg As AQTDBGroup, ByVal cname As String, ByVal actno As Short, ByVal adm As admobj, ByVal source As String,
                                     ByVal ddlopt As ddl_options, ByVal gen_comments As Boolean, ByVal gen_auth As Boolean, ByVal v1 As String, ByVal v2 As String, ByVal v3 As String, ByVal v4 As String,
@@ -830,7 +830,7 @@ Module sysadmin
                     rel.genned_object_list.Add(key)
                     Dim ddl As String = adm_gen_ddl_obj(db, dbg, rel.obj_name, 0, rel.relobj, source, ddlopt, gen_comments, gen_auth, p(1), p(2), p(3), p(4), stat, ca, True, level + 1, status, genddldb)
                     rel.num_genned += 1
-                    If rel.gen_inline And Not rel.gen_at_end Then res.Append(ddl) Else rel.genned_sql &= ddl
+                    If rel.gen_inline And Not rel.gen_at_end Then res.Append(ddl) Else rel.genned_sql &= ddl & If(opts.include_commit And level = 0, "commit" & delim & vbCrLf, "")
                 Next
             Next
         End If

@@ -93,7 +93,7 @@ Public Class AdminTests
     ' Administer > Generate DDL from the explorer's menu with the window's options, on a table (the profile's action 5):
     ' a commented-out drop before it, its types mapped and a commit after it, and its related object's node named with
     ' its count; on a view (action 11): its definition formatted, every line shorter than 72 bytes, no comments, and
-    ' written at the end of the script, after the commit.
+    ' written at the end of the script, after the commit, with its own commit, as the check box named as its node says.
     <Fact>
     Public Sub AdminDdlOptionsShapeTheDdlOfATableAndAView()
         StartTests.Init()
@@ -121,6 +121,7 @@ Public Class AdminTests
             f.chkdrop.Checked = False : f.chkcommit.Checked = True : f.chkformatview.Checked = True : f.chk72.Checked = True : f.chkcomments.Checked = False
             f.ss.SelectedIndex = 1 : f.tv.SelectedNode = f.tv.Nodes(0).Nodes(0) ' on the Options tab, viewdef, its "Write ... DDL at end of script" ticked
             GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.chkgenend, {EventArgs.Empty})
+            Assert.Equal("Write viewdef DDL at end of script", f.chkgenend.Text)
             CType(f.Controls.Find("xg", True)(0), Xceed.Grid.GridControl).DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(1).Value) = t & "v").Cells(0).Value = True
             ddl = ShownText(Sub() f.comgen.PerformClick())
             f.Close()
@@ -129,6 +130,7 @@ Public Class AdminTests
             Assert.All(Split(ddl, vbCrLf), Sub(l) Assert.True(Len(l) < 72, l))
             Assert.DoesNotContain("-- ", ddl)
             Assert.StartsWith("commit;" & vbCrLf, ddl)
+            Assert.EndsWith(";" & vbCrLf & "commit;", ddl.TrimEnd())
         Finally
             ddlopt = Nothing
             db.dbobj.Execute("drop view " & t & "v")
