@@ -257,7 +257,8 @@ Public Class ResultsTests
     End Sub
 
     ' Table > Display Table, then Edit Data > Edit Mode with no cell clicked: the table's key is found, and Edit Data >
-    ' Delete Row deletes the current row by its key when its question is answered Yes; Escape on it deletes nothing.
+    ' Delete Row deletes the row whose row header was clicked by its key when its question is answered Yes; Escape on
+    ' it deletes nothing. A Shift click on a second row header selects the rows between, and Delete Row deletes both.
     <Fact>
     Public Sub EditModeFromDisplayTableDeletesARowByItsKey()
         Dim db As AQTDatabase = RulesTests.Connect()
@@ -269,7 +270,23 @@ Public Class ResultsTests
             d = Application.OpenForms.OfType(Of dbadata).Last()
             Assert.Empty(StartTests.Answering(Sub() d.menemode.PerformClick(), Function(giveup) True))
             Dim xg As Xceed.Grid.GridControl = d.GetXG()
-            xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "4")
+            Dim view As DataGridView = xg.Controls.OfType(Of DataGridView).First()
+            Dim header = Sub(id As String, shift As Boolean) ' a click on the row header of the row with this id, Shift held when shift
+                             Dim r = view.Rows.Cast(Of DataGridViewRow).First(Function(x) TypeOf x.Tag Is Xceed.Grid.DataRow AndAlso CStr(CType(x.Tag, Xceed.Grid.DataRow).Cells(0).Value) = id)
+                             Dim p = view.PointToScreen(view.GetRowDisplayRectangle(r.Index, False).Location)
+                             Dim until As Date = Now.AddSeconds(10)
+                             If shift Then StartTests.Xdo("keydown shift")
+                             While shift And Control.ModifierKeys <> Keys.Shift And Now < until ' the key is seen before the click
+                                 Application.DoEvents() : Threading.Thread.Sleep(50)
+                             End While
+                             StartTests.Xdo("mousemove " & p.X + 5 & " " & p.Y + r.Height \ 2 & " click 1")
+                             While xg.CurrentRow IsNot r.Tag And Now < until
+                                 Application.DoEvents() : Threading.Thread.Sleep(50)
+                             End While
+                             If shift Then StartTests.Xdo("keyup shift")
+                         End Sub
+            If Forms.dbaconnect2.Visible Then Forms.dbaconnect2.SendToBack()
+            header("4", False)
             Dim escape As New Timer With {.Interval = 100} ' Escape pressed on the question (the pointer on it gives it the keys)
             AddHandler escape.Tick, Sub()
                                         Dim q As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
@@ -283,6 +300,10 @@ Public Class ResultsTests
             Assert.Contains(msgs, Function(m) m.Contains("DELETE FROM aqttest." & t & " WHERE id = 4"))
             Assert.Equal("0", db.dbobj.GetDataOneVal("select count(*) from " & t & " where id = 4", ""))
             Assert.Equal("4", db.dbobj.GetDataOneVal("select count(*) from " & t, ""))
+            header("1", False) : header("2", True)
+            msgs = StartTests.Answering(Sub() d.menerdel.PerformClick(), Function(giveup) True, yes:=True)
+            Assert.Contains(msgs, Function(m) m.Contains("You are about to delete 2 rows"))
+            Assert.Equal("3,5", db.dbobj.GetDataOneVal("select group_concat(id order by id) from " & t, ""))
         Finally
             If d IsNot Nothing Then d.Close()
             db.dbobj.Execute("drop table " & t)

@@ -421,7 +421,8 @@ namespace Xceed.Grid
                 selector.PaintForeground(new GridPaintEventArgs(e.Graphics, rect, selector));
             };
 
-            view.MouseDown += (s, e) => { if (e.Button == MouseButtons.Left) DragStart(e.Location); Element(e.Location, "MouseDown", Translate(e), true); OnMouseDown(Translate(e)); };
+            // a press on a row header makes its row current before the row selector's MouseDown
+            view.MouseDown += (s, e) => { if (e.Button == MouseButtons.Left) DragStart(e.Location); if (ElementAt(view.HitTest(e.X, e.Y)) is RowSelector rs && rs.Row.CanBeCurrent) CurrentRow = rs.Row; Element(e.Location, "MouseDown", Translate(e), true); OnMouseDown(Translate(e)); };
             view.MouseUp += (s, e) => { if (e.Button == MouseButtons.Left) DragEnd(e.Location); Element(e.Location, "MouseUp", Translate(e), true); OnMouseUp(Translate(e)); };
             view.MouseMove += (s, e) =>
             {
