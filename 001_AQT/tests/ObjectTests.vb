@@ -205,19 +205,19 @@ Public Class ObjectTests
             StartTests.Answering(Sub() tb.mendisp.PerformClick(), Function(giveup) True)
             data = Application.OpenForms.OfType(Of dbadata).Last()
             data.menlinkb.PerformClick()
-            Assert.Equal({t & "c1", t & "c2"}, data.cmbrel.Items.Cast(Of QTabJoin).Select(Function(j) j.rel_tabname).OrderBy(Function(n) n))
+            Assert.Equal({"aqttest." & t & "c1", "aqttest." & t & "c2"}, data.cmbrel.Items.Cast(Of QTabJoin).Select(Function(j) j.rel_tabname).OrderBy(Function(n) n))
             Dim rows As Integer = 0
             InDialog(Sub() data.comsel.PerformClick(),
                      Function()
                          If Not Forms.dbaselrel.Visible Then Return False
                          Dim xg As Xceed.Grid.GridControl = Forms.dbaselrel.xgrel
                          rows = xg.DataRows.Count
-                         xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = t & "c2")
+                         xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "aqttest." & t & "c2")
                          Forms.dbaselrel.comok.PerformClick()
                          Return True
                      End Function)
             Assert.Equal(2, rows)
-            Assert.Equal(t & "c2", CType(data.cmbrel.SelectedItem, QTabJoin).rel_tabname)
+            Assert.Equal("aqttest." & t & "c2", CType(data.cmbrel.SelectedItem, QTabJoin).rel_tabname)
         Finally
             If data IsNot Nothing Then data.Close()
             Run("drop table " & t & "c1", "drop table " & t & "c2", "drop table " & t & "p")

@@ -275,4 +275,25 @@ Public Class TransferTests
         End Try
     End Sub
 
+    ' Table > Add all Related Tables on a MariaDB table with a foreign key adds the parent table, named as Add Another
+    ' Table names it (MariaDB's driver gives its keys no schema, the database stands for it), joined on its columns.
+    <Fact>
+    Public Sub QueryBuilderAddAllRelatedTablesJoinsTheParentTable()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim d As String = MakeTable(tb.db), e As String = d & "e"
+        Try
+            Assert.Equal("", tb.db.dbobj.Execute("create table " & e & " (n int primary key, id int, foreign key (id) references " & d & " (id))"))
+            GetTableCollection(tb.db, "aqttest", True)
+            AdminTests.Explorer(tb.db, t:=e)
+            Answering(Sub() tb.menqueryb.PerformClick())
+            Dim g As dbagui = Forms.dbamdi.MdiChildren.OfType(Of dbagui)().Last()
+            Answering(Sub() g.mentabrel.PerformClick())
+            Assert.Matches("(?i)from aqttest\." & e & " a inner join aqttest\." & d & " b\s+on a\.id = b\.id", g.txtsql.Text)
+            g.Close()
+        Finally
+            tb.db.dbobj.Execute("drop table " & e)
+            tb.db.dbobj.Execute("drop table " & d)
+        End Try
+    End Sub
+
 End Class

@@ -214,7 +214,8 @@ namespace aqtdbinterface
 
         /// <summary>
         /// Foreign keys of a table: with ctype "P" the keys it holds (pointing at its parent tables),
-        /// otherwise the keys of other tables that point at it.
+        /// otherwise the keys of other tables that point at it. Where the driver has no schemas, the
+        /// catalog (database) is a table's schema, as in GetTables, and no database is given.
         /// </summary>
         public Collection GetForeignKeys(string owner, string tname, string ctype, ref string errmsg)
         {
@@ -235,8 +236,8 @@ namespace aqtdbinterface
                 {
                     fk = new aqtdb_ForeignKey
                     {
-                        pk_dbname = r[0] ?? "", pk_schema = r[1] ?? "", pk_tabname = r[2] ?? "",
-                        fk_dbname = r[4] ?? "", fk_schema = r[5] ?? "", fk_tabname = r[6] ?? "",
+                        pk_dbname = r[1] == null ? "" : r[0] ?? "", pk_schema = r[1] ?? r[0] ?? "", pk_tabname = r[2] ?? "",
+                        fk_dbname = r[5] == null ? "" : r[4] ?? "", fk_schema = r[5] ?? r[4] ?? "", fk_tabname = r[6] ?? "",
                         upd_rule = RuleName(r[9]), del_rule = RuleName(r[10]), f_kname = r[11] ?? ""
                     };
                     keys.Add(id, fk);
