@@ -973,12 +973,20 @@ Module sysadmin
             End If
             Dim actno As Short = 0
             For Each a As admactionobj In db.db_group.actions.admactions
-                If (a.menu_group = "ddl" Or a.menu_group = "ddl_all") AndAlso adm_action_has_type(a, ddlopt.objname) Then actno = a.actionno : Exit For
+                If (a.menu_group = "ddl" Or a.menu_group = "ddl_all") AndAlso (adm_action_has_type(a, ddlopt.objname) Or StrComp(a.title, ddlopt.objname, CompareMethod.Text) = 0) Then actno = a.actionno : Exit For
             Next
             If actno = 0 Then actno = adm_get_action_for_obj(db, db.db_group, ddlopt.objname)
             If actno = 0 Then Return "No DDL definition for object type " & ddlopt.objname
             Dim adm As New admobj
             If Not adm.get_parms(db.db_group, db, actno, True, False, True, True, 0, True) Then Return "AQT admin component cannot find the definition of object " & ddlopt.objname
+            ' The window's script line names the action (objname=Table DDL) and the nodes of its tree ticked (checked=, the main
+            ' object among them) and held for the end (atend=); they set the related objects as the tree sets them.
+            Dim gen_main As Boolean = ddlopt.ddl_checked_items.Count = 0 OrElse collection_contains_value(ddlopt.ddl_checked_items, adm.objname)
+            For Each rel As admrelobj In adm.RelObjects
+                If rel.relobj Is Nothing Then Continue For
+                If ddlopt.ddl_checked_items.Count > 0 Then rel.gen_ddl_for_this = collection_contains_value(ddlopt.ddl_checked_items, rel.relobj.objname)
+                rel.gen_at_end = collection_contains_value(ddlopt.ddl_genatend_items, rel.relobj.objname)
+            Next
             ddlopt.genned_ddl = ""
             ddlopt.donefilewrite = False
             Dim n As Integer = 0
@@ -987,13 +995,18 @@ Module sysadmin
                 Dim t As String = st.tabname
                 If abortddl Then Exit For
                 ' Only the objects of the type asked for: the list knows a table from a view by its image.
-                If LCase(st.imagename) <> LCase(ddlopt.objname) Then Continue For
+                If LCase(st.imagename) <> LCase(adm.objname) Then Continue For
                 If Not matches_filter(ddlopt.filter, t) Then Continue For
-                Dim ddl As String = adm_unreplace_ctl_chars(adm_gen_ddl_obj(db, db.db_group, adm.title, actno, adm, "dbs", ddlopt, ddlopt.gen_comments, adm.Auth_Gen_DDL, ddlopt.schema, t, "", "", stat, ca, True, 0, "", db))
+                Dim ddl As String = remove_last_char(remove_last_char(adm_unreplace_ctl_chars(adm_gen_ddl_obj(db, db.db_group, LCase(adm.objname), actno, adm, "dbs", ddlopt, ddlopt.gen_comments, adm.Auth_Gen_DDL, ddlopt.schema, t, "", "", stat, ca, gen_main, 0, "", db)), vbCrLf), vbCrLf) ' less two line ends, as in the window
                 If ddl <> "" Then
                     If Not admddl_write_one(ddlopt, ddl, t) Then Return "Error writing the DDL of " & t
                     n += 1
                 End If
+            Next
+            ' What the related objects held for the end, written after the objects as the window writes it.
+            For Each rel As admrelobj In adm.RelObjects
+                Dim ddl As String = adm_unreplace_ctl_chars(admddl_get_child_ddl(rel))
+                If (rel.gen_ddl_for_this Or rel.must_gen) And Not rel.is_parent And ddl <> "" AndAlso Not admddl_write_one(ddlopt, ddl, rel.obj_name) Then Return "Error writing the DDL of " & rel.obj_name
             Next
             ' A batch run has no window: the DDL goes to the options' file when one is named.
             If ddlopt.output_type = ddl_output_type.window And ddlopt.fname <> "" Then

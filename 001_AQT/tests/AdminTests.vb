@@ -171,27 +171,35 @@ Public Class AdminTests
     End Sub
 
     ' The batch command "--aqt genddl": the DDL of the tables of a schema that the filter lets through (not of a view
-    ' it lets through), written to the file named, and with objname=view that of the view alone; an unknown option is
-    ' refused.
+    ' it lets through), written to the file named, and with objname=view that of the view alone; the window's own line gives
+    ' the window's comments, ticked objects and DDL held for the end; an unknown option is refused.
     <Fact>
     Public Sub BatchGenddlWritesTheDdlOfTheFilteredTablesToAFile()
         Dim db As AQTDatabase = Connect()
         Dim t As String = ExplorerTests.MakeTable(db)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
         Assert.Equal("", db.dbobj.Execute("create view " & t & "v as select id from " & t))
+        Assert.Equal("", db.dbobj.Execute("create table " & t & "c (id int)"))
         GetTableCollection(db, "aqttest", True) ' the schema's tables as a batch run reads them at its start, not as an explorer listed them before
         Try
             Dim res As String = ""
             Assert.Equal("", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=table,output=1,file=""" & file & """", db, Nothing, res))
             Dim ddl As String = IO.File.ReadAllText(file)
             Assert.Contains("create table aqttest." & t & " (", ddl)
-            Assert.Equal(1, Regex.Matches(ddl, "create table").Count)
+            Assert.Equal(2, Regex.Matches(ddl, "create table").Count)
             Assert.Equal("", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=view,output=1,file=""" & file & """", db, Nothing, res))
             Assert.Equal({"create view aqttest." & t & "v "}, Regex.Matches(IO.File.ReadAllText(file), "create \w+ \S+ ").Cast(Of Match).Select(Function(m) m.Value))
+            ' The line the window's View script statement gives: its action's title, the tree's nodes ticked, tabledef written at the end.
+            Dim line As String = "--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=Table DDL,output=1,file=""" & file & """,atend=""tabledef"",checked="
+            Assert.Equal("", interpret_aqtcomm(line & """Table;tabledef""", db, Nothing, res))
+            Assert.Equal({"-- table aqttest." & t, "-- table aqttest." & t & "c", "-- tabledef aqttest." & t, "create table aqttest." & t, "-- tabledef aqttest." & t & "c", "create table aqttest." & t & "c"}, Regex.Matches(IO.File.ReadAllText(file), "(?m)^(-- \w+|create \w+) \S+").Cast(Of Match).Select(Function(m) m.Value))
+            Assert.Equal("", interpret_aqtcomm(line & """Table""", db, Nothing, res))
+            Assert.DoesNotContain("create", IO.File.ReadAllText(file))
             Assert.Equal("***ERROR: Unknown DDL option tables", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",tables=" & t, db, Nothing, res))
         Finally
             IO.File.Delete(file)
             db.dbobj.Execute("drop view " & t & "v")
+            db.dbobj.Execute("drop table " & t & "c")
             db.dbobj.Execute("drop table " & t)
         End Try
     End Sub
