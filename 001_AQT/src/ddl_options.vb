@@ -30,7 +30,7 @@ Public Class ddl_options
     Public actual_filename As String = ""
 
     Public Sub GetActualFileName()
-        If InStr(fname, "\") > 0 Or fdir = "" Then
+        If InStr(fname, "\") > 0 Or InStr(fname, "/") > 0 Or fdir = "" Then
             actual_filename = fname
         Else
             actual_filename = fdir & "\" & fname

@@ -191,8 +191,8 @@ Public Class AdminTests
             Assert.Equal(2, Regex.Matches(ddl, "create table").Count)
             Assert.Equal("", interpret_aqtcomm("--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=view,output=1,file=""" & file & """", db, Nothing, res))
             Assert.Equal({"create view aqttest." & t & "v "}, Regex.Matches(IO.File.ReadAllText(file), "create \w+ \S+ ").Cast(Of Match).Select(Function(m) m.Value))
-            ' The line the window's View script statement gives: its action's title, the tree's nodes ticked, tabledef written at the end.
-            Dim line As String = "--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=Table DDL,output=1,file=""" & file & """,atend=""tabledef"",checked="
+            ' The line the window's View script statement gives: its action's title, a directory beside the file's full path, the tree's nodes ticked, tabledef written at the end.
+            Dim line As String = "--aqt genddl,dbs=" & db.Name & ",schema=aqttest,filter=" & t & ",objname=Table DDL,output=1,dir=""" & IO.Path.GetTempPath() & """,file=""" & file & """,atend=""tabledef"",checked="
             Assert.Equal("", interpret_aqtcomm(line & """Table;tabledef""", db, Nothing, res))
             Assert.Equal({"-- table aqttest." & t, "-- table aqttest." & t & "c", "-- tabledef aqttest." & t, "create table aqttest." & t, "-- tabledef aqttest." & t & "c", "create table aqttest." & t & "c"}, Regex.Matches(IO.File.ReadAllText(file), "(?m)^(-- \w+|create \w+) \S+").Cast(Of Match).Select(Function(m) m.Value))
             Assert.Equal("", interpret_aqtcomm(line & """Table""", db, Nothing, res))
