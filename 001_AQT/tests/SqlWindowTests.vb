@@ -81,8 +81,10 @@ Public Class SqlWindowTests
     <Fact>
     Public Sub RightClickInTheEditorShowsTheWindowsMenu()
         Dim f As dbasql = SqlWindow("select 1")
-        ' the Connect window that the start-up left in the main window lies in front of the SQL window, its edge
-        ' a few pixels from the point clicked; it goes behind, as when a connection opens its window
+        ' the window goes to the main window's top left corner, in front: with no saved places it may open centred on
+        ' the narrower main window, its editor's left part off the screen. The Connect window that the start-up
+        ' left in the main window lies in front of it; it goes behind, as when a connection opens its window
+        f.Location = Drawing.Point.Empty : f.BringToFront()
         If Forms.dbaconnect2.Visible Then Forms.dbaconnect2.SendToBack()
         ' the text box's own menu, were it shown, keeps the test in its loop until a key closes it
         Dim escape As New Timer With {.Interval = 5000}
