@@ -268,6 +268,7 @@ Public Class ResultsTests
         Try
             StartTests.Answering(Sub() tb.mendisp.PerformClick(), Function(giveup) True)
             d = Application.OpenForms.OfType(Of dbadata).Last()
+            If d.WindowState = FormWindowState.Normal Then d.Location = Drawing.Point.Empty ' at the main window's top: where it opens, the main window's lower edge may hide its rows
             Assert.Empty(StartTests.Answering(Sub() d.menemode.PerformClick(), Function(giveup) True))
             Dim xg As Xceed.Grid.GridControl = d.GetXG()
             Dim view As DataGridView = xg.Controls.OfType(Of DataGridView).First()
