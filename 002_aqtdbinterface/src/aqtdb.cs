@@ -266,7 +266,7 @@ namespace aqtdbinterface
         {
             bool IsFunctionSupported;
             short rc, supported = default;
-            rc = ODBC.SQLGetFunctions(DBHandle, 65, ref supported);
+            rc = ODBC.SQLGetFunctions(DBHandle, Func, ref supported);
 
             IsFunctionSupported = (supported == ODBC.SQL_TRUE);
             return IsFunctionSupported;
