@@ -1029,8 +1029,8 @@ the_outcome:
             ' change it again.
             DBI.useodbc = DBI.inifile = "" Or opt.use_odbc_functions(DBI)
 
-            DBI.supports_SQLForeignKeys = DB.IsFunctionSupported(65)
-            DBI.supports_SQLPrimaryKey = DB.IsFunctionSupported(60)
+            DBI.supports_SQLForeignKeys = DB.IsFunctionSupported(60)
+            DBI.supports_SQLPrimaryKey = DB.IsFunctionSupported(65)
 
             DBI.supports_SQLStatistics = DB.IsFunctionSupported(53)
             DBI.supports_SQLTablePrivileges = DB.IsFunctionSupported(70)
