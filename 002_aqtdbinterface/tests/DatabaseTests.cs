@@ -244,6 +244,15 @@ namespace aqtdbinterface.tests
             Assert.True(message.IndexOf("denied", StringComparison.OrdinalIgnoreCase) >= 0 || message.IndexOf("password", StringComparison.OrdinalIgnoreCase) >= 0, message);
             Assert.NotEqual("", db.sqlstate);
         }
+
+        [Fact]
+        public void IsFunctionSupported_answers_for_the_function_asked()
+        {
+            aqtdb db = Connect("AQT_POSTGRES");
+            Assert.True(db.IsFunctionSupported(60));  // SQLForeignKeys
+            Assert.False(db.IsFunctionSupported(55)); // SQLBrowseConnect, which the PostgreSQL driver lacks
+            db.Disconnect();
+        }
     
         [Theory]
         [InlineData("PostgreSQL Unicode", "Servername=localhost;Database=aqttest;Port=5432")]
