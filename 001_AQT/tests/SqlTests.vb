@@ -149,7 +149,7 @@ Public Class SqlTests
         Return query_results(1, 1)
     End Function
 
-    ' Issue 17: the data loader, opened on a table as the explorer opens it, loads a CSV file (first row the
+    ' The data loader, opened on a table as the explorer opens it, loads a CSV file (first row the
     ' column names) into the table with Load Data.
     <Fact>
     Public Sub LoadDataLoadsAFileIntoTheTable()
@@ -178,7 +178,7 @@ Public Class SqlTests
         End Try
     End Sub
 
-    ' Issue 17: Save Session then Open Session closes the windows and opens the SQL window again with its text.
+    ' Save Session then Open Session closes the windows and opens the SQL window again with its text.
     <Fact>
     Public Sub OpenSessionRestoresTheSavedSqlWindow()
         Dim db As AQTDatabase = Connect()

@@ -77,7 +77,7 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
-    ' Issue 24: a right-click in the editor shows the window's own menu (cmsql), not the text box's plain one.
+    ' A right-click in the editor shows the window's own menu (cmsql), not the text box's plain one.
     <Fact>
     Public Sub RightClickInTheEditorShowsTheWindowsMenu()
         Dim f As dbasql = SqlWindow("select 1")
@@ -104,7 +104,7 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
-    ' Issue 24: a shortcut key runs the menu item of the active window: F5 in the SQL window runs its query,
+    ' A shortcut key runs the menu item of the active window: F5 in the SQL window runs its query,
     ' though the explorer opened before it has F5 (Refresh). The key is handed on as the message loop hands
     ' it: to the message filters, then to the control that has it; the explorer's menu works again after.
     <Fact>
@@ -128,7 +128,7 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
-    ' Issue 24: once another window that had the keyboard is closed, a click in the SQL window gives the keys
+    ' Once another window that had the keyboard is closed, a click in the SQL window gives the keys
     ' back to the main window (Mono leaves them with the closed window).
     <Fact>
     Public Sub ClickAfterAnotherWindowClosedGivesTheKeysBack()
@@ -148,7 +148,7 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
-    ' Issue 26: File > Close, clicked in the open File menu, closes the SQL window alone; under Mono the menu,
+    ' File > Close, clicked in the open File menu, closes the SQL window alone; under Mono the menu,
     ' still open once the window had closed, failed to paint and the failure ended the program.
     <Fact>
     Public Sub FileCloseClosesTheSqlWindowAlone()
@@ -385,7 +385,7 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
-    ' Issue 32: once another window closes the focus is back in the active window (the explorer, where F5 refreshes;
+    ' Once another window closes the focus is back in the active window (the explorer, where F5 refreshes;
     ' the SQL window's editor, where the next characters typed arrive whole), and after a switch by the window bar
     ' typing reaches the SQL window's editor; Mono left the keys with the closed window and gave a window switched
     ' to the focus of its outer container.

@@ -115,7 +115,7 @@ Public Class StartTests
         Return messages
     End Function
 
-    ' Issue 17 (and the evaluation's limit): a click on Connect in the Connect window connects to the DSN
+    ' A click on Connect in the Connect window connects to the DSN
     ' picked there and opens its Database Explorer window, for MariaDB and PostgreSQL; the connection is
     ' kept in the recent list. A third connection is refused in the evaluation. The connections other
     ' tests hold are set aside meanwhile, as at a fresh start.
@@ -166,7 +166,7 @@ Public Class StartTests
                                  CStr(db.db_group IsNot Nothing)})
     End Function
 
-    ' Issue 12: the AQTDatabase that a connection fills, from a real MariaDB and PostgreSQL server: the
+    ' The AQTDatabase that a connection fills, from a real MariaDB and PostgreSQL server: the
     ' type flags, the name quoting, casing and formats of the profile in the cfg folder, not ODBC mode.
     <Fact>
     Public Sub ConnectionFillsTheDatabaseFromItsProfile()
@@ -189,7 +189,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ' Issue 7: the start-up reads the temp folder through kernel32's GetTempPath (the stand-in in stubs/win32
+    ' The start-up reads the temp folder through kernel32's GetTempPath (the stand-in in stubs/win32
     ' that AQT.exe.config maps it to), with the separator the program joins file names to.
     <Fact>
     Public Sub StartUpReadsTheTempFolderThroughGetTempPath()
@@ -249,7 +249,7 @@ Public Class StartTests
         opt.LicenseServer.value = ""
     End Sub
 
-    ' Issue 7: Help > Check for Updates asks the licence service for the current version and shows the
+    ' Help > Check for Updates asks the licence service for the current version and shows the
     ' version the stand-in was started with, newer than this one.
     <Fact>
     Public Sub CheckForUpdatesShowsTheVersionOfTheService()
@@ -275,7 +275,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ' Issue 7: an activation sent to the licence service is refused by the stand-in, and the program
+    ' An activation sent to the licence service is refused by the stand-in, and the program
     ' reports it as failed; nothing is activated.
     <Fact>
     Public Sub ActivationIsRefused()
@@ -295,7 +295,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ' Issue 7: the message that the start-up sends to the licence server named in the LicenseServer option
+    ' The message that the start-up sends to the licence server named in the LicenseServer option
     ' is refused by the stand-in, and the program says so (with the enforcement "warn", it goes on).
     <Fact>
     Public Sub LicenceServerRefusesTheMessage()
