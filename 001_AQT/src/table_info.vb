@@ -17,7 +17,7 @@ End Class
 
 ''' <summary>
 ''' A primary key that the user gave for a table that has none, kept one a line in the
-''' connection's pk file as "table=...;db=...;cols=(...);" (pk_to_string in Module2.2.vb).
+''' connection's pk file as "table=...;db=...;cols=(...);" (pk_to_string in Module2.ParmsAndKeys.vb).
 ''' </summary>
 Public Class pk_type
     Public Tname As String = ""
