@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Export of query results and grids to files: the options that the Export Options window (dbaoutput)
 ''' sets, their text form ("--aqt export,key=value,..." as saved in the settings, a spec file or a
-''' script), the writers (ModExport.2.vb) and the export history.
+''' script), the writers (ModExport.Writers.vb) and the export history.
 ''' </summary>
 Partial Module ModExport
 
