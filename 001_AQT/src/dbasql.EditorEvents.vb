@@ -461,9 +461,8 @@ err_:
             'Bind control-s(w), as recognized by AQT, to the normal context menu saving first not available at the editor
             'control level
             If My.Computer.Keyboard.CtrlKeyDown Then
-                ' Key code 83 is Keys.S. The editor's own Ctrl+S binding is removed each time it
-                ' is pressed.
-                If e.KeyCode = 83 Then
+                ' The editor's own Ctrl+S binding is removed each time it is pressed.
+                If e.KeyCode = Keys.S Then
                     ec.KeyBinder.RemoveBinding(Keys.Control Or Keys.S)
                 End If
             End If

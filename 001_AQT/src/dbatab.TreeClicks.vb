@@ -522,7 +522,7 @@ Exit_Loop1:
         ' Types 0 and 4 (and any other value) list every file; only the three known extensions
         ' below produce rows.
         For Each srf In sr.GetFiles(load_val)
-            Extension = CType(srf.Extension, String).ToLower
+            Extension = srf.Extension.ToLower
             ' FileInfo.Extension includes the leading dot, which is removed before comparing.
             If Extension.StartsWith(".") Then Extension = Mid(Extension, 2)
             If Extension = "sql" Or Extension = "grd" Or Extension = "xcf" Then
