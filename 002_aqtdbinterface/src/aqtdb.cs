@@ -362,7 +362,7 @@ namespace aqtdbinterface
                 if ((Properties.Txn_option & level) != 0)
                 {
                     int rc;
-                    rc = ODBC.SQLSetConnectAttrL(DBHandle, 108, (int)level, (int)CommonRoutines.INTLEN);
+                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_TXN_ISOLATION, (int)level, (int)CommonRoutines.INTLEN);
                     if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
                         GetErrorMsg(ref place);
                     else
@@ -696,7 +696,7 @@ namespace aqtdbinterface
                 {
                     GetErrorMsg(ref place);   // Always report
                                               // Close DB Object
-                    rc = ODBC.SQLFreeHandle(2, DBHandle);
+                    rc = ODBC.SQLFreeHandle(ODBC.SQL_HANDLE_DBC, DBHandle);
                     DBHandle = (IntPtr)NULLPTR;
                     mvarConnected = false;
                     return Connect;
@@ -763,7 +763,7 @@ namespace aqtdbinterface
                 short rc;
                 // The handle is always zeroed and marked disconnected, even when freeing it
                 // throws.
-                rc = ODBC.SQLFreeHandle(2, DBHandle);
+                rc = ODBC.SQLFreeHandle(ODBC.SQL_HANDLE_DBC, DBHandle);
             }
             catch (Exception e)
             {
@@ -1046,7 +1046,7 @@ namespace aqtdbinterface
             TimeOutSecs = Conversions.ToInteger(timeoutText);
         }
 
-        return ODBC.SQLSetConnectAttrL(DBHandle, 103, TimeOutSecs, (int)CommonRoutines.INTLEN);
+        return ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_LOGIN_TIMEOUT, TimeOutSecs, (int)CommonRoutines.INTLEN);
 
     }
 
