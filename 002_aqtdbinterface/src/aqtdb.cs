@@ -159,7 +159,7 @@ namespace aqtdbinterface
             string err_msg_simple = errdesc;
             // errmsg always gets the place and description; errdata is added on a new line only
             // when it is not empty. The return value is just the description.
-            errmsg = (string)Conversions.ToString(Operators.ConcatenateObject("Processing error at " + place + "\r\n" + errdesc, Interaction.IIf((Strings.Len(errdata) > 0), "\r\n" + errdata, "")));
+            errmsg = Conversions.ToString(Operators.ConcatenateObject("Processing error at " + place + "\r\n" + errdesc, Interaction.IIf((Strings.Len(errdata) > 0), "\r\n" + errdata, "")));
             if ((dbug))
             {
                 string title = "Processing error";
@@ -342,12 +342,12 @@ namespace aqtdbinterface
                 {
                     case TransactionIsolation.Committed_Read:
                         {
-                            level = (int)ODBC.SQL_TXN_READ_COMMITTED;
+                            level = ODBC.SQL_TXN_READ_COMMITTED;
                             break;
                         }
                     case TransactionIsolation.Uncommitted_Read:
                         {
-                            level = (int)ODBC.SQL_TXN_READ_UNCOMMITTED;
+                            level = ODBC.SQL_TXN_READ_UNCOMMITTED;
                             break;
                         }
                     default:
@@ -362,7 +362,7 @@ namespace aqtdbinterface
                 if ((Properties.Txn_option & level) != 0)
                 {
                     int rc;
-                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_TXN_ISOLATION, (int)level, (int)CommonRoutines.INTLEN);
+                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_TXN_ISOLATION, level, CommonRoutines.INTLEN);
                     if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
                         GetErrorMsg(ref place);
                     else
@@ -530,9 +530,9 @@ namespace aqtdbinterface
                 }
 
                 if (seton == true)
-                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, (int)ODBC.SQL_AUTOCOMMIT_OFF, (int)CommonRoutines.INTLEN);
+                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, ODBC.SQL_AUTOCOMMIT_OFF, CommonRoutines.INTLEN);
                 else
-                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, (int)ODBC.SQL_AUTOCOMMIT_ON, (int)CommonRoutines.INTLEN);
+                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, ODBC.SQL_AUTOCOMMIT_ON, CommonRoutines.INTLEN);
                 if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
                     errmsg = GetErrorMsg(ref place);
                 else
@@ -718,7 +718,7 @@ namespace aqtdbinterface
                 // The driver's output buffer is trimmed to out_len. With no output, ConnectInfo is
                 // empty rather than 500 null characters.
                 if (out_len > 0)
-                    mvarConnectInfo = Strings.Left(out_string, (int)out_len);
+                    mvarConnectInfo = Strings.Left(out_string, out_len);
                 else
                     mvarConnectInfo = "";
 
@@ -797,9 +797,9 @@ namespace aqtdbinterface
             Properties.Supports_SQLDescribeParam = true;
             int enumber;
             int dbp;
-            dbp = (short)ODBC.SQL_DBMS_NAME;
+            dbp = ODBC.SQL_DBMS_NAME;
             Properties.Name = GetDBInfo_String(ref dbp, 255);
-            dbp = (short)ODBC.SQL_DBMS_VER;
+            dbp = ODBC.SQL_DBMS_VER;
             Properties.Version = GetDBInfo_String(ref dbp, 255);
             dbp = 39;
             Properties.Owner = GetDBInfo_String(ref dbp, 255);
@@ -810,18 +810,18 @@ namespace aqtdbinterface
             // not asked for and User is set empty.
             if (Strings.InStr(1, Properties.Name, "MySQL", Constants.vbTextCompare) == 0)
             {
-                dbp = (short)ODBC.SQL_USER_NAME;
+                dbp = ODBC.SQL_USER_NAME;
                 Properties.User = GetDBInfo_String(ref dbp, 255);
             }
             else
                 Properties.User = "";
 
-            dbp = (short)ODBC.SQL_DRIVER_NAME;
+            dbp = ODBC.SQL_DRIVER_NAME;
             Properties.Driver_name = GetDBInfo_String(ref dbp, 255);
 
             // SQL_IDENTIFIER_QUOTE_CHAR
             string IdentQuoteChar;
-            dbp = (short)ODBC.SQL_IDENTIFIER_QUOTE_CHAR;
+            dbp = ODBC.SQL_IDENTIFIER_QUOTE_CHAR;
             IdentQuoteChar = GetDBInfo_String(ref dbp, 255);
             // With no identifier quote character, a single space is stored. Left and right quotes
             // are always the same.
@@ -833,12 +833,12 @@ namespace aqtdbinterface
 
             // SQL_NEED_LONG_DATA_LEN
             string Longdatalength;
-            dbp = (short)ODBC.SQL_NEED_LONG_DATA_LEN;
+            dbp = ODBC.SQL_NEED_LONG_DATA_LEN;
             Longdatalength = GetDBInfo_String(ref dbp, 255);
             // The value is true only when the reply starts with an upper-case "Y".
             Properties.Need_data_len = (Operators.CompareString(Strings.Left(Longdatalength, 1), "Y", false) == 0);
 
-            dbp = (short)ODBC.SQL_ASYNC_MODE;
+            dbp = ODBC.SQL_ASYNC_MODE;
             enumber = GetDBInfo_Long(ref dbp);
             Properties.Supports_async = enumber == ODBC.SQL_AM_STATEMENT;
 
@@ -847,11 +847,11 @@ namespace aqtdbinterface
             Properties.Txn_option = GetDBInfo_Long(ref dbp_txn);
 
             int dbp_txn2;           // is transactability supported? 
-            dbp_txn2 = (short)ODBC.SQL_TXN_CAPABLE;
+            dbp_txn2 = ODBC.SQL_TXN_CAPABLE;
             Properties.Txn_capable = GetDBInfo_Long(ref dbp_txn2);
 
             int dbp_gd;
-            dbp_gd = (int)ODBC.SQL_GETDATA_EXTENSIONS;
+            dbp_gd = ODBC.SQL_GETDATA_EXTENSIONS;
             Properties.Getdata_extensions = GetDBInfo_Long(ref dbp_gd);
 
             // Getdata_anycol is derived from the extensions bitmask read just above, so these two
@@ -859,19 +859,19 @@ namespace aqtdbinterface
             Properties.Getdata_anycol = ((Properties.Getdata_extensions & ODBC.SQL_GD_ANY_COLUMN) != 0);
 
             int dbl_namecase;
-            dbl_namecase = (short)ODBC.SQL_IDENTIFIER_CASE;
+            dbl_namecase = ODBC.SQL_IDENTIFIER_CASE;
             Properties.Namecase = GetDBInfo_Long(ref dbl_namecase);
 
             int dbp_dsn;
-            dbp_dsn = (short)ODBC.SQL_DATA_SOURCE_NAME;
+            dbp_dsn = ODBC.SQL_DATA_SOURCE_NAME;
             Properties.Datasource = GetDBInfo_String(ref dbp_dsn, 255);
 
             int dbp_nae;
-            dbp_nae = (short)ODBC.SQL_SERVER_NAME;
+            dbp_nae = ODBC.SQL_SERVER_NAME;
             Properties.Sqlserver_dbname = GetDBInfo_String(ref dbp_nae, 255);
 
             int dbp_drvname;
-            dbp_drvname = (short)ODBC.SQL_DRIVER_VER;
+            dbp_drvname = ODBC.SQL_DRIVER_VER;
             Properties.Driver_version = GetDBInfo_String(ref dbp_drvname, 255);
 
             int dbp_odbc;
@@ -879,7 +879,7 @@ namespace aqtdbinterface
             Properties.Odbc_version = GetDBInfo_String(ref dbp_odbc, 255);
 
             int dbp_own;
-            dbp_own = (short)ODBC.SQL_SCHEMA_USAGE;
+            dbp_own = ODBC.SQL_SCHEMA_USAGE;
             Properties.Owner_Usage = GetDBInfo_Long(ref dbp_own);
             if ((dbug))
             {
@@ -889,7 +889,7 @@ namespace aqtdbinterface
             }
             int dfp_kwd;
 
-            dfp_kwd = (short)ODBC.SQL_KEYWORDS;
+            dfp_kwd = ODBC.SQL_KEYWORDS;
             // The keyword list can be long, so it gets a 20000-character buffer instead of the
             // usual 255.
             Properties.keywords = GetDBInfo_String(ref dfp_kwd, 20000);
@@ -1046,7 +1046,7 @@ namespace aqtdbinterface
             TimeOutSecs = Conversions.ToInteger(timeoutText);
         }
 
-        return ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_LOGIN_TIMEOUT, TimeOutSecs, (int)CommonRoutines.INTLEN);
+        return ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_LOGIN_TIMEOUT, TimeOutSecs, CommonRoutines.INTLEN);
 
     }
 
@@ -1075,7 +1075,7 @@ namespace aqtdbinterface
             if (QualiferLength > 0)
             {
                 p = CommonRoutines.StringToBuffer(QualiferName, false);
-                SetConnectQualifier = ODBC.SQLSetConnectAttrP(DBHandle, (int)ODBC.SQL_ATTR_CURRENT_CATALOG, p, QualiferLength);
+                SetConnectQualifier = ODBC.SQLSetConnectAttrP(DBHandle, ODBC.SQL_ATTR_CURRENT_CATALOG, p, QualiferLength);
                 // Dispose it
                 System.Runtime.InteropServices.Marshal.FreeHGlobal(p);
             }
