@@ -106,7 +106,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var alloc_err = e;
                 Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             }
         }
@@ -147,8 +146,7 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var alloc_err = e;
-                emsg = "SQLAllocConnect error " + alloc_err.Message;
+                emsg = "SQLAllocConnect error " + e.Message;
                 Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             }
         }
@@ -203,9 +201,8 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var pe = e;
                 string place = "GetDBInfoS";
-                string errdesc = pe.Message;
+                string errdesc = e.Message;
                 string err_data = dbparm.ToString() + " " + returned_length.ToString();
                 err_msg_simple(ref place, ref errdesc, ref err_data);
                 GetDBInfo_String = "";
@@ -246,9 +243,8 @@ namespace aqtdbinterface
             {
 
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var pe = e;
                 string place = "GetDBInfoL";
-                string errdesc = pe.Message;
+                string errdesc = e.Message;
                 string err_data = dbparm.ToString() + " " + returned_length.ToString();
                 err_msg_simple(ref place, ref errdesc, ref err_data);
                 GetDBInfo_Long = 0;
@@ -264,12 +260,10 @@ namespace aqtdbinterface
 
         public bool IsFunctionSupported(short Func)
         {
-            bool IsFunctionSupported;
             short rc, supported = default;
             rc = ODBC.SQLGetFunctions(DBHandle, Func, ref supported);
 
-            IsFunctionSupported = (supported == ODBC.SQL_TRUE);
-            return IsFunctionSupported;
+            return supported == ODBC.SQL_TRUE;
         }
 
         internal void unused_Create_Dir_If_Doesnt_Exist(ref string fdir)
@@ -379,7 +373,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var SetIso = e;
                 string place = "SetIsolationMode";
                 string errdesc = Conversions.ToString(Information.Err().Number);
                 string errdata = "";
@@ -422,12 +415,11 @@ namespace aqtdbinterface
                 }
 
                 short rc;
-                string errmsg;
                 // The null environment handle with a connection handle makes SQLTransact act on
                 // this connection only.
                 rc = ODBC.SQLTransact((IntPtr)NULLPTR, DBHandle, ODBC.SQL_ROLLBACK);
                 if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
-                    errmsg = GetErrorMsg(ref place);
+                    GetErrorMsg(ref place);
                 else
                 {
                     // Reset our own counters
@@ -444,7 +436,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var disc = e;
                 string place = "Rollback";
                 string errdesc = Conversions.ToString(Information.Err().Number);
                 string errdata = "";
@@ -477,12 +468,11 @@ namespace aqtdbinterface
                 }
 
                 short rc;
-                string errmsg;
                 // Same pattern as Rollback: the counters reset only when the commit succeeds, and
                 // an exception gives -2.
                 rc = ODBC.SQLTransact((IntPtr)NULLPTR, DBHandle, ODBC.SQL_COMMIT);
                 if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
-                    errmsg = GetErrorMsg(ref place);
+                    GetErrorMsg(ref place);
                 else
                 {
                     // Reset our own counters
@@ -495,7 +485,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var disc = e;
                 string place = "Commit";
                 string errdesc = Conversions.ToString(Information.Err().Number);
                 string errdata = "";
@@ -511,7 +500,6 @@ namespace aqtdbinterface
         {
             short SetTransMode;
             short rc;
-            string errmsg;
             string place = "SetTransMode";
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             try
@@ -534,7 +522,7 @@ namespace aqtdbinterface
                 else
                     rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, ODBC.SQL_AUTOCOMMIT_ON, CommonRoutines.INTLEN);
                 if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
-                    errmsg = GetErrorMsg(ref place);
+                    GetErrorMsg(ref place);
                 else
                 {
                     // intrans follows the autocommit state only after the driver accepts the
@@ -553,7 +541,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var SetTxn = e;
                 place = "SetTransMode";
                 string errdesc = Conversions.ToString(Information.Err().Number);
                 string errdata = "";
@@ -605,7 +592,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var disc = e;
                 string errdesc = Information.Err().Description;
                 string errdata = Conversions.ToString((int)ErrLine);
 
@@ -768,7 +754,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                System.Exception frehndle = e;
                 string place = "FreeDBHandle";
                 string errdesc = Information.Err().Description;
                 string errdata = "";
@@ -897,7 +882,6 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var gddbinfo = e;
             string errdata = "";
             Microsoft.VisualBasic.ErrObject tmpVar;
             tmpVar = Information.Err();
@@ -979,7 +963,6 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var cqe = e;
             string errdata = Conversions.ToString(Information.Err().Number);
             string errdesc = "";
             err_msg_simple(ref place, ref errdata, ref errdesc);
@@ -1013,7 +996,6 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var cqe = e;
             string place = "CreateQuery";
             string errdata = Conversions.ToString(Information.Err().Number);
             string errdesc = "";
@@ -1084,7 +1066,6 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var setqe = e;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
         return SetConnectQualifier;
@@ -1105,7 +1086,6 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var cie = e;
             string msg = "Error initialising aqtdb class: " + Conversion.ErrorToString(Information.Err().Number);
             do_msg(ref msg);
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
@@ -1214,8 +1194,7 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            System.Exception np = e;
-            errmsg = np.Message;
+            errmsg = e.Message;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
         finally
@@ -1315,8 +1294,7 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            System.Exception np = e;
-            errmsg = np.Message;
+            errmsg = e.Message;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
         finally
@@ -1335,7 +1313,6 @@ namespace aqtdbinterface
 
     public string GetDataOneVal(string sql, ref string errmsg)
     {
-        string GetDataOneVal;
         Collection dta;
         Collection cols = null;
         errmsg = "";
@@ -1346,8 +1323,7 @@ namespace aqtdbinterface
             return null;
         if (dta.Count == 0)
             return null;
-        GetDataOneVal = dta[1].ToString();
-        return GetDataOneVal;
+        return dta[1].ToString();
     }
 
     /// <summary>
@@ -1388,8 +1364,7 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            System.Exception np = e;
-            Execute = np.Message;
+            Execute = e.Message;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             return Execute;
         }
