@@ -843,21 +843,21 @@ namespace aqtdbinterface
             // steps must stay in this order.
             Properties.Getdata_anycol = ((Properties.Getdata_extensions & ODBC.SQL_GD_ANY_COLUMN) != 0);
 
-            int dbl_namecase;
-            dbl_namecase = ODBC.SQL_IDENTIFIER_CASE;
-            Properties.Namecase = GetDBInfo_Long(ref dbl_namecase);
+            int dbp_namecase;
+            dbp_namecase = ODBC.SQL_IDENTIFIER_CASE;
+            Properties.Namecase = GetDBInfo_Long(ref dbp_namecase);
 
             int dbp_dsn;
             dbp_dsn = ODBC.SQL_DATA_SOURCE_NAME;
             Properties.Datasource = GetDBInfo_String(ref dbp_dsn, 255);
 
-            int dbp_nae;
-            dbp_nae = ODBC.SQL_SERVER_NAME;
-            Properties.Sqlserver_dbname = GetDBInfo_String(ref dbp_nae, 255);
+            int dbp_server;
+            dbp_server = ODBC.SQL_SERVER_NAME;
+            Properties.Sqlserver_dbname = GetDBInfo_String(ref dbp_server, 255);
 
-            int dbp_drvname;
-            dbp_drvname = ODBC.SQL_DRIVER_VER;
-            Properties.Driver_version = GetDBInfo_String(ref dbp_drvname, 255);
+            int dbp_drvver;
+            dbp_drvver = ODBC.SQL_DRIVER_VER;
+            Properties.Driver_version = GetDBInfo_String(ref dbp_drvver, 255);
 
             int dbp_odbc;
             dbp_odbc = 77;
@@ -872,12 +872,12 @@ namespace aqtdbinterface
                 string blank1 = "", blank2 = "", blank3 = "", blank4 = "", blank5 = "", blank6 = "", blank7 = "";
                 mod_trace_db(ref title, ref blank1, ref blank2, ref blank3, ref blank4, ref blank5, ref blank6, ref blank7);
             }
-            int dfp_kwd;
+            int dbp_kwd;
 
-            dfp_kwd = ODBC.SQL_KEYWORDS;
+            dbp_kwd = ODBC.SQL_KEYWORDS;
             // The keyword list can be long, so it gets a 20000-character buffer instead of the
             // usual 255.
-            Properties.keywords = GetDBInfo_String(ref dfp_kwd, 20000);
+            Properties.keywords = GetDBInfo_String(ref dbp_kwd, 20000);
         }
         catch (Exception e)
         {
