@@ -963,9 +963,9 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            string errdata = Conversions.ToString(Information.Err().Number);
-            string errdesc = "";
-            err_msg_simple(ref place, ref errdata, ref errdesc);
+            string errdesc = Conversions.ToString(Information.Err().Number);
+            string errdata = "";
+            err_msg_simple(ref place, ref errdesc, ref errdata);
             CreateQuery = null;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
@@ -975,7 +975,7 @@ namespace aqtdbinterface
 
     public aqtquery CreateQueryTest()
     {
-        aqtquery CreateQuery;
+        aqtquery CreateQueryTest;
 
         Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         try
@@ -990,21 +990,21 @@ namespace aqtdbinterface
                 qobj = null;  // return nothing
 
             CommonRoutines.msg_box("Allocated handle");
-            CreateQuery = qobj;
+            CreateQueryTest = qobj;
 
         }
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
             string place = "CreateQuery";
-            string errdata = Conversions.ToString(Information.Err().Number);
-            string errdesc = "";
-            err_msg_simple(ref place, ref errdata, ref errdesc);
-            CreateQuery = null;
+            string errdesc = Conversions.ToString(Information.Err().Number);
+            string errdata = "";
+            err_msg_simple(ref place, ref errdesc, ref errdata);
+            CreateQueryTest = null;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
 
-        return CreateQuery;
+        return CreateQueryTest;
     }
 
     public int SetConnectTimeout(ref int TimeOutSecs)
