@@ -351,9 +351,9 @@ go_binary:
             Case -7  'bit
                 ' Only "0" and "1" are mapped; any other text is shown unchanged.
                 Select Case inval
-                    Case CStr(0)
+                    Case "0"
                         Return "False"
-                    Case CStr(1)
+                    Case "1"
                         Return "True"
                     Case Else
                         Return inval
