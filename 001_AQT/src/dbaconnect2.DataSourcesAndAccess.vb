@@ -101,11 +101,10 @@ dbsfound:       ' Not a new one
             Dim szAttributes As String = "DSN=" & dsn & vbNullChar & vbNullChar
             Dim success As Short
             If is_sys_dsn(dsn) Then
-                ' Request 5 is ODBC_CONFIG_SYS_DSN and 2 is ODBC_CONFIG_DSN; the driver's own
-                ' setup dialog opens for the named DSN. The return value is not checked.
-                success = ODBC.SQLConfigDataSource(Me.Handle, 5, dbtype, szAttributes)
+                ' The driver's own setup dialog opens for the named DSN. The return value is not checked.
+                success = ODBC.SQLConfigDataSource(Me.Handle, ODBC.ODBC_CONFIG_SYS_DSN, dbtype, szAttributes)
             Else
-                success = ODBC.SQLConfigDataSource(Me.Handle, 2, dbtype, szAttributes)
+                success = ODBC.SQLConfigDataSource(Me.Handle, ODBC.ODBC_CONFIG_DSN, dbtype, szAttributes)
             End If
         Catch ex As Exception
         End Try
@@ -458,11 +457,10 @@ errlabel:
             If MsgBox("Delete " & IIf(issystem, "System", "User") & "-Datasource " & dsn & "?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle)) = MsgBoxResult.No Then Exit Sub
             Dim success As Short
             If issystem Then
-                ' Request 6 is ODBC_REMOVE_SYS_DSN and 3 is ODBC_REMOVE_DSN. The list is reloaded
-                ' whether or not the removal succeeded.
-                success = ODBC.SQLConfigDataSource(Me.Handle, 6, dbtype, szAttributes)
+                ' The list is reloaded whether or not the removal succeeded.
+                success = ODBC.SQLConfigDataSource(Me.Handle, ODBC.ODBC_REMOVE_SYS_DSN, dbtype, szAttributes)
             Else
-                success = ODBC.SQLConfigDataSource(Me.Handle, 3, dbtype, szAttributes)
+                success = ODBC.SQLConfigDataSource(Me.Handle, ODBC.ODBC_REMOVE_DSN, dbtype, szAttributes)
             End If
             If success = 0 Then MsgBox("Unable to delete Datasource " & dsn & vbCrLf & SQLInstallErr("lbldeldb_Click"))
 

@@ -499,9 +499,9 @@ load_recent_err:
 		Select Case btnnum
 			Case 0, 2 ' Add to list of Databases
 				If is_sys_dsn(aqt_dbs) Then
-					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, 5, aqt_driver, aqt_attr) '   ODBC_CONFIG_SYS_DSN = 5
+					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, aqtdbinterface.ODBC.ODBC_CONFIG_SYS_DSN, aqt_driver, aqt_attr)
 				Else
-					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, 2, aqt_driver, aqt_attr) '   ODBC_CONFIG_DSN = 2
+					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, aqtdbinterface.ODBC.ODBC_CONFIG_DSN, aqt_driver, aqt_attr)
 				End If
 			Case 1 ' Remove from the list of databases 
 				' added confirm to assure the correct datasource is being removed
@@ -510,9 +510,9 @@ load_recent_err:
 					Exit Sub
 				End If
 				If do_dsn Then
-					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, 6, aqt_driver, aqt_attr) '   ODBC_REMOVE_SYS_DSN = 6
+					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, aqtdbinterface.ODBC.ODBC_REMOVE_SYS_DSN, aqt_driver, aqt_attr)
 				Else
-					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, 3, aqt_driver, aqt_attr) '   ODBC_REMOVE_DSN = 3
+					num = aqtdbinterface.ODBC.SQLConfigDataSource(Me.Handle, aqtdbinterface.ODBC.ODBC_REMOVE_DSN, aqt_driver, aqt_attr)
 				End If
 				' The data source list is reloaded so the deleted name disappears.
 				menref_Click()
