@@ -704,7 +704,7 @@ menexport_Click_err:
         On Error Resume Next
         ' A negative style means not yet loaded, so the setting is read once, defaulting to 0.
         If datasearch_style < 0 Then
-            datasearch_style = Val(Get_Setting("Options", "searchstyle", CStr(0), False, False))
+            datasearch_style = Val(Get_Setting("Options", "searchstyle", "0", False, False))
         End If
         If xgData.Columns.Count = 0 Or xgData.DataRows.Count = 0 Then
             Exit Sub

@@ -205,53 +205,53 @@ save_err:
     Private Sub menselall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselall.Click
         ' Whichever grid has focus gets the selection; the data grid is the default.
         If xgRel.Focused Then
-            SelectAll(CType(xgRel, Object), gridselRel)
+            SelectAll(xgRel, gridselRel)
             Exit Sub
         End If
-        SelectAll(CType(xgData, Object), gridsel)
+        SelectAll(xgData, gridsel)
         Exit Sub
     End Sub
     Private Sub menselc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselc.Click
         If xgRel.Focused Then
-            SelectCol(CType(xgRel, Object), gridselRel)
+            SelectCol(xgRel, gridselRel)
             Exit Sub
         End If
-        SelectCol(CType(xgData, Object), gridsel)
+        SelectCol(xgData, gridsel)
         Exit Sub
     End Sub
     Private Sub menselcol_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselcol.Click
-        SelectCol(CType(xgData, Object), gridsel)
+        SelectCol(xgData, gridsel)
         Exit Sub
     End Sub
     Private Sub menselr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselr.Click
         If xgRel.Focused Then
-            SelectRow(CType(xgRel, Object), gridselRel)
+            SelectRow(xgRel, gridselRel)
             Exit Sub
         End If
-        SelectRow(CType(xgData, Object), gridsel)
+        SelectRow(xgData, gridsel)
         Exit Sub
     End Sub
     Private Sub _mensel_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _mensel_0.Click
-        SelectAll(CType(xgData, Object), gridsel)
+        SelectAll(xgData, gridsel)
         Exit Sub
     End Sub
     Private Sub _mensel_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _mensel_1.Click
-        SelectCol(CType(xgData, Object), gridsel)
+        SelectCol(xgData, gridsel)
     End Sub
     Private Sub _mensel_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _mensel_2.Click
-        SelectRow(CType(xgData, Object), gridsel)
+        SelectRow(xgData, gridsel)
 	End Sub
 
 	Private Sub conXgRelAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXgRelAll.Click
-		SelectAll(CType(xgRel, Object), gridselRel)
+		SelectAll(xgRel, gridselRel)
 	End Sub
 
 	Private Sub conXgRelCol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXgRelCol.Click
-		SelectCol(CType(xgRel, Object), gridselRel)
+		SelectCol(xgRel, gridselRel)
 	End Sub
 
 	Private Sub conXgRelRow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXgRelRow.Click
-		SelectRow(CType(xgRel, Object), gridselRel)
+		SelectRow(xgRel, gridselRel)
 	End Sub
 
 	Private Sub conXgRelCell_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXgRelCell.Click
@@ -259,7 +259,7 @@ save_err:
 	End Sub
 
 	Private Sub menselrow_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselrow.Click
-		SelectRow(CType(xgData, Object), gridsel)
+		SelectRow(xgData, gridsel)
         Exit Sub
     End Sub
     Private Sub menshowall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -461,7 +461,7 @@ mtc_err:
             ' extension.
             If prog = "" Then
                 'open with default progam (based on file name)
-                ShellExecute(Me.Handle.ToInt32, "open", newfile, CStr(1), Nothing, 1)
+                ShellExecute(Me.Handle.ToInt32, "open", newfile, "1", Nothing, 1)
             Else
                 If fileexists(prog, True) Then
                     ' The file name is quoted so paths with spaces reach the viewer as one

@@ -364,7 +364,7 @@ err_handler:
             ' table, 4 database name, 5 time, 6 caption, 9 table, 10 elapsed time, 11 SQL, 12
             ' layout file. A zero count or zero length makes the file invalid.
             If linecnt = 1 Then 'this row is the tablename, dbname, layoutname, caption, sql, etc.
-                splitup_line(line, CType(vbTab, String), False, True)
+                splitup_line(line, vbTab, False, True)
 
                 avg_line = CInt(Val(words(1)))
                 colcount = CShort(Val(words(2)))
@@ -393,7 +393,7 @@ err_handler:
             If linecnt = 2 Then
                 'This line contains the column widths
                 ReDim aqt_colwidths(colcount)
-                splitup_line(line, CType(vbTab, String), False, True)
+                splitup_line(line, vbTab, False, True)
 
                 querycols = New Collection
 
@@ -420,7 +420,7 @@ err_handler:
                 fetching_data = True
 
                 If line <> "" Then
-                    splitup_line_simple(line, CType(vbTab, String), 1000, words, False, False, False, False, "", False, False, False)
+                    splitup_line_simple(line, vbTab, 1000, words, False, False, False, False, "", False, False, False)
 
                     rownum += 1
 

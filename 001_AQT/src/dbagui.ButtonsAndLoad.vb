@@ -272,7 +272,7 @@ err_handler:
         ' The sender's Tag is read as a number, 0 or 1. It is used both as the CheckState for the
         ' three boxes and as the index into optbcol, so Tag "1" checks them and selects
         ' optbcol(1). chkbon is always cleared.
-        s = Val(CType(eventSender, Object).tag)
+        s = Val(eventSender.tag)
 
         chkbkey.CheckState = s
         chkbwhere.CheckState = s

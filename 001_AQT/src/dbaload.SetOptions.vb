@@ -441,12 +441,12 @@ ErrorHandler:
 
 		reloading_combo = False
 		filetype = 1
-		chkxlnative.Checked = CType(load_options.xl_use_native, Boolean)
-		chkxldates.Checked = CType(load_options.format_dates, Boolean)
+		chkxlnative.Checked = load_options.xl_use_native
+		chkxldates.Checked = load_options.format_dates
 		set_tv_selected(load_options.source_type)
 		' For regtype other than "X", max rows is fixed at 100 and cannot be edited.
 		If regtype <> "X" Then
-			txtmaxrows.Text = CStr(100)
+			txtmaxrows.Text = "100"
 			txtmaxrows.Enabled = False
 		End If
 		' This forces a full reload of the source grid on the next set_options.
