@@ -700,7 +700,7 @@ eh:
     Private Sub chknewcols_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chknewcols.CheckStateChanged
         On Error GoTo eh
         ' Only Checked (1) counts as True. The setting is stored without regenerating the SQL.
-        Qopt.newcols = (CType(chknewcols.CheckState, Short) = 1)
+        Qopt.newcols = (chknewcols.CheckState = System.Windows.Forms.CheckState.Checked)
         Exit Sub
 eh:
         err_msg_simple("chkncols", Err.Description, "")
@@ -711,7 +711,7 @@ eh:
             Exit Sub
         Else
             ' Only Checked (1) counts as True.
-            Qopt.qual = (CType(chkqual.CheckState, Short) = 1)
+            Qopt.qual = (chkqual.CheckState = System.Windows.Forms.CheckState.Checked)
             gensql(db)
 
             Exit Sub
@@ -724,7 +724,7 @@ eh:
         If Qopt Is Nothing Then
             Exit Sub
         Else
-            Qopt.qualcase = (CType(chkqualcase.CheckState, Short) = 1)
+            Qopt.qualcase = (chkqualcase.CheckState = System.Windows.Forms.CheckState.Checked)
             gensql(db)
             Exit Sub
         End If
@@ -734,7 +734,7 @@ eh:
     Private Sub chksavepos_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chksavepos.CheckStateChanged
         On Error GoTo eh
         ' Stored only; the SQL is not regenerated.
-        Qopt.savepos = (CType(chksavepos.CheckState, Short) = 1)
+        Qopt.savepos = (chksavepos.CheckState = System.Windows.Forms.CheckState.Checked)
         Exit Sub
 eh:
         err_msg_simple("chksavep", Err.Description, "")
@@ -744,7 +744,7 @@ eh:
         If Qopt Is Nothing Then
             Exit Sub
         Else
-            Qopt.selast = (CType(chkselast.CheckState, Short) = 1)
+            Qopt.selast = (chkselast.CheckState = System.Windows.Forms.CheckState.Checked)
             gensql(db)
             Exit Sub
         End If
