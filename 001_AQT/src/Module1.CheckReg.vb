@@ -411,13 +411,13 @@ check_reg_Error:
         End If
 
         ' The attribute string is a list of null-separated pairs ending in a double null, as
-        ' SQLConfigDataSource requires. Request 4 adds a system DSN.
+        ' SQLConfigDataSource requires.
         d = "DSN=AQTDemo" & Chr(0) & "DBQ=" & s & Chr(0) & Chr(0)
-        x = ODBC.SQLConfigDataSource(0, 4, dname, d)  'add system DSN
+        x = ODBC.SQLConfigDataSource(0, ODBC.ODBC_ADD_SYS_DSN, dname, d)  'add system DSN
         If x = 0 Then
-            ' Request 1 adds a user DSN instead when the system DSN cannot be added. A result of 0
+            ' A user DSN is added instead when the system DSN cannot be added. A result of 0
             ' means failure.
-            x = ODBC.SQLConfigDataSource(0, 1, dname, d)  'add user DSN
+            x = ODBC.SQLConfigDataSource(0, ODBC.ODBC_ADD_DSN, dname, d)  'add user DSN
         End If
         If x = 0 Then
             If showmsg Then MsgBox("Warning: unable to create demo database")
