@@ -1,5 +1,5 @@
-' The database explorer's menus as a database group's cfg file gives them (Module1.27.vb,
-' Module1.2.2.vb): menu1 the object tree, menu2 the object lists, menu3 the object details, and
+' The database explorer's menus as a database group's cfg file gives them (Module1.LoadSystemInfo.vb,
+' Module1.LoadSystemInfoNew.vb): menu1 the object tree, menu2 the object lists, menu3 the object details, and
 ' the "obj", "objxref" and "objsearch" lines.
 
 ''' <summary>

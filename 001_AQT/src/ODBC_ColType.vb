@@ -1,6 +1,6 @@
 ''' <summary>
 ''' A column type of a database group: read from the cfg file's "type" lines or from the
-''' driver's type list (GetColTypes in Module1.22.vb).
+''' driver's type list (getODBC_Coltypes in Module1.OdbcPrimaryKeys.vb).
 ''' </summary>
 Public Class ODBC_ColType
     Public Name As String = ""

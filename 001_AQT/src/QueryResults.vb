@@ -1,4 +1,4 @@
-' Types that disp_colinfo_xg (module1.24.vb) declares locals of and never uses.
+' Types that disp_colinfo_xg (Module1.DispColinfo.vb) declares locals of and never uses.
 
 Friend Class QueryResults
 End Class

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The parts of one SQL statement, as splitsql_queryinfo (Module1.17.vb) splits it: the clauses,
+''' The parts of one SQL statement, as splitsql_queryinfo (Module1.SplitQueryInfo.vb) splits it: the clauses,
 ''' their positions in the text, the tables and what kind of statement it is.
 ''' </summary>
 Public Class query_info

@@ -1,5 +1,5 @@
 ''' <summary>
-''' A schema of a connection (db.schemalist, get_schemaobj in Module1.33.vb) with the list of its
+''' A schema of a connection (db.schemalist, get_schemaobj in Module1.GetColinfo.vb) with the list of its
 ''' tables that the SQL window's IntelliSense offers, loaded from the database when first asked.
 ''' </summary>
 Public Class schemaobj

@@ -1,5 +1,5 @@
 ''' <summary>
-''' One slot of the table column cache (tabinfo, filled by get_colinfo in Module1.33.vb): the
+''' One slot of the table column cache (tabinfo, filled by get_colinfo in Module1.GetColinfo.vb): the
 ''' table, where it lives, its columns and the SQL made to select from it.
 ''' </summary>
 Public Class table_info
