@@ -1188,13 +1188,13 @@ Partial Class dbaoptions
         '
         Me.comsynap.BackColor = System.Drawing.SystemColors.Control
         Me.comsynap.Cursor = System.Windows.Forms.Cursors.Default
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
-        InitializeComponentPart6()
-        InitializeComponentPart7()
-        InitializeComponentPart8()
+        InitializeComponentFormatAndHistory()
+        InitializeComponentExplorerAndUnicode()
+        InitializeComponentGeneralAndRights()
+        InitializeComponentRunSqlAndFileDir()
+        InitializeComponentTabsAndProfiles()
+        InitializeComponentGridAndAdvanced()
+        InitializeComponentRowUpdateAndDownload()
     End Sub
 #End Region
 End Class

@@ -1,7 +1,7 @@
 Partial Class dbaoptions
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
-	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart3()
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentExplorerAndUnicode()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dbaoptions))
         Me.chkzerotime.ForeColor = System.Drawing.SystemColors.ControlText
         Me.chkzerotime.Location = New System.Drawing.Point(11, 11)

@@ -5,7 +5,7 @@ Partial Class dbaoptions
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart2()
+    Private Sub InitializeComponentFormatAndHistory()
         Me.comsynap.ForeColor = System.Drawing.SystemColors.ControlText
         Me.comsynap.Location = New System.Drawing.Point(16, 176)
         Me.comsynap.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)

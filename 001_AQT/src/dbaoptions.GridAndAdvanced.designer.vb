@@ -5,7 +5,7 @@ Partial Class dbaoptions
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart7()
+    Private Sub InitializeComponentGridAndAdvanced()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dbaoptions))
         Me.Label50.BackColor = System.Drawing.Color.Transparent
         Me.Label50.Location = New System.Drawing.Point(19, 110)

@@ -2,7 +2,7 @@ Partial Class dbaoptions
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart8()
+    Private Sub InitializeComponentRowUpdateAndDownload()
         Me.chkexecdirect.Text = "Use SQLExecDirect"
         Me.chkexecdirect.UseVisualStyleBackColor = False
         '

@@ -2,7 +2,7 @@ Partial Class dbaoptions
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerStepThrough()>
-	Private Sub InitializeComponentPart5()
+	Private Sub InitializeComponentRunSqlAndFileDir()
 		'
 		'chkparms
 		'

@@ -1,6 +1,6 @@
 Partial Class dbaoptions
     Inherits System.Windows.Forms.Form
-    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart6()
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentTabsAndProfiles()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dbaoptions))
         Me.txtquerydir.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtquerydir.Size = New System.Drawing.Size(372, 20)
