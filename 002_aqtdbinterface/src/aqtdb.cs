@@ -106,7 +106,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var alloc_err = e;
                 Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             }
         }
@@ -147,8 +146,7 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var alloc_err = e;
-                emsg = "SQLAllocConnect error " + alloc_err.Message;
+                emsg = "SQLAllocConnect error " + e.Message;
                 Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             }
         }
@@ -159,7 +157,7 @@ namespace aqtdbinterface
             string err_msg_simple = errdesc;
             // errmsg always gets the place and description; errdata is added on a new line only
             // when it is not empty. The return value is just the description.
-            errmsg = (string)Conversions.ToString(Operators.ConcatenateObject("Processing error at " + place + "\r\n" + errdesc, Interaction.IIf((Strings.Len(errdata) > 0), "\r\n" + errdata, "")));
+            errmsg = Conversions.ToString(Operators.ConcatenateObject("Processing error at " + place + "\r\n" + errdesc, Interaction.IIf((Strings.Len(errdata) > 0), "\r\n" + errdata, "")));
             if ((dbug))
             {
                 string title = "Processing error";
@@ -203,9 +201,8 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var pe = e;
                 string place = "GetDBInfoS";
-                string errdesc = pe.Message;
+                string errdesc = e.Message;
                 string err_data = dbparm.ToString() + " " + returned_length.ToString();
                 err_msg_simple(ref place, ref errdesc, ref err_data);
                 GetDBInfo_String = "";
@@ -246,9 +243,8 @@ namespace aqtdbinterface
             {
 
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var pe = e;
                 string place = "GetDBInfoL";
-                string errdesc = pe.Message;
+                string errdesc = e.Message;
                 string err_data = dbparm.ToString() + " " + returned_length.ToString();
                 err_msg_simple(ref place, ref errdesc, ref err_data);
                 GetDBInfo_Long = 0;
@@ -264,12 +260,10 @@ namespace aqtdbinterface
 
         public bool IsFunctionSupported(short Func)
         {
-            bool IsFunctionSupported;
             short rc, supported = default;
-            rc = ODBC.SQLGetFunctions(DBHandle, 65, ref supported);
+            rc = ODBC.SQLGetFunctions(DBHandle, Func, ref supported);
 
-            IsFunctionSupported = (supported == ODBC.SQL_TRUE);
-            return IsFunctionSupported;
+            return supported == ODBC.SQL_TRUE;
         }
 
         internal void unused_Create_Dir_If_Doesnt_Exist(ref string fdir)
@@ -342,12 +336,12 @@ namespace aqtdbinterface
                 {
                     case TransactionIsolation.Committed_Read:
                         {
-                            level = (int)ODBC.SQL_TXN_READ_COMMITTED;
+                            level = ODBC.SQL_TXN_READ_COMMITTED;
                             break;
                         }
                     case TransactionIsolation.Uncommitted_Read:
                         {
-                            level = (int)ODBC.SQL_TXN_READ_UNCOMMITTED;
+                            level = ODBC.SQL_TXN_READ_UNCOMMITTED;
                             break;
                         }
                     default:
@@ -362,7 +356,7 @@ namespace aqtdbinterface
                 if ((Properties.Txn_option & level) != 0)
                 {
                     int rc;
-                    rc = ODBC.SQLSetConnectAttrL(DBHandle, 108, (int)level, (int)CommonRoutines.INTLEN);
+                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_TXN_ISOLATION, level, CommonRoutines.INTLEN);
                     if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
                         GetErrorMsg(ref place);
                     else
@@ -379,7 +373,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var SetIso = e;
                 string place = "SetIsolationMode";
                 string errdesc = Conversions.ToString(Information.Err().Number);
                 string errdata = "";
@@ -422,12 +415,11 @@ namespace aqtdbinterface
                 }
 
                 short rc;
-                string errmsg;
                 // The null environment handle with a connection handle makes SQLTransact act on
                 // this connection only.
                 rc = ODBC.SQLTransact((IntPtr)NULLPTR, DBHandle, ODBC.SQL_ROLLBACK);
                 if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
-                    errmsg = GetErrorMsg(ref place);
+                    GetErrorMsg(ref place);
                 else
                 {
                     // Reset our own counters
@@ -444,7 +436,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var disc = e;
                 string place = "Rollback";
                 string errdesc = Conversions.ToString(Information.Err().Number);
                 string errdata = "";
@@ -477,12 +468,11 @@ namespace aqtdbinterface
                 }
 
                 short rc;
-                string errmsg;
                 // Same pattern as Rollback: the counters reset only when the commit succeeds, and
                 // an exception gives -2.
                 rc = ODBC.SQLTransact((IntPtr)NULLPTR, DBHandle, ODBC.SQL_COMMIT);
                 if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
-                    errmsg = GetErrorMsg(ref place);
+                    GetErrorMsg(ref place);
                 else
                 {
                     // Reset our own counters
@@ -495,7 +485,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var disc = e;
                 string place = "Commit";
                 string errdesc = Conversions.ToString(Information.Err().Number);
                 string errdata = "";
@@ -511,7 +500,6 @@ namespace aqtdbinterface
         {
             short SetTransMode;
             short rc;
-            string errmsg;
             string place = "SetTransMode";
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             try
@@ -530,11 +518,11 @@ namespace aqtdbinterface
                 }
 
                 if (seton == true)
-                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, (int)ODBC.SQL_AUTOCOMMIT_OFF, (int)CommonRoutines.INTLEN);
+                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, ODBC.SQL_AUTOCOMMIT_OFF, CommonRoutines.INTLEN);
                 else
-                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, (int)ODBC.SQL_AUTOCOMMIT_ON, (int)CommonRoutines.INTLEN);
+                    rc = ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_AUTOCOMMIT, ODBC.SQL_AUTOCOMMIT_ON, CommonRoutines.INTLEN);
                 if (rc != ODBC.SQL_SUCCESS & rc != ODBC.SQL_SUCCESS_WITH_INFO)
-                    errmsg = GetErrorMsg(ref place);
+                    GetErrorMsg(ref place);
                 else
                 {
                     // intrans follows the autocommit state only after the driver accepts the
@@ -553,7 +541,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var SetTxn = e;
                 place = "SetTransMode";
                 string errdesc = Conversions.ToString(Information.Err().Number);
                 string errdata = "";
@@ -605,7 +592,6 @@ namespace aqtdbinterface
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                var disc = e;
                 string errdesc = Information.Err().Description;
                 string errdata = Conversions.ToString((int)ErrLine);
 
@@ -696,7 +682,7 @@ namespace aqtdbinterface
                 {
                     GetErrorMsg(ref place);   // Always report
                                               // Close DB Object
-                    rc = ODBC.SQLFreeHandle(2, DBHandle);
+                    rc = ODBC.SQLFreeHandle(ODBC.SQL_HANDLE_DBC, DBHandle);
                     DBHandle = (IntPtr)NULLPTR;
                     mvarConnected = false;
                     return Connect;
@@ -718,7 +704,7 @@ namespace aqtdbinterface
                 // The driver's output buffer is trimmed to out_len. With no output, ConnectInfo is
                 // empty rather than 500 null characters.
                 if (out_len > 0)
-                    mvarConnectInfo = Strings.Left(out_string, (int)out_len);
+                    mvarConnectInfo = Strings.Left(out_string, out_len);
                 else
                     mvarConnectInfo = "";
 
@@ -763,12 +749,11 @@ namespace aqtdbinterface
                 short rc;
                 // The handle is always zeroed and marked disconnected, even when freeing it
                 // throws.
-                rc = ODBC.SQLFreeHandle(2, DBHandle);
+                rc = ODBC.SQLFreeHandle(ODBC.SQL_HANDLE_DBC, DBHandle);
             }
             catch (Exception e)
             {
                 Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-                System.Exception frehndle = e;
                 string place = "FreeDBHandle";
                 string errdesc = Information.Err().Description;
                 string errdata = "";
@@ -797,9 +782,9 @@ namespace aqtdbinterface
             Properties.Supports_SQLDescribeParam = true;
             int enumber;
             int dbp;
-            dbp = (short)ODBC.SQL_DBMS_NAME;
+            dbp = ODBC.SQL_DBMS_NAME;
             Properties.Name = GetDBInfo_String(ref dbp, 255);
-            dbp = (short)ODBC.SQL_DBMS_VER;
+            dbp = ODBC.SQL_DBMS_VER;
             Properties.Version = GetDBInfo_String(ref dbp, 255);
             dbp = 39;
             Properties.Owner = GetDBInfo_String(ref dbp, 255);
@@ -810,18 +795,18 @@ namespace aqtdbinterface
             // not asked for and User is set empty.
             if (Strings.InStr(1, Properties.Name, "MySQL", Constants.vbTextCompare) == 0)
             {
-                dbp = (short)ODBC.SQL_USER_NAME;
+                dbp = ODBC.SQL_USER_NAME;
                 Properties.User = GetDBInfo_String(ref dbp, 255);
             }
             else
                 Properties.User = "";
 
-            dbp = (short)ODBC.SQL_DRIVER_NAME;
+            dbp = ODBC.SQL_DRIVER_NAME;
             Properties.Driver_name = GetDBInfo_String(ref dbp, 255);
 
             // SQL_IDENTIFIER_QUOTE_CHAR
             string IdentQuoteChar;
-            dbp = (short)ODBC.SQL_IDENTIFIER_QUOTE_CHAR;
+            dbp = ODBC.SQL_IDENTIFIER_QUOTE_CHAR;
             IdentQuoteChar = GetDBInfo_String(ref dbp, 255);
             // With no identifier quote character, a single space is stored. Left and right quotes
             // are always the same.
@@ -833,12 +818,12 @@ namespace aqtdbinterface
 
             // SQL_NEED_LONG_DATA_LEN
             string Longdatalength;
-            dbp = (short)ODBC.SQL_NEED_LONG_DATA_LEN;
+            dbp = ODBC.SQL_NEED_LONG_DATA_LEN;
             Longdatalength = GetDBInfo_String(ref dbp, 255);
             // The value is true only when the reply starts with an upper-case "Y".
             Properties.Need_data_len = (Operators.CompareString(Strings.Left(Longdatalength, 1), "Y", false) == 0);
 
-            dbp = (short)ODBC.SQL_ASYNC_MODE;
+            dbp = ODBC.SQL_ASYNC_MODE;
             enumber = GetDBInfo_Long(ref dbp);
             Properties.Supports_async = enumber == ODBC.SQL_AM_STATEMENT;
 
@@ -847,39 +832,39 @@ namespace aqtdbinterface
             Properties.Txn_option = GetDBInfo_Long(ref dbp_txn);
 
             int dbp_txn2;           // is transactability supported? 
-            dbp_txn2 = (short)ODBC.SQL_TXN_CAPABLE;
+            dbp_txn2 = ODBC.SQL_TXN_CAPABLE;
             Properties.Txn_capable = GetDBInfo_Long(ref dbp_txn2);
 
             int dbp_gd;
-            dbp_gd = (int)ODBC.SQL_GETDATA_EXTENSIONS;
+            dbp_gd = ODBC.SQL_GETDATA_EXTENSIONS;
             Properties.Getdata_extensions = GetDBInfo_Long(ref dbp_gd);
 
             // Getdata_anycol is derived from the extensions bitmask read just above, so these two
             // steps must stay in this order.
             Properties.Getdata_anycol = ((Properties.Getdata_extensions & ODBC.SQL_GD_ANY_COLUMN) != 0);
 
-            int dbl_namecase;
-            dbl_namecase = (short)ODBC.SQL_IDENTIFIER_CASE;
-            Properties.Namecase = GetDBInfo_Long(ref dbl_namecase);
+            int dbp_namecase;
+            dbp_namecase = ODBC.SQL_IDENTIFIER_CASE;
+            Properties.Namecase = GetDBInfo_Long(ref dbp_namecase);
 
             int dbp_dsn;
-            dbp_dsn = (short)ODBC.SQL_DATA_SOURCE_NAME;
+            dbp_dsn = ODBC.SQL_DATA_SOURCE_NAME;
             Properties.Datasource = GetDBInfo_String(ref dbp_dsn, 255);
 
-            int dbp_nae;
-            dbp_nae = (short)ODBC.SQL_SERVER_NAME;
-            Properties.Sqlserver_dbname = GetDBInfo_String(ref dbp_nae, 255);
+            int dbp_server;
+            dbp_server = ODBC.SQL_SERVER_NAME;
+            Properties.Sqlserver_dbname = GetDBInfo_String(ref dbp_server, 255);
 
-            int dbp_drvname;
-            dbp_drvname = (short)ODBC.SQL_DRIVER_VER;
-            Properties.Driver_version = GetDBInfo_String(ref dbp_drvname, 255);
+            int dbp_drvver;
+            dbp_drvver = ODBC.SQL_DRIVER_VER;
+            Properties.Driver_version = GetDBInfo_String(ref dbp_drvver, 255);
 
             int dbp_odbc;
             dbp_odbc = 77;
             Properties.Odbc_version = GetDBInfo_String(ref dbp_odbc, 255);
 
             int dbp_own;
-            dbp_own = (short)ODBC.SQL_SCHEMA_USAGE;
+            dbp_own = ODBC.SQL_SCHEMA_USAGE;
             Properties.Owner_Usage = GetDBInfo_Long(ref dbp_own);
             if ((dbug))
             {
@@ -887,17 +872,16 @@ namespace aqtdbinterface
                 string blank1 = "", blank2 = "", blank3 = "", blank4 = "", blank5 = "", blank6 = "", blank7 = "";
                 mod_trace_db(ref title, ref blank1, ref blank2, ref blank3, ref blank4, ref blank5, ref blank6, ref blank7);
             }
-            int dfp_kwd;
+            int dbp_kwd;
 
-            dfp_kwd = (short)ODBC.SQL_KEYWORDS;
+            dbp_kwd = ODBC.SQL_KEYWORDS;
             // The keyword list can be long, so it gets a 20000-character buffer instead of the
             // usual 255.
-            Properties.keywords = GetDBInfo_String(ref dfp_kwd, 20000);
+            Properties.keywords = GetDBInfo_String(ref dbp_kwd, 20000);
         }
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var gddbinfo = e;
             string errdata = "";
             Microsoft.VisualBasic.ErrObject tmpVar;
             tmpVar = Information.Err();
@@ -979,10 +963,9 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var cqe = e;
-            string errdata = Conversions.ToString(Information.Err().Number);
-            string errdesc = "";
-            err_msg_simple(ref place, ref errdata, ref errdesc);
+            string errdesc = Conversions.ToString(Information.Err().Number);
+            string errdata = "";
+            err_msg_simple(ref place, ref errdesc, ref errdata);
             CreateQuery = null;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
@@ -992,7 +975,7 @@ namespace aqtdbinterface
 
     public aqtquery CreateQueryTest()
     {
-        aqtquery CreateQuery;
+        aqtquery CreateQueryTest;
 
         Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         try
@@ -1007,22 +990,21 @@ namespace aqtdbinterface
                 qobj = null;  // return nothing
 
             CommonRoutines.msg_box("Allocated handle");
-            CreateQuery = qobj;
+            CreateQueryTest = qobj;
 
         }
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var cqe = e;
             string place = "CreateQuery";
-            string errdata = Conversions.ToString(Information.Err().Number);
-            string errdesc = "";
-            err_msg_simple(ref place, ref errdata, ref errdesc);
-            CreateQuery = null;
+            string errdesc = Conversions.ToString(Information.Err().Number);
+            string errdata = "";
+            err_msg_simple(ref place, ref errdesc, ref errdata);
+            CreateQueryTest = null;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
 
-        return CreateQuery;
+        return CreateQueryTest;
     }
 
     public int SetConnectTimeout(ref int TimeOutSecs)
@@ -1046,7 +1028,7 @@ namespace aqtdbinterface
             TimeOutSecs = Conversions.ToInteger(timeoutText);
         }
 
-        return ODBC.SQLSetConnectAttrL(DBHandle, 103, TimeOutSecs, (int)CommonRoutines.INTLEN);
+        return ODBC.SQLSetConnectAttrL(DBHandle, ODBC.SQL_LOGIN_TIMEOUT, TimeOutSecs, CommonRoutines.INTLEN);
 
     }
 
@@ -1075,7 +1057,7 @@ namespace aqtdbinterface
             if (QualiferLength > 0)
             {
                 p = CommonRoutines.StringToBuffer(QualiferName, false);
-                SetConnectQualifier = ODBC.SQLSetConnectAttrP(DBHandle, (int)ODBC.SQL_ATTR_CURRENT_CATALOG, p, QualiferLength);
+                SetConnectQualifier = ODBC.SQLSetConnectAttrP(DBHandle, ODBC.SQL_ATTR_CURRENT_CATALOG, p, QualiferLength);
                 // Dispose it
                 System.Runtime.InteropServices.Marshal.FreeHGlobal(p);
             }
@@ -1084,7 +1066,6 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var setqe = e;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
         return SetConnectQualifier;
@@ -1105,7 +1086,6 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            var cie = e;
             string msg = "Error initialising aqtdb class: " + Conversion.ErrorToString(Information.Err().Number);
             do_msg(ref msg);
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
@@ -1214,8 +1194,7 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            System.Exception np = e;
-            errmsg = np.Message;
+            errmsg = e.Message;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
         finally
@@ -1315,8 +1294,7 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            System.Exception np = e;
-            errmsg = np.Message;
+            errmsg = e.Message;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
         finally
@@ -1335,7 +1313,6 @@ namespace aqtdbinterface
 
     public string GetDataOneVal(string sql, ref string errmsg)
     {
-        string GetDataOneVal;
         Collection dta;
         Collection cols = null;
         errmsg = "";
@@ -1346,8 +1323,7 @@ namespace aqtdbinterface
             return null;
         if (dta.Count == 0)
             return null;
-        GetDataOneVal = dta[1].ToString();
-        return GetDataOneVal;
+        return dta[1].ToString();
     }
 
     /// <summary>
@@ -1388,8 +1364,7 @@ namespace aqtdbinterface
         catch (Exception e)
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
-            System.Exception np = e;
-            Execute = np.Message;
+            Execute = e.Message;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
             return Execute;
         }
