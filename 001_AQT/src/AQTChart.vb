@@ -191,7 +191,9 @@ Friend Class AQTChart
                 ZAxisDataColNum = datacolnum
             End If
             For Each chartseries In chart_series_active
+                chartseries.bubble_sizecolindex = 0
                 If chartseries.bubble_sizecolno <> 0 Then
+                    i = chartseries.bubble_sizecolno
                     Dim sername As String = xg.Columns.Item(i).Title
                     For Each dtcol As DataColumn In datatab.Columns
                         If sername = dtcol.ColumnName Then
@@ -437,7 +439,8 @@ Friend Class AQTChart
                     If ctxt IsNot Nothing Then
                         chartseries.bubble_sizecolno = ctxt.ColNo
                     Else
-                        Return ("Size " + msg)
+                        msg = "Size " + msg
+                        GoTo exitit
                     End If
                 End If
             Next
@@ -618,7 +621,8 @@ exitit:
             If chartObject IsNot Nothing Then chartObject.Name = chartseries.SeriesTitle
             SetLegend(xc.Legends(0), chartseries)
             'need to set it again, because New 3D series do Not take over the angles of the current series.
-            If chartseries.ShowOnRightAxis Then
+            If chartObject Is Nothing Then
+            ElseIf chartseries.ShowOnRightAxis Then
                 chartObject.DisplayOnAxis(Core.StandardAxis.PrimaryY, False)
                 chartObject.DisplayOnAxis(Core.StandardAxis.SecondaryY, True)
             Else
@@ -928,7 +932,7 @@ exitit:
                 Else
                     ' Top-N ordering sorts by column 1, the first series in the DataTable, in
                     ' descending order. It replaces the label sort set for scaling.
-                    dv.Sort = String.Format("{0} {1}", dv.Table.Columns(1), "DESC")
+                    dv.Sort = String.Format("[{0}] {1}", dv.Table.Columns(1).ColumnName, "DESC")
                 End If
             End If
 
@@ -1007,7 +1011,7 @@ exitit:
                         dokip = True
                     Else
                         series.Interactivity.TooltipMode = Core.SeriesTooltipMode.AttachedData
-                        series.Interactivity.TooltipFormat = "&lt;label&gt;"
+                        series.Interactivity.TooltipFormat = "<label>"
 
                         ' Running totals are kept for each DataTable column and apply when set for
                         ' the whole chart or for this series. For example, values 3, 5, 2 chart as
@@ -1527,12 +1531,14 @@ nextrow:
                 Return ("")
             End If
 
-            ' Values are split on commas and then have all double quotes removed.
+            ' Values are split on commas and then have all double quotes removed, except that the
+            ' SQL keeps its inner quotes and loses only its enclosing ones.
             labels = splitup_line_coll(inline, ",", True, True, True, "", False, False, False, False, False)
             Me.labels.Clear()
 
             For Each lbl As String In labels
                 split_two(lbl, "=", key, value, True)
+                Dim rawvalue As String = value
                 value = removechar(value, """", False)
                 ' Keys are matched case-insensitively and unknown keys are ignored.
                 Select Case key.ToLower
@@ -1544,7 +1550,7 @@ nextrow:
                         chart_series.Add(chartseries)
                     Case "labelcol" : LabelColumnName = value
                     Case "layout" : label = value
-                    Case "sql" : If load_sql_info Then sql = value
+                    Case "sql" : If load_sql_info Then sql = dequote(rawvalue)
                     Case "dbs" : If load_sql_info Then dbname = value
                     Case "time" : If load_sql_info Then DataTime = value
                     Case "saveas" : saveFileName = value
@@ -1655,8 +1661,13 @@ nextrow:
                     Return ("Unknown file type " & s)
             End Select
             Dim sz As Size
-            ' The image is exported at the control's current size.
-            sz = New Size(xc.Width, xc.Height)
+            ' The image is exported at the requested size, or at the control's current size when
+            ' no size is given.
+            If imagesize.Width > 0 And imagesize.Height > 0 Then
+                sz = imagesize
+            Else
+                sz = New Size(xc.Width, xc.Height)
+            End If
             t.SaveToImageFile(filename, sz, System.Drawing.Imaging.PixelFormat.Format32bppArgb, imgformat, 100, False)
             Return ("")
         Catch ex As Exception
@@ -2303,10 +2314,10 @@ nextrow:
         Try
             Dim i As Short = 0
             For Each l As chart_label In labels
-                i = CShort(i = 1)
                 If i <= xc.Labels.Count Then
                     xc.Labels(i).Text = Replace_Chart_Parms(l.labeltext)
                 End If
+                i += 1
             Next
         Catch ex As Exception
         End Try
