@@ -1286,7 +1286,7 @@ err_h:
                     ' An AutoReconnect setting of 1 asks the user first, unless in batch mode. Any
                     ' other positive setting reconnects without asking.
                     If opt.AutoReconnect(db) = 1 And Not batchmode Then
-                        If MsgBox("Your database connection has failed, do you wish to reconnect?", vbYesNo + vbCritical + vbQuestion) = vbNo Then
+                        If MsgBox("Your database connection has failed, do you wish to reconnect?", vbYesNo + vbQuestion) = vbNo Then
                             check_autoconnect = False
                         End If
                     End If
@@ -1376,7 +1376,8 @@ err_h:
             Return results
 
         Catch ex As Exception
-            ' Exceptions return Nothing without setting errmsg.
+            ' Exceptions return Nothing with the exception text in errmsg.
+            errmsg = ex.Message
             Return Nothing
         End Try
 
