@@ -880,7 +880,8 @@ ErrorHandler:
 
 		sql = GetSQLText_Net(ec, get_all, 5)
 
-		GetTextBeforeAfter_Net(ec, x, aftersql)
+		' get_all comes back True only when the selection alone is wrapped; it then keeps the text around it.
+		If get_all Then GetTextBeforeAfter_Net(ec, x, aftersql)
 
 		' Line count is the number of LFs plus one, so "a" & vbLf & "b" & vbLf gives 3.
 		outlinelen = count_char_int(sql, vbLf) + 1
