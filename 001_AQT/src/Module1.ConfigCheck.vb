@@ -10,7 +10,7 @@ Partial Module Module1
         Dim has_adaptive As Boolean
         ' Entries that are never filled stay 0, and a slot number of 0 means "no free slot" to
         ' every caller below, so slot 0 is never filled from this list.
-        ReDim empty_slot(10)
+        ReDim empty_slot(50)
         has_pervasive = False
         has_informix = False
         has_postgres = False
@@ -183,6 +183,13 @@ Partial Module Module1
                     Save_Setting(INIFILES, "ini" & w.ToString, ini1, False, False, False)
                     Save_Setting(INIFILES, "adm" & w.ToString, adm1, False, False, False)
                     Save_Setting(INIFILES, "type" & w.ToString, typ1, False, False, False)
+                End If
+            Next
+            For w = empty_type_slot + 1 To 50
+                If empty_slot(w) >= 50 Then
+                    empty_slot(w) = 0
+                ElseIf empty_slot(w) > 0 Then
+                    empty_slot(w) = empty_slot(w) + 1
                 End If
             Next
             config_add_entry(0, "DB2/4", "db2400", "db2400_adm", "4")
