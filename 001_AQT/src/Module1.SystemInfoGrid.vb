@@ -220,10 +220,10 @@ Partial Module Module1
                             vtext = saved_results_sql(tname_id, False, "", "", 0, 0, "")
                             ec.Text = vtext
                             ec.MoveToBeginning()
-                            gsi_result = "SQL Text"
+                            If errmsg = "" Then errmsg = "SQL Text"
                         Case "2" 'details
                             disp_savedquery_info_xg(xg, tname_id)
-                            gsi_result = "Details"
+                            If errmsg = "" Then errmsg = "Details"
                         Case "3" 'results
                     End Select
                     GoTo done
