@@ -533,7 +533,7 @@ err_exit:
         ' Any non-empty module-level errmsg also ends here, and this path returns before the
         ' cursor is reset.
         If procok = False Or errmsg <> "" Then
-            s.Text = procerr
+            If s IsNot Nothing Then s.Text = procerr
             Return procerr
         End If
 
