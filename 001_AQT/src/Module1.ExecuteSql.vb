@@ -177,7 +177,9 @@ again:
             numparms = queryparms.Count
             If numparms > 0 Then
                 Dim x(numparms) As String
+                l = 0
                 For Each parm In queryparms
+                    l = l + 1
                     x(l) = parm.parmvalue
                 Next
                 q.SetParms(x)
@@ -318,7 +320,7 @@ again:
                 Else
                     i2 = maxrows
                 End If
-                If opt.allow_more_rows.value(db) And maxrows <> SQL_MAX_COLUMN_NAME_LEN Then
+                If opt.allow_more_rows.value(db) And maxrows <> MAXROWSLIMIT Then
                     i2 = 0
                 End If
                 ' last_rowcount caches the server setting, so the row count is sent only when it
@@ -681,7 +683,7 @@ again:
                         Dim p As aqtdbinterface.aqtparminfo
                         p = queryparms.Item(l)
                         ' Parameters beyond the value array are bound as Nothing.
-                        If l <= size Then
+                        If l < size Then
                             p.parmvalue = sql_parms_value(l)
                             ans = q.SetParmValue(l, sql_parms_value(l))
                         Else
