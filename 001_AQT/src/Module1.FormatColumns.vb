@@ -363,7 +363,7 @@ iexit:
                 sql2qb = restsql
             Loop
         Catch ex As Exception
-
+            err_msg("Error splitting SQL on union: " & ex.Message)
         End Try
     End Sub
 
