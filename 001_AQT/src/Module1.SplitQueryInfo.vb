@@ -97,7 +97,7 @@ Partial Module Module1
 
         If db IsNot Nothing Then
             If q.pos_sel = 0 And db.aqt_type = "R" Then
-                q.pos_sel = CInt(q.pos_sel = FindKeyword(kwd, "SEL", 1, True, found))
+                q.pos_sel = FindKeyword(kwd, "SEL", 1, True, found)
             End If
         End If
         q.pos_with = FindKeyword(kwd, AQT_WITH, 1, True, True)
@@ -161,10 +161,10 @@ Partial Module Module1
             ' Skips the five characters of "EXEC " or "CALL ".
             temp_sql = Trim(Mid(kwd, 6))
             i = InStr(temp_sql, " ")
-            ' Without a space or "(" the name is cut at 20, so at most 19 characters are kept.
-            If i = 0 Then i = 20
+            ' Without a space or "(" the whole remaining text is taken as the name.
+            If i = 0 Then i = Len(temp_sql) + 1
             j = InStr(temp_sql, "(")
-            If j = 0 Then j = 20
+            If j = 0 Then j = Len(temp_sql) + 1
             If j < i Then i = j
             q.procname = Left(temp_sql, i - 1)
             q.ReadOnly_Renamed = True
@@ -196,7 +196,7 @@ Partial Module Module1
         q.pos_sel = FindKeyword(kwd, AQT_SELECT, 1, True, found)
         If db IsNot Nothing Then
             If q.pos_sel = 0 And db.aqt_type = "R" Then
-                q.pos_sel = CInt(q.pos_sel = FindKeyword(kwd, "SEL", 1, True, found))
+                q.pos_sel = FindKeyword(kwd, "SEL", 1, True, found)
             End If
         End If
 
@@ -399,7 +399,7 @@ Partial Module Module1
         If StrComp(Left(q.collist, 9), "DISTINCT ", CompareMethod.Text) = 0 Then
             q.collist = Trim(Mid(q.collist, 9))
 
-            i = InStr(kwd, " DISTINCT ")
+            i = InStr(kwd, " DISTINCT ", CompareMethod.Text)
             ' The position of " DISTINCT " plus 10 lands on the first column. In "SELECT DISTINCT
             ' a" the match is at 7, so pos_collist is 17.
             q.pos_collist = i + 10
@@ -410,11 +410,11 @@ Partial Module Module1
             q.collist = Trim(Mid(q.collist, 4))
 
             q.has_all_clause = True
-            q.pos_collist = i + 4
+            q.pos_collist += 4
         End If
         If db IsNot Nothing Then
             If db.TOPClauseAllowed Then
-                If q.collist.StartsWith("top", StringComparison.CurrentCultureIgnoreCase) Then
+                If q.collist.StartsWith("top ", StringComparison.CurrentCultureIgnoreCase) Or q.collist.StartsWith("top(", StringComparison.CurrentCultureIgnoreCase) Then
                     ' For "top 10 a, b" j goes to 5, then to the space at 7. TopClauseText is "10"
                     ' and collist becomes "a, b". A bracketed count ends at ")", and PERCENT and
                     ' WITH TIES are taken into the clause.
