@@ -287,8 +287,8 @@ Partial Module Module1
                             If Len(val_Renamed) = 0 Then
                                 ret = ""
                             Else
-                                If LCase(Left(ret, 2)) = "0x" Then
-                                    dival = Mid(ret, 3)
+                                If LCase(Left(val_Renamed, 2)) = "0x" Then
+                                    dival = Mid(val_Renamed, 3)
                                 Else
                                     dival = StringToHex(val_Renamed, 0, False, False)
                                 End If
@@ -542,8 +542,8 @@ traceerr:
 
         format_literal_string_new = quote_string(db, val_Renamed, False)
 
-        ' For type "A" the # form is used only when the value contains the type name text.
-        If db.aqt_type = "A" And InStr(1, val_Renamed, valtype, CompareMethod.Text) > 0 Then format_literal_string_new = "#" & val_Renamed & "#"
+        ' For type "A" the # form is used only when the type name contains the date type text.
+        If db.aqt_type = "A" And InStr(1, valtype, AQT_DATE, CompareMethod.Text) > 0 Then format_literal_string_new = "#" & val_Renamed & "#"
         If val_Renamed = "(blank)" Then
             format_literal_string_new = "''"
         End If
