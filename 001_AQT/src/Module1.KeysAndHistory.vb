@@ -17,6 +17,8 @@ Imports Syncfusion.Diagram.Base
 
 Partial Module Module1
 
+    Private fk_ctype As String = ""
+
 
 
 
@@ -144,17 +146,18 @@ Partial Module Module1
 
         fullname = get_tabname(db, creator, Tname, False, "", False, False, "")
         If checkcache Then
-            If (fk_tabname = fullname And fk_dbname = db.Name) Then
+            If (fk_tabname = fullname And fk_dbname = db.Name And fk_ctype = ctype_Renamed) Then
 
                 Exit Sub
             End If
         End If
 
 
-        ' The cache key is recorded before loading. A later checkcache call for the same table and
-        ' database returns whatever f_keys holds at that point, without querying again.
+        ' The cache key is recorded before loading. A later checkcache call for the same table,
+        ' database and type returns whatever f_keys holds at that point, without querying again.
         fk_tabname = fullname
         fk_dbname = db.Name
+        fk_ctype = ctype_Renamed
 
 
         ' f_keys is never created in this module, so it must already be set before the first call.
@@ -296,7 +299,6 @@ err_handler:
         For Each index As aqtdb_Index In indexCollection
 
             Dim indx As New IndexType
-            ix_list.Add(indx)
 
             indx.Schema = index.IndexSchema
             ' The schema is blanked for database type A and for DBASE.
@@ -310,6 +312,7 @@ err_handler:
             If (indx.Name = "") Then
                 Continue For
             End If
+            ix_list.Add(indx)
 
             indx.Unique = index.Unique
 
