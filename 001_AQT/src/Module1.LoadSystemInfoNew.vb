@@ -95,16 +95,17 @@ Partial Module Module1
         doing_columns = False
         eof_ini = False
         If Len(fname) > 0 Then
-            ' A repository file is fetched and the routine returns without parsing any lines; only
-            ' a fetch error is shown.
+            ' A repository file is fetched and its local copy is read; a fetch error is shown and
+            ' ends the load.
             If IsDLFile(fname) Then
                 itmp = DLGetFileFromRepository(fname, errmsg, False)
                 If errmsg <> "" Then
                     err_msg(errmsg)
+                    Exit Sub
                 End If
-                Exit Sub
+            Else
+                itmp = fname
             End If
-            itmp = fname
             fnum = FreeFile()
             FileOpen(fnum, itmp, OpenMode.Input)
         End If
@@ -353,15 +354,17 @@ Partial Module Module1
                 'schemalist	query number	schema list query
                 l = Val(iwords(2))
                 Dim query1 As ExSysQuery = Nothing
+                Dim found_query As ExSysQuery = Nothing
                 ' Only queries already loaded are searched, so a schemalist line has to come after
                 ' the query line it names.
                 For Each query1 In dbg.sysqueries
                     If query1.querynum = l Then
+                        found_query = query1
                         Exit For
                     End If
                 Next
-                If Not IsNothing(query1) Then
-                    query1.schemalist_query = iwords(3)
+                If Not IsNothing(found_query) Then
+                    found_query.schemalist_query = iwords(3)
                 End If
             ElseIf iwords(1) = "menu4" Then
 
@@ -671,7 +674,7 @@ Partial Module Module1
                         For args = 1 To CInt((maxwords - 4) / 2)
                             If args * 2 + 4 > maxwords Then
                                 Exit For
-                            ElseIf iwords(args * 2 + 4) = "" Then
+                            ElseIf iwords(args * 2 + 3) = "" Then
 
                                 Exit For
                             End If
@@ -710,7 +713,7 @@ L99:
 L100:
         Loop
 
-        If fname <> "?" Then
+        If fname <> "" Then
             FileClose(fnum)
         End If
 
@@ -728,7 +731,7 @@ L101:
 
         ' Resets the cursor here because the load can end on this path.
         Cursor.Current = Cursors.Default
-        If fname <> "?" Then
+        If fname <> "" Then
             FileClose(fnum)
         End If
 
