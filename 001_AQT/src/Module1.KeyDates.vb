@@ -205,7 +205,7 @@ Partial Module Module1
 
             Call resize_grid_xg(xg, 1.4)
         Catch ex As Exception
-
+            Call err_msg_simple("disp_savedchart_info", ex.Message)
         End Try
 
     End Sub
@@ -457,7 +457,7 @@ errhandler:
         Call do_sql_new(db, sql, opt.maxrows.Item(db), opt.maxcol.Item(db), Nothing, "P", error_ind, err_msg, ncols, False, statmsg, comabort, q)
 
         If Not error_ind Then
-            msg = "Error loading drop-down list " & vbCrLf & errmsg
+            msg = "Error loading drop-down list " & vbCrLf & err_msg
             GoTo cleanup
         End If
 
