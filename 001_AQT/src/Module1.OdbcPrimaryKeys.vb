@@ -15,6 +15,7 @@ Imports System.IO
 Imports System.Security
 Imports System.IO.IsolatedStorage
 Partial Module Module1
+	Private pk_slot As Short = -1
 	
 	Sub get_trial_days()
 		' new trial method - 10/2010
@@ -127,8 +128,8 @@ L1:
 				Exit Sub
 			End If
 		End If
-		' The cache keys are set before the query runs. If the query then fails, slot j keeps
-		' indnum 0, and a later cached call returns without asking again.
+		' The cache keys are set before the query runs. If the query then fails, the table name
+		' is cleared so a later cached call asks again.
 		indnum(j) = 0
 		index_tabname(j) = dbname1
 		index_dbname(j) = db.Name
@@ -145,6 +146,7 @@ L1:
 		
 		If Not (errmsg1 = "") Then
 			err_msg_simple(lname, errmsg1, "")
+			index_tabname(j) = ""
 			GoTo L0
 		End If
 		
@@ -175,6 +177,7 @@ L0:
 		Exit Sub
 L1: 
 		err_msg_simple(lname, Err.Description, "")
+		index_tabname(j) = ""
 		GoTo L0
 	End Sub
 
@@ -199,15 +202,15 @@ L1:
 		dbname1 = get_tabname(db, creator, Tname, True, dbname, True, False, "")
 		
 		If checkcache Then
-			' This cache is one pair shared by every slot. A hit for another j returns without
-			' filling slot j.
-			If pk_tabname = dbname1 And pk_dbname = db.Name Then
+			' This cache is one pair shared by every slot, so a hit also needs the same slot j.
+			If pk_tabname = dbname1 And pk_dbname = db.Name And pk_slot = j Then
 				Exit Sub
 			End If
 		End If
 		indnum(j) = 0
 		pk_tabname = dbname1
 		pk_dbname = db.Name
+		pk_slot = j
 		
 		
 		If Len(pk_tabname) = 0 Then
@@ -547,7 +550,7 @@ L0:
         ' At most nine markers are filled, from Parms(1) to Parms(9). The loop stops at the first
         ' empty value or when no "?" remains.
         For i = 1 To 9
-            j = InStr(sql, "?")
+            j = InStr(j, sql, "?")
             If j = 0 Then
                 Exit For
             End If
@@ -557,16 +560,17 @@ L0:
             ' A numeric value, a value that already starts with a quote, or a marker right after a
             ' quote is inserted as it is. Any other value is quoted with its quotes doubled, so
             ' O'Brien becomes 'O''Brien'.
-            If IsNumeric(Parms(i)) Or Left(Parms(i), 1) = "'" Or Mid(sql, j - 1, 1) = "'" Or noquote Then
+            If IsNumeric(Parms(i)) Or Left(Parms(i), 1) = "'" Or (j > 1 AndAlso Mid(sql, j - 1, 1) = "'") Or noquote Then
                 t = ""
                 v = Parms(i)
             Else
                 t = "'"
                 v = VB.Replace(Parms(i), "'", "''")
             End If
-            ' Each pass searches from the start of sql, so a "?" inside a value inserted earlier
-            ' is taken as the next marker.
+            ' Each pass searches after the value inserted before, so a "?" inside a value inserted
+            ' earlier is not taken as the next marker.
             sql = Left(sql, j - 1) & t & v & t & Mid(sql, j + 1)
+            j = j + Len(t & v & t)
         Next
 
         ' Counts the values inserted. After a full loop i is 10, giving 9.
