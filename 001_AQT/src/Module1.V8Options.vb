@@ -281,12 +281,12 @@ err_:
     Function col_type2_string(ByRef coltype As String) As String
         Dim s As String
         s = LCase(Left$(coltype, 3))
-        ' The checks run in order, and any name containing int, numeric or decimal is a number,
-        ' e.g. "smallint" gives N.
+        ' The checks run in order, and any name containing int (other than interval types), numeric
+        ' or decimal is a number, e.g. "smallint" gives N.
         If s = "dec" Or s = "num" Or s = "cur" Or s = "big" _
                 Or InStr(1, coltype, "numeric", CompareMethod.Text) > 0 _
                 Or InStr(1, coltype, "decimal", CompareMethod.Text) > 0 _
-                Or InStr(1, coltype, "int", CompareMethod.Text) > 0 Then
+                Or (InStr(1, coltype, "int", CompareMethod.Text) > 0 And LCase(Left$(coltype, 6)) <> "interv") Then
             col_type2_string = "N"
         ElseIf s = "dat" Or LCase(Left$(coltype, 6)) = "timest" Then
             col_type2_string = "D"  'D>DATE
