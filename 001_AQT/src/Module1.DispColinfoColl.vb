@@ -136,7 +136,7 @@ Partial Module Module1
 
              ' check for hidden flag.
 
-             For j = 1 To colno
+             For j = 1 To Math.Min(colno, q.cols.Count)
                  crec = q.cols(j)
                  If crec.visible = True Then
                      If j <= xg.Columns.Count Then
@@ -181,11 +181,13 @@ Partial Module Module1
                  For j = 1 To cellret
                      colstr(j) = removechar(tcoll.Item(j), """", False)
 
-                     crec = q.cols.Item(j)
+                     If j <= q.cols.Count Then
+                         crec = q.cols.Item(j)
 
 
-                     If crec.func <> "" And Not colstr(j) Is Nothing Then
-                         colstr(j) = do_func(db, colstr(j), crec.func)
+                         If crec.func <> "" And Not colstr(j) Is Nothing Then
+                             colstr(j) = do_func(db, colstr(j), crec.func)
+                         End If
                      End If
                  Next
 
@@ -318,10 +320,10 @@ out1:
 
 				If xg.Columns.Count > 0 Then
 					crec = querycols.Item(j + 1)
-					xg.DataRows(j).Cells(0).Value = crec.colname
+					.Cells(0).Value = crec.colname
 				End If
 
-				xg.DataRows(j).Cells(xg.Columns.Count - 1).Value = query_results(1, j + 1).ToString
+				.Cells(xg.Columns.Count - 1).Value = query_results(1, j + 1).ToString
 
 				.EndEdit()
 
