@@ -109,12 +109,12 @@ Partial Module Module1
             lblstat = f.ToolStripStatusLabel1
             lblstat.Text = lblmsg.Text
             f.fetching_data = True
-            ' When not appending, the grid is cleared and f.rows_read later becomes the earlier
-            ' count plus the rows read in this call.
+            ' When appending, f.rows_read later becomes the earlier count plus the rows read in
+            ' this call. Otherwise the grid is cleared and the count starts again.
             If append_mode Then
-                prev_rows = 0
-            Else
                 prev_rows = f.rows_read
+            Else
+                prev_rows = 0
                 xg.DataRows.Clear()
             End If
             lblstat2 = f.ToolStripStatusLabel1
@@ -143,7 +143,7 @@ Partial Module Module1
         rows_fetched = 0
 
         If numcols = 0 Then
-            Exit Function
+            GoTo flaggedforexit
         End If
         ' ColNames is indexed from 1 to numcols, so index 0 is never filled by the loop below.
         ReDim ColNames(numcols)
