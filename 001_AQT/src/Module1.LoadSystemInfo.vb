@@ -59,10 +59,11 @@ Partial Module Module1
                 fname1 = ModDocLoc.DLGetFileFromRepository(fname, errmsg, False)
                 If errmsg <> "" Then
                     err_msg(errmsg)
+                    Exit Sub
                 End If
-                Exit Sub
+            Else
+                fname1 = fname
             End If
-            fname1 = fname
             e = FreeFile()
             FileOpen(e, fname1, OpenMode.Input, OpenAccess.Default, OpenShare.Default)
         End If
@@ -559,13 +560,13 @@ Partial Module Module1
                             sysquery.text = words(4)
                             ' Columns come in pairs after the SQL text: title at word c*2+3 and
                             ' "length:func" at c*2+4. For example, c=1 uses words 5 and 6. The
-                            ' loop stops at the first empty length word or past words_count, with
-                            ' at most 50 columns.
+                            ' loop stops at the first empty title word or past words_count, with
+                            ' at most 50 columns; a title without a length word is an error.
                             For c = 1 To 50 'only want to support this number of columns
-                                If words(c * 2 + 4) = "" Or c * 2 + 4 > words_count Then Exit For
+                                If words(c * 2 + 3) = "" Or c * 2 + 3 > words_count Then Exit For
                                 sysquerycol = New ExSysQueryCol("")
                                 sysquerycol.title = words(c * 2 + 3)
-                                If words(c * 2 + 4) = "" Then
+                                If words(c * 2 + 4) = "" Or c * 2 + 4 > words_count Then
                                     errtext = "Parameter " & c * 2 + 3 & " is unmatched: " & words(c * 2 + 3)
                                     GoTo cant_parse_line
                                 End If
@@ -654,7 +655,7 @@ cant_parse_line:
                 err_msg("Error processing line " & CStr(lineno) & " in file " & fname & vbCr & errtext & vbCr & linein)
             End If
         Loop
-        If fname <> "?" Then
+        If fname <> "" Then
             FileClose(e)
         End If
         dbg.tlist_count = tlist_count
@@ -668,7 +669,7 @@ cant_parse_line:
         Exit Sub
 bombout:
         Cursor.Current = Cursors.Default
-        If fname <> "?" Then
+        If fname <> "" Then
             FileClose(e)
         End If
         ' Error 53 is the runtime's file-not-found code. In that case the defaults stay in effect.
