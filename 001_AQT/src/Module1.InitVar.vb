@@ -708,6 +708,7 @@ init_var_exit:
             Next
 
         End If
+        expTemplate.Dispose()
     End Sub
 
     Sub initialise_tooltip(ByVal tt As ToolTip)
