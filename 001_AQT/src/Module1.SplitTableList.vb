@@ -94,7 +94,8 @@ Sub show_file(showfname As String, Optional ByRef frm As Form = Nothing, Optiona
     End If
     Exit Sub
 L0:
-    ' On any error the handler closes file number x and nothing is shown.
+    ' On any error the handler reports the error and closes file number x.
+    err_msg_simple("show_file", Err.Description, showfname)
     FileClose(x)
 End Sub
 Sub show_help(ByRef contextid As Integer)
