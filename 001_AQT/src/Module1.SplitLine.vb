@@ -191,6 +191,13 @@ getout:
             If loc = 0 Or abort Then
                 wordval = Mid(inline, loc_delta)
                 If trimvals Then wordval = Trim(wordval)
+                If replace_delim Then
+                    wordval = Replace(wordval, "<squote>", "'")
+                    wordval = Replace(wordval, "<dquote>", Chr(34)) '--Always double quote.
+                    wordval = Replace(wordval, "<cr>", vbCr)
+                    wordval = Replace(wordval, "<lf>", vbLf)
+                    If wordval Is Nothing Then wordval = ""
+                End If
                 ' A blank last piece is dropped, but blank pieces between delimiters are kept:
                 ' "a,,b," gives "a", "", "b".
                 If wordval <> "" Then
