@@ -677,6 +677,7 @@ skip_tabinfo:
         tabinfo(id).c = creator
         tabinfo(id).t = Tname
         tabinfo(id).database = dbname
+        tabinfo(id).servername = servername
         tabinfo(id).include_hidden_cols_in_sql = include_hidden_cols_in_sql
 
 
