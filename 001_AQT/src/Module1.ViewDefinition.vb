@@ -81,7 +81,7 @@ Partial Module Module1
         ' starts within the last 25 characters is moved to v_mod_text and shown as its own row.
         ' For example, with a 200-character definition, a match at 180 is split off and a match at
         ' 100 is kept.
-        If pos_with_in_sub_query < Len(viewdef) - SQL_DATA_SOURCE_READ_ONLY Then
+        If pos_with_in_sub_query = 0 Or pos_with_in_sub_query < Len(viewdef) - SQL_DATA_SOURCE_READ_ONLY Then
         Else
             v_mod_text = Trim(Mid(viewdef, pos_with_in_sub_query + 1))
             viewdef = Trim(VB.Left(viewdef, pos_with_in_sub_query))
