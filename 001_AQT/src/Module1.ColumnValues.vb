@@ -286,9 +286,9 @@ exit_sub:
         ReDim vals(i)
 
         rowsread = 0
-        ' This loop stops at 500 rows whatever numrows is; numrows only goes to do_sql_new. The
-        ' "First 500 values" message below depends on this same constant.
-        Do While vq.FetchOne(vals, opt.maxcol(db), , True) = 0 And rowsread < 500
+        ' This loop stops at numrows rows. The "First N values" message below depends on this
+        ' same limit.
+        Do While vq.FetchOne(vals, opt.maxcol(db), , True) = 0 And rowsread < numrows
             If abort Then
                 abort = False
                 stat.Text = "Get Values aborted after " & rowsread & " rows"
@@ -324,10 +324,10 @@ exit_sub:
         If Len(qstring) > 0 Then
             stat.Text = qstring
         Else
-            If rowsread < 500 Then
+            If rowsread < numrows Then
                 stat.Text = format_word("value", rowsread)
             Else
-                stat.Text = "First 500 values"
+                stat.Text = "First " & numrows & " values"
             End If
             stat.Text = stat.Text & " retrieved for column "
             If alt_msg Then
@@ -566,10 +566,11 @@ exit_sub:
         Try
             ac = New aqtchart(xc)
             ' The control is shown before loading, so it stays visible even if the layout fails to
-            ' load. Any error is swallowed.
+            ' load. Any error is reported.
             xc.Visible = True
             Call ac.LoadLayoutFile(xc, chartfile, True, True)
         Catch ex As Exception
+            err_msg_simple("do_chart", ex.Message, "")
         End Try
     End Sub
 
