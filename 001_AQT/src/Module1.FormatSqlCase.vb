@@ -312,7 +312,7 @@ Partial Module Module1
                     If i > 2 Then If Mid(stxt, i - 2, 2) = vbCrLf Then comlb = False
                 End If
                 '---quotes cannot be comments.
-                If comco = True Or comlb = True Then GoTo endss
+                If comco = True Or comlb = True Then ret = ret & c : GoTo endss
 
                 If c = "'" Then
                     If comco = False Then quotb = True
@@ -327,10 +327,13 @@ Partial Module Module1
 
                 ' The match ignores case but needs the trailing space, so words like "cases" are
                 ' not treated as keywords.
-                If StrComp(Mid(stxt, i, 5), "case ", CompareMethod.Text) = 0 Then
+                If i > 1 AndAlso (Char.IsLetterOrDigit(CChar(Mid(stxt, i - 1, 1))) OrElse Mid(stxt, i - 1, 1) = "_") Then
+                    ' Inside a word, so not a keyword.
+                ElseIf StrComp(Mid(stxt, i, 5), "case ", CompareMethod.Text) = 0 Then
                     lcount = lcount + 1
-                    ' Only depths 2 to 5 record a column, because spaces() has slots up to 5.
-                    If lcount > 1 And lcount <= 5 Then
+                    If lcount > UBound(spaces) Then ReDim Preserve spaces(lcount)
+                    ' Depths 2 and deeper record a column; spaces() grows as needed.
+                    If lcount > 1 Then
                         ' A nested CASE is indented to the column where it starts on the current
                         ' output line. Example: with the last CRLF at position 10 and ret 25 long,
                         ' 14 spaces are used.
@@ -350,7 +353,7 @@ Partial Module Module1
                     ' END returns to the enclosing CASE's indent, or to the caller's indent once
                     ' outside all CASEs.
                     lcount = lcount - 1
-                    If lcount > 0 And lcount <= 5 Then
+                    If lcount > 0 Then
                         c2 = vbCrLf & Space(spaces(lcount))
                     Else
                         c2 = vbCrLf & Space(indent)
