@@ -143,7 +143,7 @@ Partial Module Module1
             If qi.having <> "" Then
 
                 c_items = splitup_andor(qi.having)
-                format_sql_select_one = format_sql_select_one & vbCrLf & "HAVING   " & c_items(1)
+                format_sql_select_one = format_sql_select_one & vbCrLf & indent & "HAVING   " & c_items(1)
                 For i = 2 To c_items.Count
                     split_two(CStr(c_items(i)), " ", item, w, True)
                     format_sql_select_one = format_sql_select_one & vbCrLf _
@@ -337,6 +337,7 @@ err_rtn:
         Exit Function
 err_rtn:
         err_msg_simple("format_sql_view", Err.Description, "")
+        format_sql_view = sql
     End Function
     Function get_column_typeno(ByRef dbg As AQTDBGroup, ByRef coltype As String) As ODBC_ColType
         Dim a_item As String, b_item As String
