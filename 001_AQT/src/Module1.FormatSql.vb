@@ -128,7 +128,7 @@ err_:
                 Return schema
         End Select
         disp_colinfo_array_new(db, sqlstring)
-        If query_results_rows > 0 And query_results(1, 1) <> query_results(2, 1) Then schema = query_results(1, 1)
+        If query_results_rows > 0 AndAlso query_results(1, 1) <> query_results(1, 2) Then schema = query_results(1, 1)
         Return schema
     End Function
 
