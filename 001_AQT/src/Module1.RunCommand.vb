@@ -140,11 +140,14 @@ Partial Module Module1
 L0:
         E = 5
         ' The input file held the connect line with the password, so it is overwritten with an
-        ' empty line before it is deleted.
-        FileOpen(f, infile$, OpenMode.Output)
-        PrintLine(f, "")
-        FileClose(f)
-        DeleteFile(infile$)
+        ' empty line before it is deleted. Without syncmode the DB2 tool may still be reading it,
+        ' so it is left and removed at the start of the next run.
+        If syncmode Then
+            FileOpen(f, infile$, OpenMode.Output)
+            PrintLine(f, "")
+            FileClose(f)
+            DeleteFile(infile$)
+        End If
         Exit Sub
 
 L1:
