@@ -563,6 +563,7 @@ the_outcome:
                 ini_type = INIFILES
                 ini_path = "dbs" & ini_num
                 s3 = Get_Setting(ini_type, ini_path, "", False, False)
+                use_defined_db_name = False
 
                 ' A leading "*" makes the entry match anywhere in dbms_name. Otherwise it is a
                 ' case-insensitive prefix match, so "DB2" matches "DB2/NT". The first matching
