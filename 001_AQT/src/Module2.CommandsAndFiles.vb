@@ -106,7 +106,7 @@ cerror:
 			End Select
 		Next
 
-		If parmvalue(1) = "" Then Return "DBS name is missing"
+		If c = "" Then Return "DBS name is missing"
 
 		If batchonly Then
 			' Outside batch mode a batch-only disconnect is skipped and reported as success.
@@ -391,8 +391,9 @@ ignore2:
 
 		Return
 
-' Any error ends the copy without a message.
+' Any error ends the copy with a message.
 cerror:
+		MsgBox("Copy failed: " & Err.Description)
 	End Sub
 
 
