@@ -418,8 +418,9 @@ Partial Module Module2
             If findstart Then
                 ans = (c = 1)
             ElseIf endswith Then
-                ' This is a match only when the first occurrence ends the value. For example
+                ' This is a match only when the last occurrence ends the value. For example
                 ' "table_x" with "_x" gives c = 6 = 7 - 2 + 1.
+                c = InStrRev(val1, fstring, -1, CompareMethod.Text)
                 ans = c > 0 And c = Len(val1) - Len(fstring) + 1
             Else
                 ans = (c > 0)
@@ -436,7 +437,7 @@ Partial Module Module2
     Public Function matches_filter(ByVal filter As String, ByVal inval As String) As Boolean
         Try
             'test if input string is if the filter string'
-            If filter = "Filter objects" Or filter.ToLower = "filter" Then
+            If filter = "Filter objects" Or LCase(filter) = "filter" Then
                 filter = ""
             End If
             If filter Is Nothing Or filter = "" Then Return True
@@ -615,11 +616,10 @@ Partial Module Module2
                 line = str.ReadLine
                 tv_import_node(tv, line)
             Loop
-            ' An empty file makes Nodes(0) throw, and the empty Catch absorbs it along with any
-            ' read error.
-            tv.Nodes(0).ExpandAll()
+            ' An empty file leaves no nodes to expand; any read error is reported.
+            If tv.Nodes.Count > 0 Then tv.Nodes(0).ExpandAll()
         Catch ex As Exception
-
+            err_msg_simple("tv_import", ex, "")
         End Try
         ' The reader is closed outside the Try so that it is closed even after an error.
         If str IsNot Nothing Then str.Close()
