@@ -161,6 +161,7 @@ Partial Module Module2
         ElseIf Microsoft.VisualBasic.Left(fmtlc, 5) = "fmt80" Then
             ' The text is cut into 80-character pieces joined with CRLF, so 200 characters give
             ' pieces of 80, 80 and 40. The Short counter limits dataval to 32767 characters.
+            userval = ""
             For i As Short = 1 To Len(dataval) Step 80
                 ss = Mid(dataval, i, 80)
                 fmtlc = vbCrLf
