@@ -85,7 +85,7 @@ Partial Module Module2
                     ScanForDelim = spos
                     Exit Function
                 End If
-            ElseIf sws = "'" Then
+            ElseIf Mid(sws, 1, 1) = "'" Then
                 'ignore stuff in a string literal
                 Dim escquote As Boolean = False
                 If Not db Is Nothing Then
@@ -107,12 +107,12 @@ Partial Module Module2
                         Exit Function
                     End If
                 End If
-            ElseIf sws = """" Then
+            ElseIf Mid(sws, 1, 1) = """" Then
                 spos = InStr(spos + 1, inline, """", vbBinaryCompare)
                 If spos = 0 Then
                     Exit Function
                 End If
-            ElseIf sws = "/" Then
+            ElseIf Mid(sws, 1, 1) = "/" Then
                 'ignore comment block stuff
                 If Mid(inline, spos + 1, 1) = "*" Then
                     spos = InStr(spos + 1, inline, "*/", vbBinaryCompare)
@@ -120,7 +120,7 @@ Partial Module Module2
                         Exit Function
                     End If
                 End If
-            ElseIf sws = "-" Then
+            ElseIf Mid(sws, 1, 1) = "-" Then
                 'ignore comment to end of line
                 If Mid(inline, spos + 1, 1) = "-" Then
                     ' Up to 20 characters from the "--" are passed to isaqtcomm.
@@ -330,10 +330,10 @@ err_handler:
             firstcol = 1
             If use_excel_native Then
                 lastrow = excel_get_lastrow(iSheet)
-                lastcol = excel_get_lastrow(iSheet)
+                lastcol = excel_get_lastcol(iSheet)
             Else
                 lastrow = excel_get_lastrow(xSheet)
-                lastcol = excel_get_lastrow(xSheet)
+                lastcol = excel_get_lastcol(xSheet)
             End If
 
             ' Stops before any column is added when the column count is below 1.
@@ -406,6 +406,8 @@ done:
         ' abort is reset so the next load is not stopped at once.
         abort = False
         If was_culture_reset Then CultureReset()
+        If Not workbook Is Nothing Then workbook.Close() : workbook = Nothing
+        If Not engine Is Nothing Then engine.Dispose() : engine = Nothing
         Exit Sub
 
 err_handler:
