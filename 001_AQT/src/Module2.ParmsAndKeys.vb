@@ -405,7 +405,8 @@ err_:
         Next
         Exit Function
 err_:
-
+        ' With no Excel instance running this returns "" as closexl does; a failed save or close is reported.
+        If Not XLapp Is Nothing Then interpret_aqtcomm_closexl_file = "Error: " & Err.Description
     End Function
 
     Public Function format_elapsed_old(ByRef etime As Double) As String
@@ -553,7 +554,8 @@ err_:
             Case "t"
                 Return VB6Format(Now, tformat)
             Case "s"
-                Return VB6Format(Now, dformat) & tsdelim & VB6Format(Now, tformat)
+                Dim tnow As Date = Now
+                Return VB6Format(tnow, dformat) & tsdelim & VB6Format(tnow, tformat)
             Case "df"
                 Return VB6Format(Now, dateformat)
             Case Else
