@@ -309,9 +309,9 @@ Partial Module Module2
 		p0 = InStr(1, s, "$result(", CompareMethod.Text)
 		If p0 > 0 Then
 			p1 = InStr(p0, s, ")")
-			If p1 > 0 Then s = Mid(s, p0 + 8, p1 - p0 - 8)
+			If p1 > 0 Then s_in = Mid(s, p0 + 8, p1 - p0 - 8) Else s_in = s
 
-			i = Val(s)
+			i = Val(s_in)
 			p_val = ""
 			If i > 0 And i < last_query_results.Length Then
 				If last_query_results(i) IsNot Nothing Then p_val = last_query_results(i)
@@ -325,9 +325,9 @@ Partial Module Module2
 		p0 = InStr(1, s, "$parm(", CompareMethod.Text)
 		If p0 > 0 Then
 			p1 = InStr(p0, s, ")")
-			If p1 > 0 Then s = Mid(s, p0 + 6, p1 - p0 - 6)
+			If p1 > 0 Then s_in = Mid(s, p0 + 6, p1 - p0 - 6) Else s_in = s
 
-			i = Val(s)
+			i = Val(s_in)
 			p_val = ""
 			If i > 0 And i < last_parms.Length Then
 				If last_parms(i) IsNot Nothing Then p_val = RTrim(last_parms(i))
@@ -341,9 +341,9 @@ Partial Module Module2
 		p0 = InStr(1, s, "$env(", CompareMethod.Text)
 		If p0 > 0 Then
 			p1 = InStr(p0, s, ")")
-			If p1 > 0 Then s = Mid(s, p0 + 5, p1 - p0 - 5)
+			If p1 > 0 Then s_in = Mid(s, p0 + 5, p1 - p0 - 5) Else s_in = s
 
-			p_val = GetEnvVariable(s)
+			p_val = GetEnvVariable(s_in)
 
 			s = VB.Left(s, p0 - 1) & p_val & Mid(s, p1 + 1)
 
