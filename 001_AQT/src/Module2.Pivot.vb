@@ -311,8 +311,7 @@ Partial Module Module2
 
             End If
 bucketed:
-            ' A row outside every bucket is skipped, but it still counts towards from_count
-            ' and becomes oldrow.
+            ' A row outside every bucket is skipped, but it still counts towards from_count.
             If coloffset = 0 Then GoTo lp
 
             'need to put new vrow in for each unique amml category
@@ -360,9 +359,8 @@ lp1:
             ' group columns and coloffset 1, it is index 2. formatarr is indexed from 1, hence
             ' colno + 1.
             colno = coloffset + pivot_options.group_cols_num - 1
-            ' analysis_colno stays 0 when no analysis column was named. In sum mode, each row
-            ' then counts as 1.
-            If analysis_colno = 0 And Not tabulation Then
+            ' When no analysis column was named, each row counts as 1 in sum mode.
+            If pivot_options.analysis_col = "" And Not tabulation Then
                 cellvalue = 1 'if output to new table and analysis col not chosen, use constant 1
             Else
                 cellvalue = s.Cells(analysis_colno).Value
@@ -396,7 +394,7 @@ lp1:
 lp:
             rootgroup = rootgroup + 1
             If rootgroup > from_count Then Exit For
-            oldrow = s
+            If s.Visible AndAlso coloffset <> 0 Then oldrow = s
 
 
         Next
