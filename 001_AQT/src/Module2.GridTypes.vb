@@ -262,7 +262,7 @@ Partial Module Module2
 
                 ' ColTypes is indexed from 1 per query column and must be sized for
                 ' querycols.Count rows. Skipped append-mode columns leave their entry unchanged.
-                ColTypes(inum, 3) = col.DataType.ToString
+                If ColTypes IsNot Nothing Then ColTypes(inum, 3) = col.DataType.ToString
 
                 With col
                     'Tag has attached: db, col type, col name
