@@ -323,6 +323,7 @@ nextnl:
         set_save_history(s, fname)
         Return savefile_success
 err_save:
+        If saveres = "" Then saveres = Err.Description
         ' Access-denied messages get advice on choosing another save directory.
         If InStr(saveres, "denied") > 0 Then
             saveres = saveres & "You must save your query into a different directory. You can change the directory queries are saved in with Options > File Locations"
@@ -339,6 +340,7 @@ err_save:
         If tcol Is Nothing Then
             ' A slot or column of 0 leaves the status bar unchanged.
             If slotno = 0 Or cnum = 0 Then Exit Sub
+            If sb.Items.Count < 4 Then Exit Sub
 
             ct = tabinfo(slotno).cols(cnum)
 
