@@ -428,6 +428,7 @@ err_renamed:
         Return tempres
 
 err_renamed:
+        If Not ca Is Nothing Then ca.Enabled = False
         Return "Processing error: " & Err.Description
 
     End Function
