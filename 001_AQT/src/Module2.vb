@@ -281,7 +281,7 @@ errhandle:
                         End If
                     Case "S", "T"
                         If IsDate(pivot_options.bucket_vals(slot_ctr - 1)) Then
-                            pivot_slots(slot_ctr) = pivot_options.bucket_vals(1) & " to " & pivot_options.bucket_vals(slot_ctr)
+                            pivot_slots(slot_ctr) = pivot_options.bucket_vals(slot_ctr - 1) & " to " & pivot_options.bucket_vals(slot_ctr)
                         End If
                 End Select
 
