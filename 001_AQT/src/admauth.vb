@@ -392,11 +392,11 @@ checknext:
            Me.ToolStripStatusLabel1, Me.comabort, True, False)
 
         column = 0
-        first_authcol = 0
+        first_authcol = -1
         For Each col In Me.xg.Columns
             If TypeOf col.Tag Is admparm Then
                 If DirectCast(col.Tag, admparm).Special_Type = "a" Then
-                    Me.first_authcol = column
+                    If Me.first_authcol < 0 Then Me.first_authcol = column
                     ' Access columns cannot be sorted. The other parameter columns can.
                     col.CanBeSorted = False
                 Else
@@ -405,6 +405,7 @@ checknext:
                 column = column + 1
             End If
         Next
+        If Me.first_authcol < 0 Then Me.first_authcol = 0
 
         Me.ColumnManagerRow1.AllowSort = True
 
@@ -815,8 +816,8 @@ err_handler:
         ' If the column is not the access rights (A) column see if there wa any change.  If 
         ' there is then mark row as to be altered otherwise mark as unchanged
 
-        If adm.ParmOK(xg.CurrentColumn.Index) Then
-            If adm.Parameters.Item(xg.CurrentColumn.Index).Special_Type <> "a" Then
+        If adm.ParmOK(xg.CurrentColumn.Index + 1) Then
+            If adm.Parameters.Item(xg.CurrentColumn.Index + 1).Special_Type <> "a" Then
                 If DirectCast(sender, DataRow).Cells(0).Value <> "" Then
                     DirectCast(sender, DataRow).Tag = "alt"
                 End If
@@ -978,6 +979,7 @@ err_handler:
                     If oldtype = newtype Then
                         ' Don't do anything - remains unchanged
                     Else
+                        If drow.Cells(0).Value <> "" Then drow.Tag = "alt"
                     End If
                 End If
             Next
