@@ -80,6 +80,7 @@ Partial Class admcompare
                 adm(1) = New admobj
                 If Not adm(1).get_parms(dbg(1), db(1), action_number(1), True, False, True, True, 0, True) Then
                     MsgBox("AQT admin component cannot find the definition of object " & objname & Chr(34) & " in " & db(1).Name)
+                    old_dbg = Nothing
                     ' Leaving here skips the reload, so the checklist keeps its earlier entries.
                     Exit Sub
                 End If
