@@ -546,8 +546,8 @@ next_asrel:
             xgsub.DataRows.Clear()
             xgdetail.DataRows.Clear()
 
-            ' Close is disabled and abort enabled for the run. They are restored only after the
-            ' compare returns normally.
+            ' Close is disabled and abort enabled for the run. They are restored when the compare
+            ' returns or fails.
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             abort = False
             comabort.Enabled = True
@@ -573,7 +573,7 @@ next_asrel:
             objcomp.resync_file_actual = export_replace_parms(objcomp.resync_file, creator(0), Tname(0))
             If (objcomp.gen_resync) Then
                 objcomp.resync_delim = ";"
-                DeleteFile(objcomp.resync_file)
+                DeleteFile(objcomp.resync_file_actual)
             Else
                 objcomp.gen_resync = False
             End If
@@ -597,7 +597,7 @@ next_asrel:
             If (objcomp.gen_resync = True) Then
                 Dim resync_got_file As Boolean
                 ' The script buttons are enabled only if the resync file was actually written.
-                resync_got_file = fileexists(objcomp.resync_file, True)
+                resync_got_file = fileexists(objcomp.resync_file_actual, True)
                 btnvscript.Enabled = resync_got_file
                 btnrscript.Enabled = resync_got_file
             End If
@@ -623,6 +623,11 @@ next_asrel:
             Exit Sub
 
         Catch ex As Exception
+            comabort.Enabled = False
+            btnpause.Enabled = False
+            doing_compare = False
+            comclose.Enabled = True
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             Call err_msg_simple("admcompare > comcomp_Click: ", ex.Message, "")
             Exit Sub
         End Try
