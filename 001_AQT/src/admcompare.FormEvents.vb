@@ -495,6 +495,7 @@ err_exit:
     Private Sub SelectAll()
 
 
+        If selected_grid Is Nothing Then Exit Sub
         Select Case selected_grid.Name
             Case "xgresults"
                 gridselResults.SelectAll()
