@@ -465,7 +465,7 @@ err_Renamed:
                 chkresyncD.Checked = is_yes(comp.Item(13))
                 ' Item(14) is converted to an integer index. If an exception occurs partway
                 ' through, the fields already applied stay set.
-                cmbresync.SelectedIndex = comp.Item(14)
+                If comp.Count >= 14 Then cmbresync.SelectedIndex = comp.Item(14)
             End If
 
         Catch ex As Exception
