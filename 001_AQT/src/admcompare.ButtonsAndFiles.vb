@@ -61,7 +61,7 @@ Partial Friend Class admcompare
             Dim i As Short
 
             With lstcomp
-                For i = 0 To lstcomp.Items.Count
+                For i = 0 To lstcomp.Items.Count - 1
                     .SetItemCheckState(i, IIf(selectall, CheckState.Checked, CheckState.Unchecked))
                 Next
             End With
