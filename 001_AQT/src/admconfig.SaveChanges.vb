@@ -71,9 +71,8 @@ skipsql:
         strname = False
         For Each srow In xgsect.DataRows
             If Trim(srow.Cells(0).Value) <> "" Or Trim(srow.Cells(1).Value) <> "" Then
-                ' Once a main/simple row is met, strname stays True. That row and every later
-                ' section row are then left out.
-                If srow.Cells(0).Value = "main" And srow.Cells(1).Value = "simple" Then strname = True
+                ' A main/simple row sets strname to True. That row alone is then left out.
+                strname = (srow.Cells(0).Value = "main" And srow.Cells(1).Value = "simple")
 
                 parmes = "section=(" & srow.Cells(0).Value
                 ' Column 2 is written unless it reads "yyyy". When it is written, column 1 is kept
