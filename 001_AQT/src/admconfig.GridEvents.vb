@@ -120,7 +120,7 @@ errhandler:
             .Filter = "All Files (*.*)|*.*|Config Files (*.cfg)|*.cfg"
             .FileName = myfile
             .FilterIndex = 2
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End With
         myfile = dlgSave.FileName
         If fileexists(myfile, True) = True Then
@@ -329,12 +329,12 @@ errhandler:
                         End If
                     Next
                     dr.Remove()
-                    somethingchanged = False
+                    Call something_changed()
                 ' For these grids only the grid row is removed. Grids not listed here ignore
                 ' delete.
                 Case "xgquery", "xgddl", "xgmon", "xgparm", "xgcols"
                     dr.Remove()
-                    somethingchanged = False
+                    Call something_changed()
             End Select
         Catch ex As Exception
             Call err_msg_simple("admconfig > comdel_Click: ", ex.Message, "")
