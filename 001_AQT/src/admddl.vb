@@ -168,7 +168,7 @@ Friend Class admddl
 	Private Sub get_relitems(ByVal nd As TreeNode, ByVal admrel As admrelobj)
         Dim adm2 As admobj = admrel.relobj
         For Each admrel2 As admrelobj In adm2.RelObjects
-            If admrel2.is_parent = admrel.is_parent Then
+            If admrel2.is_parent = admrel.is_parent AndAlso admrel2.relobj IsNot Nothing Then
                 Dim nd1 As New TreeNode
                 nd1.Text = admrel2.relobj.objname
                 nd1.Tag = admrel2
@@ -392,11 +392,6 @@ err_handler:
         ddlopt.donefilewrite = False
         ddlopt.GetActualFileName()
 
-        ' Single-file output without Append deletes any existing file before the first write.
-        If (ddlopt.output_type = 1 And Not ddlopt.appendmode) Then
-            DeleteFile(ddlopt.actual_filename)
-        End If
-
         Dim genddldb As AQTDatabase
         ' DDL can target another database, but only one the user is signed onto; it is looked up
         ' by name.
@@ -478,6 +473,11 @@ err_handler:
         If numitemsselected = 0 Then
             MsgBox("You must select at least one entry from ""Include DDL For""")
             Exit Sub
+        End If
+
+        ' Single-file output without Append deletes any existing file before the first write.
+        If (ddlopt.output_type = 1 And Not ddlopt.appendmode) Then
+            DeleteFile(ddlopt.actual_filename)
         End If
 
         ' From here on every exit must pass through comgen_exit, which restores the four buttons.
