@@ -144,7 +144,7 @@ do_revert_err:
                     If fld.Substring(0, 1) = "<" And fld.Substring(fld.Length - 1, 1) = ">" Then
                         fld = Mid(fld, 2, Len(fld) - 2)
                         split_two(fld, ":", src_table, advanced, True)
-                        If src_table.Substring(0, 3) = "Q1." Then
+                        If strLeft(src_table, 3) = "Q1." Then
                             src_table = Mid(src_table, 4)
                         End If
                     End If
@@ -310,6 +310,7 @@ do_revert_err:
             dbg.Actions.RemoveAction(act_parms)
             If cur_action = act_parms.actionno Then
                 '       current action entry is no longer defined
+                adm.ActionNo = act_parms.system_entry.actionno
                 parms_have_changed = True
             End If
         Else
