@@ -160,6 +160,7 @@ Friend Class admmult
 		' are always restored.
 		GoTo goodexit
 gensql_error:
+		outsql = ""
 		Call err_msg_simple("gen_sql", Err.Description)
 goodexit:
 		ToolStripStatusLabel1.Text = ""
@@ -223,12 +224,15 @@ goodexit:
 		' Typing into the last column ticks the row, and clearing it unticks the row. This is only
 		' wired when there are more than two columns.
 		If xg.Columns.Count > 2 Then
+			RemoveHandler xg.Columns.Item(xg.Columns.Count - 1).CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
+			RemoveHandler xg.Columns.Item(xg.Columns.Count - 1).CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
 			AddHandler xg.Columns.Item(xg.Columns.Count - 1).CellEditorManager.ActivatingControl, New Xceed.Grid.Editors.CellEditorEventHandler(AddressOf CellEditorManager_ActivatingControl)
 			AddHandler xg.Columns.Item(xg.Columns.Count - 1).CellEditorManager.DeactivatingControl, New Xceed.Grid.Editors.CellEditorEventHandler(AddressOf CellEditorManager_DeactivatingControl)
 		End If
 		Exit Sub
 pop_grid_err:
 		Cursor.Current = Cursors.Default
+		comref.Enabled = True
 		Call err_msg_simple("pop_grid", Err.Description)
 	End Sub
 	Private Sub CellEditorManager_ActivatingControl(ByVal sender As Object, ByVal e As Xceed.Grid.Editors.CellEditorEventArgs)
@@ -550,6 +554,8 @@ comref_error:
                     Else
                         result_string = result_string & "N"
                     End If
+                Else
+                    result_string = result_string & "N"
                 End If
             Next
             ToolStripStatusLabel1.Text = executionresults
