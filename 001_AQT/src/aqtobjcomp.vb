@@ -189,6 +189,7 @@ L60:
         If FullOptions Then
             SaveSettings = SaveSettings & "dbs1=" & dbname(0) & ",dbs2=" & dbname(1) & ",schema1=" & schema(0) & ",schema2=" & schema(1) & ",objname=" & objname
             If filt <> "" Then SaveSettings = SaveSettings & ",filter=" & filt
+            If database(0) <> "" Then SaveSettings = SaveSettings & ",dbname1=" & database(0)
             If database(1) <> "" Then SaveSettings = SaveSettings & ",dbname2=" & database(1)
             SaveSettings = SaveSettings & ","
         End If
