@@ -83,6 +83,8 @@ Friend Class dbaabout
         ' When philc is set the caption shows the DPI instead of the title.
         If philc Then Me.Text = "DPI=" & GetDPI(gfx)
 
+        If gfx IsNot Nothing Then gfx.Dispose()
+
     End Sub
 
 
