@@ -149,9 +149,9 @@ err_comfileenc_Click:
             s = ModString.file_name(txtfile(index).Text)
 			Select Case index
 				Case 0
-					txtfile(1).Text = s & ".txt"
+					txtfile(1).Text = s & ".enc"
 				Case 1
-					txtfile(0).Text = s & ".enc"
+					txtfile(0).Text = s & ".txt"
 			End Select
 		End If
 		Exit Sub
