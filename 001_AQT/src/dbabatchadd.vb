@@ -42,6 +42,7 @@ Friend Class dbabatchadd
                 Exit Sub
             Else
                 If alter_existing Then
+                    Call SaveJob(sn, txtdesc.Text, ec.Text)
                 Else
                     If JobExists(sn) Then
                         setmsg("Script already exists", True)
@@ -55,7 +56,7 @@ Friend Class dbabatchadd
             ec.DiscardChanges()
             Close()
         Catch ex As Exception
-
+            setmsg(ex.Message, True)
         End Try
     End Sub
     Private Sub setmsg(ByVal msg As String, ByVal highlight As Boolean)
