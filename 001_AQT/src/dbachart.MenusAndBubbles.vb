@@ -450,11 +450,11 @@ Partial Friend Class dbachart
             Dim fname As String = opt.querydir.value
             fname = get_open_file_name(SaveFileName, "Chart Files (*.xcf)|*.xcf", 1, "Open Chart", Nothing, "")
             If fname = "" Then Exit Sub
-            ' Load and save errors here are swallowed, and the file is left as it was on any
+            ' Load and save errors here are reported, and the file is left as it was on any
             ' failure.
             Try
                 'read the file
-                Dim chartmod As New ChartControl 'buffer chart
+                Using chartmod As New ChartControl 'buffer chart
                 chartmod.State.LoadFromFile(fname)
 
                 Dim cnt As Short = chartmod.Labels.Count
@@ -473,7 +473,9 @@ Partial Friend Class dbachart
                         chartmod.State.SaveToFile(fname)
                     End If
                 End If
-            Catch
+                End Using
+            Catch ex1 As Exception
+                err_msg_simple("dbachart > meneditinfo_Click: ", ex1.Message, "")
             End Try
 
         Catch ex As Exception
