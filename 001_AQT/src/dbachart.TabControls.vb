@@ -110,7 +110,7 @@ qj:
     Private Sub Chart3d(ByRef threeD As Boolean)
         Try
 
-            If is_64bit_mode() Then
+            If threeD AndAlso is_64bit_mode() Then
                 MsgBox("3D charts are not available in 64-bit AQT")
                 threeD = False
             End If
@@ -394,10 +394,10 @@ qj:
     Private Sub Load_Series_Info()
         Try
             Dim p As Panel = Nothing
-            loading_series = True
             If lstSeries.SelectedItem Is Nothing Then
                 Exit Sub
             End If
+            loading_series = True
             ' Up is off for the first series and down for the last.
             btnup.Enabled = lstSeries.SelectedIndex > 0
             btndown.Enabled = lstSeries.SelectedIndex < lstSeries.Items.Count - 1
