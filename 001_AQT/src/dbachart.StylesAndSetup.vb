@@ -609,7 +609,8 @@ Partial Friend Class dbachart
                 If lstlabels.Items.Count > 0 Then lstlabels.SelectedIndex = 0
                 do_chart(False, False, True, False, False)
             End If
-        Catch
+        Catch x As Exception
+            err_msg_simple("dbachart > setcols: ", x.Message, "")
         End Try
         settingListBoxes = False
     End Sub
@@ -692,7 +693,7 @@ Partial Friend Class dbachart
             End If
             'refresh
             If ts.Items.Item("ChartRefresh") IsNot Nothing Then
-                ts.Items.Item("ChartRefresh").Enabled = Not readOnlyChart
+                ts.Items.Item("ChartRefresh").Enabled = Not readOnlyChart And active
             End If
 
 
