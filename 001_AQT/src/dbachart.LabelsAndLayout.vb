@@ -295,7 +295,7 @@ Partial Friend Class dbachart
         End Try
     End Sub
     ''' <summary>
-    ''' Each entry of chart.labels is tied to xc.Labels(i), with i counting from 1. Entries beyond
+    ''' Each entry of chart.labels is tied to xc.Labels(i - 1), with i counting from 1. Entries beyond
     ''' xc.Labels.Count keep their existing lbl.
     ''' </summary>
     Private Sub Load_Listheader(ByVal setlast As Boolean)
@@ -306,7 +306,7 @@ Partial Friend Class dbachart
             lstlabel.Items.Clear()
             For Each hc In chart.labels
                 i = i + 1
-                If i <= xc.Labels.Count Then hc.lbl = xc.Labels(i)
+                If i <= xc.Labels.Count Then hc.lbl = xc.Labels(i - 1)
                 lstlabel.Items.Add(hc)
             Next
             If lstlabel.Items.Count > 0 Then
