@@ -235,6 +235,7 @@ End Sub
             End If
 		
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 End Sub
 	
@@ -417,6 +418,11 @@ End Sub
     Private Sub xgcomp_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgcomp.CurrentRowChanged
         If xgcomp.CurrentRow Is Nothing Then Exit Sub
         If xgcomp.DataRows.Count < 1 Then Exit Sub
+
+        If xgcomp.DataRows.IndexOf(xgcomp.CurrentRow) < 0 Then
+            comthis.Enabled = False
+            Exit Sub
+        End If
 
         ' Columns 0 and 2 hold the table names of each side. A blank one means the pair is
         ' incomplete, so there is nothing to open a column comparison for.
