@@ -355,7 +355,7 @@ L0:
 
         'Get number of columns
 
-        numcols = xg.Columns.Count
+        numcols = minL(numcols, xg.Columns.Count)
 
         Try
             equal = False
@@ -370,6 +370,7 @@ L0:
             Me.comok.Enabled = False
             Me.comcomp.Enabled = False
             Me.Show()
+            xgComp.DataRows.Clear()
 
 
             c = New Microsoft.VisualBasic.Collection
@@ -474,6 +475,10 @@ L0:
             MsgBox(s)
 
         Catch ex As Exception
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            comstop.Enabled = False
+            Me.comok.Enabled = True
+            Me.comcomp.Enabled = True
             s = "Error while reading file " & f & vbCrLf & ex.Message
             MsgBox(s)
         End Try
