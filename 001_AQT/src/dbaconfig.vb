@@ -213,7 +213,7 @@ err_handler:
 		dlgSave.Filter = "All Files (*.*)|*.*|Config Files (*.cfg)|*.cfg"
 		dlgSave.FileName = dbgroup.inifile
 		dlgSave.FilterIndex = 2
-		dlgSave.ShowDialog()
+		If dlgSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 		fname = dlgSave.FileName
 		
 		' Errors before this point jump to err_handler, which exits without a message. Errors
@@ -337,7 +337,7 @@ err_handler:
 			' "func;CHAR;f1;t1;f2;t2;". A change of coltype flushes the previous line. A "*" after
 			' the type marks exactmatch.
 			If cfunc.coltype <> last_type Then
-				If q_Renamed > 1 Then
+				If last_type <> "" Then
 					PrintLine(x, txt)
 				End If
 				last_type = cfunc.coltype
@@ -354,7 +354,7 @@ err_handler:
 		PrintLine(x, txt)
 		For Each cfunc2 In dbgroup.consts
 			If cfunc2.coltype <> last_type Then
-				If q_Renamed > 1 Then
+				If last_type <> "" Then
 					PrintLine(x, txt)
 				End If
 				last_type = cfunc2.coltype
@@ -469,7 +469,7 @@ err_handler:
 		If LoadingxgMenu1 Then Exit Sub
 		If xgMenu1.DataRows(0).Cells(0).Value Is Nothing Then Exit Sub
 		If xgMenu1.CurrentRow Is Nothing Then Exit Sub
-		txtqueryno.Text = xgMenu1.DataRows(xgMenu1.DataRows.IndexOf(xgMenu1.CurrentRow)).Cells(2).Value.ToString
+		txtqueryno.Text = xgMenu1.DataRows(xgMenu1.DataRows.IndexOf(xgMenu1.CurrentRow)).Cells(1).Value.ToString
 		' Filling the controls below can set changeconfig, so the flag is saved here and restored
 		' at the end.
 		ret = changeconfig
