@@ -371,7 +371,7 @@ do_filter_err:
     Private Sub txtfilter_TextChanged(sender As Object, e As EventArgs) Handles txtfilter.TextChanged
         SetFilterColour(txtfilter)
         SetFilterColour(txtfilterD)
-        Call do_filter(txtfilter.Text, txtfilterD.Text)
+        Call do_filter((txtfilter.Text), (txtfilterD.Text))
     End Sub
 
     ''' <summary>
