@@ -336,7 +336,7 @@ errlabel:
             For Each val1 As String In acc
                 If fname <> val1 Then
                     i = i + 1
-                    If i < 20 Then
+                    If i <= 20 Then
                         setting = "Save"
                         settingvalue = "Access" & CStr(i)
                         Save_Setting(setting, settingvalue, val1, False, False, False)
@@ -385,7 +385,7 @@ errlabel:
                 End If
             Next fname
 
-            GetRecentAccessDB()
+            GetRecentAccess()
             MsgBox("Purged " & CStr(n) & " entries")
 
         Catch ex As Exception
