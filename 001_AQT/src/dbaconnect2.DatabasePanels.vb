@@ -281,18 +281,19 @@ Partial Friend Class dbaconnect2
     ''' </summary>
     Public Function loadDriversForDatabase(ByVal cmb As ComboBox, ByVal driver As String) As Short
         Try
-            Dim dpos As Short = 0
+            Dim dpos As Short = -1
             cmb.Items.Clear()
             Dim dbdrivers As Collection = dbenv.GetDrivers
             Dim drv As aqtdb_Driver
             For Each drv In dbdrivers
                 If InStr(drv.DriverName, driver, CompareMethod.Text) > 0 Then
                     cmb.Items.Add(drv.DriverName)
-                    ' dpos 0 doubles as "none chosen yet". When every matching name contains
+                    ' dpos -1 means "none chosen yet". When every matching name contains
                     ' "Microsoft", the first driver stays selected.
-                    If dpos = 0 And Not drv.DriverName.Contains("Microsoft") Then dpos = cmb.Items.Count - 1
+                    If dpos = -1 And Not drv.DriverName.Contains("Microsoft") Then dpos = cmb.Items.Count - 1
                 End If
             Next
+            If dpos < 0 Then dpos = 0
             If cmb.Items.Count > 0 Then cmb.SelectedIndex = dpos
             Return cmb.Items.Count
         Catch ex As Exception
@@ -310,6 +311,7 @@ Partial Friend Class dbaconnect2
             txtdb2port.Text = ""
             cmbdb2.Text = ""
             txtdb2db.Text = ""
+            txtdb2alias.Text = ""
 
             Dim pairs As Collection = splitup_parm_pairs(recdbs.connect_string, ";", "=")
             Dim arec As ModString.twovals
