@@ -100,7 +100,7 @@ Partial Friend Class dbaconnect2
                 'DATABASE=database : database=databasename
                 ret_string = "Driver={" & odbcdriver & "};SERVER=" & txtsqlmach.Text _
                 & IIf(txtsqldbs.Text <> "", ";DATABASE=" & txtsqldbs.Text, "") & _
-                IIf(chksqltrust.Checked, ";TRUSTED_CONNECTION=YES;", "")
+                IIf(chksqltrust.Checked, ";TRUSTED_CONNECTION=YES;", ";")
                 ' A trusted connection uses Windows login, so no UID or PWD is appended.
                 adduserpwd = Not (chksqltrust.Checked)
             Case "mysql"
