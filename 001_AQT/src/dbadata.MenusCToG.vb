@@ -56,7 +56,7 @@ Partial Friend Class dbadata
     End Sub
 
     ''' <summary>
-    ''' Compares with a saved grid file. Any error ends the handler silently.
+    ''' Compares with a saved grid file. Any error is reported and ends the handler.
     ''' </summary>
     Private Sub mencompare_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencompare.Click
         On Error GoTo err_renamed
@@ -80,8 +80,10 @@ Partial Friend Class dbadata
             dbacompr.do_compare_xg()
             dbacompr.Show(dbamdi)
         End If
+        Exit Sub
 
 err_renamed:
+        err_msg_simple("mencompare", Err.Description, "")
     End Sub
 
     Private Sub mencop2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mencop2.Click
@@ -305,6 +307,7 @@ err_renamed:
                             indnum(3) = 1
                             indname(3, 1) = Me.xgData.Columns(f_l).Title
                             indunique(3) = True
+                            key_is_unique = True
                             GoTo goodpk
                         End If
                     Next
@@ -653,6 +656,7 @@ err_renamed:
         queryview.sql = qinfo_Renamed.sql
         queryview.querycols = col1
         queryview.ShowDialog()
+        queryview.Dispose()
         ' flag1 is read as the dialog's OK result. Without it nothing is exported.
         If Not flag1 Then
             Exit Sub
