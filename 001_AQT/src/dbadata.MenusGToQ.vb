@@ -9,7 +9,7 @@ Partial Friend Class dbadata
     'Get more row(s) from the database adding them to the bottom
     Sub GetMoreRows(ByVal appendrows As Boolean)
         Dim msg As String
-        Dim more As Boolean
+        Dim more, restoremore As Boolean
         Dim msg1 As String
         Dim querykilled, upd_mode_s As Boolean
         Dim ind_num_s As Short
@@ -32,8 +32,8 @@ Partial Friend Class dbadata
 
         gridfont = xgData.Font
 
-        If check_dbs_active() = False Then Exit Sub
-        If aqtq Is Nothing Then Exit Sub
+        If check_dbs_active() = False Then DoingGetMoreRows = False : Exit Sub
+        If aqtq Is Nothing Then DoingGetMoreRows = False : Exit Sub
 
         'save update mode
         upd_mode_s = upd_mode
@@ -54,6 +54,7 @@ Partial Friend Class dbadata
         If appendrows Then
             more = opt.mult_blank.value
             opt.mult_blank.value = False
+            restoremore = True
 
             ' This is the row count before the fetch, i.e. the index of the first appended row.
             currentrowcount = xgData.DataRows.Count
@@ -69,6 +70,7 @@ Partial Friend Class dbadata
                 "", Nothing, Nothing, abortbutton, pausebutton, q, "", Nothing)
 
             opt.mult_blank.value = more
+            restoremore = False
         Else
             do_sql_new(db, qinfo_Renamed.sql, _
                 opt.maxrows(db), opt.maxcol(db), Nothing, _
@@ -138,6 +140,7 @@ NormalExit:
         Exit Sub
 
 ErrHand:
+        If restoremore Then opt.mult_blank.value = more
         err_msg_simple("getmore", Err.Description, "")
         Resume NormalExit
     End Sub
