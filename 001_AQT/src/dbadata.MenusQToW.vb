@@ -167,8 +167,10 @@ dofilt_err:
         Else
             splitsql_queryinfo(db, qinfo_Renamed.sql, qinfo_Renamed, False, False)
         End If
-' Any error while loading ends the method without a message.
+        Exit Sub
+' Any error while loading ends the method with a message.
 retr_err:
+        err_msg_simple("retrieve", Err.Description, "")
     End Sub
     Private Sub menrh_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menrh.Click
         Cursor.Current = Cursors.WaitCursor
@@ -199,8 +201,10 @@ retr_err:
             End If
             grid_write(db, qinfo_Renamed.tab1_quoted, xgData, fn, lyf)
         End If
-' Save errors are ignored without a message.
+        Exit Sub
+' Save errors are reported with a message.
 save_err:
+        err_msg_simple("save", Err.Description, "")
     End Sub
     Private Sub menselall_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menselall.Click
         ' Whichever grid has focus gets the selection; the data grid is the default.
