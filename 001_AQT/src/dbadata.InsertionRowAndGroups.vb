@@ -4,12 +4,6 @@ Partial Friend Class dbadata
 #Region "Insertion row events "
     Private Sub InsertionRow1_EditCanceled(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertionRow1.EditCanceled
         Try
-            ' Nothing was typed, so there is nothing to restore.
-            If values.Count = 0 Then
-                Exit Sub
-            End If
-            Dim ir As Xceed.Grid.InsertionRow = TryCast(sender, Xceed.Grid.InsertionRow)
-            Dim objvalue As Object = Nothing
             ' rowinsert is set only after a successful insert. A cancel arriving then just drops
             ' the cached values instead of writing them back into the cells.
             If rowinsert Then
@@ -17,6 +11,12 @@ Partial Friend Class dbadata
                 values.Clear()
                 Exit Sub
             End If
+            ' Nothing was typed, so there is nothing to restore.
+            If values.Count = 0 Then
+                Exit Sub
+            End If
+            Dim ir As Xceed.Grid.InsertionRow = TryCast(sender, Xceed.Grid.InsertionRow)
+            Dim objvalue As Object = Nothing
             ' Put the typed values back as idle values so they stay visible in the new-row line
             ' after the cancel.
             If ir IsNot Nothing Then
