@@ -359,13 +359,14 @@ loc_err:
             ' The default file is output.xml in the query directory for this database.
             Dim fn As String = opt.querydir(db) & "\output.xml"
             fn = get_save_file_name(fn, "*.xml|XML Files", 1, "Export to Excel", opt.querydir(db), True)
+            If String.IsNullOrEmpty(fn) Then Exit Sub
             Dim exporter As New Xceed.Grid.Exporting.ExcelExporter()
             exporter.IncludeGridStyles = True
             exporter.IncludeColumnHeaders = True
-            ' Any failure while choosing the file name or exporting is ignored and no message is
-            ' shown.
+            ' Any failure while choosing the file name or exporting is reported to the user.
             exporter.Export(xgData, fn)
         Catch ex As Exception
+            Call err_msg_simple("dbadata > menexgrid_Click: ", ex.Message, "")
         End Try
     End Sub
     ' Mono raises a click on an item in the toolbar's overflow list on that list only: the list is closed and the
