@@ -553,7 +553,7 @@ finished:
 
             If s = "" Then Exit Sub
             OpenXMLFile(s)
-            is_external_file = True 'Reset
+            If db Is Nothing Then is_external_file = True 'Reset
 
         Catch ex As Exception
 
@@ -604,7 +604,7 @@ finished:
             is_external_file = True
 
         Catch ex As Exception
-
+            err_msg_simple("OpenXMLFile", ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -635,7 +635,7 @@ finished:
             AfterLoad()
 
         Catch ex As Exception
-
+            err_msg_simple("OpenJSONFile", ex.Message)
         End Try
     End Sub
 
@@ -680,7 +680,7 @@ finished:
 
             If s = "" Then Exit Sub
             OpenJSONFile(s)
-            is_external_file = True 'Reset
+            If db Is Nothing Then is_external_file = True 'Reset
 
         Catch ex As Exception
 
