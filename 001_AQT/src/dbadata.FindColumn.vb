@@ -37,6 +37,7 @@ Partial Friend Class dbadata
             End If
             'find first column containing this string
             FindCol(searchcol, 0)
+            Exit Sub
 
             If searchcol = "" Then
                 Exit Sub
