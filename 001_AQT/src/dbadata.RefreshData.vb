@@ -49,10 +49,9 @@ Partial Friend Class dbadata
                         v = DataRow.Cells(colno).Value.ToString
                         If Not isnullstring(v) Then
                             If IsNumeric(v) Then
-                                ' Val reads only a period as the decimal point, so a comma is
-                                ' turned into a period first.
-                                v = Replace(v, ",", ".") ' * Need to change comma to period to handle non-US decimal points
-                                total = total + Val(v)
+                                ' CDbl reads the value with the current culture's decimal point
+                                ' and group separator, as IsNumeric does.
+                                total = total + CDbl(v)
                                 value_is_numeric = True
                             Else
                                 ' One non-numeric value in a visible row abandons the sum and
@@ -132,7 +131,7 @@ Partial Friend Class dbadata
                     get_layout_filename = fname
                     Exit Function
                 Else
-                    layout_fname = queryname ' Ensure that the query name based filename is always used.
+                    layout_fname = fname ' Use the file name that was passed in.
                 End If
             End If
             dir_path = remove_last_char(dir_path, "\")
@@ -360,6 +359,9 @@ Partial Friend Class dbadata
         If index = 1 Then
             gridsel.StartSel()
             xgData.Visible = True
+            fetching_data = False
+            refreshing_grid = False
+            dbadata_refresh = False
             Exit Sub
         End If
 
@@ -439,6 +441,9 @@ Partial Friend Class dbadata
         Exit Sub
 err_handler:
         xgData.Visible = True ' Display grid.
+        fetching_data = False
+        dbadata_refresh = False
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         err_msg_simple("refresh_data", Err.Description, "")
 
     End Sub
@@ -463,7 +468,7 @@ err_handler:
             layout_fileV8 = ""
             butt_setvis(ts, "layout", False)
         Else 'Problem!
-            MsgBox("Error while writing to file " & fname & vbCrLf & Err.Description)
+            MsgBox("Error while writing to file " & fname & vbCrLf & newstatus)
         End If
 
     End Sub
