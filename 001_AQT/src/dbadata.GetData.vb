@@ -97,7 +97,7 @@ Partial Friend Class dbadata
 
 			If numcols = 0 Then
 				'If no columns, we can't read any data
-				Exit Function
+				GoTo NormalExit
 			End If
 			
 			
@@ -292,6 +292,7 @@ Partial Friend Class dbadata
 		
 NormalExit:
 		
+		xgData.Visible = True
 		If Not sb2 Is Nothing Then
 			sb2.Text = get_data
 
@@ -365,6 +366,10 @@ err2:
 		'Add handlers to columns which may be dynamically inserted in grid and not appear
 		' until grid is used dynamically.
 		For Each col In xgData.Columns
+			RemoveHandler col.SortDirectionChanged, AddressOf ResetSelection
+			RemoveHandler col.VisibleChanged, AddressOf ResetSelection
+			RemoveHandler col.VisibleIndexChanged, AddressOf ColVisibleIndexChanged
+			RemoveHandler col.FixedChanged, AddressOf FixedChanged
 			AddHandler col.SortDirectionChanged, AddressOf ResetSelection
 			AddHandler col.VisibleChanged, AddressOf ResetSelection
 			AddHandler col.VisibleIndexChanged, AddressOf ColVisibleIndexChanged
