@@ -491,8 +491,8 @@ show_related_error:
             retval = ODBCCode.format_date_todate(db, colval, True)
         Else
             'F9006897 aqtlen
-            retval = do_disp_nondisp(retval, dt, (dl), db)  'F9000755
-            retval = format_literal(db, colval, dt, 0, False, False, False, "", False) 'F9007924
+            retval = do_disp_nondisp(colval, dt, (dl), db)  'F9000755
+            retval = format_literal(db, retval, dt, 0, False, False, False, "", False) 'F9007924
         End If
 
         Return retval
