@@ -607,9 +607,10 @@ err_renamed:
 
                 If TypeOf CType(dr, CellRow).Cells(kc.Index).Value Is DateTime Then
                     cval = CType(CType(dr, CellRow).Cells(kc.Index).Value, DateTime).ToString(db.dformat)
+                    lit_val = cval
                     cval = "'" & cval & "'"
                 Else
-                    ' lit_val stays "" on this path and for dates, and isnullstring below decides
+                    ' lit_val stays "" on the null path, and isnullstring below decides
                     ' the form from lit_val.
                     If CType(dr, CellRow).Cells(kc.Index).Value Is Nothing Then
                         cval = "NULL"
