@@ -385,8 +385,8 @@ err_renamed: ' there can be an error if tno (access the table) is closed
         Try
             menrownumbers.Checked = xgData.RowSelectorPane.Visible
             mengby.Checked = Me.GroupByRow1.Visible
-            If xgData.DataRows.Count > 1 Then
-                ' Only checked with more than one row; with 0 or 1 rows varhl stays False and
+            If xgData.DataRows.Count > 0 Then
+                ' Only checked when a row exists; with no rows varhl stays False and
                 ' grid_varh keeps its earlier value.
                 varhl = xgData.DataRows(0).AutoHeightMode = CType(2, AutoHeightMode)
                 ' grid_varh holds the opposite of the checked state.
@@ -612,9 +612,9 @@ err_renamed:
         Me.mentrans.Enabled = Not ta
         Me.mentransc.Enabled = ta
         Me.mentransr.Enabled = ta
-        ' With no transaction the status item follows edit mode; otherwise the start item stays
-        ' visible.
-        If Not ta Then mentranst.Visible = upd_mode Else mentrans.Visible = True
+        ' With no transaction the status item follows edit mode; otherwise the status item is
+        ' shown.
+        If Not ta Then mentranst.Visible = upd_mode Else mentranst.Visible = True
         stattran.Visible = ta
     End Sub
 
