@@ -148,14 +148,19 @@ Partial Friend Class dbadata
 
         ' Handlers are attached only to the cells that exist at this point.
         For Each cell As Xceed.Grid.Cell In ColumnManagerRow1.Cells
+            RemoveHandler cell.MouseEnter, AddressOf ColumnManagerRow1_MouseEnter
+            RemoveHandler cell.MouseLeave, AddressOf ColumnManagerRow1_MouseLeave
+            RemoveHandler cell.MouseDown, AddressOf ColumnManagerRow1_MouseDown
             AddHandler cell.MouseEnter, AddressOf ColumnManagerRow1_MouseEnter
             AddHandler cell.MouseLeave, AddressOf ColumnManagerRow1_MouseLeave
             AddHandler cell.MouseDown, AddressOf ColumnManagerRow1_MouseDown
         Next
 
         For Each cell As Xceed.Grid.InsertionCell In InsertionRow1.Cells
+            RemoveHandler cell.LeavingEdit, AddressOf insertionCell_LeavingEdit
             AddHandler cell.LeavingEdit, AddressOf insertionCell_LeavingEdit
         Next
+        RemoveHandler InsertionRow1.EditCanceled, AddressOf InsertionRow1_EditCanceled
         AddHandler InsertionRow1.EditCanceled, AddressOf InsertionRow1_EditCanceled
 
         values = New System.Collections.Generic.Dictionary(Of String, Object)(0)
@@ -229,6 +234,7 @@ err_handler:
         If showing_filter_window Then
             On Error Resume Next
             frmquery.Activate()
+            On Error GoTo err_handler
         End If
 
         If sql_newquery Then
@@ -334,7 +340,7 @@ err_handler:
             rowdata_file = DLGetFileFromRepository(fname, errmsg, False)
             If errmsg <> "" Then
                 MsgBox("Unable to retrieve file " & fname & " from repository")
-                Exit Function
+                Return False
             End If
         End If
 
@@ -360,8 +366,8 @@ err_handler:
         Do
             line = fp.ReadLine()
 
-            ' Header fields are tab separated: 1 average line length, 2 column count, 3 quoted
-            ' table, 4 database name, 5 time, 6 caption, 9 table, 10 elapsed time, 11 SQL, 12
+            ' Header fields are tab separated: 1 average line length, 2 column count, 3
+            ' table, 4 database name, 5 time, 6 caption, 9 quoted table, 10 elapsed time, 11 SQL, 12
             ' layout file. A zero count or zero length makes the file invalid.
             If linecnt = 1 Then 'this row is the tablename, dbname, layoutname, caption, sql, etc.
                 splitup_line(line, vbTab, False, True)
@@ -593,6 +599,8 @@ skipcol:
 
 readerr:
         MsgBox("Error while reading file " & rowdata_file & vbCrLf & Err.Description)
+        If Not fp Is Nothing Then fp.Close()
+        grid_read = False
         f.xgData.Visible = True
         fetching_data = False
 
@@ -601,6 +609,7 @@ readerr:
 invalid_file:
 
         MsgBox("Your file is not a valid Saved Results file")
+        If Not fp Is Nothing Then fp.Close()
         grid_read = False
         f.xgData.Visible = True
         fetching_data = False
