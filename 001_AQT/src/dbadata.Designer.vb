@@ -1897,7 +1897,7 @@ Partial Class dbadata
 		Me.tsgrid.MergeAction = System.Windows.Forms.MergeAction.Insert
 		Me.tsgrid.MergeIndex = 6
 		Me.tsgrid.Name = "tsgrid"
-		Me.tsgrid.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F3), System.Windows.Forms.Keys)
+		Me.tsgrid.ShortcutKeys = System.Windows.Forms.Keys.None
 		Me.tsgrid.Size = New System.Drawing.Size(41, 20)
 		Me.tsgrid.Text = "&Grid"
 		'
