@@ -304,9 +304,8 @@ L0:
 
         datacomp_options.report_show = chkrshow.CheckState = 1
         datacomp_options.twopass = Me.chktwopass.Checked
-        ' A non-numeric delay raises an error here. That jumps to L0, so the options after this
-        ' line are not saved and check_databases is not called.
-        datacomp_options.twopass_delay = CInt(Me.txttwopassd.Text)
+        ' A non-numeric or empty delay is read by Val as 0.
+        datacomp_options.twopass_delay = CInt(Val(Me.txttwopassd.Text))
         datacomp_options.twopass_use_parameterized_query = Me.chk2parm.Checked
 
         datacomp_options.gen_diff = chkgendiff.Checked
@@ -415,9 +414,9 @@ L0:
                     ' set_pks_in_column_grid marks rows that already exist. With no saved column
                     ' list, the grid is filled from the database instead.
                     set_column_grid(c, datacomp_options.cols(c))
-                    set_pks_in_column_grid(c, datacomp_options.pklist(c))
-
                     If datacomp_options.cols(c) = "" Then load_xgcols(c)
+
+                    set_pks_in_column_grid(c, datacomp_options.pklist(c))
 
                     ' Only table sources with no saved keys look up their keys, prompting the user
                     ' if none are found.
@@ -492,6 +491,7 @@ L0:
         Exit Sub
 L0:
 
+        setting_up = False
         err_msg_simple("load_options", Err.Description, "")
     End Sub
 
