@@ -318,8 +318,8 @@ oops:
             End If
             dbanewtab.title = "Select table"
 
-            If txttable(0).Text <> "" Then
-                dbanewtab.title = dbanewtab.title & " to compare to " & txttable(0).Text & " in " & cmbdbs(0).Text
+            If txttable(1 - index).Text <> "" Then
+                dbanewtab.title = dbanewtab.title & " to compare to " & txttable(1 - index).Text & " in " & cmbdbs(1 - index).Text
             End If
 
             Dim s As String
@@ -407,7 +407,7 @@ oops:
             ' The row limit box can be edited only when regtype is "X".
             If regtype <> "X" Then txtrows.Enabled = False
 
-            f = opt.backcolor(db(0)) 'use backcolor of database
+            f = opt.backcolor(db1) 'use backcolor of database
             MyBase.BackColor = f
             frame1.BackColor = f
             ss.BackColor = f
@@ -638,7 +638,7 @@ oops:
 
         'find out which row is current row
         If TypeOf xg0.CurrentRow Is Xceed.Grid.DataRow = False Then
-            nextrow = 0
+            nextrow = -1
         Else
             nextrow = xg0.DataRows.IndexOf(xg0.CurrentRow)
         End If
