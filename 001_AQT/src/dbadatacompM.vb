@@ -65,7 +65,7 @@ Friend Class dbadatacompM
                 SetResyncDesc()
             End If
         Catch ex As Exception
-
+            err_msg_simple("datacompM>prompt_for_database1", ex.Message, "")
         End Try
     End Sub
 
@@ -103,11 +103,12 @@ Friend Class dbadatacompM
                 ' Only the target list is reloaded; the source rows stay, and the check below
                 ' reticks them.
                 get_schema2_coll(False)
+                SetSourceTableNamesFromMask()
                 CheckSourceTablesExist()
                 SetResyncDesc()
             End If
         Catch ex As Exception
-
+            err_msg_simple("datacompM>prompt_for_database2", ex.Message, "")
         End Try
     End Sub
 
@@ -831,6 +832,7 @@ L0:
         save_to_file(fname, contents, True, True, False)
         Exit Sub
 L0:
+        err_msg_simple("datacompM>mensave", Err.Description, "")
     End Sub
 
     ' new routines for multiple select
@@ -1066,6 +1068,7 @@ L0:
                 has_been_paused = False
             End If
         Catch ex As Exception
+            err_msg_simple("datacompM>btncomp", ex.Message, "")
         End Try
         ' Placed after the Try block, so it is reached even when the compare raised. This
         ' re-enables closing the form and the buttons.
@@ -1250,6 +1253,7 @@ L0:
                 filename = file_addtoname(filename, "_<tname>")
 
             End If
+            SaveOptionsFromGrid()
             txtscript.Text = filename
             base_compopt.gen_filename(0) = filename
 
@@ -1413,7 +1417,7 @@ L0:
                 dco = base_compopt
             Else
                 Dim dr As DataRow = xg.CurrentRow
-                If dr Is Nothing Then
+                If dr Is Nothing OrElse dr.Tag Is Nothing Then
                     found = False
                 Else
                     dco = dr.Tag
@@ -1497,6 +1501,7 @@ L0:
             ' Only reacts to a real change, so leaving the box does not rebuild the option grid
             ' each time.
             If txtscript.Text = base_compopt.gen_filename(0) Then Exit Sub
+            SaveOptionsFromGrid()
             Change_Scipt_FileName(txtscript.Text)
 
         Catch ex As Exception
