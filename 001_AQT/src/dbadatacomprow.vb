@@ -121,7 +121,7 @@ Friend Class dbadatacomprow
                 If coli < DirectCast(jTemplate1, Xceed.Grid.CellRow).Cells.Count Then
                     DirectCast(jTemplate, Xceed.Grid.CellRow).Cells(1).Value = DirectCast(jTemplate1, Xceed.Grid.CellRow).Cells(coli).Value
                 End If
-                If coli <= DirectCast(jTemplate2, Xceed.Grid.CellRow).Cells.Count Then
+                If Not jTemplate2 Is Nothing AndAlso coli <= DirectCast(jTemplate2, Xceed.Grid.CellRow).Cells.Count Then
                     DirectCast(jTemplate, Xceed.Grid.CellRow).Cells(2).Value = DirectCast(jTemplate2, Xceed.Grid.CellRow).Cells(coli - 1).Value
                 End If
                 ' Only the xg1 cell's "diff" tag decides the highlight, and both value cells are
@@ -137,7 +137,7 @@ Friend Class dbadatacomprow
                 If coli >= DirectCast(jTemplate1, Xceed.Grid.CellRow).Cells.Count Then
                     DirectCast(jTemplate, Xceed.Grid.CellRow).Cells(1).BackColor = Color.FromArgb(234, 234, 234)
                 End If
-                If coli > DirectCast(jTemplate2, Xceed.Grid.CellRow).Cells.Count Then
+                If jTemplate2 Is Nothing OrElse coli > DirectCast(jTemplate2, Xceed.Grid.CellRow).Cells.Count Then
                     DirectCast(jTemplate, Xceed.Grid.CellRow).Cells(2).BackColor = Color.FromArgb(234, 234, 234)
                 End If
                 ' Commits the new row to the grid.
