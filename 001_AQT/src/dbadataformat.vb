@@ -167,7 +167,7 @@ Friend Class dbadataformat
                 f.hidden_cols.Clear()
                 For Each xgrow In xg.DataRows
                     If xgrow.Cells("Hidden").Value = True Then
-                        f.hidden_cols.Add(b)
+                        f.hidden_cols.Add(CType(xgrow.Tag, Xceed.Grid.Column).Index)
                     End If
                 Next xgrow
             End If
@@ -593,6 +593,9 @@ err_exit:
         If fname = "" Then Exit Sub
         layout_file = fname
         f.apply_layout(layout_file, False, False, False, False)
+        load_grid_xg()
+        SetPageControls()
+        setfont(f.GetXG().Font)
         Exit Sub
 err_exit:
         err_msg_simple("menopen", Err.Description)
