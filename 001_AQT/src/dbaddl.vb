@@ -231,6 +231,7 @@ CountinueForEach:
         Exit Sub
 err_Renamed:
         err_msg_simple("ddl_gen_click", Err.Description, "")
+        If ddlouttype = "F" Then FileClose(x)
 
     End Sub
 
@@ -334,8 +335,8 @@ select_file_err:
                             ' comgen_Click splits them again.
                             .Cells(1).Value = get_tabname(db, CStr(drow.Cells(0).Value).Trim, CStr(drow.Cells(1).Value).Trim)
                         End If
-                        If max_col_desc And drow.Cells(max_pos).Value IsNot Nothing Then
-                            .Cells(3).Value = CStr(drow.Cells(max_pos).Value).Trim
+                        If max_col_desc And drow.Cells(max_col_length - 1).Value IsNot Nothing Then
+                            .Cells(3).Value = CStr(drow.Cells(max_col_length - 1).Value).Trim
                         End If
                         ' set the right table type to display in the list.
                         .Cells(2).Value = tabdesc
@@ -379,7 +380,7 @@ select_file_err:
             chkdef.Enabled = False
         End If
         chktcomm.CheckState = CheckState.Checked
-        chkdef.CheckState = CheckState.Checked
+        If Not db.useodbc Then chkdef.CheckState = CheckState.Checked
         chkccomm.CheckState = CheckState.Checked
         ' Setting these options runs their CheckedChanged handlers, which set ddlouttype to "W",
         ' fill the file name and copy txtschema into ddlschema. txtschema is filled first so the
