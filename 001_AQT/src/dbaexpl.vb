@@ -29,6 +29,10 @@ Friend Class dbaexpl
 	''' 0-based index of the chosen explain query in cmbq.
 	''' </summary>
 	Private optexplq As Short
+	''' <summary>
+	''' Explain query number for each entry in cmbq, in the same order.
+	''' </summary>
+	Private cmbq_query As New System.Collections.Generic.List(Of Short)
 	
 	Private Sub get_cost(ByRef id As String)
 		Dim sql As String
@@ -440,7 +444,11 @@ load_cmbexpl_err:
         End If
 
         ' expl_queries is 1-based while cmbq indexes are 0-based.
-        s = db.db_group.expl_queries.Item(optexplq + 1)
+        If optexplq < cmbq_query.Count Then
+            s = cmbq_query(optexplq)
+        Else
+            s = db.db_group.expl_queries.Item(optexplq + 1)
+        End If
 
         sql = Get_System_Query_Text(db, s)
 
@@ -497,7 +505,7 @@ get_explain_err:
 
         On Error Resume Next
 
-        If fname <> "" And IO.File.Exists(fname) Then
+        If fname3 <> "" And IO.File.Exists(fname3) Then
             Kill(fname3)
         End If
 
@@ -806,6 +814,7 @@ comdelthis_Click_err:
                 r = Get_System_Query(db, ind)
                 If Not r Is Nothing Then
                     cmbq.Items.Add((r.label))
+                    cmbq_query.Add(ind)
                     If i = 1 Then
                         cmbq.Text = r.label
                     End If
@@ -887,6 +896,7 @@ dbaexpl_Load_err:
         menvd.Checked = Not menvd.Checked
         optexpldet = menvd.Checked
         SplitContainer2.Panel2Collapsed = Not menvd.Checked
+        xgdet.Visible = menvd.Checked
     End Sub
 	
 	Private Sub optsql_CheckedChanged(ByVal last_state As Boolean, ByVal index As Integer)
