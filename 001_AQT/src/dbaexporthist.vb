@@ -7,6 +7,7 @@ Imports Xceed.Grid
 Public Class dbaexporthist
     Dim history_file As String
     Dim gridloading As Boolean
+    Dim history_loaded As Boolean
     Dim selected_jh As Export_History
     Dim AQTALL = "All"
     Dim gridsel As GridSelection
@@ -56,6 +57,7 @@ Public Class dbaexporthist
         ' While this is set, the row, filter and job handlers return at once. That way, resetting
         ' txtfilter and cmbjob below does not start filtering a half-filled grid.
         gridloading = True
+        history_loaded = False
         Try
             joblist = Nothing
             call history_read_export(history_file, xgHist, joblist,"","")
@@ -67,7 +69,9 @@ Public Class dbaexporthist
                 cmbjob.Items.Add(j)
             Next
             cmbjob.SelectedIndex = 0
+            history_loaded = True
         Catch ex As Exception
+            Call err_msg_simple("dbaexphist > LoadGrid: ", ex.Message, "")
         End Try
 
         Try
@@ -335,6 +339,10 @@ Public Class dbaexporthist
 
     Private Sub menpurge_Click(sender As System.Object, e As System.EventArgs) Handles menpurge.Click
         Try
+            If Not history_loaded Then
+                MsgBox("The Export History file was not read completely, so it cannot be changed")
+                Exit Sub
+            End If
             Dim ans As String = InputBox("Enter the number of entries you wish to retain in the Export History file ", "", "")
             Dim numentries As Integer
             ' An empty answer, including Cancel, leaves the file untouched.
@@ -455,6 +463,10 @@ Public Class dbaexporthist
         Try
             ' Only rows that are both selected and visible are removed. The whole grid is then
             ' written back to the history file at once, so the deletion is permanent.
+            If Not history_loaded Then
+                MsgBox("The Export History file was not read completely, so it cannot be changed")
+                Exit Sub
+            End If
             For Each dr As DataRow In gridsel.GetRows()
                 If dr.Visible Then
                     xgHist.DataRows.Remove(dr)
