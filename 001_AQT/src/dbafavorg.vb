@@ -90,7 +90,7 @@ L0:
 		' Only the first four failures are reported. The caller resets numerr, so one bad file
 		' does not flood the user with messages.
 		If numerr < 5 Then
-			Err_msg_simple("add_entry obj=" & fav.ObjName & " folder=" & ndkey & " parent=" & parkey, Err.Description, "")
+			Err_msg_simple("add_entry obj=" & f.ObjName & " folder=" & ndkey & " parent=" & parkey, Err.Description, "")
 		End If
 
 	End Sub
@@ -801,11 +801,17 @@ L0:
 
         If newname = "" Then Exit Sub
 
+        ' replace semicolons with spaces
+        newname = Replace(newname, ";", " ")
+
+        ' replace backslashes with forwardslashes
+        newname = Replace(newname, "\", "/")
+
         If newname = objname Or newname = "" Then Exit Sub
 
         nodekey = nd.Parent.Name & "\" & newname
 
-        If node_exists(nodekey) Then Exit Sub
+        If node_exists_net(nodekey) Then Exit Sub
 
         nd.Text = newname
         nd.Name = nodekey
@@ -983,6 +989,12 @@ L0:
                     ' Compares display text, not keys, when refusing a drop onto a child of a node
                     ' with the same name.
                     If tvnode.Parent.Text = newNode.Text Then Exit Sub
+                    ' Refuse a drop onto any node inside the dragged node's own subtree.
+                    Dim anc As TreeNode = tvnode.Parent
+                    Do While anc IsNot Nothing
+                        If anc Is newNode Then Exit Sub
+                        anc = anc.Parent
+                    Loop
                 End If
 
                 If tvnode.Equals(newNode) = False Then
