@@ -404,6 +404,7 @@ NextType:
             stat.Text = "Searching " & FullName
             Dim casewarning As String = ""
             errorstate = 0
+            numrows = 0
 
             numcolssearched = 0
 
@@ -462,6 +463,7 @@ NextType:
             End If
             SearchTable = "Search found " + format_word("row", numrows, False).ToLower + casewarning
         Catch ex As Exception
+            errorstate = 2
             SearchTable = ex.Message
         End Try
 
@@ -494,9 +496,10 @@ NextType:
         Try
 
             ' get the column information
+            cols_searched = New Collection
             tbqty = get_colinfo(db, "", creator, tname, "", "", "", Nothing, Nothing, False, False, False, "", Nothing, False, "T", True, "", False)
             ' A tbqty of 0 means no column information was found for the table. The function then
-            ' returns Nothing, and cols_searched is left as it was.
+            ' returns Nothing, and cols_searched is left empty.
             If (tbqty = 0) Then
                 GenSearchSQL = Nothing
                 Exit Function
@@ -519,6 +522,7 @@ NextType:
                 curval = Replace(cs, "'", "''")
                 For Each col As column_type In tabinfo(tbqty).cols
                     coln = ""
+                    curval = Replace(cs, "'", "''")
                     curval_sq = col.type.ToLower
                     'Get the column type
                     colgroup = Nothing
@@ -604,12 +608,14 @@ ColumnDum:
                     cols_searched.Add(colmsg1)
                 Next
                 'Add the column or criteria
+                If col_sql <> "" Then
                 If and_sql <> "" Then and_sql = and_sql & IIf(fopt.ORSearch, " or ", " and ")
                 ' The value groups are joined by OR or AND from the radio buttons. With "abc" and
                 ' "42", a char column NAME and a numeric column QTY give "(NAME cond abc) and
                 ' (NAME cond 42 or QTY cond 42)", because QTY is dropped for the non-numeric
                 ' "abc".
                 and_sql = and_sql & "(" & col_sql & ")"
+                End If
             Next
             'Put the or and (and)criteria together
             If and_sql <> "" Then
@@ -929,6 +935,7 @@ ColumnDum:
         If Object.Equals(removetb, last_tab_created) Then
             last_tab_created = Nothing
         End If
+        removetb.Dispose()
         If tc.TabCount > 0 Then
             'Make the active tab to the same index as the one removed if removeing the last
             'tab than make it the previous one
