@@ -86,6 +86,7 @@ Partial Friend Class dbagui
         If current_xg Is Nothing Then Exit Sub
         Dim p As aqtsqlgridinfo
         p = CType(current_xg.Tag, aqtsqlgridinfo)
+        db = Databases.GetDBWithName(p.grid_dbname)
         Dim qi As query_info
         qi = p.grid_queryinfo
         If Len(p.grid_queryname) > 0 Then
