@@ -327,7 +327,7 @@ Partial Friend Class dbagui
             ' Three ways to pick a file, and each leaves the name in dbasave_fname. The DL
             ' interface, the standard open dialog, or the dbasave form in read mode "R".
             If opt.DLEnableInterface.value Then
-                dbasave_fname = DLShowSaveDialog(title, 1, False, errmsg)
+                dbasave_fname = DLShowOpenDialog(title, 1, False, errmsg)
 
                 If errmsg <> "" Then MsgBox(errmsg)
                 If dbasave_fname = "" Then Exit Sub
@@ -588,8 +588,8 @@ L0:
         Call Databases.LoadComboBox(cmb, rundb, False)
 
 
-        ' With no selection in the list, db is cleared.
-        If cmb.SelectedItem Is Nothing Then db = Nothing
+        ' With no selection in the list, rundb is cleared.
+        If cmb.SelectedItem Is Nothing Then rundb = Nothing
 
         AddHandler cmb.SelectedIndexChanged, AddressOf dbs_clicked
 
