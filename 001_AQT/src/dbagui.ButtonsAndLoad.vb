@@ -234,9 +234,10 @@ err_handler:
         r.Cells(0).Value = t.TabName
 
         df = t.guitab
-        If df Is Nothing = True Then Exit Sub
-        df.set_info(Me, t)
-        df.loadform()
+        If df Is Nothing = False Then
+            df.set_info(Me, t)
+            df.loadform()
+        End If
         gensql(db)
 
         Exit Sub
