@@ -483,7 +483,7 @@ addcolx:
             ' The current options are pushed into this builder before it generates, so its SQL
             ' uses the same settings as the full union.
             QB.Qopt = Qopt
-            sql = QB.GenSQL(db, "")
+            sql = sql & QB.GenSQL(db, "")
             If QBall.NumQBs > 1 Then
                 sql = "--Click on 'Full SQL' in the toolbar to see/run the SQL for the complete query" + vbCrLf + sql
             End If
