@@ -293,7 +293,7 @@ err_:
 		If runmode = "FP" Then
 			get_data_file_msg(export_options_init)
 		End If
-		If lsecs <> "" Then
+		If lsecs = "" Then
 			statmsg.Text = stat_msg
 		Else
 			statmsg.Text = stat_msg & " (" & lsecs & " secs)"
@@ -458,7 +458,7 @@ ErrorHandler:
 
 		' support alternate file open dialog for Uploader
 		If opt.DLEnableInterface.value Then
-			dbasave_fname = DLShowSaveDialog(filter, 1, False, errmsg)
+			dbasave_fname = DLShowOpenDialog(filter, 1, False, errmsg)
 			If errmsg <> "" Then MsgBox(errmsg)
 			If dbasave_fname = "" Then Exit Sub
 		Else
@@ -525,7 +525,7 @@ err_:
 
 		If opt.DLEnableInterface.value Then
 			' support the uploader - open the save dialog using DL
-			dbasave_fname = DLShowOpenDialog(save_file_filter, 1, False, errmsg)
+			dbasave_fname = DLShowSaveDialog(save_file_filter, 1, False, errmsg)
 			If errmsg <> "" Then MsgBox(errmsg)
 			If dbasave_fname = "" Then Exit Sub
 		Else
@@ -647,7 +647,7 @@ ErrorHandler:
 		My.Computer.Clipboard.SetText(txtsql.Text)
 		dbasql_form.ec.Paste()
 		My.Computer.Clipboard.Clear()
-		My.Computer.Clipboard.SetText(existing_buffer)
+		If existing_buffer <> "" Then My.Computer.Clipboard.SetText(existing_buffer)
 
 		dbasql_form.Show()
 		dbasql_form.Activate()
