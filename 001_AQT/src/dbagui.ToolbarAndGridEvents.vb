@@ -167,6 +167,7 @@ err:
         ' The button is disabled first, so it stays disabled when the grid is empty or the current
         ' row is not a data row.
         comexpr.Enabled = False
+        comexpedqb.Enabled = False
         If xgtabs.DataRows.Count = 0 Then Exit Sub
         If TypeOf xgtabs.CurrentRow Is DataRow Then
 
@@ -330,6 +331,7 @@ err:
                     If dr.Cells(11).Value Is Nothing Or dr.Cells(12).Value Is Nothing Then
                         If qw IsNot Nothing Then
                             QB.DeleteWhere(qw)
+                            dr.Cells(11).Tag = Nothing
                             formatchanged = True
                         End If
                     Else
@@ -638,8 +640,10 @@ err:
 
         If e.Button = Windows.Forms.MouseButtons.Middle Then
             Dim ttp As TabPage = tc.TabPages.Item(tc.SelectedIndex)
-            ' A middle click removes the selected tab without calling ClearOneTab.
+            ' A middle click clears, removes and disposes the selected tab.
+            ClearOneTab(ttp)
             tc.TabPages.Remove(ttp)
+            ttp.Dispose()
         Else
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 Exit Sub
