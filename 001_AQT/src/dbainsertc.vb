@@ -34,7 +34,7 @@ Friend Class dbainsertc
         dbanewtab.showcopy = False
         dbanewtab.allow_diffdb = False
         dbanewtab_type = ""
-        dbanewtab.Show(dbamdi)
+        dbanewtab.ShowDialog(dbamdi)
 
         ' An empty table name means no table was chosen.
         If Len(dbanewtab_tabname) = 0 Then
@@ -48,9 +48,9 @@ Friend Class dbainsertc
             Exit Sub
         End If
 
-        If tabinfo(ind).cols.Count > xgcols.Columns.Count Then
+        If tabinfo(ind).cols.Count > xgcols.DataRows.Count Then
             msg = "more"
-        ElseIf tabinfo(ind).cols.Count < xgcols.Columns.Count Then
+        ElseIf tabinfo(ind).cols.Count < xgcols.DataRows.Count Then
             msg = "less"
         Else
             msg = ""
@@ -60,13 +60,13 @@ Friend Class dbainsertc
             MsgBox("Warning: table has " & msg & " columns than being inserted.")
         End If
 
-        For i = 1 To xgcols.Columns.Count
+        For i = 1 To xgcols.DataRows.Count
             If i <= tabinfo(ind).cols.Count Then
                 ' Table columns are indexed from 1 and grid rows from 0.
                 Dim temp_col As column_type = tabinfo(ind).cols.Item(i)
-                Me.xgcols.DataRows(i - 1).Cells(0).Value = temp_col.name
+                Me.xgcols.DataRows(i - 1).Cells(1).Value = temp_col.name
             Else
-                Me.xgcols.DataRows(i - 1).Cells(0).Value = ""
+                Me.xgcols.DataRows(i - 1).Cells(1).Value = ""
             End If
         Next
 
