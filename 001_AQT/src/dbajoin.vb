@@ -522,7 +522,7 @@ erend:
     Private Sub optshowto_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optshowto_all.CheckedChanged, optshowto_same.CheckedChanged
         If eventSender.Checked Then build_tocols()
     End Sub
-    Private Sub optshowfrom_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optshowfrom_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optshowfrom_all.CheckedChanged, optshowfrom_same.CheckedChanged
         If eventSender.Checked Then build_fromcols()
     End Sub
 
