@@ -16,7 +16,7 @@ Friend Class dbajointype
 	''' </summary>
 	Private Sub join_desc(ByRef index As Short)
         Try
-            ' Cases 1 and 3 copy Picture3.BackColor, so the swatch colour must be set before the
+            ' Cases 1 to 3 copy Picture3.BackColor, so the swatch colour must be set before the
             ' Select.
             Picture3.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
             Select Case index
@@ -40,7 +40,7 @@ Friend Class dbajointype
                     "Customers which did not have any revenue are excluded from the result" & vbCrLf & vbCrLf & _
                     "Where there is Revenue but no Customer, the Customer columns are NULL"
                     Picture1.BackColor = System.Drawing.Color.White
-                    Picture2.BackColor = System.Drawing.Color.Cyan
+                    Picture2.BackColor = Picture3.BackColor
                 Case 3 ' full outer 
                     Label4.Text = "Full Outer join gives rows from both tables (even if they don't have a match in the other table)" & vbCrLf & vbCrLf & _
                     "All rows in both tables are shown" & vbCrLf & vbCrLf & _
