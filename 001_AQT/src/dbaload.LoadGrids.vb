@@ -23,6 +23,7 @@ Partial Class dbaload
     Public WithEvents comabort As System.Windows.Forms.Button
     Public WithEvents _cmbtable_1 As System.Windows.Forms.ComboBox
     Public WithEvents txtquery As System.Windows.Forms.TextBox
+    Private xl_load_ok As Boolean
 
     '+
     '-- Load source grid with data
@@ -59,6 +60,9 @@ Partial Class dbaload
                 If _cmbfile_1.Text <> "" Then
                     If cmbsheet.Text <> "" Then
                         load_xgsource_from_excel(_cmbfile_1.Text, cmbsheet.Text, chkrowflag_xl.CheckState = CheckState.Checked, redo_source_grid)
+                        If xl_load_ok = False Then GoTo done
+                    Else
+                        GoTo done
                     End If
                 Else
                     GoTo done
@@ -103,8 +107,9 @@ done:
         Dim colnames As Microsoft.VisualBasic.Collection = Nothing
         Dim rowdisplay As Microsoft.VisualBasic.Collection = Nothing
 
-        ' Any exception here is discarded with no message, and the arrays keep whatever was filled
-        ' so far.
+        ' Any exception here is reported, and the arrays keep whatever was filled so far. The
+        ' caller then skips the rest of the load.
+        xl_load_ok = False
         Try
             Load_Colnames_FromExcel(fname, sheetname, colheadings, False, chkxlnative.Checked, chkro.Checked, Val(txtsrow.Text), colnames, rowdisplay, xa, xw, xs, ToolStripStatusLabel1, comabort, excelFile)
 
@@ -137,13 +142,14 @@ done:
             xgSource.Columns(1).Visible = False
 
             load_xgsource_headings()
+            xl_load_ok = True
         Catch ex As Exception
-
+            err_msg_simple("load_excel", ex.Message, "")
         End Try
     End Sub
 
     Private Sub load_xgsource_from_excel_old(ByVal fname As String, ByRef sheetname As String, ByRef colheadings As Boolean, ByRef redo_source_grid As Boolean)
-        Dim iserror As Boolean
+        Dim iserror, sheetfound As Boolean
         Dim errmsg As String = ""
         Dim i, r, c As Integer
         Dim xcell As Excel.Range
@@ -199,11 +205,12 @@ done:
             '--- Open worksheet to load from
             For Each xs In xw.Sheets
                 If StrComp(xs.Name, sheetname, CompareMethod.Text) = 0 Then
+                    sheetfound = True
                     Exit For
                 End If
             Next xs
 
-            If xs Is Nothing Then
+            If xs Is Nothing Or sheetfound = False Then
                 GoTo worksheeterror
             End If
 
@@ -474,6 +481,7 @@ err_query_sql:
         Exit Sub
 err_handler:
         err_msg_simple("load_xgtab", Err.Description, "")
+        doing_xgtab = False
         loading_grid = False
 
     End Sub
