@@ -198,7 +198,7 @@ Partial Friend Class dbaload
 					If check_loadspec Then
 						' This rejects a selected target row that has no source row at the same
 						' position.
-						If lastcol > xgSource.DataRows.Count Then
+						If lastcol >= xgSource.DataRows.Count Then
 							MsgBox("Column " & formname & " does not have a Load Spec (see the Mapping tab)")
 							Return False
 						End If
