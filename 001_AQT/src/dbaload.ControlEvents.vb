@@ -33,10 +33,13 @@ Partial Friend Class dbaload
             End If
             ColumnManagerRow2.Font = New Font(ColumnManagerRow2.Font, FontStyle.Regular)
 
+            RemoveHandler drtS.CellValueChanged, AddressOf drtS_CellValueChanged
             AddHandler drtS.CellValueChanged, AddressOf drtS_CellValueChanged
 
             ' Column 2 is Load Spec. Hooking its editor lets the Sample column follow each
             ' keystroke, not just committed edits.
+            RemoveHandler xgSource.Columns(2).CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
+            RemoveHandler xgSource.Columns(2).CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
             AddHandler xgSource.Columns(2).CellEditorManager.ActivatingControl, AddressOf CellEditorManager_ActivatingControl
             AddHandler xgSource.Columns(2).CellEditorManager.DeactivatingControl, AddressOf CellEditorManager_DeactivatingControl
 
