@@ -390,9 +390,9 @@ L0:
         nrow.Cells(4).Value = rowseq
         xgSource.CurrentRow = nrow
         ' The new row is appended at the end and then moved back up. For example, with 5 rows and
-        ' the current row at index 2, the count becomes 6 and the new row is moved 6 - 2 - 2 = 2
+        ' the current row at index 2, the count becomes 6 and the new row is moved 6 - 2 - 1 = 3
         ' times.
-        rowtotal = xgSource.DataRows.Count - rowindex - 2
+        rowtotal = xgSource.DataRows.Count - rowindex - 1
         For rowcount = 1 To rowtotal
             xg_moveupdown(xgSource, True)
         Next rowcount
