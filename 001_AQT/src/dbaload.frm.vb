@@ -238,6 +238,7 @@ exit_label:
 		' abort is cleared so the next load is not stopped at once, and the run buttons are
 		' restored.
 		abort = False
+		If Not file Is Nothing Then file.Close()
 		Call SetRunButtons(False)
 		If culture_reset Then Call CultureReset()
 		Exit Sub
@@ -473,7 +474,7 @@ err_label:
         Call save_to_file(filename, st, True, True, False)
         Exit Sub
 err_label: 
-        Exit Sub ' user cancelled
+        Call err_msg_simple("mensave", Err.Description, "")
     End Sub
     Private Sub menviewload_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menviewload.Click
         Dim st As String
