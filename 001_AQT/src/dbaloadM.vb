@@ -554,7 +554,7 @@ erret:
                     loadopt = New AQTLoadOptions(False)
                     loadopt = base_loadopt.Clone
                     r.Tag = loadopt
-                    If load_options.create_table Then
+                    If load_options_mult.create_table_mode Then
                         tname = r.Cells(2).Value
                     Else
                         tname = r.Cells(1).Value
@@ -765,7 +765,7 @@ erret:
                     Case 14
                         base_loadopt.identity_insert = val
                     Case 15
-                        base_loadopt.numrows = CInt(is_yes(val))
+                        If IsNumeric(val) Then base_loadopt.numrows = CInt(val)
                     Case 16
                         base_loadopt.rows_before_commit = val
                     Case 17
@@ -951,6 +951,7 @@ erret:
                 target_coll_needs_refreshing = True
             End If
         Catch ex As Exception
+            err_msg_simple("dbaloadM > btnload_Click: ", ex.Message)
         End Try
         ' This runs outside the Try, so the flag and the buttons are reset even after an
         ' exception.
@@ -1302,10 +1303,10 @@ erret:
             Next
             loading_grid = False
             ' Ticks are restored from the saved include or exclude list by testing the names in
-            ' column 1.
+            ' column 2 in create-table mode and column 1 otherwise.
             If (Not load_options_mult.include_tables Is Nothing Or Not load_options_mult.exclude_tables Is Nothing) Then
                 For Each r As Xceed.Grid.DataRow In xg.DataRows
-                    r.Cells(0).Value = load_options_mult.ShowTable(CStr(r.Cells(1).Value))
+                    r.Cells(0).Value = load_options_mult.ShowTable(CStr(r.Cells(If(load_options_mult.create_table_mode, 2, 1)).Value))
                 Next
             End If
 
