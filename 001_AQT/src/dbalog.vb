@@ -549,6 +549,7 @@ check_err:
         Dim sql_ok As Boolean
 
         On Error GoTo check_err
+        rowno = -1
         comskip.Visible = False
         lblmode.Visible = False
         compause.Enabled = True
@@ -585,6 +586,7 @@ check_err:
                 ToolStripStatusLabel1.Text = "Running statement " & row_index.ToString & " of " & xgLog.DataRows.Count.ToString & msg
 
                 xgLog.DataRows(row_index).Cells(0).Value = "Running"
+                rowno = row_index
                 ' A pause takes effect only between statements: the row about to run is marked
                 ' Paused and the run ends; since Paused begins with P, Run resumes at that row.
                 If sqlpause Then
@@ -823,6 +825,14 @@ finish_run:
 
 check_err:
         err_msg_simple("dbalog_run", Err.Description, "")
+        If rowno >= 0 And rowno < xgLog.DataRows.Count Then
+            If CStr(xgLog.DataRows(rowno).Cells(0).Value) = "Running" Then
+                xgLog.DataRows(rowno).Cells(0).Value = "Error"
+            End If
+        End If
+        compause.Enabled = False
+        comexit.Enabled = True
+        AcceptButton = comrun
 
     End Sub
 
@@ -831,11 +841,11 @@ check_err:
 
 
         Try
-            If xgLog.CurrentRow Is Nothing Then Exit Sub
+            If rowno < 0 Or rowno >= xgLog.DataRows.Count Then Exit Sub
 
-            ' comrun_Click makes each visible row current before running it, so after a stop this
+            ' comrun_Click records each row it marks Running in rowno, so after a stop this
             ' is the failed row. "Skipped" begins with S, so the rerun below passes it over.
-            xgLog.DataRows(xgLog.DataRows.IndexOf(CType(xgLog.CurrentRow, Xceed.Grid.DataRow))).Cells(0).Value = "Skipped"
+            xgLog.DataRows(rowno).Cells(0).Value = "Skipped"
 
             comrun.Enabled = True
             comrun_Click(comrun, New System.EventArgs())
@@ -1327,7 +1337,7 @@ check_err:
                 Dim sp As Integer
                 sp = CInt(Val(xgLog.DataRows(l).Cells(1).Value))
                 If sp > 0 Then
-                    dbasql_called.ec.MoveUp()
+                    dbasql_called.ec.GoTo(sp)
 
                 End If
             End If
