@@ -67,7 +67,7 @@ Partial Friend Class dbamdi
 			Dim s As ToolStripButton
 
 			Dim sp As System.Drawing.Size
-			fndafter = 0
+			fndafter = -1
 			If opt.GroupWindowList.value = True Then
 				' With grouping on, the parent id leads the key, so the windows of one parent sort
 				' next to each other. For example, parent "db1", prefix "sql" and seq 7 give
@@ -93,8 +93,8 @@ Partial Friend Class dbamdi
 			Next
 			keypress_Renamed = True
 			s = New ToolStripButton
-			' Zero means no later button was found, so the new button goes at the end.
-			If fndafter = 0 Then
+			' Minus one means no later button was found, so the new button goes at the end.
+			If fndafter = -1 Then
 				ts.Items.Add(s)
 				fndafter = ts.Items.Count()
 			Else
