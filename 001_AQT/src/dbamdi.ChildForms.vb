@@ -327,7 +327,7 @@ L1:
         Try
             For Each mf As Form In GetDataForms()
                 fdata = CType(mf, dbadata)
-                fdata.dbadata_dbasql = Nothing
+                If Equals(fdata.dbadata_dbasql, fsql) Then fdata.dbadata_dbasql = Nothing
             Next mf
 
         Catch ex As Exception
