@@ -492,6 +492,7 @@ L0:
 #Region "SaveSession"
 
     Private Sub SaveSessionToFiles(ByVal fileName As String, ByVal sessdir As String)
+        Dim stmSession As System.IO.StreamWriter = Nothing
         Try
 
             ' The name keeps the leading backslash here, and the two Replace calls strip it and
@@ -501,7 +502,6 @@ L0:
             sessname = sessname.Replace(".aqt", "")
             sessname = sessname.Replace("\", "")
 
-            Dim stmSession As System.IO.StreamWriter
             stmSession = My.Computer.FileSystem.OpenTextFileWriter(fileName, False)
 
             Dim cnt_db As Short = 0
@@ -536,8 +536,8 @@ L0:
                     ' Files are numbered per window type in OpenForms order. For session "work",
                     ' the first database window writes "work_db1t.txt" (tree) and "work_db1g.txt"
                     ' (grid).
-                    DBdata = sessname & "_db" & cnt_db.ToString & "t.txt"
-                    DBlayout = sessname & "_db" & cnt_db.ToString & "g.txt"
+                    DBdata = sessdir & "\" & sessname & "_db" & cnt_db.ToString & "t.txt"
+                    DBlayout = sessdir & "\" & sessname & "_db" & cnt_db.ToString & "g.txt"
                     SaveSessionDB(f, DBdata, DBlayout)
 
                     ' Encrypt the password in the connect string
@@ -604,7 +604,7 @@ L0:
                     ' The form's own stylesheet wins. The global stylesheet option is used only
                     ' when the form has none.
                     If CType(m_form, dbadata).stylesheet = "" Then
-                        If opt.stylesheet_name.value <> "" Then stylesheet = opt.stylesheet_name.value
+                        stylesheet = opt.stylesheet_name.value
                     Else
                         stylesheet = CType(m_form, dbadata).stylesheet
                     End If
@@ -619,6 +619,8 @@ L0:
             stmSession.Close()
         Catch ex As Exception
             err_msg_simple("dbamdi > SaveSession: ", ex.Message, "")
+        Finally
+            If stmSession IsNot Nothing Then stmSession.Close()
         End Try
 
     End Sub
