@@ -21,9 +21,10 @@ Partial Friend Class dbamdi
 
 			Dim start_pwd_pos As Integer = connect.LastIndexOf("PWD") + 4
 
-			If start_pwd_pos > 0 Then
+			If start_pwd_pos > 3 Then
 
 				Dim end_pwd_pos As Integer = connect.IndexOf(";", start_pwd_pos)
+				If end_pwd_pos < 0 Then end_pwd_pos = connect.Length
 				encrypted = connect.Substring(start_pwd_pos, end_pwd_pos - start_pwd_pos)
 				Dim plain As String = do_dec(encrypted)
 
@@ -32,11 +33,11 @@ Partial Friend Class dbamdi
 
 			Else
 
-				connect = ""
+				connect = sessvalues(1)
 
 			End If
 
-			Dim result As String = do_connect(sessvalues(1), sessvalues(2), "", "", "", 0, Nothing, Nothing, False, False, "", False, "", "", "", Nothing, "", Nothing, False)
+			Dim result As String = do_connect(connect, sessvalues(2), "", "", "", 0, Nothing, Nothing, False, False, "", False, "", "", "", Nothing, "", Nothing, False)
 
 			If newtab Is Nothing Then Exit Sub
 
