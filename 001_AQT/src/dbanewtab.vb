@@ -1123,7 +1123,7 @@ err_:
                 End If
             End If
             Dim local As Boolean
-            If cmbtab.Visible Then
+            If cmbdbs.Visible Then
                 local = (db.logon_database = cmbdbs.Text)
             Else
                 local = True
