@@ -580,7 +580,7 @@ comhcol_error:
 
         dlgColor.FullOpen = True
 
-        dlgColor.ShowDialog()
+        If dlgColor.ShowDialog() <> DialogResult.OK Then Exit Sub
         ' Colours are stored as OLE colour integers, the same form show_html_example converts back
         ' with FromOle.
         txthcolor(i).Text = format_html_color(System.Drawing.ColorTranslator.ToOle(dlgColor.Color))
