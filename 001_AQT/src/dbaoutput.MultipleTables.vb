@@ -255,6 +255,7 @@ Partial Friend Class dbaoutput
             Cursor.Current = Cursors.Default
             DoEvents()
         Catch ex As Exception
+            loading_grid = False
             xg.Visible = True
             err_msg_simple("LoadTablesGrid", ex, "")
         End Try
