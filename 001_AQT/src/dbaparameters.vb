@@ -72,14 +72,16 @@ Err_:
 
         On Error GoTo Err_
 
-        ' The list is rebuilt from the grid, so deleted rows vanish and only the Name and Value
-        ' columns are carried over. An error part way leaves it partly filled and the dialog open.
+        ' The list is rebuilt from the grid, so deleted rows vanish and the Name, Desc, Pwd and
+        ' Value columns are carried over. An error part way leaves it partly filled and the dialog open.
         batch_parms.Clear()
         Dim x As aqt_batch_parms
         Dim r As DataRow
         For Each r In xg.DataRows
             x = New aqt_batch_parms()
             x.Name = r.Cells(0).Value
+            x.Desc = r.Cells(1).Value
+            x.pwd = r.Cells(2).Value
             x.Value = r.Cells(3).Value
             batch_parms.Add(x)
         Next
