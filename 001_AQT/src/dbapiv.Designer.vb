@@ -738,7 +738,7 @@
         '
         'dbapiv
         '
-        Me.AcceptButton = Me.comhelp
+        Me.AcceptButton = Me.comok
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.Control
