@@ -251,7 +251,9 @@ Friend Class dbapiv
             Next j
             ' Drops the trailing comma. The other column takes every pivot value not listed; null
             ' values are left out of the list.
-            condset = VB.Left(condset, Len(condset) - 1)
+            If Len(condset) > 0 Then
+                condset = VB.Left(condset, Len(condset) - 1)
+            End If
             'Access does not like case when, so use iff instead.
             If ty = "A" Then
                 cc2 = cc2 & "iif(" & pbuck & " not in (" & condset & ")," & buckcol & ",0) as col" & (numvals + 1) & vbCrLf
@@ -277,6 +279,8 @@ bad_end:
         On Error Resume Next
         If pivot_options.no_anal_col Then
             chkanal.CheckState = System.Windows.Forms.CheckState.Checked
+        Else
+            chkanal.CheckState = System.Windows.Forms.CheckState.Unchecked
         End If
         chksort.Checked = pivot_options.sort_cols
         chkslots.Checked = pivot_options.use_buckets
@@ -294,7 +298,7 @@ bad_end:
         chknull.CheckState = ModString.set_check(pivot_options.buckets_inc_null)
         chklast.CheckState = ModString.set_check(pivot_options.buckets_inc_last)
         ' Cleared on every load so that closing without OK does not run the pivot; comok sets it
-        ' again before validating.
+        ' again after validating.
         pivot_options.do_pivot = False
     End Sub
 
@@ -361,7 +365,7 @@ bad_end:
         'check slots values don't get slow
         If (showing_slots) Then
             ' Blank rows are skipped and the remaining bounds are packed into bucket_vals from
-            ' index 1, then sorted.
+            ' index 1; they are sorted after validation.
             pivot_options.num_buckets = xg.DataRows.Count
             If pivot_options.num_buckets > 0 Then
                 ReDim pivot_options.bucket_vals(pivot_options.num_buckets)
@@ -374,7 +378,6 @@ bad_end:
                 End If
             Next i
             pivot_options.num_buckets = cnum
-            Call ModString.do_sort_array(pivot_options.num_buckets, pivot_options.bucket_vals, True)
         End If
 
         ' Slots count only when the checkbox is visible, which check_pivot_type allows for N, D, S
@@ -398,6 +401,9 @@ bad_end:
                     End If
                 End If
             Next i
+        End If
+        If (showing_slots) Then
+            Call ModString.do_sort_array(pivot_options.num_buckets, pivot_options.bucket_vals, True)
         End If
         'check that we have at least one bucket if N or D type
         If pivot_options.use_buckets And pivot_options.num_buckets = 0 And (pivot_options.pivot_col_type = "N" Or pivot_options.pivot_col_type = "D") Then
@@ -511,9 +517,9 @@ bad_end:
     End Sub
 
     Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
-        pivot_options.do_pivot = True
-        ' do_pivot is set before validation; if validation fails the dialog stays open.
+        ' do_pivot is set only after validation; if validation fails the dialog stays open.
         If Not set_options() Then Exit Sub
+        pivot_options.do_pivot = True
         Me.Close()
     End Sub
 
