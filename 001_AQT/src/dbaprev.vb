@@ -55,7 +55,7 @@ Partial Friend Class dbaprev
 			Me.dlgSave.FileName = ""
 			Me.dlgOpen.FilterIndex = 1
 			Me.dlgSave.FilterIndex = 1
-			Me.dlgOpen.ShowDialog()
+			If Me.dlgOpen.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 			Me.dlgSave.FileName = Me.dlgOpen.FileName
 			dbasave_fname = Me.dlgOpen.FileName
 			dbasave_runfromfile = False
@@ -151,7 +151,7 @@ ErrorHandler:
 			Me.dlgSave.FileName = dbasave_fname
 			Me.dlgOpen.FilterIndex = 1
 			Me.dlgSave.FilterIndex = 1
-			Me.dlgSave.ShowDialog()
+			If Me.dlgSave.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 			Me.dlgOpen.FileName = Me.dlgSave.FileName
 			dbasave_fname = Me.dlgOpen.FileName
 		Else
