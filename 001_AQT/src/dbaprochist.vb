@@ -48,7 +48,7 @@ Friend Class dbaprochist
 		ProcHistReturn()
 	End Sub
     Private Sub ProcHistReturn()
-        Dim dr As DataRow = xgHist.CurrentRow
+        Dim dr As DataRow = TryCast(xgHist.CurrentRow, DataRow)
         If dr Is Nothing Then Exit Sub
         Set_ProcHist(dr)
         ' A row with no creator and no name is not returned, and the dialog stays open.
@@ -85,9 +85,9 @@ Friend Class dbaprochist
             grid_setcols_xg(xgHist, "Date,Time,Database,Procedure,Parms,Elapsed,Result (click to expand),creator,name,parms,date,seq,nameid", "80,50,80,180,140,60,200,10", _
                 False, "", "t,t,t,t,t,t,t,f,f,f,f,f,f", "", True, "", False, "")
 
-            ' This always resets to the default history file, including when called after purging
-            ' a file that was opened from the menu.
-            history_file = history_filename_proc_new
+            ' The default history file is used only when no file has been opened yet, so a
+            ' file that was opened from the menu is kept after purging.
+            If history_file = "" Then history_file = history_filename_proc_new
             xgHist.RowSelectorPane.Visible = True
             Grid_Add_Numbers(xgHist)
 
@@ -209,9 +209,9 @@ Friend Class dbaprochist
 		Dim transstring As String
         Dim n As Integer, count As Integer
         count = numentries
-        ' The count is capped at one less than the grid's row count, so with 10 rows a request for
-        ' 5 writes rows 4 down to 0, and a request for 50 writes rows 8 down to 0.
-        If numentries > xgHist.DataRows.Count - 1 Then count = xgHist.DataRows.Count - 1
+        ' The count is capped at the grid's row count, so with 10 rows a request for
+        ' 5 writes rows 4 down to 0, and a request for 50 writes rows 9 down to 0.
+        If numentries > xgHist.DataRows.Count Then count = xgHist.DataRows.Count
 
         transstring = ""
         ' Append is False, so the target file is overwritten. A purge rewrites the file it reads
