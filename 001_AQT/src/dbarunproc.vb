@@ -671,9 +671,9 @@ comrun_err:
             ce.Items.Add(New Object() {"IN"})
             ce.Items.Add(New Object() {"INOUT"})
             ce.Items.Add(New Object() {"OUT"})
-            xgParms.Columns(2).CellEditorManager = ce
+            xgParms.Columns(3).CellEditorManager = ce
             CType(ce.TemplateControl, Xceed.Editors.WinTextBox).DropDownSize = New Size(100, 150)
-            xgParms.Columns(2).ReadOnly = False
+            xgParms.Columns(3).ReadOnly = False
 
             wtb.Name = "wtb1" ' so we can identify in genericdatamodel
             ' add a button to activate parm details
