@@ -406,9 +406,9 @@ load_recent_err:
 			dbitem.SubItems.Insert(6, New ListViewItem.ListViewSubItem(Nothing, IIf(aitem.connect_on_start, "Y", "")))
 		End If
 
-		If dbitem.SubItems.Count > 7 Then
-			If lvrecent.Columns.Item(7).Width = 0 And aitem.connect_on_start Then
-				lvrecent.Columns.Item(7).Width = 20
+		If dbitem.SubItems.Count > 6 Then
+			If lvrecent.Columns.Item(6).Width = 0 And aitem.connect_on_start Then
+				lvrecent.Columns.Item(6).Width = 20
 			End If
 		End If
 
@@ -468,12 +468,12 @@ load_recent_err:
 		Dim dbitem As ListViewItem
 
 		If btnnum > 1 Then
-			If lvrecent.SelectedItems Is Nothing Then Exit Sub
+			If lvrecent.SelectedItems.Count = 0 Then MsgBox("Select a Database") : Exit Sub
 			dbitem = lvrecent.SelectedItems.Item(0)
 			aqt_dbs = dbitem.Text
 			aqt_driver = ""
 		Else
-			If lvdbs.SelectedItems Is Nothing Then Exit Sub
+			If lvdbs.SelectedItems.Count = 0 Then MsgBox("Select a Database") : Exit Sub
 			dbitem = lvdbs.SelectedItems.Item(0)
 			aqt_dbs = dbitem.Text
 			aqt_driver = dbitem.SubItems(1).Text
@@ -531,6 +531,7 @@ load_recent_err:
 		Exit Sub
 		
 comconfig_err: 
+		err_msg_simple("comconfig", Err.Description, "")
 		
 	End Sub
 	
@@ -628,6 +629,7 @@ next_newitem:
 			txtsys.Text = newdbs
 
 		Catch ex As Exception
+			err_msg_simple("comnew", ex.Message, "")
 
 		End Try
 	End Sub
