@@ -207,7 +207,7 @@ Err_Renamed:
             End If
         Next i
 
-        If InStr(1, state, "informix", CompareMethod.Text) > 0 And signon_pwd = "" Then
+        If InStr(1, state, "informix", CompareMethod.Text) > 0 And pwd = "" Then
             MsgBox("For Informix you must specify a userid and password")
             Exit Sub
         End If
