@@ -96,6 +96,8 @@ Partial Friend Class dbasql
 		Exit Sub
 		
 ErrorHandler: 
+		If statsql.Text = "Retrieving query...." Then statsql.Text = origmessage
+		Call err_msg_simple("menget", Err.Description, "")
 	End Sub
 	
 	''' <summary>
@@ -123,8 +125,8 @@ ErrorHandler:
 					Return True
 				ElseIf confirm = MsgBoxResult.Yes Then
 					mensaveas_Click(Nothing, Nothing)
-					' An empty file name after Save As means that dialog was cancelled.
-					If dbasave_fname = "" Then
+					' A query still unnamed after Save As means nothing was saved.
+					If queryname = "" Then
 						Return True
 					End If
 				End If
@@ -540,8 +542,9 @@ ErrorHandler:
 			If Not (SameTime(queryname, querytime)) Then
 				query_save_warning()
 			Else
-				Call sql_query_save(queryname, (ec.Text), True, True, False)
-				ResetChanges()
+				If sql_query_save(queryname, (ec.Text), True, True, False) Then
+					ResetChanges()
+				End If
 				' An error while setting focus is ignored once the save is done.
 				On Error Resume Next
 				ec.Focus()
@@ -633,6 +636,7 @@ ErrorHandler:
 		Exit Sub
 		
 ErrorHandler: 
+		Call err_msg_simple("mensaveas", Err.Description, "")
 	End Sub
 	
 	Private Sub mensynt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mensynt.Click
