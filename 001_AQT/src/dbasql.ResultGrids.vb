@@ -117,11 +117,11 @@ Partial Friend Class dbasql
 		Dim xgt As aqtsqlgridinfo = CType(current_xg.Tag, aqtsqlgridinfo)
 		With xgt
             qi = .grid_queryinfo
+            db2 = Databases.GetDBWithName(.grid_dbname)
             If Len(.grid_queryname) > 0 Then
                 button_caption = get_short_queryname(.grid_queryname)
             Else
-                ' db2 is still Nothing here and at opt.linkdatawindow. It is only resolved from
-                ' grid_dbname just before setvars.
+                ' db2 has already been resolved from grid_dbname here and at opt.linkdatawindow.
                 button_caption = get_query_caption(db2, qi, procname, 1, category_name)
             End If
 
