@@ -123,7 +123,7 @@ L0:
         ' Only the text returned here is wrapped; the text before and after it is put back
         ' unchanged at the end.
         sqltext = GetSQLText_Net(ec, get_sql_text_partial, 5, 0)
-        GetTextBeforeAfter_Net(ec, before_sql, after_sql)
+        If get_sql_text_partial Then GetTextBeforeAfter_Net(ec, before_sql, after_sql)
 
         lines = count_char_long(sqltext, vbLf) + 1
         ' Text over 32760 lines is refused before the line array is allocated.
@@ -214,7 +214,7 @@ finish_step2:
 
     End Sub
 	
-    Private Sub get_expl_rc(ByVal dbg As AQTDBGroup, ByVal rc As Integer, ByVal sqlerr As String, ByVal queryparms As Collection)
+    Private Sub get_expl_rc(ByVal dbg As AQTDBGroup, ByRef rc As Integer, ByRef sqlerr As String, ByVal queryparms As Collection)
 
         Dim parmpieces(4) As String
         Dim glob_i As Short
@@ -356,12 +356,17 @@ finish_step2:
             ' Cached references to the last grid and tab are dropped along with the pages.
             last_xg = Nothing
             Dim onetab As TabPage
+            Dim clearedTabs As New System.Collections.Generic.List(Of TabPage)
             For Each onetab In tcgrid.TabPages
                 ClearOneTab(onetab)
+                clearedTabs.Add(onetab)
             Next
             tcgrid.SelectedTab = Nothing
             last_tab_created = Nothing
             tcgrid.TabPages.Clear()
+            For Each onetab In clearedTabs
+                onetab.Dispose()
+            Next
 
             ' Forces collection of the cleared grids instead of waiting.
             GC.Collect()
@@ -378,6 +383,7 @@ finish_step2:
                 xg.Clear()
                 tp.Tag = Nothing
                 tp.Controls.Remove(xg)
+                xg.Dispose()
             End If
         Catch ex As Exception
         End Try
@@ -493,6 +499,7 @@ finish_step2:
             ' reports it.
             s.tsCol = CType(MdiParent, dbamdi).MainMenu1.Items
             s.ShowDialog(MdiParent)
+            s.Dispose()
         Catch exp As Exception
             err_msg_simple("dbasql > Shortcut: ", exp.Message, "")
         End Try
