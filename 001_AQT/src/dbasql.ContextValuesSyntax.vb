@@ -258,13 +258,17 @@ Partial Friend Class dbasql
 
         startpos = ec.CurrentColumn - 1
         fc = ModString.findnb(line, startpos, -1, False)
-        If fc = 0 Then Exit Sub
+        If fc = 0 Then
+            ContextUserList = ""
+            Exit Sub
+        End If
 
         'OK, at this point, the cursor should be adjacent to the equals sign and we should be
         '  at an equals or a space if a valuelist is populated.
         '  Orientate:
         If Mid(line, fc, 1) <> "=" Then
             statsql.Text = "Note: you need to be positioned at an equals sign to use this"
+            ContextUserList = ""
         Else
             ' The flag is set only for the duration of ShowContextChoice. ContextUserList is reset
             ' afterwards so automatic popups follow the option again.
