@@ -115,9 +115,7 @@ Partial Friend Class dbasql
 
                 s = clean_text(s, 0)
 
-                s = "explain statement " & quote_string(db, s, False) & " statement number " & plan_num & " into table " & opt.idms_access_plan_name.value
-                ' The whole explain statement, with its number and table, is quoted again before
-                ' being substituted for <sql>.
+                ' The statement is quoted once before being substituted for <sql>.
                 s = quote_string(db, s, False)
 
                 If db_explain_sql = "" Then db_explain_sql = "explain statement <sql> " & "statement number <id> " & "into table <plantab>"
@@ -253,7 +251,7 @@ Partial Friend Class dbasql
 
                     ' try something else!
                     ts = db.dbobj.GetDataOneVal(comm, errmsg)
-                    If errmsg <> "" Then
+                    If errmsg = "" Then
                         ModHistory.SQLHistory.expl = ts
                     End If
                 End If
