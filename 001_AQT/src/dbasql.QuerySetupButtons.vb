@@ -98,9 +98,11 @@ Partial Friend Class dbasql
             statcol2.Text = ""
         End If
         If Len(queryname) > 0 Then
-            statcol2.Text = get_short_queryname(queryname)
-        Else
-            statcol2.Text = ""
+            If statcol2.Text = "" Then
+                statcol2.Text = get_short_queryname(queryname)
+            Else
+                statcol2.Text = statcol2.Text & " | " & get_short_queryname(queryname)
+            End If
         End If
         ' Any error is reported and the remaining status labels keep their old text.
         Exit Sub
