@@ -501,6 +501,7 @@ err_rtn:
 			pause = True
             do_sql(tstr, "S", "", "", pause)
         Catch ex As Exception
+            err_msg_simple("dbasql_new > mendup_Click: ", ex.Message)
 
         End Try
     End Sub
