@@ -193,7 +193,8 @@ Friend Class dbasqlcase
         ' During LoadTabs wc is still Nothing, which is why LoadTabs calls LoadCols itself.
         If wc Is Nothing Then Exit Sub
         Dim wo As ListItemObj = cmbscol.SelectedItem
-        wc.col = DirectCast(wo.Data, QTabCol)
+        ' While set_case_values is loading, the parsed column is kept rather than the reloaded first one.
+        If Not loading_grid OrElse wc.col Is Nothing Then wc.col = DirectCast(wo.Data, QTabCol)
         GenSQL()
         ' The function list is rebuilt to suit the new column's type.
         build_func_combobox(db, cmbsfunc, wc.col.coltype, False, "")
