@@ -254,8 +254,8 @@ err_save_changes:
             ' Checking chkliteral runs chkliteral_CheckedChanged, which clears txtexpr, so the
             ' saved expression must be assigned after this line.
             chkliteral.Checked = True
-            txtexpr.Text = RTrim(col.Func)
             cmbfuncs.Text = ""
+            txtexpr.Text = RTrim(col.Func)
         Else
 
             chkliteral.Checked = False
@@ -355,7 +355,7 @@ err_mennext:
 	End Sub
 	
 	Private Sub txtcolas_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtcolas.TextChanged
-        build_expr()
+        If Not chkliteral.Checked Then build_expr()
         changed = True
     End Sub
 	
@@ -393,10 +393,13 @@ err_mennext:
         ' The scrollbars run from -10 to 0 and the value is negated, so the seq runs 0 to 10. A
         ' value of -3 gives "3".
         txtgby.Text = CStr(newScrollValue * -1)
+        changed = True
         col.GroupOrder = Val(txtgby.Text)
         ' The group seq decides whether build_func_combobox gets True, so the function list is
         ' rebuilt when it changes.
-        build_func_combobox(db, cmbfuncs, selected_tabcol.coltype, groupquery And col.GroupOrder = 0, "", False)
+        If Not chkliteral.Checked AndAlso Not selected_tabcol Is Nothing Then
+            build_func_combobox(db, cmbfuncs, selected_tabcol.coltype, groupquery And col.GroupOrder = 0, "", False)
+        End If
     End Sub
 	Private Sub VScroll2_Change(ByVal newScrollValue As Integer)
         On Error GoTo err_vscroll2
