@@ -434,8 +434,8 @@ Partial Friend Class dbatab
 1477:
 
         ' Is the frmquery window open elsewhere?
-        If Err.Description = "400" Then
-            ' An error description of "400" is taken to mean the search dialog is already open for
+        If Err.Number = 400 Then
+            ' An error number of 400 is taken to mean the search dialog is already open for
             ' another window.
             MsgBox("Search table window is open elsewhere. Please close this", MsgBoxStyle.Exclamation)
         Else
