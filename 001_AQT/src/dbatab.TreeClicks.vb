@@ -189,7 +189,7 @@ exit_error:
                 ObjTree = Nothing
                 tv_refresh(True)
             Case "collap"
-                For ik3 = 1 To tv.Nodes.Count - 1
+                For ik3 = 0 To tv.Nodes.Count - 1
                     If tv.Nodes(ik3).IsExpanded = True Then tv.Nodes(ik3).Collapse()
                 Next ik3
             Case Else
@@ -335,7 +335,7 @@ exit_error:
             Next ik
         End If
         fullname = ""
-        If itf Is Nothing Then Exit Sub
+        If itf Is Nothing Then GoTo exit_tvn
 
         ' A schema parent node with children already loaded is only expanded, not reloaded.
         If parentonly = True And ObjTree.Schema = "Y" And db.dbms_owner <> "" Then
@@ -585,6 +585,8 @@ Exit_Loop1:
         Exit Sub
 queries_show_queries_in_dir_err:
         loading_grid = False
+        xg.Visible = True
+        Cursor.Current = System.Windows.Forms.Cursors.Default
         err_msg_simple("queries_show_queries_in_dir", Err.Description, "")
     End Sub
 
@@ -620,6 +622,7 @@ queries_show_queries_in_dir_err:
             butt_setenabled(ts, "favaddm", False)
             SetFontSize(xgtab)
         Catch ex As Exception
+            err_msg_simple("tvQueryNodeClick", ex.Message, "")
         End Try
     End Sub
 
