@@ -520,6 +520,7 @@ err_menobjlist_itemclick:
 
         If r.Tag Is Nothing Then
             'added 12jan08. leave as is: need the details from users screen
+            xgdata_objtype = ""
             build_context_menu(menobjdet, Nothing, Nothing, False, ObjDetailR)
             Exit Sub
         End If
@@ -527,9 +528,10 @@ err_menobjlist_itemclick:
         'foreach datarow the xgdata tag should hold the detail entity name_id
         Dim objtype As String
         objtype = CStr(r.Tag)
-        ' For an empty type ObjDetailR is cleared, but xgdata_objtype keeps its old value.
+        ' For an empty type ObjDetailR and xgdata_objtype are cleared.
         If objtype = "" Then
             ObjDetailR = Nothing
+            xgdata_objtype = ""
             build_context_menu(menobjdet, objtype, Nothing, False, ObjDetailR)
             Exit Sub
         End If
