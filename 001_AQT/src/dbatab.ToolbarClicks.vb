@@ -118,15 +118,16 @@ Partial Friend Class dbatab
                     If strLeft(e.ClickedItem.Name, 4) = "Hist" Then
                         If TypeOf e.ClickedItem.Tag Is ExplorerHist Then history_load_xg(CType(e.ClickedItem.Tag, ExplorerHist), xgtab, ToolStripStatusLabel1, tv, cmbtab, txtfilter.Text, True)
                         'if clicked on the db connection history item - remove all the items
-                        If tsexp.Items.Item("history") IsNot Nothing Then
+                        If tstv.Items.Item("history") IsNot Nothing Then
                             Dim menhist As ToolStripDropDownButton
-                            menhist = tsexp.Items.Item("history")
+                            menhist = tstv.Items.Item("history")
                             menhist.DropDownItems.Clear()
                         End If
                     End If
             End Select
         Catch ex As Exception
             tv_refreshing = False
+            Call err_msg_simple("dbatab>tstv_ItemClicked", ex, e.ClickedItem.Name)
         End Try
     End Sub
 #End Region
