@@ -253,7 +253,7 @@ err_ObjDetailChanged:
             chart.Show()
 
         Catch ex As Exception
-
+            err_msg_simple("do_chart", ex.Message, "")
         End Try
 
     End Sub
@@ -360,7 +360,7 @@ err_ObjDetailChanged:
             End If
 
         Catch ex As Exception
-
+            err_msg_simple("dbatnew > SaveChart: ", ex.Message, "")
         End Try
     End Sub
 #End Region
@@ -466,7 +466,7 @@ err_ObjDetailChanged:
             chart.Show()
 
         Catch ex As Exception
-
+            err_msg_simple("dbatnew > OpenChart: ", ex.Message, "")
         End Try
 
     End Sub
