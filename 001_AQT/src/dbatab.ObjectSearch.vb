@@ -384,7 +384,7 @@ Partial Friend Class dbatab
             End If
 
             menfavd.Enabled = (middle_grid_display_type = 1)
-            menfavmult.Enabled = (middle_grid_display_type = 0)
+            menfavmult.Enabled = (middle_grid_display_type = 0 Or middle_grid_display_type = 3)
 
         Catch ex As Exception
         End Try
@@ -523,7 +523,7 @@ Partial Friend Class dbatab
             options.export_all_tables_in_schema = True
             options.schema = creator
             frm = New dbaoutput
-            With dbaoutput
+            With frm
                 .export_options = options
                 .db = db
                 .sql = ""

@@ -73,11 +73,11 @@ Public Class TransferTests
         Dim dir As String = NewDir()
         Try
             Answering(Sub() tb.menexportall.PerformClick())
-            Forms.dbaoutput.comclose.PerformClick() ' a first use keeps the window's options
+            Application.OpenForms.OfType(Of dbaoutput).Last().comclose.PerformClick() ' a first use keeps the window's options
             global_errors = ""
             Answering(Sub() tb.menexportall.PerformClick())
             Assert.DoesNotContain("Processing error", global_errors) ' the window opens again with its kept options
-            Dim f As dbaoutput = Forms.dbaoutput
+            Dim f As dbaoutput = Application.OpenForms.OfType(Of dbaoutput).Last()
             f.tvopt.SelectedNode = AllNodes(f.tvopt.Nodes).First(Function(n) n.Name = "del")
             f.cmbfile.Text = IO.Path.Combine(dir, "<table>.csv")
             f.txtfilter.Text = t
