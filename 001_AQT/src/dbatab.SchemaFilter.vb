@@ -109,10 +109,10 @@ Partial Friend Class dbatab
 
 
             objform = New dbamovecopy
-            If CanChangeQuery(fullname, IIf(objform.ismove, "move", "copy"), True) = False Then Exit Sub
             objform.filename = fullname
             objform.ShowDialog()
             If objform.DialogResult = DialogResult.OK Then
+                If CanChangeQuery(fullname, IIf(objform.ismove, "move", "copy"), True) = False Then Exit Sub
                 newfolder = objform.newfolder
                 ' An empty or unchanged destination leaves the file where it is.
                 If newfolder = "" Then Exit Sub
