@@ -394,6 +394,7 @@ err_:
 
         On Error GoTo err_
 
+        elapsed_time = DateAndTime.Timer
         root = New DirectoryInfo(fdir)
         For Each fd In root.GetDirectories
             nd1 = New TreeNode
@@ -555,6 +556,7 @@ err_:
             already_doing_resize = False
 
         Catch ex As Exception
+            already_doing_resize = False
             err_msg_simple("dbatnew > form_resize: ", ex.Message, "")
 
 
