@@ -39,7 +39,7 @@ Partial Friend Class dbatab
                 If Not showpref Then Me.Text = newcaption
                 lblobj.Text = newcaption
             End If
-            If Not sctab.Panel2Collapsed Then
+            If Not sctab.Panel2Collapsed AndAlso ObjListEntry IsNot Nothing Then
                 Call do_chart_local(xgtab, xctab, lblobj.Text, ObjListEntry.chartname, lbltabs)
             End If
             Tname = ""
