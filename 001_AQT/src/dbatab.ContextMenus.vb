@@ -105,6 +105,7 @@ ErrHandler:
                 End If
 
                 menadmn.DropDownItems.Clear()
+                menadmn.Tag = ""
 
                 build_context_menu_admin(tsi2, objtype, xgtabgrid, menadmn, showmenu)
 
