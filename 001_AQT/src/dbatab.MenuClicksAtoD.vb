@@ -357,6 +357,7 @@ Partial Friend Class dbatab
             dbanewtab.showcopy = False
             dbanewtab.dbg = db_comp.db_group
             dbanewtab.title = "Select Schema for compare"
+            dbanewtab_tabname = ""
             dbanewtab.ShowDialog()
 
             If Len(dbanewtab_tabname) = 0 Then 'user just clicked return
@@ -385,7 +386,7 @@ Partial Friend Class dbatab
                 End If
                 set_obj = True
             End If
-            complist.query1 = Replace(ObjTree.title, "&", "")
+            If Not ObjTree Is Nothing Then complist.query1 = Replace(ObjTree.title, "&", "")
             If set_obj Then
                 'unset instantiated ObjTree - assumes the ObjTree was used to locate
                 'the linked database and subsequently unneccessary re-instantiate
