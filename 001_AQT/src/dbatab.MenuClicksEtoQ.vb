@@ -201,7 +201,7 @@ As String
                 issue_run = False
 
                 If (is_comm) Then
-                    If Not (isaqtcomm_runable(sql1)) Then
+                    If (isaqtcomm_runable(sql1)) Then
                         restricted_query = True
                     End If
                 Else
