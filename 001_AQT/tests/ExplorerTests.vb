@@ -219,4 +219,23 @@ Public Class ExplorerTests
         Assert.Equal({77, 123}, grids(1).Columns.Cast(Of Xceed.Grid.Column).Select(Function(c) c.Width))
     End Sub
 
+    ' A chart saved with its query and opened again keeps the query whole, its double quotes (a MariaDB string)
+    ' included.
+    <Fact>
+    Public Sub ChartSavedAndOpenedAgainKeepsItsQuery()
+        Dim fn As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtchart" & Guid.NewGuid().ToString("N") & ".xcf")
+        Dim sql As String = "select v, id from t where v <> ""x"""
+        init_Options()
+        Try
+            Dim ch As New Xceed.Chart.ChartControl
+            Dim acl As New AQTChart(ch) With {.sql = sql, .saveFileName = fn}
+            acl.SaveChart(ch)
+            Dim opened As New AQTChart(ch)
+            opened.LoadLayoutFile(ch, fn, True, True)
+            Assert.Equal(sql, opened.sql)
+        Finally
+            IO.File.Delete(fn)
+        End Try
+    End Sub
+
 End Class
