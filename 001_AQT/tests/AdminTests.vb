@@ -454,4 +454,35 @@ Public Class AdminTests
         End Try
     End Sub
 
+
+    ' Run Procedure > History > Purge, asked to keep more entries than the file holds, keeps them all.
+    <Fact>
+    Public Sub ProcedureHistoryPurgeKeepsEveryEntryWhenAskedForMore()
+        StartTests.Init()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtproc" & Guid.NewGuid().ToString("N") & ".txt")
+        Dim hist As String = history_filename_proc_new
+        history_filename_proc_new = file
+        Try
+            For Each name As String In {"p1", "p2", "p3"}
+                ProcHistory.time = Now : ProcHistory.pname = name : ProcHistory.result = "OK"
+                history_write_one(file, history_proc_record_to_string())
+            Next
+            Dim f As dbaprochist = Forms.dbaprochist
+            f.Show()
+            StartTests.Answering(Sub() f.menpurge.PerformClick(),
+                                 Function(giveup)
+                                     Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(b) b.GetType() Is GetType(Form) AndAlso b.Visible)
+                                     If box Is Nothing Then Return giveup
+                                     box.Controls.OfType(Of TextBox).Single().Text = "10"
+                                     box.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                                     Return True
+                                 End Function)
+            Assert.Equal(3, f.xgHist.DataRows.Count)
+            f.Close()
+        Finally
+            history_filename_proc_new = hist
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
