@@ -436,4 +436,18 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+
+    ' Edit > Wrap with less than five characters selected wraps the whole text, and once.
+    <Fact>
+    Public Sub WrapWithAShortSelectionWrapsTheWholeTextOnce()
+        Dim f As dbasql = SqlWindow("select 1 as a, 2 as b")
+        Try
+            f.ec.SetSelection(8, 1, 9, 1)
+            StartTests.Answering(Sub() f.menwrap60.PerformClick(), Function(giveup) True)
+            Assert.Equal("select 1 as a, 2 as b", f.ec.Text.Trim())
+        Finally
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
 End Class
