@@ -134,4 +134,15 @@ Public Class RulesTests
         End Try
     End Sub
 
+    ' A CASE column is laid out a WHEN to a line: a comment in it is kept, a word that only ends in
+    ' "end" is no keyword, and CASEs nest deeper than five.
+    <Fact>
+    Public Sub CaseColumnKeepsCommentsAndWordsEndingInEndAndDeepNesting()
+        Dim s As String = format_sql_case("case /* note */ when weekend = 1 then 'a' else 'b' end", 0)
+        Assert.Equal("case /* note */ " & vbCrLf & "     when weekend = 1 then 'a' " & vbCrLf & "     else 'b' " & vbCrLf & "end", s)
+        Dim deep As String = "case when a = 1 then case when b = 1 then case when c = 1 then case when d = 1 then " &
+            "case when e = 1 then case when f = 1 then 1 end end end end end end"
+        Assert.EndsWith(vbCrLf & "end", format_sql_case(deep, 0))
+    End Sub
+
 End Class
