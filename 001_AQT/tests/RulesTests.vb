@@ -145,4 +145,15 @@ Public Class RulesTests
         Assert.EndsWith(vbCrLf & "end", format_sql_case(deep, 0))
     End Sub
 
+    ' A system query's "?" markers take the values in order; a "?" inside a value is no marker, and
+    ' a marker may start the text.
+    <Fact>
+    Public Sub ParameterMarkersFilledInOrderWhenAValueHoldsAMarker()
+        Dim p(9) As String, n As Short
+        p(1) = "x?y" : p(2) = "2"
+        Assert.Equal("select * from t where a = 'x?y' and b = 2", replace_parms("select * from t where a = ? and b = ?", p, n))
+        Assert.Equal(2, n)
+        Assert.Equal("'x?y' = c", replace_parms("? = c", p, n))
+    End Sub
+
 End Class
