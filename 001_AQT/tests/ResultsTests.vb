@@ -433,4 +433,16 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' Grid > Find Column with a text that no column's name holds: one message says so.
+    <Fact>
+    Public Sub FindColumnNotFoundSaysSoOnce()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim d As dbadata = Run(db, "select 1 as id, 2 as amount")
+        Try
+            Assert.Equal({"No column found containing ""zzz"""}, Typing(Sub() d.menfindcol.PerformClick(), "zzz"))
+        Finally
+            d.Close()
+        End Try
+    End Sub
+
 End Class
