@@ -445,4 +445,24 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' View > Data Format, a column marked Hidden and OK: the column is hidden, and Grid > UnHide Last Column shows it.
+    <Fact>
+    Public Sub ColumnHiddenInDataFormatIsShownByUnhideLast()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim d As dbadata = Run(db, "select 1 as id, 'east' as region, 10 as amount")
+        Try
+            Modal(Of dbadataformat)(Sub() d.mendataformat.PerformClick(),
+                                    Sub(w)
+                                        Dim xg As Xceed.Grid.GridControl = w.Controls.Find("xg", True)(0)
+                                        xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells("Column").Value) = "region").Cells("Hidden").Value = True
+                                        w.comok.PerformClick()
+                                    End Sub)
+            Assert.False(d.GetXG().Columns("region").Visible)
+            d.menunhideL.PerformClick()
+            Assert.True(d.GetXG().Columns("region").Visible)
+        Finally
+            d.Close()
+        End Try
+    End Sub
+
 End Class
