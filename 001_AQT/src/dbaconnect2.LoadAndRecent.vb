@@ -296,7 +296,7 @@ abc:
     Sub load_datasources()
         GetDataSources(lvwall)
         save_datasources()
-        do_filter(txtfilter.Text, txtfilterD.Text)
+        do_filter((txtfilter.Text), (txtfilterD.Text))
     End Sub
 
     ''' <summary>
