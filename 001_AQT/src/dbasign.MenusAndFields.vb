@@ -118,7 +118,7 @@ ErrHandler:
         ' applied again.
         GetDataSources(lvdbs, Nothing)
         save_datasources()
-        do_filter(txtfilter.Text, cmbtype.Text) 'in case adding / deleting dsn's
+        do_filter((txtfilter.Text), (cmbtype.Text)) 'in case adding / deleting dsn's
 
         Exit Sub
 
@@ -252,7 +252,7 @@ ErrHandler:
 
     Private Sub txtfilter_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtfilter.TextChanged
 
-        do_filter(txtfilter.Text, cmbtype.Text)
+        do_filter((txtfilter.Text), (cmbtype.Text))
     End Sub
     Private Sub txtfilter_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtfilter.DoubleClick
         ' The larger filter window starts from the current filter. The text box is written back
