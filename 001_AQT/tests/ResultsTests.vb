@@ -465,4 +465,30 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' Compare > To Another Results Window, the window picked holding fewer columns: only the columns both hold are
+    ' compared, and Compare clicked again lists each difference once.
+    <Fact>
+    Public Sub CompareWithAWindowOfFewerColumnsComparesTheColumnsBothHold()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim d1 As dbadata = Run(db, "select id, region from " & t & " order by id")
+        If Not d1.dbadata_locked Then d1.menlock.PerformClick()
+        Dim d2 As dbadata = Run(db, "select id, case when id = 3 then 'south' else region end as region, amount from " & t & " order by id")
+        Try
+            Dim msgs = Modal(Of dbacompform)(Sub() d2.mencompa.PerformClick(),
+                                            Sub(w)
+                                                w.lstform.SelectedIndex = w.lstform.Items.Count - 1
+                                                w.comok.PerformClick()
+                                            End Sub)
+            Assert.Contains(msgs, Function(m) m.Contains("Compared 5 rows (10 values)") And m.Contains("Number of differences=1"))
+            msgs = StartTests.Answering(Sub() Forms.dbacompr.comcomp.PerformClick(), Function(giveup) True)
+            Assert.Contains(msgs, Function(m) m.Contains("Number of differences=1"))
+        Finally
+            Forms.dbacompr.Close()
+            d2.Close()
+            d1.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
