@@ -413,4 +413,22 @@ Public Class CommandLineTests
         End Try
     End Sub
 
+    ' Connect window, a filter typed with "-" in front: the data sources whose names hold the rest are hidden, and
+    ' the box keeps the filter as typed.
+    <Fact>
+    Public Sub FilterTypedWithMinusHidesTheMatchingDataSources()
+        Started()
+        Dim typed As String = "", shown As New List(Of String)
+        InConnectWindow(
+            Sub(c)
+                c.txtfilter.Text = "-AQT_MARIADB"
+                typed = c.txtfilter.Text
+                shown = c.lvwall.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToList()
+                c.txtfilter.Text = "" ' the filter is kept for the next start
+            End Sub)
+        Assert.Equal("-AQT_MARIADB", typed)
+        Assert.DoesNotContain("AQT_MARIADB", shown)
+        Assert.Contains("AQT_POSTGRES", shown)
+    End Sub
+
 End Class
