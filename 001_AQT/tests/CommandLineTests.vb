@@ -431,4 +431,27 @@ Public Class CommandLineTests
         Assert.Contains("AQT_POSTGRES", shown)
     End Sub
 
+    ' The SQL Server wizard (MariaDB's driver serves it here) with Trusted Connection unticked: the user and password
+    ' typed connect to the database typed.
+    <Fact>
+    Public Sub SqlServerWizardWithALoginConnectsToTheDatabaseTyped()
+        Alone(
+            Sub()
+                InConnectWindow(
+                    Sub(c)
+                        ClickLabel(c.lblsqlserver)
+                        c.cmbsqlserver.Text = "MariaDB Unicode"
+                        c.txtsqlmach.Text = "localhost"
+                        c.txtsqldbs.Text = "aqttest"
+                        c.chksqltrust.Checked = False
+                        c.txtuser.Text = "aqt"
+                        c.txtpwd.Text = "aqtpw"
+                        c.btnsignon.PerformClick()
+                    End Sub)
+                Dim db As AQTDatabase = Databases.GetLastDB()
+                Assert.NotNull(db)
+                Assert.Equal("aqttest", Value(db, "select database()"))
+            End Sub)
+    End Sub
+
 End Class
