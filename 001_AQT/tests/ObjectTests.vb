@@ -498,4 +498,19 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Tools > View System Queries, an entry of the Menu1 grid picked: the query box shows that entry's query.
+    <Fact>
+    Public Sub SystemQueriesShowTheQueryOfTheMenuEntryPicked()
+        Dim tb As dbatab = AdminTests.Explorer()
+        tb.menconfig.PerformClick()
+        Dim f As dbaconfig = Forms.dbaconfig
+        Try
+            Dim xg As Xceed.Grid.GridControl = f.Controls.Find("xgMenu1", True)(0)
+            xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "Users")
+            Assert.Equal("6", f.txtqueryno.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
