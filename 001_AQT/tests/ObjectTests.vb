@@ -513,4 +513,28 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Find Text in Table, Equals, with a word or a number on a table of numbers alone: the word has no column to
+    ' search, and the number's row is found.
+    <Fact>
+    Public Sub FindTextSkipsAValueThatNoColumnCanHold()
+        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & " (id int, n int)", "insert into " & t & " values (1, 7), (2, 8)")
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
+        Try
+            tb.menfindtext.PerformClick()
+            Dim f As dbafind = Forms.dbafind
+            f.comsearchtype.SelectedItem = "Equals"
+            f.txtsearch.Text = "pear"
+            f.txts1.Text = "8"
+            f.rbor.Checked = True
+            f.comsearch.PerformClick()
+            Dim found As Xceed.Grid.GridControl = f.tc.TabPages.Cast(Of TabPage).Single().Controls.OfType(Of Xceed.Grid.GridControl).Single()
+            Assert.Equal({"2"}, found.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            f.Close()
+        Finally
+            datafindopt = Nothing ' the find options that the next Find Text starts from
+            Run("drop table " & t)
+        End Try
+    End Sub
+
 End Class
