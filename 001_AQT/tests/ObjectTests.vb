@@ -537,4 +537,31 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Organize Favorites: a folder dragged onto a folder inside its own subfolder is refused, and OK writes every folder
+    ' and favourite as they were.
+    <Fact>
+    Public Sub OrganizeFavoritesRefusesAFolderDroppedInsideItself()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim lines As String() = {"node;;db\A;", "node;;db\A\B;", "node;;db\A\B\C;", "obj;;db\A;aqttest.x;T;;x;;aqttest;0;N;N;"}
+        Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db, lines)
+        Try
+            InDialog(Sub() FavoritesMenu(tb, tb.menfavp),
+                     Function()
+                         Dim f As dbafavorg = Application.OpenForms.OfType(Of dbafavorg).FirstOrDefault(Function(x) x.Visible)
+                         If f Is Nothing Then Return False
+                         f.tv.ExpandAll()
+                         Dim target As TreeNode = f.tv.Nodes.Find("db\A\B\C", True)(0)
+                         Dim p As Drawing.Point = f.tv.PointToScreen(New Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + target.Bounds.Height \ 2))
+                         Dim drop As New DragEventArgs(New DataObject(f.tv.Nodes.Find("db\A", True)(0)), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move)
+                         GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.tv, {drop})
+                         f.comok.PerformClick()
+                         Return True
+                     End Function)
+            Assert.Equal(lines.OrderBy(Function(l) l), IO.File.ReadAllLines(file).Where(Function(l) l <> "").OrderBy(Function(l) l))
+        Finally
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
