@@ -296,4 +296,36 @@ Public Class TransferTests
         End Try
     End Sub
 
+    ' Query Builder's column grid: a condition whose value is cleared leaves the query, and filled again comes back
+    ' into the query's where clause.
+    <Fact>
+    Public Sub QueryBuilderConditionClearedAndFilledAgainIsInTheQuery()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim t As String = MakeTable(tb.db)
+        Try
+            AdminTests.Explorer(tb.db, t:=t)
+            Answering(Sub() tb.menqueryb.PerformClick())
+            Dim g As dbagui = Forms.dbamdi.MdiChildren.OfType(Of dbagui)().Last()
+            Dim sql = Function() Replace(Replace(g.txtsql.Text, vbCr, ""), vbLf, " ").ToLower()
+            Dim box As dbaguitab = Application.OpenForms.OfType(Of dbaguitab).Last(Function(x) x.Text.Contains(t))
+            box.Controls.Find("Panel2", True)(0).Controls.OfType(Of CheckBox).First(Function(c) CType(c.Tag, QTabCol).Colname = "v").Checked = False
+            Dim row As Xceed.Grid.DataRow = g.xgcols.DataRows(0)
+            Dim fill = Sub(cell As Integer, value As Object)
+                           g.xgcols.CurrentRow = row
+                           g.xgcols.CurrentColumn = g.xgcols.Columns(cell)
+                           row.BeginEdit()
+                           row.Cells(cell).Value = value
+                           row.EndEdit()
+                       End Sub
+            fill(11, "=") : fill(12, "1")
+            fill(12, Nothing)
+            Assert.Equal("select id from aqttest." & t, sql())
+            fill(12, "2")
+            Assert.Equal("select id from aqttest." & t & " where id = 2", sql())
+            g.Close()
+        Finally
+            tb.db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
