@@ -238,4 +238,31 @@ Public Class ExplorerTests
         End Try
     End Sub
 
+    ' Display on a saved query of the explorer's query list runs the file: its select after an AQT command that may run
+    ' there (use), and none of it when the file holds one that may not (writemsg).
+    <Fact>
+    Public Sub SavedQueryRunsOnlyWithTheCommandsThatMayRunThere()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "q" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(IO.Path.Combine(dir, "q1.sql"), "--aqt use,dbs=" & tb.db.Name & vbLf & "select 1 as one;")
+        IO.File.WriteAllText(IO.Path.Combine(dir, "q2.sql"), "--aqt writemsg,msg=x" & vbLf & "select 1 as one;")
+        Dim querydir As String = opt.querydir.value
+        opt.querydir.value = dir
+        Try
+            StartTests.Answering(Sub() tb.menquery.PerformClick(), Function(giveup) True)
+            Dim xg As Xceed.Grid.GridControl = tb.getxgtab()
+            Dim shown = Function(q As String)
+                            xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) Trim(CStr(r.Cells(0).Value)) = q)
+                            Return StartTests.Answering(Sub() tb.mendisp.PerformClick(), Function(giveup) True)
+                        End Function
+            Assert.Empty(shown("q1"))
+            Assert.Equal({"SQL not run as contains a non-Select statement"}, shown("q2"))
+        Finally
+            StartTests.Answering(Sub() tb.menquery.PerformClick(), Function(giveup) True)
+            opt.querydir.value = querydir
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class
