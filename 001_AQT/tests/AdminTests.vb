@@ -485,4 +485,31 @@ Public Class AdminTests
         End Try
     End Sub
 
+    ' View > Database Explorer hidden and shown again has the object's menus rebuilt at the next pick of an object of the same
+    ' type: the toolbar's Administer menu holds its actions again.
+    <Fact>
+    Public Sub ExplorerShownAgainKeepsTheAdministerMenu()
+        StartTests.Init()
+        Connect()
+        Dim hide As Boolean = opt.adm_hide_adm.value
+        Dim n As Integer = Databases.Databases.Count
+        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
+        Dim db As AQTDatabase = Databases.Databases(n + 1)
+        Dim t As String = ExplorerTests.MakeTable(db)
+        opt.adm_hide_adm.value = False
+        Dim tb As dbatab = Nothing
+        Try
+            tb = Explorer(db, t:=t)
+            Dim items = Function() tb.menadmn.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList()
+            Assert.Contains("Generate DDL", items())
+            tb.mendbex.PerformClick() : tb.mendbex.PerformClick() ' the explorer hidden and shown again, which rebuilds the menus
+            tb = Explorer(db, t:=t)
+            Assert.Contains("Generate DDL", items())
+        Finally
+            db.dbobj.Execute("drop table " & t)
+            If tb IsNot Nothing Then tb.Close() ' which ends the connection
+            opt.adm_hide_adm.value = hide
+        End Try
+    End Sub
+
 End Class
