@@ -491,4 +491,29 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' Tools > Pivot with the query's first column as the one analysed: its values are summed, not counted.
+    <Fact>
+    Public Sub PivotSumsTheFirstColumnWhenItIsTheAnalysisColumn()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim d As dbadata = Run(db, "select amount, id, region from " & t & " order by id")
+        Dim p As dbadata = Nothing
+        Try
+            Modal(Of dbapiv)(Sub() d.menpiv.PerformClick(),
+                             Sub(w)
+                                 w.lstgroup.SelectedItem = "id"
+                                 w.lstpiv.SelectedItem = "region"
+                                 w.lstanal.SelectedItem = "amount"
+                                 w.chksort.Checked = True
+                                 w.comok.PerformClick()
+                             End Sub)
+            p = Forms.dbamdi.MdiChildren.OfType(Of dbadata)().Last()
+            Assert.Equal("20", CStr(p.GetXG().DataRows(1).Cells("east").Value))
+        Finally
+            If p IsNot Nothing Then p.Close()
+            d.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
