@@ -564,4 +564,21 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' The explorer's filter box with "+" before the text: the tables whose names end with it stay shown, one that also
+    ' holds it further up included.
+    <Fact>
+    Public Sub FilterWithPlusKeepsTheTablesThatEndWithTheText()
+        Dim t As String = "e" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & " (id int)", "create table " & t & "x" & t & " (id int)", "create table " & t & "y (id int)")
+        Dim tb As dbatab = AdminTests.Explorer()
+        Try
+            tb.txtfilter.Text = "+" & t
+            Dim shown = tb.getxgtab().DataRows.Cast(Of Xceed.Grid.DataRow).Where(Function(r) r.Visible).Select(Function(r) Trim(CStr(r.Cells(0).Value)))
+            Assert.Equal({t, t & "x" & t}, shown.OrderBy(Function(n) n))
+        Finally
+            tb.txtfilter.Text = ""
+            Run("drop table " & t, "drop table " & t & "x" & t, "drop table " & t & "y")
+        End Try
+    End Sub
+
 End Class
