@@ -512,4 +512,35 @@ Public Class AdminTests
         End Try
     End Sub
 
+    ' Administer > Generate DDL into one file with nothing ticked under Include DDL For: Generate asks for an entry and
+    ' the file written before is kept.
+    <Fact>
+    Public Sub AdminDdlWithNothingIncludedKeepsTheFileWrittenBefore()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = ExplorerTests.MakeTable(db)
+        Dim f As admddl = Forms.admddl
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        Try
+            IO.File.WriteAllText(file, "kept")
+            Dim picked As Collection = Nothing
+            Dim xg As Xceed.Grid.GridControl = TableList(db, t, picked)
+            f.db = db : f.dbg = db.db_group : f.actno = 5 : f.creator = "aqttest" : f.objtype = "T"
+            f.pass_xg = xg : f.pass_filter = "" : f.pass_selected_item = picked
+            f.pass_displaying_favorites = False : f.grid_has_schema = False
+            f.setvars()
+            f._optsend_1.Checked = True : f.txtfile.Text = file : f.chkappend.Checked = False
+            For Each nd As TreeNode In get_all_nodes(f.tv)
+                nd.Checked = False
+            Next
+            Dim messages = StartTests.Answering(Sub() f.comgen.PerformClick(), Function(giveup) True)
+            Assert.Contains(messages, Function(m) m.Contains("You must select at least one entry"))
+            Assert.Equal("kept", IO.File.ReadAllText(file))
+        Finally
+            f.Close()
+            ddlopt = Nothing
+            IO.File.Delete(file)
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
