@@ -201,4 +201,29 @@ Public Class SqlTests
         End Try
     End Sub
 
+    ' Save Session then Open Session connects the database window's database again, with the password that the
+    ' session file keeps encrypted; the window's tree file is in the session folder.
+    <Fact>
+    Public Sub OpenSessionReconnectsTheSavedDatabaseWindow()
+        AdminTests.Explorer() ' the database window that the session keeps
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "dbsess" & Process.GetCurrentProcess().Id)
+        Dim defdir As String = opt.defdir.value
+        opt.defdir.value = dir
+        Dim before As List(Of AQTDatabase) = Nothing
+        Try
+            Forms.dbamdi.SaveSession(True)
+            before = Databases.Databases.Cast(Of AQTDatabase).ToList()
+            Assert.Empty(StartTests.Answering(Sub() Forms.dbamdi.OpenSession(True), Function(giveup) True))
+            Assert.Contains(Databases.Databases.Cast(Of AQTDatabase), Function(x) Not before.Contains(x))
+            Assert.True(IO.File.Exists(IO.Path.Combine(dir, "Sessions", "aqtDefault_db1t.txt")))
+        Finally
+            For Each w In Application.OpenForms.OfType(Of dbatab).Where(Function(x) before IsNot Nothing AndAlso Not before.Contains(x.db)).ToList() : w.Close() : Next
+            For Each extra As AQTDatabase In Databases.Databases.Cast(Of AQTDatabase).Where(Function(d) before IsNot Nothing AndAlso Not before.Contains(d)).ToList()
+                extra.dbobj.Disconnect() : Databases.Remove(extra) ' the session's connection, which the next test's session would open again
+            Next
+            opt.defdir.value = defdir
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class
