@@ -382,4 +382,35 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' Tools > Parameters in the SQL window: OK saves the list to the parameters file, a password parameter's value
+    ' encrypted.
+    <Fact>
+    Public Sub ParametersSavedWithOkKeepAPasswordEncrypted()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim keepfile As String = batch_parms_filename
+        Dim keep As New List(Of aqt_batch_parms)(batch_parms.Cast(Of aqt_batch_parms))
+        batch_parms_filename = IO.Path.GetTempFileName()
+        batch_parms.Clear()
+        batch_parms.Add(New aqt_batch_parms With {.Name = "secret", .Value = "s3cret", .pwd = True})
+        Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
+        f.setvars("", db)
+        Try
+            StartTests.Answering(Sub() f.menparms.PerformClick(),
+                                 Function(giveup)
+                                     Dim p As dbaparameters = Application.OpenForms.OfType(Of dbaparameters).FirstOrDefault(Function(x) x.Visible)
+                                     If p Is Nothing Then Return giveup
+                                     p.comok.PerformClick()
+                                     Return True
+                                 End Function)
+            Dim saved As String = IO.File.ReadAllText(batch_parms_filename)
+            Assert.StartsWith("secret;<aqtenc>", saved)
+        Finally
+            f.Close()
+            IO.File.Delete(batch_parms_filename)
+            batch_parms_filename = keepfile
+            batch_parms.Clear()
+            keep.ForEach(Sub(x) batch_parms.Add(x))
+        End Try
+    End Sub
+
 End Class
