@@ -516,4 +516,27 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' Tools > Pivot: OK refused by a check (no analysis column chosen) and the window then cancelled runs no pivot.
+    <Fact>
+    Public Sub PivotRefusedByItsCheckAndThenCancelledDoesNotRun()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim d As dbadata = Run(db, "select id, region, amount from " & t & " order by id")
+        Try
+            Dim msgs = Modal(Of dbapiv)(Sub() d.menpiv.PerformClick(),
+                                        Sub(w)
+                                            w.lstgroup.SelectedItem = "id"
+                                            w.lstpiv.SelectedItem = "region"
+                                            w.lstanal.ClearSelected()
+                                            w.comok.PerformClick()
+                                            w.comcan.PerformClick()
+                                        End Sub)
+            Assert.Contains("Select an Analysis column", msgs)
+            Assert.Same(d, Forms.dbamdi.MdiChildren.OfType(Of dbadata)().Last())
+        Finally
+            d.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
