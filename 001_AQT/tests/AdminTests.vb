@@ -454,4 +454,93 @@ Public Class AdminTests
         End Try
     End Sub
 
+
+    ' Run Procedure > History > Purge, asked to keep more entries than the file holds, keeps them all.
+    <Fact>
+    Public Sub ProcedureHistoryPurgeKeepsEveryEntryWhenAskedForMore()
+        StartTests.Init()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtproc" & Guid.NewGuid().ToString("N") & ".txt")
+        Dim hist As String = history_filename_proc_new
+        history_filename_proc_new = file
+        Try
+            For Each name As String In {"p1", "p2", "p3"}
+                ProcHistory.time = Now : ProcHistory.pname = name : ProcHistory.result = "OK"
+                history_write_one(file, history_proc_record_to_string())
+            Next
+            Dim f As dbaprochist = Forms.dbaprochist
+            f.Show()
+            StartTests.Answering(Sub() f.menpurge.PerformClick(),
+                                 Function(giveup)
+                                     Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(b) b.GetType() Is GetType(Form) AndAlso b.Visible)
+                                     If box Is Nothing Then Return giveup
+                                     box.Controls.OfType(Of TextBox).Single().Text = "10"
+                                     box.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+                                     Return True
+                                 End Function)
+            Assert.Equal(3, f.xgHist.DataRows.Count)
+            f.Close()
+        Finally
+            history_filename_proc_new = hist
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' View > Database Explorer hidden and shown again has the object's menus rebuilt at the next pick of an object of the same
+    ' type: the toolbar's Administer menu holds its actions again.
+    <Fact>
+    Public Sub ExplorerShownAgainKeepsTheAdministerMenu()
+        StartTests.Init()
+        Connect()
+        Dim hide As Boolean = opt.adm_hide_adm.value
+        Dim n As Integer = Databases.Databases.Count
+        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
+        Dim db As AQTDatabase = Databases.Databases(n + 1)
+        Dim t As String = ExplorerTests.MakeTable(db)
+        opt.adm_hide_adm.value = False
+        Dim tb As dbatab = Nothing
+        Try
+            tb = Explorer(db, t:=t)
+            Dim items = Function() tb.menadmn.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList()
+            Assert.Contains("Generate DDL", items())
+            tb.mendbex.PerformClick() : tb.mendbex.PerformClick() ' the explorer hidden and shown again, which rebuilds the menus
+            tb = Explorer(db, t:=t)
+            Assert.Contains("Generate DDL", items())
+        Finally
+            db.dbobj.Execute("drop table " & t)
+            If tb IsNot Nothing Then tb.Close() ' which ends the connection
+            opt.adm_hide_adm.value = hide
+        End Try
+    End Sub
+
+    ' Administer > Generate DDL into one file with nothing ticked under Include DDL For: Generate asks for an entry and
+    ' the file written before is kept.
+    <Fact>
+    Public Sub AdminDdlWithNothingIncludedKeepsTheFileWrittenBefore()
+        Dim db As AQTDatabase = Connect()
+        Dim t As String = ExplorerTests.MakeTable(db)
+        Dim f As admddl = Forms.admddl
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), t & ".sql")
+        Try
+            IO.File.WriteAllText(file, "kept")
+            Dim picked As Collection = Nothing
+            Dim xg As Xceed.Grid.GridControl = TableList(db, t, picked)
+            f.db = db : f.dbg = db.db_group : f.actno = 5 : f.creator = "aqttest" : f.objtype = "T"
+            f.pass_xg = xg : f.pass_filter = "" : f.pass_selected_item = picked
+            f.pass_displaying_favorites = False : f.grid_has_schema = False
+            f.setvars()
+            f._optsend_1.Checked = True : f.txtfile.Text = file : f.chkappend.Checked = False
+            For Each nd As TreeNode In get_all_nodes(f.tv)
+                nd.Checked = False
+            Next
+            Dim messages = StartTests.Answering(Sub() f.comgen.PerformClick(), Function(giveup) True)
+            Assert.Contains(messages, Function(m) m.Contains("You must select at least one entry"))
+            Assert.Equal("kept", IO.File.ReadAllText(file))
+        Finally
+            f.Close()
+            ddlopt = Nothing
+            IO.File.Delete(file)
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class

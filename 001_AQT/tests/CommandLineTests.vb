@@ -413,4 +413,45 @@ Public Class CommandLineTests
         End Try
     End Sub
 
+    ' Connect window, a filter typed with "-" in front: the data sources whose names hold the rest are hidden, and
+    ' the box keeps the filter as typed.
+    <Fact>
+    Public Sub FilterTypedWithMinusHidesTheMatchingDataSources()
+        Started()
+        Dim typed As String = "", shown As New List(Of String)
+        InConnectWindow(
+            Sub(c)
+                c.txtfilter.Text = "-AQT_MARIADB"
+                typed = c.txtfilter.Text
+                shown = c.lvwall.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToList()
+                c.txtfilter.Text = "" ' the filter is kept for the next start
+            End Sub)
+        Assert.Equal("-AQT_MARIADB", typed)
+        Assert.DoesNotContain("AQT_MARIADB", shown)
+        Assert.Contains("AQT_POSTGRES", shown)
+    End Sub
+
+    ' The SQL Server wizard (MariaDB's driver serves it here) with Trusted Connection unticked: the user and password
+    ' typed connect to the database typed.
+    <Fact>
+    Public Sub SqlServerWizardWithALoginConnectsToTheDatabaseTyped()
+        Alone(
+            Sub()
+                InConnectWindow(
+                    Sub(c)
+                        ClickLabel(c.lblsqlserver)
+                        c.cmbsqlserver.Text = "MariaDB Unicode"
+                        c.txtsqlmach.Text = "localhost"
+                        c.txtsqldbs.Text = "aqttest"
+                        c.chksqltrust.Checked = False
+                        c.txtuser.Text = "aqt"
+                        c.txtpwd.Text = "aqtpw"
+                        c.btnsignon.PerformClick()
+                    End Sub)
+                Dim db As AQTDatabase = Databases.GetLastDB()
+                Assert.NotNull(db)
+                Assert.Equal("aqttest", Value(db, "select database()"))
+            End Sub)
+    End Sub
+
 End Class

@@ -498,4 +498,87 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Tools > View System Queries, an entry of the Menu1 grid picked: the query box shows that entry's query.
+    <Fact>
+    Public Sub SystemQueriesShowTheQueryOfTheMenuEntryPicked()
+        Dim tb As dbatab = AdminTests.Explorer()
+        tb.menconfig.PerformClick()
+        Dim f As dbaconfig = Forms.dbaconfig
+        Try
+            Dim xg As Xceed.Grid.GridControl = f.Controls.Find("xgMenu1", True)(0)
+            xg.CurrentRow = xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "Users")
+            Assert.Equal("6", f.txtqueryno.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' Find Text in Table, Equals, with a word or a number on a table of numbers alone: the word has no column to
+    ' search, and the number's row is found.
+    <Fact>
+    Public Sub FindTextSkipsAValueThatNoColumnCanHold()
+        Dim t As String = "d" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & " (id int, n int)", "insert into " & t & " values (1, 7), (2, 8)")
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
+        Try
+            tb.menfindtext.PerformClick()
+            Dim f As dbafind = Forms.dbafind
+            f.comsearchtype.SelectedItem = "Equals"
+            f.txtsearch.Text = "pear"
+            f.txts1.Text = "8"
+            f.rbor.Checked = True
+            f.comsearch.PerformClick()
+            Dim found As Xceed.Grid.GridControl = f.tc.TabPages.Cast(Of TabPage).Single().Controls.OfType(Of Xceed.Grid.GridControl).Single()
+            Assert.Equal({"2"}, found.DataRows.Cast(Of Xceed.Grid.DataRow).Select(Function(r) CStr(r.Cells(0).Value)))
+            f.Close()
+        Finally
+            datafindopt = Nothing ' the find options that the next Find Text starts from
+            Run("drop table " & t)
+        End Try
+    End Sub
+
+    ' Organize Favorites: a folder dragged onto a folder inside its own subfolder is refused, and OK writes every folder
+    ' and favourite as they were.
+    <Fact>
+    Public Sub OrganizeFavoritesRefusesAFolderDroppedInsideItself()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim lines As String() = {"node;;db\A;", "node;;db\A\B;", "node;;db\A\B\C;", "obj;;db\A;aqttest.x;T;;x;;aqttest;0;N;N;"}
+        Dim keep As String = tb.db.fav_fname, file As String = FavFile(tb.db, lines)
+        Try
+            InDialog(Sub() FavoritesMenu(tb, tb.menfavp),
+                     Function()
+                         Dim f As dbafavorg = Application.OpenForms.OfType(Of dbafavorg).FirstOrDefault(Function(x) x.Visible)
+                         If f Is Nothing Then Return False
+                         f.tv.ExpandAll()
+                         Dim target As TreeNode = f.tv.Nodes.Find("db\A\B\C", True)(0)
+                         Dim p As Drawing.Point = f.tv.PointToScreen(New Drawing.Point(target.Bounds.X + 2, target.Bounds.Y + target.Bounds.Height \ 2))
+                         Dim drop As New DragEventArgs(New DataObject(f.tv.Nodes.Find("db\A", True)(0)), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move)
+                         GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.tv, {drop})
+                         f.comok.PerformClick()
+                         Return True
+                     End Function)
+            Assert.Equal(lines.OrderBy(Function(l) l), IO.File.ReadAllLines(file).Where(Function(l) l <> "").OrderBy(Function(l) l))
+        Finally
+            tb.db.fav_fname = keep
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' The explorer's filter box with "+" before the text: the tables whose names end with it stay shown, one that also
+    ' holds it further up included.
+    <Fact>
+    Public Sub FilterWithPlusKeepsTheTablesThatEndWithTheText()
+        Dim t As String = "e" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Run("create table " & t & " (id int)", "create table " & t & "x" & t & " (id int)", "create table " & t & "y (id int)")
+        Dim tb As dbatab = AdminTests.Explorer()
+        Try
+            tb.txtfilter.Text = "+" & t
+            Dim shown = tb.getxgtab().DataRows.Cast(Of Xceed.Grid.DataRow).Where(Function(r) r.Visible).Select(Function(r) Trim(CStr(r.Cells(0).Value)))
+            Assert.Equal({t, t & "x" & t}, shown.OrderBy(Function(n) n))
+        Finally
+            tb.txtfilter.Text = ""
+            Run("drop table " & t, "drop table " & t & "x" & t, "drop table " & t & "y")
+        End Try
+    End Sub
+
 End Class

@@ -433,4 +433,110 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' Grid > Find Column with a text that no column's name holds: one message says so.
+    <Fact>
+    Public Sub FindColumnNotFoundSaysSoOnce()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim d As dbadata = Run(db, "select 1 as id, 2 as amount")
+        Try
+            Assert.Equal({"No column found containing ""zzz"""}, Typing(Sub() d.menfindcol.PerformClick(), "zzz"))
+        Finally
+            d.Close()
+        End Try
+    End Sub
+
+    ' View > Data Format, a column marked Hidden and OK: the column is hidden, and Grid > UnHide Last Column shows it.
+    <Fact>
+    Public Sub ColumnHiddenInDataFormatIsShownByUnhideLast()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim d As dbadata = Run(db, "select 1 as id, 'east' as region, 10 as amount")
+        Try
+            Modal(Of dbadataformat)(Sub() d.mendataformat.PerformClick(),
+                                    Sub(w)
+                                        Dim xg As Xceed.Grid.GridControl = w.Controls.Find("xg", True)(0)
+                                        xg.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells("Column").Value) = "region").Cells("Hidden").Value = True
+                                        w.comok.PerformClick()
+                                    End Sub)
+            Assert.False(d.GetXG().Columns("region").Visible)
+            d.menunhideL.PerformClick()
+            Assert.True(d.GetXG().Columns("region").Visible)
+        Finally
+            d.Close()
+        End Try
+    End Sub
+
+    ' Compare > To Another Results Window, the window picked holding fewer columns: only the columns both hold are
+    ' compared, and Compare clicked again lists each difference once.
+    <Fact>
+    Public Sub CompareWithAWindowOfFewerColumnsComparesTheColumnsBothHold()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim d1 As dbadata = Run(db, "select id, region from " & t & " order by id")
+        If Not d1.dbadata_locked Then d1.menlock.PerformClick()
+        Dim d2 As dbadata = Run(db, "select id, case when id = 3 then 'south' else region end as region, amount from " & t & " order by id")
+        Try
+            Dim msgs = Modal(Of dbacompform)(Sub() d2.mencompa.PerformClick(),
+                                            Sub(w)
+                                                w.lstform.SelectedIndex = w.lstform.Items.Count - 1
+                                                w.comok.PerformClick()
+                                            End Sub)
+            Assert.Contains(msgs, Function(m) m.Contains("Compared 5 rows (10 values)") And m.Contains("Number of differences=1"))
+            msgs = StartTests.Answering(Sub() Forms.dbacompr.comcomp.PerformClick(), Function(giveup) True)
+            Assert.Contains(msgs, Function(m) m.Contains("Number of differences=1"))
+        Finally
+            Forms.dbacompr.Close()
+            d2.Close()
+            d1.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' Tools > Pivot with the query's first column as the one analysed: its values are summed, not counted.
+    <Fact>
+    Public Sub PivotSumsTheFirstColumnWhenItIsTheAnalysisColumn()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim d As dbadata = Run(db, "select amount, id, region from " & t & " order by id")
+        Dim p As dbadata = Nothing
+        Try
+            Modal(Of dbapiv)(Sub() d.menpiv.PerformClick(),
+                             Sub(w)
+                                 w.lstgroup.SelectedItem = "id"
+                                 w.lstpiv.SelectedItem = "region"
+                                 w.lstanal.SelectedItem = "amount"
+                                 w.chksort.Checked = True
+                                 w.comok.PerformClick()
+                             End Sub)
+            p = Forms.dbamdi.MdiChildren.OfType(Of dbadata)().Last()
+            Assert.Equal("20", CStr(p.GetXG().DataRows(1).Cells("east").Value))
+        Finally
+            If p IsNot Nothing Then p.Close()
+            d.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
+    ' Tools > Pivot: OK refused by a check (no analysis column chosen) and the window then cancelled runs no pivot.
+    <Fact>
+    Public Sub PivotRefusedByItsCheckAndThenCancelledDoesNotRun()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim t As String = MakeTable(db)
+        Dim d As dbadata = Run(db, "select id, region, amount from " & t & " order by id")
+        Try
+            Dim msgs = Modal(Of dbapiv)(Sub() d.menpiv.PerformClick(),
+                                        Sub(w)
+                                            w.lstgroup.SelectedItem = "id"
+                                            w.lstpiv.SelectedItem = "region"
+                                            w.lstanal.ClearSelected()
+                                            w.comok.PerformClick()
+                                            w.comcan.PerformClick()
+                                        End Sub)
+            Assert.Contains("Select an Analysis column", msgs)
+            Assert.Same(d, Forms.dbamdi.MdiChildren.OfType(Of dbadata)().Last())
+        Finally
+            d.Close()
+            db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class

@@ -73,11 +73,11 @@ Public Class TransferTests
         Dim dir As String = NewDir()
         Try
             Answering(Sub() tb.menexportall.PerformClick())
-            Forms.dbaoutput.comclose.PerformClick() ' a first use keeps the window's options
+            Application.OpenForms.OfType(Of dbaoutput).Last().comclose.PerformClick() ' a first use keeps the window's options
             global_errors = ""
             Answering(Sub() tb.menexportall.PerformClick())
             Assert.DoesNotContain("Processing error", global_errors) ' the window opens again with its kept options
-            Dim f As dbaoutput = Forms.dbaoutput
+            Dim f As dbaoutput = Application.OpenForms.OfType(Of dbaoutput).Last()
             f.tvopt.SelectedNode = AllNodes(f.tvopt.Nodes).First(Function(n) n.Name = "del")
             f.cmbfile.Text = IO.Path.Combine(dir, "<table>.csv")
             f.txtfilter.Text = t
@@ -293,6 +293,38 @@ Public Class TransferTests
         Finally
             tb.db.dbobj.Execute("drop table " & e)
             tb.db.dbobj.Execute("drop table " & d)
+        End Try
+    End Sub
+
+    ' Query Builder's column grid: a condition whose value is cleared leaves the query, and filled again comes back
+    ' into the query's where clause.
+    <Fact>
+    Public Sub QueryBuilderConditionClearedAndFilledAgainIsInTheQuery()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim t As String = MakeTable(tb.db)
+        Try
+            AdminTests.Explorer(tb.db, t:=t)
+            Answering(Sub() tb.menqueryb.PerformClick())
+            Dim g As dbagui = Forms.dbamdi.MdiChildren.OfType(Of dbagui)().Last()
+            Dim sql = Function() Replace(Replace(g.txtsql.Text, vbCr, ""), vbLf, " ").ToLower()
+            Dim box As dbaguitab = Application.OpenForms.OfType(Of dbaguitab).Last(Function(x) x.Text.Contains(t))
+            box.Controls.Find("Panel2", True)(0).Controls.OfType(Of CheckBox).First(Function(c) CType(c.Tag, QTabCol).Colname = "v").Checked = False
+            Dim row As Xceed.Grid.DataRow = g.xgcols.DataRows(0)
+            Dim fill = Sub(cell As Integer, value As Object)
+                           g.xgcols.CurrentRow = row
+                           g.xgcols.CurrentColumn = g.xgcols.Columns(cell)
+                           row.BeginEdit()
+                           row.Cells(cell).Value = value
+                           row.EndEdit()
+                       End Sub
+            fill(11, "=") : fill(12, "1")
+            fill(12, Nothing)
+            Assert.Equal("select id from aqttest." & t, sql())
+            fill(12, "2")
+            Assert.Equal("select id from aqttest." & t & " where id = 2", sql())
+            g.Close()
+        Finally
+            tb.db.dbobj.Execute("drop table " & t)
         End Try
     End Sub
 
