@@ -191,13 +191,7 @@ getout:
             If loc = 0 Or abort Then
                 wordval = Mid(inline, loc_delta)
                 If trimvals Then wordval = Trim(wordval)
-                If replace_delim Then
-                    wordval = Replace(wordval, "<squote>", "'")
-                    wordval = Replace(wordval, "<dquote>", Chr(34)) '--Always double quote.
-                    wordval = Replace(wordval, "<cr>", vbCr)
-                    wordval = Replace(wordval, "<lf>", vbLf)
-                    If wordval Is Nothing Then wordval = ""
-                End If
+                If replace_delim Then wordval = replace_placeholders(wordval)
                 ' A blank last piece is dropped, but blank pieces between delimiters are kept:
                 ' "a,,b," gives "a", "", "b".
                 If wordval <> "" Then
@@ -209,15 +203,7 @@ getout:
             If trimvals = True Then wordval = Trim(wordval)
             ' Placeholders are expanded after trimming, so a <cr> or <lf> at either end of a piece
             ' survives. Example: " a<squote>b " becomes "a'b".
-            If replace_delim Then
-                wordval = Replace(wordval, "<squote>", "'")
-                wordval = Replace(wordval, "<dquote>", Chr(34)) '--Always double quote.
-                wordval = Replace(wordval, "<cr>", vbCr)
-                wordval = Replace(wordval, "<lf>", vbLf)
-                ' VB's Replace returns Nothing for an empty input, so an empty piece is turned
-                ' back into "" before it is added.
-                If wordval Is Nothing Then wordval = ""
-            End If
+            If replace_delim Then wordval = replace_placeholders(wordval)
             coll.Add(wordval)
             If delim = " " Then '--New 5.1 - Allow embedded blanks (lose them for now).
                 loc_delta = findnb(inline, loc + 1, 1, False)
@@ -234,6 +220,18 @@ getout:
         err_msg_simple(pname, inline, Err.Description)
         ' After an error, the pieces gathered so far are returned.
         Return coll
+    End Function
+
+    ' Expands the placeholders of a piece: <squote>, <dquote>, <cr> and <lf>.
+    Private Function replace_placeholders(ByVal wordval As String) As String
+        wordval = Replace(wordval, "<squote>", "'")
+        wordval = Replace(wordval, "<dquote>", Chr(34)) '--Always double quote.
+        wordval = Replace(wordval, "<cr>", vbCr)
+        wordval = Replace(wordval, "<lf>", vbLf)
+        ' VB's Replace returns Nothing for an empty input, so an empty piece is turned
+        ' back into "" before it is added.
+        If wordval Is Nothing Then wordval = ""
+        Return wordval
     End Function
     Public Function splitup_line_simple_net(ByRef inline As String, ByRef delim As String, ByRef maxentries As Short, ByRef outline() As String, Optional ByRef trimvals As Boolean = True, Optional ByRef blank_extra_parms As Boolean = False, Optional ByRef ignore_in_quotes As Boolean = False, Optional ByRef ignore_in_brak As Boolean = False, Optional ByRef string_delim As String = "", Optional ByRef ignore_in_square_brak As Boolean = False, Optional ByRef ignorecase As Boolean = False) As Short
         '--This is identical to the normal split_up_line_simple except that the array is count from 0.
