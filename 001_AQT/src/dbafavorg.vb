@@ -740,12 +740,7 @@ L0:
 
         If newname = "" Then Exit Sub
 
-        ' replace semicolons with spaces
-
-        newname = Replace(newname, ";", " ")
-
-        ' replace backslashes with forwardslashes
-        newname = Replace(newname, "\", "/")
+        newname = clean_folder_name(newname)
 
         nodekey = get_node_key(nd) & "\" & newname
 
@@ -767,6 +762,11 @@ L0:
 		Err_msg_simple("Unable to create new folder ", Err.Description, "")
 		
 	End Sub
+
+    ' A folder name holds no semicolon, which becomes a space, and no backslash, which becomes a forward slash.
+    Private Function clean_folder_name(ByVal newname As String) As String
+        Return Replace(Replace(newname, ";", " "), "\", "/")
+    End Function
 
     Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click
         Try
@@ -801,11 +801,7 @@ L0:
 
         If newname = "" Then Exit Sub
 
-        ' replace semicolons with spaces
-        newname = Replace(newname, ";", " ")
-
-        ' replace backslashes with forwardslashes
-        newname = Replace(newname, "\", "/")
+        newname = clean_folder_name(newname)
 
         If newname = objname Or newname = "" Then Exit Sub
 
