@@ -610,27 +610,21 @@ next_asrel:
             If (objcomp.do_report And objcomp.report_filename <> "" And schemamode = False And objcomp.report_filename.Contains("<") = False) Then
                 If (chkrpts.CheckState = System.Windows.Forms.CheckState.Checked) Then comview_Click(comview, New System.EventArgs())
             End If
-            comabort.Enabled = False
-            btnpause.Enabled = False
-            doing_compare = False
-            comclose.Enabled = True
-            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             ' Column 2 is the first compare column. The check avoids a missing row or a run with
             ' no compare columns.
             If xgresults.DataRows.Count > 0 And xgresults.Columns.Count > 2 Then
                 xgresults.CurrentCell = xgresults.DataRows.Item(0).Cells.Item(2)
             End If
-            Exit Sub
 
         Catch ex As Exception
-            comabort.Enabled = False
-            btnpause.Enabled = False
-            doing_compare = False
-            comclose.Enabled = True
-            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             Call err_msg_simple("admcompare > comcomp_Click: ", ex.Message, "")
-            Exit Sub
         End Try
+        ' Reached when the compare returned or failed; the exits before the run return above.
+        comabort.Enabled = False
+        btnpause.Enabled = False
+        doing_compare = False
+        comclose.Enabled = True
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
 	Private Sub comfsel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comfsel.Click

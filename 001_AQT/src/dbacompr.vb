@@ -464,24 +464,19 @@ L0:
                 DoEvents()
             Next
             s = "Compared " & CStr(numrows) & " rows " & "(" & CStr(numvalues) & " values). " & "Number of differences=" & xgComp.DataRows.Count.ToString
-
-            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-
-            comstop.Enabled = False
-
-            Me.comok.Enabled = True
-            Me.comcomp.Enabled = True
             Me.ToolStripStatusLabel1.Text = s.ToString
-            MsgBox(s)
 
         Catch ex As Exception
-            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-            comstop.Enabled = False
-            Me.comok.Enabled = True
-            Me.comcomp.Enabled = True
             s = "Error while reading file " & f & vbCrLf & ex.Message
-            MsgBox(s)
         End Try
+        ' The cursor and the buttons are restored whether the compare ended or failed.
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+
+        comstop.Enabled = False
+
+        Me.comok.Enabled = True
+        Me.comcomp.Enabled = True
+        MsgBox(s)
     End Sub
 
 	Public Sub menexit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menexit.Click
