@@ -360,7 +360,6 @@ Partial Friend Class dbadata
             gridsel.StartSel()
             xgData.Visible = True
             fetching_data = False
-            refreshing_grid = False
             dbadata_refresh = False
             Exit Sub
         End If
