@@ -36,6 +36,19 @@ Public Class ResultsTests
                                             End Function)
     End Function
 
+    ' Tools > Pivot on d: a row for each id, a column for each region (sorted), amount analysed. Gives the pivot's window.
+    Private Shared Function Pivot(d As dbadata) As dbadata
+        Modal(Of dbapiv)(Sub() d.menpiv.PerformClick(),
+                         Sub(w)
+                             w.lstgroup.SelectedItem = "id"
+                             w.lstpiv.SelectedItem = "region"
+                             w.lstanal.SelectedItem = "amount"
+                             w.chksort.Checked = True
+                             w.comok.PerformClick()
+                         End Sub)
+        Return Forms.dbamdi.MdiChildren.OfType(Of dbadata)().Last()
+    End Function
+
     ' The controls of a window, at any depth.
     Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
@@ -171,15 +184,7 @@ Public Class ResultsTests
         Dim d As dbadata = Run(db, "select id, region, amount from " & t & " order by id")
         Dim p As dbadata = Nothing
         Try
-            Modal(Of dbapiv)(Sub() d.menpiv.PerformClick(),
-                             Sub(w)
-                                 w.lstgroup.SelectedItem = "id"
-                                 w.lstpiv.SelectedItem = "region"
-                                 w.lstanal.SelectedItem = "amount"
-                                 w.chksort.Checked = True
-                                 w.comok.PerformClick()
-                             End Sub)
-            p = Forms.dbamdi.MdiChildren.OfType(Of dbadata)().Last()
+            p = Pivot(d)
             Assert.NotSame(d, p)
             Dim xg As Xceed.Grid.GridControl = p.GetXG()
             Assert.Equal({"id", "east", "north", "west", "Total"}, xg.Columns.Cast(Of Xceed.Grid.Column).Select(Function(c) c.Title))
@@ -499,15 +504,7 @@ Public Class ResultsTests
         Dim d As dbadata = Run(db, "select amount, id, region from " & t & " order by id")
         Dim p As dbadata = Nothing
         Try
-            Modal(Of dbapiv)(Sub() d.menpiv.PerformClick(),
-                             Sub(w)
-                                 w.lstgroup.SelectedItem = "id"
-                                 w.lstpiv.SelectedItem = "region"
-                                 w.lstanal.SelectedItem = "amount"
-                                 w.chksort.Checked = True
-                                 w.comok.PerformClick()
-                             End Sub)
-            p = Forms.dbamdi.MdiChildren.OfType(Of dbadata)().Last()
+            p = Pivot(d)
             Assert.Equal("20", CStr(p.GetXG().DataRows(1).Cells("east").Value))
         Finally
             If p IsNot Nothing Then p.Close()
