@@ -18,6 +18,15 @@ Public Class AdminTests
         Return db
     End Function
 
+    ' A MariaDB connection of the test's own, after the shared one, whose explorer opens now; closing that explorer ends it.
+    Private Shared Function OwnConnection() As AQTDatabase
+        StartTests.Init()
+        Connect()
+        Dim n As Integer = Databases.Databases.Count
+        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing))
+        Return Databases.Databases(n + 1)
+    End Function
+
     ' The explorer's table list of aqttest, with the table's row picked as a click picks it.
     Private Shared Function TableList(db As AQTDatabase, t As String, ByRef picked As Collection) As Xceed.Grid.GridControl
         Dim xg As New Xceed.Grid.GridControl
@@ -96,12 +105,8 @@ Public Class AdminTests
     ' written at the end of the script, after the commit, with its own commit, as the check box named as its node says.
     <Fact>
     Public Sub AdminDdlOptionsShapeTheDdlOfATableAndAView()
-        StartTests.Init()
-        Connect()
+        Dim db As AQTDatabase = OwnConnection()
         Dim hide As Boolean = opt.adm_hide_adm.value
-        Dim n As Integer = Databases.Databases.Count
-        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
-        Dim db As AQTDatabase = Databases.Databases(n + 1)
         Dim t As String = ExplorerTests.MakeTable(db)
         Assert.Equal("", db.dbobj.Execute("create view " & t & "v as select id, v as a_column_name_long_enough_to_wrap from " & t & " where id > 0"))
         opt.adm_hide_adm.value = False ' Options: Hide the Admin Component unticked
@@ -373,12 +378,8 @@ Public Class AdminTests
     ' resync script drops the second table and creates it again as the first.
     <Fact>
     Public Sub CompareObjectsShowsWhereTheDefinitionsOfTwoTablesDiffer()
-        StartTests.Init()
-        Connect()
+        Dim db As AQTDatabase = OwnConnection()
         Dim hide As Boolean = opt.adm_hide_adm.value, batch As Boolean = batchmode
-        Dim n As Integer = Databases.Databases.Count
-        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
-        Dim db As AQTDatabase = Databases.Databases(n + 1)
         Dim t1 As String = ExplorerTests.MakeTable(db), t2 As String = t1 & "x"
         Assert.Equal("", db.dbobj.Execute("create table " & t2 & " (id int primary key, v varchar(20))"))
         Dim script As String = IO.Path.Combine(IO.Path.GetTempPath(), t1 & ".sql")
@@ -489,12 +490,8 @@ Public Class AdminTests
     ' type: the toolbar's Administer menu holds its actions again.
     <Fact>
     Public Sub ExplorerShownAgainKeepsTheAdministerMenu()
-        StartTests.Init()
-        Connect()
+        Dim db As AQTDatabase = OwnConnection()
         Dim hide As Boolean = opt.adm_hide_adm.value
-        Dim n As Integer = Databases.Databases.Count
-        Assert.Equal("", do_connect("", "AQT_MARIADB", "aqt", "aqtpw", "", 0, Nothing)) ' a connection whose explorer opens now
-        Dim db As AQTDatabase = Databases.Databases(n + 1)
         Dim t As String = ExplorerTests.MakeTable(db)
         opt.adm_hide_adm.value = False
         Dim tb As dbatab = Nothing
