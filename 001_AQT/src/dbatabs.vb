@@ -457,7 +457,8 @@ get_out:
         'Initializations
         fnd_new = False : fnd_act = False : fnd_edit = False : fnd_alter = False : fnd_drop = False
         Dim menutools As ToolStripDropDownButton
-        menutools = CType(tsadmin.Items("tools"), ToolStripDropDownButton)
+        menutools = CType(tsexp.Items("tools"), ToolStripDropDownButton)
+        AddHandler menutools.DropDownItemClicked, AddressOf tsexp_ItemClicked
         ' Only the tools dropdown holds items. The other groups just tag a fixed button.
         menutools.DropDownItems.Clear()
 
