@@ -93,7 +93,7 @@ lc_err:
         On Error GoTo qtc_err
 
         If dbawhere_setting_up Then Exit Sub
-        If selected_tab Is Nothing Or selected_col Is Nothing Then Exit Sub
+        If chknocol.Checked = False And (selected_tab Is Nothing Or selected_col Is Nothing) Then Exit Sub
 
         clause_is_complete = True
         set_prev_next()
@@ -684,6 +684,8 @@ lt_err:
         load_cols(selected_tab, sel_tabname)
         set_col()
 
+        ' The stored operator is read first: selecting its list entry runs op_changed, which resets wc.op.
+        Dim tempop As String = wc.op
         ' Case-insensitive match so a stored operator selects its list entry.
         For cnt = 0 To cmbop.Items.Count - 1
             If StrComp(VB6GetItemString(cmbop, cnt), wc.op, CompareMethod.Text) = 0 Then
@@ -692,7 +694,6 @@ lt_err:
         Next cnt
 
         'sort out the right radio button
-        Dim tempop As String = wc.op
         ' "is" is treated as "=" so that an "is NULL" clause selects optnull. value1 is then
         ' cleared so NULL does not show as a typed value.
         If StrComp(tempop, "IS", CompareMethod.Text) = 0 Then
@@ -720,9 +721,9 @@ lt_err:
                 optin.Checked = True
             Case "LIKE"
                 If strLeft(wc.value1, 1) = "%" Then
-                    optstarts.Checked = True
-                Else
                     optcontains.Checked = True
+                Else
+                    optstarts.Checked = True
                 End If
             Case Else
                 optother.Checked = True
@@ -745,7 +746,7 @@ lt_err:
             If db.aqt_type = "O" Then
                 If strLeft(selected_coltype, 4) = "DATE" Then
                     chktdate.Visible = True
-                    If StrComp(strLeft(v1, 7), "to_date", CompareMethod.Text) = 0 And StrComp(cmbop.Text, "IN", CompareMethod.Text) <> 0 Then
+                    If StrComp(strLeft(v1, 7), "to_date", CompareMethod.Text) = 0 And StrComp(wc.op, "IN", CompareMethod.Text) <> 0 Then
                         v1 = unformat_date_todate(db, v1)
                         v2 = unformat_date_todate(db, v2)
                         chktdate.Checked = True
@@ -1141,7 +1142,7 @@ having_err:
 
         On Error GoTo qtype_err
         ' dis is True in column mode. Free-text mode makes the preview editable, disables the
-        ' column and value controls and clears the stored values.
+        ' column and value controls and, unless a stored clause is loading, clears the values.
         dis = Not (DirectCast(sender, CheckBox)).Checked
         txtclause.ReadOnly = dis
         cmbtabs.Enabled = dis
@@ -1156,7 +1157,7 @@ having_err:
         Else
             statmsg1.Text = ""
         End If
-        If dis = False Then
+        If dis = False And Not dbawhere_setting_up Then
             wc.value1 = ""
             wc.value2 = ""
         End If
