@@ -15,15 +15,17 @@ Public Class dbaxgprint
             oPrintDoc.Print()
             Me.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
     Private Sub btnprev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnprev.Click
         Try
-            Dim pv As New PrintPreviewDialog
-            set_printer_options()
-            pv.Document = oPrintDoc
-            pv.ShowDialog()
+            Using pv As New PrintPreviewDialog
+                set_printer_options()
+                pv.Document = oPrintDoc
+                pv.ShowDialog()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -55,6 +57,7 @@ Public Class dbaxgprint
                 showdata()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
