@@ -13,6 +13,10 @@ Public Class dbaxl
     ''' </summary>
     Private Sub dbaxl_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         CloseFile()
+        If excelEngine Is Nothing = False Then
+            excelEngine.Dispose()
+            excelEngine = Nothing
+        End If
     End Sub
 
     Private Sub dbaxl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -94,6 +98,13 @@ Public Class dbaxl
             SetLRButtons()
             ' SelectedIndex is zero-based, so the first sheet shows as "Sheet 1 of n".
             lblnumsheets.Text = "Sheet " & cmbsheets.SelectedIndex + 1 & " of " & cmbsheets.Items.Count
+            ' A workbook that failed to open gives no sheet and no message; its open error stays shown.
+            If sts <> "" Or xsi Is Nothing Then
+                If sts <> "" Then statmsg.Text = sts
+                xgex.DataRows.Clear()
+                xgex.Columns.Clear()
+                Exit Sub
+            End If
             LoadData(xsi)
         Catch ex As Exception
 
@@ -195,6 +206,7 @@ Public Class dbaxl
 
             Application.DoEvents()
         Catch ex As Exception
+            xgex.Visible = True
             MsgBox(ex.Message)
             statmsg.Text = ex.Message
         End Try
@@ -203,9 +215,10 @@ Public Class dbaxl
     End Sub
 
     ''' <summary>
-    ''' Every text change, including one made by the file button, closes and reopens the workbook.
+    ''' A text change that names an existing file, including one made by the file button, closes and reopens the workbook.
     ''' </summary>
     Private Sub txtfname_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtfname.TextChanged
+        If System.IO.File.Exists(txtfname.Text) = False Then Exit Sub
         ChangeFile(txtfname.Text)
     End Sub
     Private Sub SetLRButtons()
