@@ -979,8 +979,8 @@ Friend Class frmquery
 
         comdate.Visible = (sg_type = "s" Or sg_type = "d" Or sg_type = "t")
         txtexample.Text = txtexample.Text & vbNewLine & "See Help (F1) for more info"
-        'if current cell is 2 or more then show "get values" button
-        If xg.CurrentColumn.Index >= 2 Then
+        'if current cell is 3 or more then show "get values" button
+        If xg.CurrentColumn.Index >= 3 Then
             comGetValues.Visible = True
         Else
             comGetValues.Visible = False
