@@ -187,12 +187,13 @@ Module Modbatch
         Dim p As Integer
         Dim msg As String
         Dim proc_stmt As Boolean
-        Dim start_time As TimeSpan
+        Dim start_time As DateTime
         Dim end_time As TimeSpan
+        Dim in_history As Boolean = False
         Dim elapsed As Single
 
-        ' Stays True unless batch_stoponerror stops the file. Failed statements are reported
-        ' through ExitCode instead.
+        ' Stays True unless batch_stoponerror or a run-time error stops the file. Failed
+        ' statements are reported through ExitCode instead.
         process_batch_file = True
         f = ""
         Dim ok As Boolean = True
@@ -200,7 +201,7 @@ Module Modbatch
         Dim sl As Integer
         Dim sf As String
         Dim eof As Boolean
-        start_time = Now.TimeOfDay
+        start_time = Now
         batch_message("Processing file: " & fname)
         Dim efn As String
         efn = ""
@@ -336,9 +337,9 @@ Module Modbatch
             End If
         End If
 doit:
+        in_history = True
         If log_history And aqtv11user Then
-            end_time = Now.TimeOfDay
-            end_time = end_time.Subtract(start_time)
+            end_time = Now.Subtract(start_time)
             elapsed = end_time.TotalSeconds
             With JobHistory
                 .elapsed = format_elapsed(elapsed)
@@ -355,6 +356,14 @@ doit:
         Exit Function
 L1:
         err_msg_simple("process_batch_file", Err.Description, "")
+        ' An error while processing fails the file and the history is still written; one while
+        ' writing the history changes no result.
+        If Not in_history Then
+            process_batch_file = False
+            ExitCode = 8
+            in_history = True
+            Resume doit
+        End If
     End Function
     Friend Sub batch_message(ByVal s As String, Optional ByRef fn As String = "")
         Dim m As String
@@ -540,9 +549,9 @@ L1:
 
                 m = save_file(.ToString & ".bat", batchfilename, False, True, False, False, False, True)
                 ' A failed save stops here, so the .sql is not written when the .bat failed.
-                If m <> "" Then Exit Sub
+                If m <> "" Then Throw New Exception(m)
                 m = save_file(.ToString & ".sql", jobtext, False, True, False, False, False, True)
-                If m <> "" Then Exit Sub
+                If m <> "" Then Throw New Exception(m)
 
                 'Next save a description
                 If jobdesc = "" Then
@@ -550,11 +559,12 @@ L1:
                     DeleteFile(.ToString & ".txt")
                 Else
                     m = save_file(.ToString & ".txt", jobdesc, False, True, False, False, False, True)
-                    If m <> "" Then Exit Sub
+                    If m <> "" Then Throw New Exception(m)
                 End If
             End With
         Catch ex As Exception
-
+            ' The caller, dbabatchadd, shows the error and keeps the script open.
+            Throw
         End Try
     End Sub
     Private Function JobGenBatch(ByVal jobfilename As String, ByVal joblogname As String) As String
