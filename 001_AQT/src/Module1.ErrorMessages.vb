@@ -46,7 +46,7 @@ Partial Module Module1
             ' display style is still set.
             imgindex = .Images.IndexOfKey(image)
             If men Is Nothing Then Exit Sub
-            If imgindex > 0 Then men.Image = .Images.Item(imgindex)
+            If imgindex >= 0 Then men.Image = .Images.Item(imgindex)
             men.DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
         End With
     End Sub
@@ -58,7 +58,7 @@ Partial Module Module1
         If opt_plain_menus Then Exit Sub
         With dbamdi.imglAQT
             imgindex = .Images.IndexOfKey(image)
-            If imgindex > 0 Then butt.Image = .Images.Item(imgindex)
+            If imgindex >= 0 Then butt.Image = .Images.Item(imgindex)
             butt.ImageAlign = ContentAlignment.MiddleLeft
         End With
     End Sub
@@ -69,7 +69,7 @@ Partial Module Module1
             If dbug Then mod_trace("SetRowCount", db.Name, rowcount.ToString)
         End If
         SQLExecD(db, "set rowcount " & rowcount, False)
-        db.last_rowcount = rowcount
+        If db IsNot Nothing Then db.last_rowcount = rowcount
     End Sub
 
     Sub col_type_full_rev(ByRef dbg As AQTDBGroup, ByVal s As String, ByRef coltype As Short, ByRef collen As Integer, ByRef colscale As Short)
@@ -131,7 +131,7 @@ Partial Module Module1
                 result = q.GetError
                 procok = False
             End If
-            If procok = False Or severe_error And dbug Then mod_trace("ReExecute rc=" & CStr(rc) & " Severe error=" & CStr(severe_error) & " result=" & result)
+            If (procok = False Or severe_error) And dbug Then mod_trace("ReExecute rc=" & CStr(rc) & " Severe error=" & CStr(severe_error) & " result=" & result)
         End If
 exit_function:
         Cursor.Current = Cursors.Default
