@@ -382,6 +382,7 @@ disp_tab_end:
                 grid_coltype_info(xg, colheads)
             End If
             For k = 1 To fetched
+                If k > exsys.cols.Count Then Exit For
                 syscol = exsys.cols(k)
                 If syscol.visible = True Then
                     If k <= xg.Columns.Count Then
@@ -419,6 +420,7 @@ l0:
 
             '   Perform system functions
             For j = 1 To fetched
+                If j > exsys.cols.Count Then Exit For
                 syscol = exsys.cols(j)
                 If syscol.func <> "" Then
                     If out(j) Is Nothing = False Then
