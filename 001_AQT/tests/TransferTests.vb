@@ -328,4 +328,47 @@ Public Class TransferTests
         End Try
     End Sub
 
+    ' Query Builder > Modify on a condition saved as LIKE 't%' in the column grid, then on one typed as free text in the
+    ' Where window: each opens as it was stored, "starts with" picked for the first, the typed text in the second.
+    <Fact>
+    Public Sub QueryBuilderModifyOpensTheStoredConditions()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim t As String = MakeTable(tb.db)
+        Try
+            AdminTests.Explorer(tb.db, t:=t)
+            Answering(Sub() tb.menqueryb.PerformClick())
+            Dim g As dbagui = Forms.dbamdi.MdiChildren.OfType(Of dbagui)().Last()
+            Dim box As dbaguitab = Application.OpenForms.OfType(Of dbaguitab).Last(Function(x) x.Text.Contains(t))
+            box.Controls.Find("Panel2", True)(0).Controls.OfType(Of CheckBox).First(Function(c) CType(c.Tag, QTabCol).Colname = "id").Checked = False
+            Dim row As Xceed.Grid.DataRow = g.xgcols.DataRows(0) ' v
+            For Each cell In {New With {.i = 11, .v = "LIKE"}, New With {.i = 12, .v = "t%"}}
+                g.xgcols.CurrentRow = row
+                g.xgcols.CurrentColumn = g.xgcols.Columns(cell.i)
+                row.BeginEdit() : row.Cells(cell.i).Value = cell.v : row.EndEdit()
+            Next
+            g.sstab.SelectedTab = g._sstab_TabPage3 ' Where
+            Dim modify = Function(i As Integer) As String
+                             Dim shown As String = ""
+                             g.xgwhere.CurrentRow = g.xgwhere.DataRows(i)
+                             Answering(Sub() g.comwmod.PerformClick(), Sub(f)
+                                                                           Dim w As dbawhere = f
+                                                                           shown = w.optstarts.Checked & " " & w.txtclause.Text
+                                                                           w.comcancel.PerformClick()
+                                                                       End Sub)
+                             Return shown
+                         End Function
+            Assert.Equal("True v LIKE 't%%'", modify(0))
+            Answering(Sub() g.comwnew.PerformClick(), Sub(f)
+                                                          Dim w As dbawhere = f
+                                                          w.chknocol.Checked = True
+                                                          w.txtclause.Text = "id > 1"
+                                                          w.comok.PerformClick()
+                                                      End Sub)
+            Assert.Equal("False id > 1", modify(1))
+            g.Close()
+        Finally
+            tb.db.dbobj.Execute("drop table " & t)
+        End Try
+    End Sub
+
 End Class
