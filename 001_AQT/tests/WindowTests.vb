@@ -316,6 +316,32 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' Tools > Excel Viewer: a path typed over the loaded workbook's keeps it loaded until the path names a file; after
+    ' a file that is no workbook fails to open, a sheet picked from the list left shows no rows of the old workbook.
+    <Fact>
+    Public Sub ExcelViewerKeepsItsWorkbookWhileAPathIsTyped()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtxl" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim wb As Syncfusion.XlsIO.IWorkbook = New Syncfusion.XlsIO.ExcelEngine().Excel.Workbooks.Create(2)
+        wb.Worksheets(1).Range(1, 1).Value = "second"
+        wb.SaveAs(file) : wb.Close()
+        IO.File.WriteAllText(file & ".txt", "no workbook")
+        Dim f As dbaxl = Forms.dbaxl
+        f.Show()
+        Try
+            Dim xgex As Xceed.Grid.GridControl = f.Controls.Find("xgex", True)(0)
+            f.txtfname.Text = file
+            f.txtfname.Text = file & ".t" ' typing on towards the text file
+            StartTests.Answering(Sub() f.btnnext.PerformClick(), Function(giveup) True)
+            Assert.Equal("second", CStr(xgex.DataRows(0).Cells(0).Value))
+            f.txtfname.Text = file & ".txt"
+            StartTests.Answering(Sub() f.btnprev.PerformClick(), Function(giveup) True)
+            Assert.Equal(0, xgex.DataRows.Count)
+        Finally
+            f.Close()
+            IO.File.Delete(file) : IO.File.Delete(file & ".txt")
+        End Try
+    End Sub
+
     ' Shortcut keys (as the SQL window opens it, on the main menu): keys pressed for a menu item and set
     ' with OK are the item's shortcut, and saved for the window they are applied again when it opens.
     <Fact>
