@@ -209,6 +209,32 @@ Public Class TransferTests
         End Try
     End Sub
 
+    ' Create Batch Job whose job folder cannot be made keeps the window open with the error, not closing as if saved.
+    <Fact>
+    Public Sub BatchJobThatCannotBeSavedStaysOpenWithTheError()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim jobdir As String = opt.job_directory.value
+        opt.job_directory.value = IO.Path.GetTempFileName() ' a file, so no folder can be made in it
+        Dim shown As String = Nothing
+        Try
+            Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
+            f.setvars("select 1;", tb.db)
+            Answering(Sub() f.menbatch.PerformClick(),
+                      Sub(d)
+                          Dim b = TryCast(d, dbabatchadd)
+                          If b Is Nothing Then Return
+                          b.txtname.Text = "job"
+                          b.btnsave.PerformClick()
+                          If b.Visible Then shown = b.statmsg.Text
+                      End Sub)
+            f.Close()
+            Assert.Contains("Error saving file", shown)
+        Finally
+            IO.File.Delete(opt.job_directory.value)
+            opt.job_directory.value = jobdir
+        End Try
+    End Sub
+
     ' Build Query on a table of the explorer opens the query builder with the table's box; ticking and
     ' unticking a column's box in it puts the column in the query's select list and takes it out.
     <Fact>
