@@ -349,6 +349,29 @@ Public Class ObjectTests
         End Try
     End Sub
 
+    ' Table > Search Table offers Get Values in a search cell and not in the Op cell, whose value makes no condition.
+    <Fact>
+    Public Sub SearchTableOffersGetValuesInSearchCellsOnly()
+        Dim t As String = MakeTable("1, 'apple'")
+        Dim tb As dbatab = AdminTests.Explorer(t:=t)
+        Dim shown As New List(Of Boolean)
+        Try
+            InDialog(Sub() tb.mentabfilt.PerformClick(),
+                     Function()
+                         If Not Forms.frmquery.Visible Then Return False
+                         For Each c In {"Op", "Search1"}
+                             Forms.frmquery.xg.CurrentCell = Forms.frmquery.xg.DataRows(0).Cells(c)
+                             shown.Add(Forms.frmquery.comGetValues.Visible)
+                         Next
+                         Forms.frmquery.comexit.PerformClick()
+                         Return True
+                     End Function)
+            Assert.Equal({False, True}, shown)
+        Finally
+            Run("drop table " & t)
+        End Try
+    End Sub
+
     ' Help > Database Details: the connection's server version, data source, user and profile, and its connection
     ' string without the password.
     <Fact>
