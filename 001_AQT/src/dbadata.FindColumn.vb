@@ -37,21 +37,6 @@ Partial Friend Class dbadata
             End If
             'find first column containing this string
             FindCol(searchcol, 0)
-            Exit Sub
-
-            If searchcol = "" Then
-                Exit Sub
-            End If
-
-            For Each col As Column In grid_get_sorted_column_list(xgData)
-                If InStr(col.FieldName, searchcol) > 0 Then
-                    xgData.CurrentColumn = col
-                    xgData.FirstVisibleColumn = col
-                    Exit Sub
-                End If
-            Next
-
-            MsgBox("No column found containin """ + searchcol + """")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
