@@ -883,11 +883,11 @@ namespace aqtdbinterface
         {
             Microsoft.VisualBasic.CompilerServices.ProjectData.SetProjectError(e);
             string errdata = "";
-            Microsoft.VisualBasic.ErrObject tmpVar;
-            tmpVar = Information.Err();
-            string errdesc = tmpVar.Description;
+            Microsoft.VisualBasic.ErrObject err;
+            err = Information.Err();
+            string errdesc = err.Description;
             err_msg_simple(ref place, ref errdesc, ref errdata);
-            tmpVar.Description = errdesc;
+            err.Description = errdesc;
             Microsoft.VisualBasic.CompilerServices.ProjectData.ClearProjectError();
         }
     }
