@@ -1156,8 +1156,8 @@ namespace aqtdbinterface
             rdata = new string[ccols + 1];
 
             string bindname = "load_data";
-            bool bindopt1 = false, bindopt2 = false, bindopt3 = false, bindopt4 = false;
-            rc = qobj.BindCols(ref bindname, ref maxcollen, ref bindopt1, ref bindopt2, ref bindopt3, ref bindopt4);
+            bool blobsAsFiles = false, lobTypeInfo = false, alwaysBlobsAsFiles = false, forFile = false;
+            rc = qobj.BindCols(ref bindname, ref maxcollen, ref blobsAsFiles, ref lobTypeInfo, ref alwaysBlobsAsFiles, ref forFile);
             if (rc != ODBC.SQL_SUCCESS)
             {
                 errmsg = qobj.GetError();
@@ -1267,8 +1267,8 @@ namespace aqtdbinterface
             rdata = new string[ccols + 1];
 
             string bindname = "load_data";
-            bool bindopt1 = false, bindopt2 = false, bindopt3 = false, bindopt4 = false;
-            rc = qobj.BindCols(ref bindname, ref maxcollen, ref bindopt1, ref bindopt2, ref bindopt3, ref bindopt4);
+            bool blobsAsFiles = false, lobTypeInfo = false, alwaysBlobsAsFiles = false, forFile = false;
+            rc = qobj.BindCols(ref bindname, ref maxcollen, ref blobsAsFiles, ref lobTypeInfo, ref alwaysBlobsAsFiles, ref forFile);
             if (rc != ODBC.SQL_SUCCESS)
             {
                 errmsg = qobj.GetError();
