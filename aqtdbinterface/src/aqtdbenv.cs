@@ -130,8 +130,7 @@ namespace aqtdbinterface
         {
             string title = "Message";
             string blank = "";
-            string m = msg;
-            if (dbug) mod_trace_env(ref title, ref m, ref blank, ref blank, ref blank, ref blank, ref blank, ref blank, ref blank);
+            if (dbug) mod_trace_env(ref title, ref msg, ref blank, ref blank, ref blank, ref blank, ref blank, ref blank, ref blank);
             if (!batchmode && Environment.UserInteractive)
                 System.Windows.Forms.MessageBox.Show(msg, "AQT");
         }
