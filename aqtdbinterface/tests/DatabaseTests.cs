@@ -29,7 +29,7 @@ namespace aqtdbinterface.tests
         {
             aqtdb db = Env.CreateConnection();
             string connect = "DSN=" + dsn + ";UID=aqt;PWD=" + password + ";";
-            int prompt = 0;
+            int prompt = ODBC.SQL_DRIVER_NOPROMPT;
             int rc = db.Connect(ref connect, ref prompt);
             if (password == "aqtpw") Assert.True(rc == 0 || rc == 1, dsn + ": Connect returned " + rc + ": " + db.GetError());
             return db;
