@@ -345,7 +345,7 @@ Public Class StartTests
         Xdo("mousemove --window " & window & " " & CInt(w * x) & " " & CInt(h * y) & " click 1")
     End Sub
 
-    ' Job 1: the program's first start, as a user starts it (AQT.exe in a process of its own, with a home
+    ' The program's first start, as a user starts it (AQT.exe in a process of its own, with a home
     ' folder of its own, so no settings yet): the licence agreement, then on Accept the evaluation notice
     ' (a day of the 30: the evaluation keeps its first day in the temp folder too, where an earlier day's
     ' run on this machine left it), then on OK the main window with its Connect window, in the evaluation
@@ -392,7 +392,7 @@ Public Class StartTests
         End Try
     End Sub
 
-    ' Job 4: a batch script (as "AQT sqlfile logfile" runs it) connects with --aqt connect, sets the
+    ' A batch script (as "AQT sqlfile logfile" runs it) connects with --aqt connect, sets the
     ' output with --aqt export, and its query's rows land in the file, read back from it.
     <Fact>
     Public Sub BatchScriptConnectsAndExportsAQuery()
