@@ -179,7 +179,7 @@ Public Class OptionsTests
     End Sub
 
     ' Edit > Change Font in the SQL window opens the Options window on its Syntax Highlighting page, once (the Edit
-    ' menu's own dispatch opens it; a second handler opened it again after OK): the editor's font size and tab size
+    ' menu's own dispatch opens it): the editor's font size and tab size
     ' changed there and saved with OK are kept in the settings, and the next SQL window's editor has them.
     <Fact>
     Public Sub EditorFontAndTabSizeFromTheOptionsWindowApplyToTheNextSqlWindow()

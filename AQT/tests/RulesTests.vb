@@ -115,7 +115,7 @@ Public Class RulesTests
     End Sub
 
     ' Tools > Base64 / EBCDIC / Hex Encoding Tool: Base64-Ascii of text that is not Base64 is reported as an error and
-    ' the tool stays open (the exception ended the program).
+    ' the tool stays open.
     <Fact>
     Public Sub Base64ToAsciiOfTextThatIsNotBase64IsReported()
         StartTests.Init()
