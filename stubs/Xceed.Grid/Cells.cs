@@ -157,7 +157,7 @@ namespace Xceed.Grid
         object Compute()
         {
             if (grid == null || column == null || StatFunction == StatFunction.None) return null;
-            IEnumerable<DataRow> rows = row?.ParentGroup != null ? (IEnumerable<DataRow>)row.ParentGroup.GetSortedDataRows(true) : grid.GetSortedDataRows(true);
+            IEnumerable<DataRow> rows = row?.ParentGroup != null ? row.ParentGroup.GetSortedDataRows(true) : grid.GetSortedDataRows(true);
             var values = new List<object>();
             foreach (var r in rows)
             {

@@ -110,7 +110,7 @@ namespace Xceed.Grid
             set
             {
                 scrollBars = value;
-                view.ScrollBars = (System.Windows.Forms.ScrollBars)(int)value;
+                view.ScrollBars = (System.Windows.Forms.ScrollBars)value;
             }
         }
         public new bool Focused => base.Focused || view.Focused || (EditorControl != null && EditorControl.ContainsFocus);
