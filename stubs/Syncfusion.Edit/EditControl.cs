@@ -362,8 +362,7 @@ namespace Syncfusion.Windows.Forms.Edit
         {
             string c = Language.LineComment;
             if (c == "" || !GetLineText(line).StartsWith(c)) return;
-            int a = IndexOf(line, 1);
-            ReplaceRange(a, c.Length, "");
+            ReplaceRange(IndexOf(line, 1), c.Length, "");
         }
 
         void EachSelectedLine(Action<int> action)

@@ -292,7 +292,7 @@ namespace Xceed.Chart
             if (ax.Text.Orientation != 0)
                 bottomPad += Math.Min(area.Height / 3, ax.Labels.Concat(new[] { scaled ? ax.ValueFormatting.FormatValue(xmax, ax.ScaleMode) : "" })
                     .Max(l => g.MeasureString(l, ax.Text.Font).Width)) * (float)Math.Abs(Math.Sin(ax.Text.Orientation * Math.PI / 180));
-            if (horizontal) { float t = leftPad; leftPad = Math.Max(bottomPad, 60); bottomPad = th + 20; }
+            if (horizontal) { leftPad = Math.Max(bottomPad, 60); bottomPad = th + 20; }
             var plot = RectangleF.FromLTRB(area.Left + leftPad, area.Top + 6, area.Right - rightPad, area.Bottom - bottomPad);
             if (plot.Width < 10 || plot.Height < 10) return;
 

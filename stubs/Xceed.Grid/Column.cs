@@ -83,8 +83,7 @@ namespace Xceed.Grid
         /// <summary>The width that shows the title and every value of the column.</summary>
         public int GetFittedWidth()
         {
-            var f = Font;
-            int w = TextRenderer.MeasureText(Title ?? "", f).Width + 16;
+            int w = TextRenderer.MeasureText(Title ?? "", Font).Width + 16;
             if (grid != null)
                 foreach (DataRow r in grid.DataRows)
                 {

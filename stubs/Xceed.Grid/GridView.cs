@@ -151,8 +151,7 @@ namespace Xceed.Grid
                 {
                     vc.Value = cell.GetDisplayText();
                     vc.ReadOnly = !editable || cell.ReadOnly;
-                    var b = cell.OwnBackColor.IsEmpty ? rowBack : cell.OwnBackColor;
-                    vc.Style.BackColor = b;
+                    vc.Style.BackColor = cell.OwnBackColor.IsEmpty ? rowBack : cell.OwnBackColor;
                     vc.Style.ForeColor = cell.OwnForeColor.IsEmpty ? row.ForeColor : cell.OwnForeColor;
                     vc.Style.Font = cell.OwnFont ?? row.OwnFont;
                 }
@@ -241,8 +240,7 @@ namespace Xceed.Grid
         {
             if (dirty) SyncNow();
             var p = view.PointToClient(PointToScreen(point));
-            var hit = view.HitTest(p.X, p.Y);
-            return ElementAt(hit);
+            return ElementAt(view.HitTest(p.X, p.Y));
         }
         VisualGridElement ElementAt(DataGridView.HitTestInfo hit)
         {

@@ -34,8 +34,7 @@ namespace Xceed.Grid.Reporting
             title.Text = gridControl.FindForm()?.Text ?? "";
             AddButton("Preview", 118, (s, e) => { using (var d = new PrintPreviewDialog { Document = Document() }) d.ShowDialog(this); });
             AddButton("Print", 199, (s, e) => { using (var d = new PrintDialog { Document = Document() }) if (d.ShowDialog(this) == DialogResult.OK) d.Document.Print(); });
-            var close = AddButton("Close", 280, (s, e) => Close());
-            CancelButton = close;
+            CancelButton = AddButton("Close", 280, (s, e) => Close());
         }
 
         Button AddButton(string text, int left, EventHandler click)

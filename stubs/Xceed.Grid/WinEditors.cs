@@ -94,7 +94,7 @@ namespace Xceed.Editors
         public object SelectedItem
         {
             get => selected;
-            set { int i = Items.IndexOf(value); SelectedIndex = i; }
+            set => SelectedIndex = Items.IndexOf(value);
         }
         public int SelectedIndex
         {
