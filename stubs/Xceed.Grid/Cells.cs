@@ -31,7 +31,7 @@ namespace Xceed.Grid
             if (Equals(value, v)) return;
             value = v;
             Raise("ValueChanged", this, EventArgs.Empty);
-            row?.CellValueChangedBy(this);
+            row?.OnCellValueChanged(this);
         }
         internal void SetValueSilently(object v) => value = v;
 

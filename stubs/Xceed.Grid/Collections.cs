@@ -46,17 +46,17 @@ namespace Xceed.Grid.Collections
             row.owner = this;
             row.Attach(grid);
             items.Insert(Math.Max(0, Math.Min(index, items.Count)), row);
-            grid.DataRowsChangedBy();
+            grid.OnDataRowsChanged();
         }
         internal bool IsNew(DataRow row) => added.Contains(row);
-        internal void Committed(DataRow row) { if (added.Remove(row)) grid.DataRowsChangedBy(); }
+        internal void Committed(DataRow row) { if (added.Remove(row)) grid.OnDataRowsChanged(); }
         public void Remove(DataRow row)
         {
             if (!items.Remove(row)) return;
             added.Remove(row);
             row.owner = null;
             grid.RowRemoved(row);
-            grid.DataRowsChangedBy();
+            grid.OnDataRowsChanged();
         }
         public void Clear()
         {
@@ -66,7 +66,7 @@ namespace Xceed.Grid.Collections
             items.Clear();
             grid.RowsRemoved(removed);
             added.Clear();
-            grid.DataRowsChangedBy();
+            grid.OnDataRowsChanged();
         }
         void IRowOwner.RemoveRow(Row row) { if (row is DataRow d) Remove(d); }
     }
@@ -259,15 +259,15 @@ namespace Xceed.Grid.Collections
         public int Count => items.Count;
         public Row this[int index] => items[index];
         internal bool Contains(Row row) => items.Contains(row);
-        public void Add(Row row) { if (row == null || items.Contains(row)) return; items.Add(row); grid.SelectionChangedBy(); }
-        internal void Remove(Row row) { if (items.Remove(row)) grid.SelectionChangedBy(); }
-        public void Clear() { if (items.Count == 0) return; items.Clear(); grid.SelectionChangedBy(); }
-        internal void RemoveAll(HashSet<Row> rows) { if (items.RemoveAll(rows.Contains) > 0) grid.SelectionChangedBy(); }
+        public void Add(Row row) { if (row == null || items.Contains(row)) return; items.Add(row); grid.OnSelectedRowsChanged(); }
+        internal void Remove(Row row) { if (items.Remove(row)) grid.OnSelectedRowsChanged(); }
+        public void Clear() { if (items.Count == 0) return; items.Clear(); grid.OnSelectedRowsChanged(); }
+        internal void RemoveAll(HashSet<Row> rows) { if (items.RemoveAll(rows.Contains) > 0) grid.OnSelectedRowsChanged(); }
         internal void Set(List<Row> rows)
         {
             if (rows.Count == items.Count && rows.TrueForAll(items.Contains)) return;
             items.Clear(); items.AddRange(rows);
-            grid.SelectionChangedBy();
+            grid.OnSelectedRowsChanged();
         }
         public IEnumerator<Row> GetEnumerator() => items.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => items.GetEnumerator();

@@ -250,7 +250,7 @@ namespace Xceed.Grid
         internal virtual void OnEditCanceled() { }
         internal void SetEditing(bool value) => editing = value;
 
-        internal void CellValueChangedBy(Cell cell)
+        internal void OnCellValueChanged(Cell cell)
         {
             Raise("CellValueChanged", this, EventArgs.Empty);
             grid?.ElementChanged();

@@ -255,7 +255,7 @@ namespace Xceed.Grid
         }
 
         // ---- notifications from the model ----
-        internal void DataRowsChangedBy()
+        internal void OnDataRowsChanged()
         {
             groupsDirty = true;
             ElementChanged();
@@ -268,7 +268,7 @@ namespace Xceed.Grid
             SortedColumnsChanged?.Invoke(this, EventArgs.Empty);
             Sorted?.Invoke(this, EventArgs.Empty);
         }
-        internal void SelectionChangedBy()
+        internal void OnSelectedRowsChanged()
         {
             if (!syncing) SyncSelection();
             SelectedRowsChanged?.Invoke(this, EventArgs.Empty);

@@ -420,8 +420,8 @@ namespace Xceed.Grid
             };
 
             // a press on a row header makes its row current before the row selector's MouseDown
-            view.MouseDown += (s, e) => { if (e.Button == MouseButtons.Left) DragStart(e.Location); if (ElementAt(view.HitTest(e.X, e.Y)) is RowSelector rs && rs.Row.CanBeCurrent) CurrentRow = rs.Row; Element(e.Location, "MouseDown", Translate(e), true); OnMouseDown(Translate(e)); };
-            view.MouseUp += (s, e) => { if (e.Button == MouseButtons.Left) DragEnd(e.Location); Element(e.Location, "MouseUp", Translate(e), true); OnMouseUp(Translate(e)); };
+            view.MouseDown += (s, e) => { if (e.Button == MouseButtons.Left) DragStart(e.Location); if (ElementAt(view.HitTest(e.X, e.Y)) is RowSelector rs && rs.Row.CanBeCurrent) CurrentRow = rs.Row; RaiseAt(e.Location, "MouseDown", Translate(e), true); OnMouseDown(Translate(e)); };
+            view.MouseUp += (s, e) => { if (e.Button == MouseButtons.Left) DragEnd(e.Location); RaiseAt(e.Location, "MouseUp", Translate(e), true); OnMouseUp(Translate(e)); };
             view.MouseMove += (s, e) =>
             {
                 var el = ElementAt(view.HitTest(e.X, e.Y)) as Cell;
@@ -436,13 +436,13 @@ namespace Xceed.Grid
                     hoverRow = el?.ParentRow;
                     hoverRow?.Raise("MouseEnter", hoverRow, Translate(e));   // the mouse's arguments: the explorer takes them as MouseEventArgs
                 }
-                Element(e.Location, "MouseMove", Translate(e), false);
+                RaiseAt(e.Location, "MouseMove", Translate(e), false);
                 OnMouseMove(Translate(e));
             };
             view.MouseLeave += (s, e) => { hoverCell?.Raise("MouseLeave", hoverCell, EventArgs.Empty); hoverCell = null; hoverRow = null; OnMouseLeave(e); };
             view.MouseEnter += (s, e) => OnMouseEnter(e);
-            view.MouseClick += (s, e) => { Element(e.Location, "Click", EventArgs.Empty, true); OnClick(e); OnMouseClick(Translate(e)); };
-            view.MouseDoubleClick += (s, e) => { Element(e.Location, "DoubleClick", EventArgs.Empty, true); OnDoubleClick(e); OnMouseDoubleClick(Translate(e)); };
+            view.MouseClick += (s, e) => { RaiseAt(e.Location, "Click", EventArgs.Empty, true); OnClick(e); OnMouseClick(Translate(e)); };
+            view.MouseDoubleClick += (s, e) => { RaiseAt(e.Location, "DoubleClick", EventArgs.Empty, true); OnDoubleClick(e); OnMouseDoubleClick(Translate(e)); };
             view.KeyDown += (s, e) =>
             {
                 currentRow?.Raise("KeyDown", currentRow, e);
@@ -535,7 +535,7 @@ namespace Xceed.Grid
         MouseEventArgs Translate(MouseEventArgs e) => new MouseEventArgs(e.Button, e.Clicks, e.X + view.Left, e.Y + view.Top, e.Delta);
 
         // Raises a mouse event on the cell under the point (sender the cell), then on its row (sender the row).
-        void Element(Point p, string name, EventArgs e, bool alsoRow)
+        void RaiseAt(Point p, string name, EventArgs e, bool alsoRow)
         {
             var el = ElementAt(view.HitTest(p.X, p.Y));
             if (el == null) return;
