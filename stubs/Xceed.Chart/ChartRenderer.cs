@@ -431,7 +431,7 @@ namespace Xceed.Chart
                     }
                     else if (s is LineSeries line && pts.Length > 0)
                     {
-                        using (Pen lp = new Pen(line.LineBorder.Color, Math.Max(1, Math.Max(line.LineBorder.Width, 1))))
+                        using (Pen lp = new Pen(line.LineBorder.Color, Math.Max(1, line.LineBorder.Width)))
                         {
                             if (pts.Length > 1)
                             {

@@ -42,7 +42,7 @@ namespace Xceed.Chart
         {
             if (t == typeof(object)) return null;
             TypeConverter c = TypeDescriptor.GetConverter(t);
-            return c.CanConvertTo(typeof(string)) && c.CanConvertFrom(typeof(string)) && !(c is CollectionConverter) && !(c is ReferenceConverter) && t != typeof(object) && (t.IsValueType || t == typeof(string) || t.Namespace == "System.Drawing") ? c : null;
+            return c.CanConvertTo(typeof(string)) && c.CanConvertFrom(typeof(string)) && !(c is CollectionConverter) && !(c is ReferenceConverter) && (t.IsValueType || t == typeof(string) || t.Namespace == "System.Drawing") ? c : null;
         }
 
         private static void Write(XElement e, object value)

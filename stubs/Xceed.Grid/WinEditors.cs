@@ -174,7 +174,6 @@ namespace Xceed.Editors
 
 namespace Xceed.UI
 {
-    using System.Collections.Generic;
     public enum UIStyle { System, WindowsClassic, WindowsXP }
 
     public enum GradientMode { Horizontal, Vertical }
