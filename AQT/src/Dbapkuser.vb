@@ -248,8 +248,8 @@ err_handler:
         ' The row is looked up from the current row, so the button acts on whichever row holds the
         ' cell being edited.
         Dim selectedIndex As Int32 = xgpk.DataRows.IndexOf(xgpk.CurrentRow)
-        Dim tn As String = xgpk.DataRows(CInt(selectedIndex)).Cells(0).Value.ToString()
-        Dim cols As String = xgpk.DataRows(CInt(selectedIndex)).Cells(2).Value.ToString()
+        Dim tn As String = xgpk.DataRows(selectedIndex).Cells(0).Value.ToString()
+        Dim cols As String = xgpk.DataRows(selectedIndex).Cells(2).Value.ToString()
 
         Pk = get_pks(tn, cols)
         If Pk <> "" Then

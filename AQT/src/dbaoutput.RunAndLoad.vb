@@ -174,13 +174,13 @@ comsyntf_Click_Error:
         If LastExcelFileType = "" Then LastExcelFileType = GetSetting("Zalvitra", "Settings", "ExcelFileType", "xls")
 
         ' Recent-file lists are split on "+", the same separator comrun_Click saves them with.
-        export_csv = splitup_line_coll(CStr(Get_Setting("Settings", "ExportCSVFiles", "", False, False)), "+", True, False, False, "", False, False, False, False, False)
-        export_excel = splitup_line_coll(CStr(Get_Setting("Settings", "ExportExcelFiles", "", False, False)), "+", True, False, False, "", False, False, False, False, False)
-        export_insert = splitup_line_coll(CStr(Get_Setting("Settings", "ExportInsertFiles", "", False, False)), "+", True, False, False, "", False, False, False, False, False)
-        export_html = splitup_line_coll(CStr(Get_Setting("Settings", "ExportHTMLFiles", "", False, False)), "+", True, False, False, "", False, False, False, False, False)
-        export_xml = splitup_line_coll(CStr(Get_Setting("Settings", "ExportXMLFiles", "", False, False)), "+", True, False, False, "", False, False, False, False, False)
-        export_fixed = splitup_line_coll(CStr(Get_Setting("Settings", "ExportFixedFiles", "", False, False)), "+", True, False, False, "", False, False, False, False, False)
-        export_json = splitup_line_coll(CStr(Get_Setting("Settings", "ExportJSONFiles", "", False, False)), "+", True, False, False, "", False, False, False, False, False)
+        export_csv = splitup_line_coll(Get_Setting("Settings", "ExportCSVFiles", "", False, False), "+", True, False, False, "", False, False, False, False, False)
+        export_excel = splitup_line_coll(Get_Setting("Settings", "ExportExcelFiles", "", False, False), "+", True, False, False, "", False, False, False, False, False)
+        export_insert = splitup_line_coll(Get_Setting("Settings", "ExportInsertFiles", "", False, False), "+", True, False, False, "", False, False, False, False, False)
+        export_html = splitup_line_coll(Get_Setting("Settings", "ExportHTMLFiles", "", False, False), "+", True, False, False, "", False, False, False, False, False)
+        export_xml = splitup_line_coll(Get_Setting("Settings", "ExportXMLFiles", "", False, False), "+", True, False, False, "", False, False, False, False, False)
+        export_fixed = splitup_line_coll(Get_Setting("Settings", "ExportFixedFiles", "", False, False), "+", True, False, False, "", False, False, False, False, False)
+        export_json = splitup_line_coll(Get_Setting("Settings", "ExportJSONFiles", "", False, False), "+", True, False, False, "", False, False, False, False, False)
 
         Me.Text = "Export Options - " & queryname
         Call build_tv()

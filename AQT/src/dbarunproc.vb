@@ -768,7 +768,7 @@ comrun_err:
             If xgParms.CurrentCell IsNot Nothing Then
                 Dim t As String
                 If xgParms.CurrentCell.CellEditorControl IsNot Nothing Then
-                    t = CType(CType(xgParms.CurrentCell.CellEditorControl, Xceed.Editors.WinTextBox).TextBoxArea.Text, String)
+                    t = CType(xgParms.CurrentCell.CellEditorControl, Xceed.Editors.WinTextBox).TextBoxArea.Text
                 Else
                     Dim width As Integer = xgParms.CurrentColumn.Width ' stop width changing with autosize.
                     t = xgParms.CurrentCell.Value.ToString
@@ -777,9 +777,9 @@ comrun_err:
                 ' its warnings to the status text set here.
                 set_parm_comment(dr, t)
                 If xgParms.CurrentCell.CellEditorControl IsNot Nothing Then
-                    set_cell_colour(dr, False, CType(CType(xgParms.CurrentCell.CellEditorControl, Xceed.Editors.WinTextBox).TextBoxArea.Text, String))
+                    set_cell_colour(dr, False, CType(xgParms.CurrentCell.CellEditorControl, Xceed.Editors.WinTextBox).TextBoxArea.Text)
                 Else
-                    set_cell_colour(dr, False, CType(xgParms.CurrentCell.Value.ToString, String))
+                    set_cell_colour(dr, False, xgParms.CurrentCell.Value.ToString)
                 End If
             End If
 

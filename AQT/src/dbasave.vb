@@ -1059,7 +1059,7 @@ ehand:
                 ' For example, 1234567 shows as "1,234,567", and 0 shows as "0".
                 .Columns(2).FormatSpecifier = "###,###,###,###,###,##0"
                 .SortedColumns.Clear()
-                If sortcol >= 0 And sortcol < CInt(.Columns.Count) Then
+                If sortcol >= 0 And sortcol < .Columns.Count Then
                     .SortedColumns.Add(xg.Columns(CInt(sortcol)))
                     .SortedColumns(0).SortDirection = sortorder
                 End If

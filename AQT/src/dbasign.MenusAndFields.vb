@@ -373,7 +373,7 @@ ErrHandler:
         For Each db As DB_list_type In recentdbs
             If Len(db.dbs) > 0 Then
                 j = j + 1
-                Save_Setting("Signon", "dbs" & CStr(j), CStr(CType(db, DB_list_type).ToString))
+                Save_Setting("Signon", "dbs" & CStr(j), db.ToString)
             End If
         Next db
         ' j is the number of keys just written, so purge_database_list gets the new count.

@@ -337,7 +337,7 @@ err_menw:
             ' whether we can reset hidden columns
             Dim canunhide As Boolean = False
             If Not current_xg Is Nothing Then
-                menrownum.Checked = CType(current_xg, GridControl).RowSelectorPane.Visible
+                menrownum.Checked = current_xg.RowSelectorPane.Visible
                 mengby.Checked = grid_get_groupby_box(current_xg).Visible
                 Dim tuple As aqtsqlgridinfo = current_xg.Tag
                 ' Unhide is enabled only when hidden_cols exists and has entries.

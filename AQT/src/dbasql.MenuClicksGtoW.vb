@@ -279,9 +279,9 @@ ErrorHandler:
 		On Error GoTo ErrorHandler
 		
 		listboxpos = index
-		_menlistbox_0.Checked = CBool(listboxpos = 0)
-		_menlistbox_1.Checked = CBool(listboxpos = 1)
-		_menlistbox_2.Checked = CBool(listboxpos = 2)
+		_menlistbox_0.Checked = (listboxpos = 0)
+		_menlistbox_1.Checked = (listboxpos = 1)
+		_menlistbox_2.Checked = (listboxpos = 2)
 		
 		' Marked changed only when the value really differs, so toggling back and forth leaves the
 		' flag as it was.

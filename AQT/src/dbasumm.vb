@@ -383,7 +383,7 @@ Friend Class dbasumm
             col = dr.Cells(0).Value
             If fn <> "" Then col = replace_colon(fn, col)
         Else
-            Dim s As String = CType(dr.Cells(0).Value, Object).ToString
+            Dim s As String = dr.Cells(0).Value.ToString
             col = format_col_name(db, s)
             If fn <> "" Then col = replace_colon(fn, col)
         End If
