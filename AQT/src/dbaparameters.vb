@@ -60,8 +60,7 @@ Err_:
     End Sub
     Private Sub comhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comhelp.Click
         On Error GoTo Err_
-        Dim nret As Integer = 59
-        Call show_help(nret)
+        Call show_help(59)
         Exit Sub
 Err_:
         err_msg_simple("comhelp_Click", Err.Description)

@@ -512,8 +512,7 @@ bad_end:
     End Sub
 
     Private Sub comhelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comhelp.Click
-        Dim s As Integer = 75
-        Module1.show_help(s)
+        Module1.show_help(75)
     End Sub
 
     Private Sub comok_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles comok.Click

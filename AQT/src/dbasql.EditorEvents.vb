@@ -200,16 +200,13 @@ L0:
 
     Private Sub _menlistbox_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menlistbox_0.Click
         ' Each wrapper passes the index matching its control's suffix to the shared handler.
-        Dim Index As Integer = 0
-        menlistbox_Click(Index)
+        menlistbox_Click(0)
     End Sub
     Private Sub _menlistbox_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menlistbox_1.Click
-        Dim Index As Integer = 1
-        menlistbox_Click(Index)
+        menlistbox_Click(1)
     End Sub
     Private Sub _menlistbox_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _menlistbox_2.Click
-        Dim Index As Integer = 2
-        menlistbox_Click(Index)
+        menlistbox_Click(2)
     End Sub
 
     Private Sub Picture2_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Picture2.Resize
@@ -261,8 +258,7 @@ L0:
     End Sub
     Private Sub mentoolcustm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _mentbcust_0.Click, mentoolcustm.Click
         ' Index 1 selects the main toolbar settings.
-        Dim Index As Short = 1
-        If show_toolbar_customise(toollist, showcaption, default_toollist, toolbar_id, Index) Then
+        If show_toolbar_customise(toollist, showcaption, default_toollist, toolbar_id, 1) Then
             'resize screen
             show_toolbar()
         End If

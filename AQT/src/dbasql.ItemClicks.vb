@@ -360,28 +360,23 @@ err_menw:
     End Sub
 
     Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menshowrow.Click
-        Dim upmoden As Short = 0
-        Call open_dbarow(upmoden)
+        Call open_dbarow(0)
     End Sub
 
     Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
-        Dim upmoden As Short = 1
-        Call open_dbarow(upmoden)
+        Call open_dbarow(1)
     End Sub
 
     Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
-        Dim upmoden As Short = 2
-        Call open_dbarow(upmoden)
+        Call open_dbarow(2)
     End Sub
 
     Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
-        Dim upmoden As Short = 3
-        Call open_dbarow(upmoden)
+        Call open_dbarow(3)
     End Sub
 
     Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mennewrow.Click
-        Dim upmoden As Short = 4
-        Call open_dbarow(upmoden)
+        Call open_dbarow(4)
     End Sub
 
     Private Sub conXgAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXglAll.Click

@@ -774,7 +774,6 @@ Friend Class dbasumm
     End Sub
 
     Private Sub btnhelp_Click(sender As Object, e As EventArgs) Handles btnhelp.Click
-        Dim help_code As Integer = 1413
-        show_help(help_code)
+        show_help(1413)
     End Sub
 End Class

@@ -658,8 +658,7 @@ ErrHandler:
                     db_commit(db, True, False)
                     db_trans(db, False, True)
                 Else
-                    Dim iMsg1 As Short = 6
-                    Dim Result As Short = MsgBox(do_msg(iMsg1, db), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.Critical)
+                    Dim Result As Short = MsgBox(do_msg(6, db), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.Critical)
                     Select Case Result
                         Case MsgBoxResult.Cancel
                             Cancel = True
