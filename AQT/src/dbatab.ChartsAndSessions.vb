@@ -689,7 +689,7 @@ End Sub
         Dim ix As Short
         Try
             ''only look for alpha numeric
-            If (KeyCode < &H30) Or (KeyCode > &H5A) Then
+            If (KeyCode < Keys.D0) Or (KeyCode > Keys.Z) Then
                 Exit Sub
             End If
 
