@@ -185,7 +185,7 @@ L0:
 
     End Sub
 
-    'This was originally written for dbadnl instead of dbasql, but was not active, turn on here if get working.
+    'This was originally written for dbadnl instead of dbasql.
     Private Sub txttabid_MouseMove(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles txttabid.MouseMove
 
         ' This converts .NET flags to small numbers by integer division. MouseButtons.Left
