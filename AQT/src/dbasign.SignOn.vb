@@ -502,8 +502,7 @@ Err_Renamed:
 	End Sub
 	
 	Private Sub lvdbs_ColumnClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ColumnClickEventArgs) Handles lvdbs.ColumnClick
-		Dim ColumnHeader As Integer = eventArgs.Column
-        lv_sort(lvdbs, ColumnHeader, lvdbs_so)
+        lv_sort(lvdbs, eventArgs.Column, lvdbs_so)
 	End Sub
 	
 	Private Sub lvdbs_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lvdbs.DoubleClick
@@ -527,8 +526,7 @@ Err_Renamed:
 	End Sub
 	
 	Private Sub lvrecent_ColumnClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ColumnClickEventArgs) Handles lvrecent.ColumnClick
-        Dim ColumnHeader As Integer = eventArgs.Column
-        lv_sort(lvrecent, ColumnHeader, lvrecent_so)
+        lv_sort(lvrecent, eventArgs.Column, lvrecent_so)
 	End Sub
 	
 	Private Sub lvrecent_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lvrecent.DoubleClick
