@@ -31,8 +31,7 @@ Friend Class dbadbsnew
             If Trim(pair) <> "" Then attr = attr & Trim(pair) & vbNullChar
         Next
         attr = attr & vbNullChar
-        ' Request 4 is ODBC_ADD_SYS_DSN, 1 ODBC_ADD_DSN.
-        If optsys.Checked Then request = 4 Else request = 1
+        If optsys.Checked Then request = ODBC.ODBC_ADD_SYS_DSN Else request = ODBC.ODBC_ADD_DSN
         If ODBC.SQLConfigDataSource(Me.Handle, request, driver, attr) = 0 Then
             MsgBox("Unable to create data source " & Trim(txtdsn.Text), MsgBoxStyle.Exclamation)
             Exit Sub
