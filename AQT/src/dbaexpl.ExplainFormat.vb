@@ -27,8 +27,7 @@ Partial Class dbaexpl
             Dim cmd As String = "rem Running DB2 Explain Formatter" & vbCrLf &
                 replace_dbparms(exfmt, fname2, fname3, cmbexpl.Text, db.dbms_user, "") & vbCrLf
             save_file(fname, cmd, False, False, False, False, False, False)
-            Dim p As Process = Process.Start(New ProcessStartInfo(fname))
-            p.WaitForExit()
+            Process.Start(New ProcessStartInfo(fname)).WaitForExit()
             If Not IO.File.Exists(fname3) Then
                 MsgBox(fname3 & " does not exist.")
                 Exit Sub
