@@ -358,7 +358,7 @@ S_err:
 
             ' While a compare runs and tab 4 is shown, the buttons are shown and the grid is
             ' hidden.
-            show_vis_buttons(CBool(running_compare And (ss.SelectedIndex = 4)))
+            show_vis_buttons(running_compare And (ss.SelectedIndex = 4))
 
             grid_visible(Not running_compare Or (ss.SelectedIndex <> 4))
 

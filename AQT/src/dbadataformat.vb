@@ -565,8 +565,8 @@ err_exit:
                     If TypeOf (c) Is Xceed.Grid.TextRow Then
                         dr = c
                         txtcaption.Text = dr.Text
-                        txtcaption.ForeColor = Color.FromArgb(CType(dr.ForeColor.ToArgb, Integer))
-                        txtcaption.BackColor = Color.FromArgb(CType(dr.BackColor.ToArgb, Integer))
+                        txtcaption.ForeColor = Color.FromArgb(dr.ForeColor.ToArgb)
+                        txtcaption.BackColor = Color.FromArgb(dr.BackColor.ToArgb)
                         Select Case dr.HorizontalAlignment
                             Case Xceed.Grid.HorizontalAlignment.Center : cmbalign.SelectedIndex = 1
                             Case Xceed.Grid.HorizontalAlignment.Left : cmbalign.SelectedIndex = 0

@@ -414,9 +414,9 @@ wme:
         ' Up is enabled unless the current row is first and down unless it is last; with 4 rows,
         ' index 3 disables down.
         Ord = CShort(xgwhere.GetSortedDataRows(False).IndexOf(CType(xgwhere.CurrentRow, Xceed.Grid.DataRow)))
-        comwup.Enabled = CBool(Ord > 0)
+        comwup.Enabled = Ord > 0
 
-        comwdown.Enabled = CBool(Ord < xgwhere.DataRows.Count - 1)
+        comwdown.Enabled = Ord < xgwhere.DataRows.Count - 1
 
     End Sub
 

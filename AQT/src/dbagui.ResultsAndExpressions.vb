@@ -387,7 +387,7 @@ Err_Handler:
                         Exit For
                     End If
                 Next
-                g = CType(expression_newtab.guitab, dbaguitab)
+                g = expression_newtab.guitab
                 If Not g Is Nothing Then
                     g.set_info(Me, expression_newtab)
                     g.set_tabname(expression_newtab.formatted_name, expression_newtab.tabname_quoted, expression_newtab.Correl, Qopt.show_correl_first)

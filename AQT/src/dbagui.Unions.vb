@@ -124,7 +124,7 @@ Partial Friend Class dbagui
     End Sub
 
     Private Sub chkwith_collist_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkwith_collist.CheckedChanged
-        Qopt.WithGenCols = CBool(chkwith_collist.Checked)
+        Qopt.WithGenCols = chkwith_collist.Checked
         gensql(db)
     End Sub
 
@@ -389,7 +389,7 @@ Partial Friend Class dbagui
 
             For Each qbo In QBall.qblist
                 n_qb = CShort(n_qb + 1)
-                dr = CType(xgunion.DataRows.AddNew, Xceed.Grid.DataRow)
+                dr = xgunion.DataRows.AddNew
                 CType(dr, Xceed.Grid.GridElement).Tag = qbo
                 s_sql = qbo.qb.GenSQL(db, "")
                 ' A limit of 100 is passed to clean_text for the one-line SQL preview.
@@ -411,7 +411,7 @@ Partial Friend Class dbagui
 
             If QBAll_current > 0 And QBAll_current <= xgunion.DataRows.Count Then
                 ' QBAll_current is 1-based, and grid rows are 0-based.
-                drt = CType(xgunion.DataRows(QBAll_current - 1), Xceed.Grid.DataRow)
+                drt = xgunion.DataRows(QBAll_current - 1)
                 xgunion.CurrentRow = CType(drt, Xceed.Grid.Row)
                 xgunion.CurrentRow.BringIntoView()
             End If
@@ -450,7 +450,7 @@ Partial Friend Class dbagui
             ' One row per query and one grid column per select-list position. Columns are added on
             ' demand when a query has more columns than any before it.
             For Each qbo In QBall.qblist
-                dr = CType(xgunioncols.DataRows.AddNew, Xceed.Grid.DataRow)
+                dr = xgunioncols.DataRows.AddNew
                 CType(dr, Xceed.Grid.GridElement).Tag = qbo
                 qb0 = qbo.qb
                 n_col = 0
@@ -721,7 +721,7 @@ L0:
 
     End Sub
     Private Sub chktop_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chktop.CheckedChanged
-        QB.UseTopClause = CBool(chktop.Checked)
+        QB.UseTopClause = chktop.Checked
         gensql(db)
 
     End Sub

@@ -718,7 +718,7 @@ check_err:
                 'but of course results don't wrap up properly.. so it's OK-ish.
                 If Not xg Is Nothing And opt.mult_same_window2(db) And Not appendmode And Not opt.grid_format(db) Then
                     appendmode = True
-                    f1 = CType(xg.FindForm(), System.Windows.Forms.Form)
+                    f1 = xg.FindForm()
                     If TypeOf f1 Is dbadata Then
                         f = CType(f1, dbadata)
                     End If
