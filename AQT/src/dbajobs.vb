@@ -36,12 +36,7 @@ Public Class dbajobs
             init_ts_simple(ts)
             ' Clearing first means a repeated setup does not stack duplicate buttons.
             ts.Items.Clear()
-            Dim rv As String
-            Dim b As Short
-            rv = CType(0, String)
-            b = CType(rv, Short)
-            setup_toolbar_ts(ts, toolbar_id, "refresh", b)
-            rv = CType(b, String)
+            setup_toolbar_ts(ts, toolbar_id, "refresh", 0)
             ' Assumes setup_toolbar_ts added at least one item; otherwise Items(0) throws and the
             ' error is reported.
             ts.Items(0).Margin = New System.Windows.Forms.Padding(0, 0, 0, 0)
