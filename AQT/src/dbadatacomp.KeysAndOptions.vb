@@ -286,23 +286,23 @@ L0:
         datacomp_options.gen_filename(3) = txtgensep_2.Text
         datacomp_options.gen_sepfiles = chksep.Checked
         datacomp_options.gen_sepfiles_only = chkseponly.Checked
-        ' Only CheckState 1 (Checked) counts as on.
-        datacomp_options.showdiff = chkshowdiff.CheckState = 1
-        datacomp_options.compare_blobs = chkblobs.CheckState = 1
+        ' Only Checked counts as on.
+        datacomp_options.showdiff = chkshowdiff.CheckState = CheckState.Checked
+        datacomp_options.compare_blobs = chkblobs.CheckState = CheckState.Checked
 
-        datacomp_options.do_report = chkrep.CheckState = 1
+        datacomp_options.do_report = chkrep.CheckState = CheckState.Checked
         datacomp_options.report_filename = txtgenfile(1).Text
         datacomp_options.maxrows = Val(txtrows.Text)
         ' Unless regtype is "X", the row limit is forced to 100, both here and on load.
         If regtype <> "X" Then datacomp_options.maxrows = 100
         ' The saved match-case flag is the inverse of the checkbox, so a checked box stores False;
         ' load_options inverts it back.
-        datacomp_options.matchcase = chkcase.CheckState = 0
+        datacomp_options.matchcase = chkcase.CheckState = CheckState.Unchecked
         datacomp_options.maxdiffs = Val(txtdiff.Text)
-        datacomp_options.matchnulls = chknulls.CheckState = 1
-        datacomp_options.appendmode = chkscriptappend.CheckState = 1
+        datacomp_options.matchnulls = chknulls.CheckState = CheckState.Checked
+        datacomp_options.appendmode = chkscriptappend.CheckState = CheckState.Checked
 
-        datacomp_options.report_show = chkrshow.CheckState = 1
+        datacomp_options.report_show = chkrshow.CheckState = CheckState.Checked
         datacomp_options.twopass = Me.chktwopass.Checked
         ' A non-numeric or empty delay is read by Val as 0.
         datacomp_options.twopass_delay = CInt(Val(Me.txttwopassd.Text))
