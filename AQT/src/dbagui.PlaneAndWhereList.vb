@@ -699,7 +699,7 @@ eh:
     End Sub
     Private Sub chknewcols_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chknewcols.CheckStateChanged
         On Error GoTo eh
-        ' Only Checked (1) counts as True. The setting is stored without regenerating the SQL.
+        ' Only Checked counts as True. The setting is stored without regenerating the SQL.
         Qopt.newcols = (chknewcols.CheckState = System.Windows.Forms.CheckState.Checked)
         Exit Sub
 eh:
@@ -710,7 +710,7 @@ eh:
         If Qopt Is Nothing Then
             Exit Sub
         Else
-            ' Only Checked (1) counts as True.
+            ' Only Checked counts as True.
             Qopt.qual = (chkqual.CheckState = System.Windows.Forms.CheckState.Checked)
             gensql(db)
 

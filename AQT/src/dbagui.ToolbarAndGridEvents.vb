@@ -164,7 +164,7 @@ err:
     Private Sub xgtabs_CurrentRowChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles xgtabs.CurrentRowChanged
         On Error GoTo err
 
-        ' The button is disabled first, so it stays disabled when the grid is empty or the current
+        ' The buttons are disabled first, so they stay disabled when the grid is empty or the current
         ' row is not a data row.
         comexpr.Enabled = False
         comexpedqb.Enabled = False
