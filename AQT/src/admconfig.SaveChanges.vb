@@ -217,7 +217,7 @@ L0:
         If item.Data Is Nothing Then
             ' The first character of Value picks the type. Any other first character leaves
             ' objtype as it was.
-            Select Case CStr(Microsoft.VisualBasic.Left(item.Value, 1))
+            Select Case Microsoft.VisualBasic.Left(item.Value, 1)
                 Case "("
                     objtype = "obj"
                 Case "S"

@@ -646,9 +646,9 @@ Partial Friend Class dbachart
         Try
             chart.ExcludeVals.Clear()
             For Each rw In xgex.DataRows
-                If CType(rw.Cells(0).Value, Object) IsNot Nothing And CType(rw.Cells(0).Value, Object) <> "" And _
-                    CType(rw.Cells(1).Value, Object) IsNot Nothing And CType(rw.Cells(1).Value, Object) <> "" And _
-                    CType(rw.Cells(2).Value, Object) IsNot Nothing And CType(rw.Cells(2).Value, Object) <> "" Then
+                If rw.Cells(0).Value IsNot Nothing And rw.Cells(0).Value <> "" And _
+                    rw.Cells(1).Value IsNot Nothing And rw.Cells(1).Value <> "" And _
+                    rw.Cells(2).Value IsNot Nothing And rw.Cells(2).Value <> "" Then
                     Dim rw1 As New AQTChartEx
                     chart.ExcludeVals.Add(rw1)
                     rw1.ExcludeCol = CStr(rw.Cells(0).Value)

@@ -306,7 +306,7 @@ L0:
                                     If IsNothing(words(i)) Then
                                         xgComp.DataRows.Item(xgComp.DataRows.Count - 1).Cells.Item(3).Value = "(null)"
                                     Else
-                                        xgComp.DataRows.Item(xgComp.DataRows.Count - 1).Cells.Item(3).Value = CStr(words(i)).ToString
+                                        xgComp.DataRows.Item(xgComp.DataRows.Count - 1).Cells.Item(3).Value = words(i).ToString
                                     End If
                                     xgComp.DataRows.Item(xgComp.DataRows.Count - 1).Cells.Item(4).Value = i.ToString 'add this col as 5th value to display, but make col invisible
                                 End If
@@ -444,7 +444,7 @@ L0:
                                     If IsNothing(words(i)) Then
                                         xgComp.DataRows.Item(xgComp.DataRows.Count - 1).Cells.Item(3).Value = "(null)"
                                     Else
-                                        xgComp.DataRows.Item(xgComp.DataRows.Count - 1).Cells.Item(3).Value = CStr(words(i)).ToString
+                                        xgComp.DataRows.Item(xgComp.DataRows.Count - 1).Cells.Item(3).Value = words(i).ToString
                                     End If
                                     xgComp.DataRows.Item(xgComp.DataRows.Count - 1).Cells.Item(4).Value = i.ToString 'add this col as 5th value to display, but make col invisible
                                 End If

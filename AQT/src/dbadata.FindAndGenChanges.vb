@@ -485,7 +485,7 @@ err_renamed:
                                     ' Dates are formatted with the database's dformat and quoted
                                     ' directly, without going through format_literal.
                                     If TypeOf InsertionRow1.Cells(i).Value Is DateTime Then
-                                        cval = DirectCast(InsertionRow1.Cells(i).Value, DateTime).ToString(CType(db, AQTDatabase).dformat)
+                                        cval = DirectCast(InsertionRow1.Cells(i).Value, DateTime).ToString(db.dformat)
                                         cval = "'" & cval & "'"
                                     Else
                                         ctype_Renamed = Me.getcoltype_xg(xgData.Columns(i).Index)

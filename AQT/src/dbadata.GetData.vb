@@ -449,7 +449,7 @@ err2:
 		For i = 0 To Me.xgData.FixedHeaderRows.Count - 1
 			If TypeOf (Me.xgData.FixedHeaderRows(i)) Is Xceed.Grid.GroupByRow Then
 				row2 = CType(Me.xgData.FixedHeaderRows(i), Xceed.Grid.GroupByRow)
-				If CType(row2, Xceed.Grid.GroupByRow).Visible Then
+				If row2.Visible Then
 					'remove group by row
 					Me.xgData.FixedHeaderRows(i).Remove()
 					Exit For
@@ -466,7 +466,7 @@ err2:
 		Next col2
 
 		If row2 IsNot Nothing Then
-			If CType(row2, Xceed.Grid.GroupByRow).Visible Then
+			If row2.Visible Then
 				Me.xgData.FixedHeaderRows.Insert(0, row2)
 			End If
 		End If
