@@ -102,9 +102,7 @@ Partial Class dbadata
     End Function
 
     Private Function getlocked() As Boolean
-        Dim t As Boolean
-        t = dbadata_locked
-        Return t
+        Return dbadata_locked
     End Function
 
     Private Function is_modified_row() As Boolean
