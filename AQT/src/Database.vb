@@ -952,13 +952,13 @@ err_h:
 
         If Not xg Is Nothing Then xg.DataRows.Clear()
 
-        Dim xx = tabletype
+        Dim request_type = tabletype
         ' For system types on "L" connections, all object types are requested. Each row is then
         ' labelled Worksheet (SYS types) or Range.
         If db.aqt_type = "L" And Left(tabletype, 3) = "SYS" Then
-            xx = ""
+            request_type = ""
         End If
-        Dim tabs = db.dbobj.GetTables(Schema, xx, db.aqt_type <> "Y", errmsg)
+        Dim tabs = db.dbobj.GetTables(Schema, request_type, db.aqt_type <> "Y", errmsg)
 
         For Each tab As aqtdbinterface.aqtdb_Table In tabs
 

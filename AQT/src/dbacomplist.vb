@@ -191,9 +191,9 @@ Friend Class dbacomplist
         cmbdbs.Text = complist.db2.Name
         _txts_1.Text = get_schemaname(complist.db2, complist.schema2, complist.dbname2)
 
-        Dim qq As String = dbanewtab_query
+        Dim query_text As String = dbanewtab_query
         ' Keeps the earlier title when the dialog returns no query text.
-        If qq <> "" Then title2 = qq
+        If query_text <> "" Then title2 = query_text
 
         frmto.Text = "To " & title2
         set_caption()

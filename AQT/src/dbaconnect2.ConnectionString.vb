@@ -15,7 +15,7 @@ Partial Friend Class dbaconnect2
         ' as "no connection".
         GenConnectionString = ""
         Dim ret_string As String = ""
-        Dim temp As String
+        Dim dbkeyword As String
 
         Select Case selectiontype
 
@@ -67,10 +67,10 @@ Partial Friend Class dbaconnect2
             Case "o"
                 Dim drvname As String = cmbora.Text
                 'MSI version of ODBC driver has optional TNS name
-                If drvname.ToLower.Contains("microsoft") Then temp = "ServerName" Else temp = "DBQ"
+                If drvname.ToLower.Contains("microsoft") Then dbkeyword = "ServerName" Else dbkeyword = "DBQ"
 
                 If checkfield(txtdbs, "Database") = False Then Exit Function
-                ret_string = "Driver={" & drvname & "};" & temp & "="
+                ret_string = "Driver={" & drvname & "};" & dbkeyword & "="
                 ' A TNS name, when given, replaces host, port and service, and none of them is
                 ' checked.
                 If txtoratns.Text <> "" Then

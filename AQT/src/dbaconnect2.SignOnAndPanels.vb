@@ -90,10 +90,10 @@ Partial Friend Class dbaconnect2
 					' Entries of type "db2" or "o" set the flag passed on as
 					' add_userid_to_connection_string.
 					If stype <> "d" And lvrecent.SelectedItems.Count = 1 Then
-						Dim foo As DB_list_type = lvrecent.SelectedItems(0).Tag
-						conn = foo.connect_string
-						sqlite_special = foo.entrytype = "db2" Or foo.entrytype = "o"
-						entrytype = foo.entrytype
+						Dim recent_entry As DB_list_type = lvrecent.SelectedItems(0).Tag
+						conn = recent_entry.connect_string
+						sqlite_special = recent_entry.entrytype = "db2" Or recent_entry.entrytype = "o"
+						entrytype = recent_entry.entrytype
 					End If
 				End If
 			Case "f", "c", "a", "db2", "o", "sql", "mysql"

@@ -197,7 +197,7 @@ Partial Friend Class dbadata
 		' Any error skips the rest of the setup, including the row-selector handler at the end.
 		On Error GoTo Error_Renamed
 		
-		Dim dummy As String
+		Dim menu_keys As String
 		
 		initialise_form(Me, False)
 		
@@ -293,10 +293,10 @@ Partial Friend Class dbadata
 		
 		' The saved shortcuts go onto the MDI parent's menu and onto this form's menu. The cast
 		' needs MdiParent to be a dbamdi.
-		dummy = Get_Setting("Menu", windowname, "", False, False)
-		If dummy <> "" Then
-			ApplyMenuShortCutKeys(CType(MdiParent, dbamdi).MainMenu1.Items, dummy, False)
-			ApplyMenuShortCutKeys(MainMenu1.Items, dummy, True)
+		menu_keys = Get_Setting("Menu", windowname, "", False, False)
+		If menu_keys <> "" Then
+			ApplyMenuShortCutKeys(CType(MdiParent, dbamdi).MainMenu1.Items, menu_keys, False)
+			ApplyMenuShortCutKeys(MainMenu1.Items, menu_keys, True)
 		End If
 		
 		gridsel.StartSel()

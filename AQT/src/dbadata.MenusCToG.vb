@@ -692,9 +692,9 @@ menexport_Click_err:
     Private Function getcolscale(ByRef gridcolnum As Short) As Short
 
         If TypeOf xgData.Columns(gridcolnum).Tag Is aqtcolinfo Then
-            Dim xxx As aqtcolinfo
-            xxx = xgData.Columns(gridcolnum).Tag
-            Return xxx.colscale
+            Dim colinfo As aqtcolinfo
+            colinfo = xgData.Columns(gridcolnum).Tag
+            Return colinfo.colscale
         Else
             Return 0
         End If
