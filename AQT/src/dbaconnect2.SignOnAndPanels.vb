@@ -229,7 +229,7 @@ Partial Friend Class dbaconnect2
 
         Cursor.Current = Cursors.WaitCursor
         rv = do_connect(conn, bname, uid, password, database, prompt_type, Me, ToolStripStatusLabel1, True,
-                        (chkrpass.CheckState = 1), oraclepriv, have_had_pwd_locked, again, "", dbtype, Me,
+                        (chkrpass.CheckState = CheckState.Checked), oraclepriv, have_had_pwd_locked, again, "", dbtype, Me,
                         entrytype, tsl, add_userid_to_connection_string)
         Cursor.Current = Cursors.Default
 
