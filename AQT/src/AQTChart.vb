@@ -1611,8 +1611,7 @@ nextrow:
             ' A name ending in "xml" is saved as the control's XML state. Any other name uses the
             ' control's own state file format.
             If fn.EndsWith("xml", StringComparison.CurrentCultureIgnoreCase) Then
-                Dim myxml As String = xc.State.SaveStateToXml
-                save_file(fn, myxml, False, True, False, False, False, False)
+                save_file(fn, xc.State.SaveStateToXml, False, True, False, False, False, False)
             Else
                 xc.State.SaveToFile(fn)
             End If

@@ -632,8 +632,7 @@ next_asrel:
 		Dim s2 As String
 
 		Try
-			Dim s1 As String = get_save_file_name(txtfname.Text, "All Files (*.*)|*.*|Text Files (*.txt)|*.txt", 2, "", "", True)
-			s2 = s1
+			s2 = get_save_file_name(txtfname.Text, "All Files (*.*)|*.*|Text Files (*.txt)|*.txt", 2, "", "", True)
 			' An empty result leaves the current file name unchanged.
 			If (s2 = "") Then Exit Sub
 			txtfname.Text = s2

@@ -290,8 +290,7 @@ err_Renamed:
     Private Sub ContextMenuStrip1_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
         ' Dispatch uses the first three characters of the item text, including the "&" mnemonic in
         ' "&Pr". Renaming a menu item changes which branch, if any, runs.
-        Dim s As String = Microsoft.VisualBasic.Left(e.ClickedItem.Text(), 3)
-        Select Case s
+        Select Case Microsoft.VisualBasic.Left(e.ClickedItem.Text(), 3)
             Case "Sel"
                 Call SelectAll()
             Case "Cop"

@@ -227,8 +227,7 @@ L0:
             End Select
         Else
             If TypeOf (item.Data) Is AQTCfgObjectTypes Then
-                Dim t As AQTCfgObjectTypes = CType(item.Data, AQTCfgObjectTypes)
-                objtype = t.type
+                objtype = CType(item.Data, AQTCfgObjectTypes).type
             Else
                 ' Data of any other type clears objtype.
                 objtype = ""

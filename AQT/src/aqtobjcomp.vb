@@ -105,8 +105,7 @@ Friend Class aqtobjcomp
         End If
 
 
-        Dim wordcoll As Collection = splitup_line_coll(optionstring, ",", True, True, True)
-        For Each current In wordcoll
+        For Each current In splitup_line_coll(optionstring, ",", True, True, True)
             split_two(current, "=", word, value)
             Select Case LCase(word)
                 Case "comparecolsbyname", "compcols"

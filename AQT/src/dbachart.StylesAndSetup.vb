@@ -408,8 +408,7 @@ Partial Friend Class dbachart
             Dim lbl1 As String = ""
             Dim lbl2 As String = ""
             If labelFormat.Contains(" ") Then
-                Dim p As String = " "
-                split_two(labelFormat, p, lbl1, lbl2, True)
+                split_two(labelFormat, " ", lbl1, lbl2, True)
 
             Else
                 lbl1 = labelFormat.Trim.ToLower

@@ -534,8 +534,7 @@ errhandler:
     End Sub
     Private Sub menhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menhelp.Click
 
-        Dim hlp As Integer = showhelp()
-        show_help(hlp)
+        show_help(showhelp())
 
     End Sub
     Private Sub menreg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menreg.Click

@@ -625,8 +625,7 @@ do_filter_err:
     End Sub
 
     Private Sub lbldsnedit_Click(sender As System.Object, e As System.EventArgs)
-        Dim fname As String = txtdsndir.Text & "\" & lstdsn.SelectedItem & ".dsn"
-        edit_file(fname)
+        edit_file(txtdsndir.Text & "\" & lstdsn.SelectedItem & ".dsn")
 
     End Sub
 

@@ -231,8 +231,7 @@ err_renamed: ' there can be an error if tno (access the table) is closed
         ' New rows need only select mode; update, delete and duplicate also need an existing row.
         Dim in_select_mode As Boolean = (nullquery And (Not upd_mode))
         Dim in_selec As Boolean = (hasrows And (Not upd_mode)) And in_select_mode
-        Dim showrowok_renamed As Boolean = (xgData.DataRows.Count > 0 And (Not upd_mode))
-        Call butt_setenabled(ts, "rowdisp", showrowok_renamed)
+        Call butt_setenabled(ts, "rowdisp", (xgData.DataRows.Count > 0 And (Not upd_mode)))
         Call butt_setenabled(ts, "rowupd", in_selec)
         Call butt_setenabled(ts, "rowdel", in_selec)
         Call butt_setenabled(ts, "rowdup", in_selec)

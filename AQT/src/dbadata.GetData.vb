@@ -110,8 +110,7 @@ Partial Friend Class dbadata
 
 				' Added columns are string typed, and their Tag holds their 1-based position.
 				For col = xgData.Columns.Count + 1 To numcols
-					Dim colname As String = "Column" & col
-					col2 = New Xceed.Grid.Column(colname, GetType(String))
+					col2 = New Xceed.Grid.Column("Column" & col, GetType(String))
 					xgData.Columns.Add(col2)
 					With col2
 						.Tag = col

@@ -62,8 +62,7 @@ Partial Friend Class dbadata
         ' matches the row as stored. xgdata_UpdateRow reads it, and treats a Tag of "*" as an
         ' inserted row.
         dr.Tag = gen_where(dr)
-        Dim MsgText As String = "Hit Enter to update the row or F12 to cancel"
-        ToolStripStatusLabel1.Text = MsgText
+        ToolStripStatusLabel1.Text = "Hit Enter to update the row or F12 to cancel"
 
         ' disable mencopy menu button
         mencopy.Enabled = False
