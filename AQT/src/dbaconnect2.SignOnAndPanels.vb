@@ -74,15 +74,15 @@ Partial Friend Class dbaconnect2
 				If lvrecent.SelectedItems.Count > 1 Then
 					'. This is an array of profiles
 					user_db_list = New Collection
-						Dim influx As DB_list_type
+						Dim recent_entry As DB_list_type
 					For j = 1 To lvrecent.SelectedItems.Count
 						'.
 						'. Set up the array
                         '.
-                        influx = New DB_list_type
-						influx = lvrecent.SelectedItems(j - 1).Tag
+                        recent_entry = New DB_list_type
+						recent_entry = lvrecent.SelectedItems(j - 1).Tag
 						'. 
-						user_db_list.Add(influx)
+						user_db_list.Add(recent_entry)
 					Next j
 				Else
 					stype = lbltype.Text

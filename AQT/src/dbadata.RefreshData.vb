@@ -304,22 +304,22 @@ Partial Friend Class dbadata
         'update/force the last runfrom field
         SQLHistory.runfrom = "Search Table"
 
-        Dim AQTQyeryReqInfo As New AQTQueryReq
-        AQTQyeryReqInfo.KeepInvisible = True
-        AQTQyeryReqInfo.button_id = button_id
+        Dim AQTQueryReqInfo As New AQTQueryReq
+        AQTQueryReqInfo.KeepInvisible = True
+        AQTQueryReqInfo.button_id = button_id
 
         If index = 0 And qworks_layoutfile Then
             ' This is a really critical varible setting that occurs here. No idea why.
-            AQTQyeryReqInfo.DoRowFilter = True
-            AQTQyeryReqInfo.datasearch_style = datasearch_style
-            AQTQyeryReqInfo.datasearch_string = datasearch_string
-            AQTQyeryReqInfo.datasearch2_string = datasearch2_string
+            AQTQueryReqInfo.DoRowFilter = True
+            AQTQueryReqInfo.datasearch_style = datasearch_style
+            AQTQueryReqInfo.datasearch_string = datasearch_string
+            AQTQueryReqInfo.datasearch2_string = datasearch2_string
         End If
 
         'set query name and time (to capture for later use)
-        AQTQyeryReqInfo.queryname = queryname
-        AQTQyeryReqInfo.querytime = querytime
-        do_sql_new(db, qinfo_Renamed.sql, opt.maxrows(db), opt.maxcol(db), , "S", query_ok, err_msg, num_cells, False, ToolStripStatusLabel1, , , True, False, False, False, True, dbadata_dbasql, Me, False, False, 1, False, 1, save_in_history, False, False, False, True, False, True, False, , False, False, , incl_row_ids, , queryparms, abortbutton, pausebutton, AQTQyeryReqInfo, "")
+        AQTQueryReqInfo.queryname = queryname
+        AQTQueryReqInfo.querytime = querytime
+        do_sql_new(db, qinfo_Renamed.sql, opt.maxrows(db), opt.maxcol(db), , "S", query_ok, err_msg, num_cells, False, ToolStripStatusLabel1, , , True, False, False, False, True, dbadata_dbasql, Me, False, False, 1, False, 1, save_in_history, False, False, False, True, False, True, False, , False, False, , incl_row_ids, , queryparms, abortbutton, pausebutton, AQTQueryReqInfo, "")
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
