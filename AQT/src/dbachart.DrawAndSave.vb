@@ -546,7 +546,7 @@ Partial Class dbachart
     Private Sub SaveChart()
         Dim fname As String
         Try
-            fname = ModFile.get_save_file_name(SaveFileName, "Chart Files (*.xcf)|*.xcf", CType(1, Short), "Save Chart", Module1.opt.querydir.value, True)
+            fname = ModFile.get_save_file_name(SaveFileName, "Chart Files (*.xcf)|*.xcf", 1, "Save Chart", Module1.opt.querydir.value, True)
             If fname = "" Then Exit Sub 'probably cancelled
             ' The test is case-sensitive and has no dot. "report" becomes "report.xcf", while
             ' "reportxcf" is kept as it is.
@@ -563,7 +563,7 @@ Partial Class dbachart
     End Sub
     Private Sub SaveChartXML_unused()
         Dim fname As String
-        fname = ModFile.get_save_file_name(SaveFileName, "AQT Chart Files (*.xcf)|*.xcf", CType(1, Short), "Save Chart Settings to xcf File", opt.querydir.value, True)
+        fname = ModFile.get_save_file_name(SaveFileName, "AQT Chart Files (*.xcf)|*.xcf", 1, "Save Chart Settings to xcf File", opt.querydir.value, True)
         If fname = "" Then Exit Sub 'probably cancelled
         If Not fname.EndsWith("xcf") Then fname &= ".xcf"
         SaveFileName = fname
@@ -578,7 +578,7 @@ Partial Class dbachart
         Dim fname As String
         Try
             dir = opt.querydir.value
-            fname = ModFile.get_open_file_name(SaveFileName, "Chart Files (*.xcf)|*.xcf", CType(1, Short), "Open Chart", Nothing, "")
+            fname = ModFile.get_open_file_name(SaveFileName, "Chart Files (*.xcf)|*.xcf", 1, "Open Chart", Nothing, "")
             If fname = "" Then Exit Sub 'probably cancelled
             ' Document location files skip the local existence check.
             If Not ModDocLoc.IsDLFile(fname) Then
