@@ -25,7 +25,7 @@ Partial Class dbafavadd
         Me.txtdesc = New System.Windows.Forms.TextBox
         Me.lblfolder = New System.Windows.Forms.Label
         Me.cmbfolder = New System.Windows.Forms.ComboBox
-        Me.comrun = New System.Windows.Forms.Button
+        Me.comnewfolder = New System.Windows.Forms.Button
         Me.comok = New System.Windows.Forms.Button
         Me.comcan = New System.Windows.Forms.Button
         Me.SuspendLayout()
@@ -73,13 +73,13 @@ Partial Class dbafavadd
         Me.cmbfolder.Size = New System.Drawing.Size(220, 21)
         Me.cmbfolder.TabIndex = 2
         '
-        'comrun
+        'comnewfolder
         '
-        Me.comrun.Location = New System.Drawing.Point(326, 65)
-        Me.comrun.Name = "comrun"
-        Me.comrun.Size = New System.Drawing.Size(75, 23)
-        Me.comrun.TabIndex = 3
-        Me.comrun.Text = "New Folder"
+        Me.comnewfolder.Location = New System.Drawing.Point(326, 65)
+        Me.comnewfolder.Name = "comnewfolder"
+        Me.comnewfolder.Size = New System.Drawing.Size(75, 23)
+        Me.comnewfolder.TabIndex = 3
+        Me.comnewfolder.Text = "New Folder"
         '
         'comok
         '
@@ -109,7 +109,7 @@ Partial Class dbafavadd
         Me.Controls.Add(Me.txtdesc)
         Me.Controls.Add(Me.lblfolder)
         Me.Controls.Add(Me.cmbfolder)
-        Me.Controls.Add(Me.comrun)
+        Me.Controls.Add(Me.comnewfolder)
         Me.Controls.Add(Me.comok)
         Me.Controls.Add(Me.comcan)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
@@ -129,7 +129,7 @@ Partial Class dbafavadd
     Friend WithEvents txtdesc As System.Windows.Forms.TextBox
     Friend WithEvents lblfolder As System.Windows.Forms.Label
     Friend WithEvents cmbfolder As System.Windows.Forms.ComboBox
-    Friend WithEvents comrun As System.Windows.Forms.Button
+    Friend WithEvents comnewfolder As System.Windows.Forms.Button
     Friend WithEvents comok As System.Windows.Forms.Button
     Friend WithEvents comcan As System.Windows.Forms.Button
 End Class

@@ -37,19 +37,19 @@ Partial Friend Class dbafavadd
             txtdesc.Text = ""
             txtdesc.Enabled = objname <> ""
             lblname.Text = IIf(objname = "", "New folder", "Name")
-            comrun.Visible = objname <> ""
+            comnewfolder.Visible = objname <> ""
         Catch ex As Exception
             err_msg_simple("dbafavadd > show: ", ex.Message, "")
         End Try
     End Sub
 
-    Private Sub comrun_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comrun.Click
+    Private Sub comnewfolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles comnewfolder.Click
         Try
             Dim t As String = InputBox("Enter folder name. This will be a subfolder of folder """ & cmbfolder.Text & """", "", "", -1, -1)
             If t = "" Then Exit Sub
             If add_folder(t) Then favourites_changed_folders(db.fav_fname)
         Catch ex As Exception
-            err_msg_simple("dbafavadd > comrun_Click: ", ex.Message, "")
+            err_msg_simple("dbafavadd > comnewfolder_Click: ", ex.Message, "")
         End Try
     End Sub
 
