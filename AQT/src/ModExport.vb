@@ -394,8 +394,7 @@ Partial Module ModExport
             eh.FromHistory(s)
             If jobrunkey <> "" And (eh.jobrunkey <> jobrunkey Or eh.batfile <> batfilename) Then Continue For
             If eh.jobname <> "" And Not collection_contains_value(joblist, eh.jobname, False) Then joblist.Add(eh.jobname)
-            Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew
-            With dr
+            With xg.DataRows.AddNew
                 .Cells(0).Value = eh.dt
                 .Cells(1).Value = eh.jobname
                 .Cells(2).Value = eh.dbname

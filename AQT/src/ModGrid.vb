@@ -117,8 +117,7 @@ Partial Module ModGrid
                 xg.Columns.Clear()
             End If
             For i As Integer = 0 To names.Length - 1
-                Dim fname As String = Trim(names(i))
-                Dim col As New Column(fname, grid_set_coltype(list_item(t, i)))
+                Dim col As New Column(Trim(names(i)), grid_set_coltype(list_item(t, i)))
                 If Val(list_item(w, i)) > 0 Then col.Width = CInt(Val(list_item(w, i)))
                 If LCase(list_item(v, i)) = "f" Then col.Visible = False
                 ' A column the list leaves out is as read only as the grid.

@@ -140,8 +140,7 @@ Module ModHistory
             If batfilename <> "" Or sqlfilename <> "" Then
                 If Not ((batfilename <> "" And jh.batfile = batfilename) Or (jh.batfile = "" And jh.sqlfile = sqlfilename)) Then Continue For
             End If
-            Dim dr As Xceed.Grid.DataRow = xg.DataRows.AddNew
-            With dr
+            With xg.DataRows.AddNew
                 .Cells(0).Value = jh.dt
                 .Cells(1).Value = file_basename(jh.batfile)
                 .Cells(2).Value = jh.sqlfile

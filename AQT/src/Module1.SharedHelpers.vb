@@ -48,8 +48,7 @@ Partial Module Module1
     '--that name is not there under Mono.
     Public Function FormatMessage(ByVal flags As Integer, ByVal source As Integer, ByVal errcode As Integer, ByVal langid As Integer,
                                   ByRef buf As String, ByVal size As Integer, ByVal args As Integer) As Integer
-        Dim s As String = New System.ComponentModel.Win32Exception(errcode).Message
-        buf = Left(s, size)
+        buf = Left(New System.ComponentModel.Win32Exception(errcode).Message, size)
         Return Len(buf)
     End Function
 

@@ -96,8 +96,7 @@ Partial Friend Module dbaguits
         Public Function GenWhereClause() As String
             Dim lhs As String = expression
             If tabcol IsNot Nothing Then
-                Dim db As AQTDatabase = tabcol.Tab.db
-                lhs = tabcol.Tab.QB.ColRef(db, tabcol)
+                lhs = tabcol.Tab.QB.ColRef(tabcol.Tab.db, tabcol)
             End If
             If func <> "" Then lhs = replace_colon(func, lhs)
             If lhs = "" And op = "" Then Return value1

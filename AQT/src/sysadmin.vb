@@ -485,8 +485,7 @@ Module sysadmin
             Case "type" : Return db.aqt_type
         End Select
         Dim found As Boolean
-        Dim v As String = adm_lookup_value(name, adm, Nothing, Nothing, 0, found)
-        Return v
+        Return adm_lookup_value(name, adm, Nothing, Nothing, 0, found)
     End Function
 
     ''' <summary>A value in a parameter's format: "upper", "lower", "trim" or "quote".</summary>
