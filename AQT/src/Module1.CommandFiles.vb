@@ -208,7 +208,7 @@ ErrHandler:
                 For Each s In cfile
                     ' Lines are not trimmed here, so an indented line that starts with an
                     ' apostrophe is still parsed as a parameter.
-                    If s = "" Or CStr(s).StartsWith("'") Then
+                    If s = "" Or s.StartsWith("'") Then
                     Else
                         split_two(s, "=", parmname, parmval, True)
                         aqtlic_parmx = New aqtlic_parm
@@ -250,7 +250,7 @@ ErrHandler:
 
             For Each s In cfile
                 s = s.Trim()
-                If s = "" Or CStr(s).StartsWith("'") Then
+                If s = "" Or s.StartsWith("'") Then
                 Else
                     'expected format: delkey,include=...,exclude=...,user=...
                     acoll = splitup_line_coll(s, ",", True, False, False, "", False, False, False, False, False)

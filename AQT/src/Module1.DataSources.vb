@@ -287,7 +287,7 @@ errhandler:
             If convert_to_ebcdic Then
                 If is_ebcdic(val_Renamed, lngth) Then
                     tempval = CodeNet.UnicodeToString(val_Renamed, lngth)
-                    format_blob_unused = Translate_EBCDIC_Ascii(CStr(tempval), True)
+                    format_blob_unused = Translate_EBCDIC_Ascii(tempval, True)
                     format_blob_unused = RTrim(format_blob_unused)
                     Exit Function
                 End If

@@ -266,7 +266,7 @@ err_ch:
     ''' so the caller leaves that value in the list.
     ''' </summary>
     Private Function AddOne(ByVal s As String) As Boolean
-        If Not CBool(chkdup.Checked) Then
+        If Not chkdup.Checked Then
             Dim cm As ReadOnlyDataRowList = xg.DataRows
             Dim dr As DataRow
             For Each dr In cm

@@ -564,7 +564,7 @@ Module sysadmin
         Dim i As Integer = 0
         For Each p As admparm In adm.Parameters
             i += 1
-            If StrComp(CStr(p.id), CStr(id), CompareMethod.Text) = 0 Then Return i
+            If StrComp(p.id, id, CompareMethod.Text) = 0 Then Return i
         Next
         Return 0
     End Function
