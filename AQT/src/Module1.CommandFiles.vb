@@ -49,10 +49,10 @@ Partial Module Module1
         End If
 
         ' The row window may be fixed to the row only when a database is given, allow_update is
-        ' not 2 and the read-only option is off.
+        ' not updateoptions.no_ and the read-only option is off.
         dbawindow_fix_row = True
         If db IsNot Nothing Then
-            If db.allow_update = 2 Or opt.readonlymode.Item(db) Then
+            If db.allow_update = updateoptions.no_ Or opt.readonlymode.Item(db) Then
                 dbawindow_fix_row = False
             End If
         Else

@@ -209,9 +209,9 @@ get_out:
         If (current_objtype = objtype) And (always_build = False) Then Exit Sub
         current_objtype = objtype
         istable = is_tabletype(objtype) 'handles basetable or view
-        ' Read-only means allow_update = 2 or the read-only option is set. Either one blocks the
+        ' Read-only means allow_update is updateoptions.no_ or the read-only option is set. Either one blocks the
         ' run command.
-        dbread = (db.allow_update = 2) Or opt.readonlymode(db)
+        dbread = (db.allow_update = updateoptions.no_) Or opt.readonlymode(db)
 
         menu2_tabtype = istable
         mendisp.Enabled = (istable Or objtype = "query" Or objtype = "grd")
