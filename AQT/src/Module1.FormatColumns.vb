@@ -63,8 +63,8 @@ Partial Module Module1
         If Not dontworryaboutcase Then
             ' casenames 1 quotes any name that is not all uppercase. casenames 2 quotes any name
             ' that is not all lowercase.
-            If db.casenames = 1 And StrComp(UCase$(cname), cname) <> 0 Then GoTo iexit  'All uppercase.
-            If db.casenames = 2 And StrComp(LCase$(cname), cname) <> 0 Then GoTo iexit
+            If db.casenames = clsDBG.cDB_USERCASE.csUP And StrComp(UCase$(cname), cname) <> 0 Then GoTo iexit  'All uppercase.
+            If db.casenames = clsDBG.cDB_USERCASE.csLOW And StrComp(LCase$(cname), cname) <> 0 Then GoTo iexit
         End If
         For Each word In db.db_group.keywords
             If StrComp(cname, word, CompareMethod.Text) = 0 Then GoTo iexit

@@ -151,11 +151,11 @@ Partial Module Module1
                 ' casenames 1 folds names to upper case, 2 to lower case; delimited owner and
                 ' table names keep their case, the database name is always folded.
                 Select Case db.casenames
-                    Case 1
+                    Case clsDBG.cDB_USERCASE.csUP
                         If Not quoted_creator Then creator = AQTUcase(creator, True)
                         If Not (quoted_tname) Then Tname = AQTUcase(Tname, True)
                         If Len(dname) > 0 Then dname = AQTUcase(dname, True)
-                    Case 2
+                    Case clsDBG.cDB_USERCASE.csLOW
                         If Not quoted_creator Then creator = AQTLcase(creator, True)
                         If Not (quoted_tname) Then Tname = AQTLcase(Tname, True)
                         If Len(dname) > 0 Then dname = AQTLcase(dname, True)
