@@ -79,9 +79,9 @@ Partial Friend Class dbadata
 
 		allow_update = True
 		If Not (db Is Nothing) Then
-			' A database allow_update value of 2, or read-only mode, turns off grid updates. With
+			' A database allow_update of updateoptions.no_, or read-only mode, turns off grid updates. With
 			' no database, updates stay allowed.
-			If db.allow_update = 2 Or opt.readonlymode(db) Then allow_update = False
+			If db.allow_update = updateoptions.no_ Or opt.readonlymode(db) Then allow_update = False
 		End If
 
         gridinfo = CType(xgData.Tag, aqtsqlgridinfo)

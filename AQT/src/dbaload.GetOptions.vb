@@ -264,9 +264,9 @@ Partial Friend Class dbaload
 
             ' disable create table if existing table once source and target set up
             If Not db Is Nothing Then
-                ' When allow_other is nonzero, create table is switched off in the options and its
+                ' When allow_other is not updateoptions.yes_, create table is switched off in the options and its
                 ' checkbox is disabled.
-                If db.allow_other <> 0 Then
+                If db.allow_other <> updateoptions.yes_ Then
                     load_options.create_table = False
                     chkcreate.Enabled = False
                 End If

@@ -71,7 +71,7 @@ ErrHandler:
                 cm.Items.Add(tsep2)
             End If
 
-            admin_allowed = db.allow_update = 2 Or opt.readonlymode(db)
+            admin_allowed = db.allow_update = updateoptions.no_ Or opt.readonlymode(db)
 
             If strLeft(objtype, 1) = "B" And Not admin_allowed And db.aqt_type <> "B" Then
                 add_contextmenustrip_item(cm, "Run Procedure", "run", "", "run")
