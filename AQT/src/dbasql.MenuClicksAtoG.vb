@@ -225,9 +225,9 @@ err_rtn:
 			If Len(c) = 0 Then
 				If Len(db.dbms_owner) > 0 Then
 					Select Case db.casenames
-						Case 1
+						Case clsDBG.cDB_USERCASE.csUP
 							c = UCase(db.dbms_user)
-						Case 2
+						Case clsDBG.cDB_USERCASE.csLOW
 							c = LCase(db.dbms_user)
 						Case Else
 							c = db.dbms_user

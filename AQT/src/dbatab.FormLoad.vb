@@ -264,11 +264,11 @@ Partial Friend Class dbatab
             ApplyMenuShortCutKeys(CType(MdiParent, dbamdi).MainMenu1.Items, q, False)
         End If
 
-        ' Values other than 1 or 2 leave the case checkbox unchanged.
+        ' Values other than csUP or csLOW leave the case checkbox unchanged.
         Select Case db.casenames
-            Case 1
+            Case clsDBG.cDB_USERCASE.csUP
                 chkfindcase.Checked = True
-            Case 2
+            Case clsDBG.cDB_USERCASE.csLOW
                 chkfindcase.Checked = False
         End Select
 
