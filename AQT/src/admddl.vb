@@ -476,7 +476,7 @@ err_handler:
         End If
 
         ' Single-file output without Append deletes any existing file before the first write.
-        If (ddlopt.output_type = 1 And Not ddlopt.appendmode) Then
+        If (ddlopt.output_type = ddl_output_type.singlefile And Not ddlopt.appendmode) Then
             DeleteFile(ddlopt.actual_filename)
         End If
 
@@ -859,11 +859,11 @@ err_write:
         End If
 
         If _optsend_0.Checked Then
-            ddlopt.output_type = 0
+            ddlopt.output_type = ddl_output_type.window
         ElseIf _optsend_1.Checked Then
-            ddlopt.output_type = 1
+            ddlopt.output_type = ddl_output_type.singlefile
         Else
-            ddlopt.output_type = 2
+            ddlopt.output_type = ddl_output_type.multfiles
         End If
 
         ' "GO" becomes CRLF followed by "go", and "/" becomes CRLF followed by "/", putting each
@@ -1112,11 +1112,11 @@ err_handler:
         cmbdbs.Text = ddlopt.generate_ddl_for
 
         Select Case ddlopt.output_type
-            Case 0
+            Case ddl_output_type.window
                 _optsend_0.Checked = True
-            Case 1
+            Case ddl_output_type.singlefile
                 _optsend_1.Checked = True
-            Case 2
+            Case ddl_output_type.multfiles
                 _optsend_2.Checked = True
         End Select
 
@@ -1169,11 +1169,11 @@ err_handler:
         Dim s As String
         set_options()
         SaveDDLCheckedState()
-        If ddlopt.output_type = 0 Then
+        If ddlopt.output_type = ddl_output_type.window Then
             MsgBox("Note: when running a script you cannot use option Write Output to > Window. Changed to Write Output to > File.")
             ' Only ddlopt changes here; the radio buttons still show Window, and the next
             ' set_options restores it.
-            ddlopt.output_type = 1
+            ddlopt.output_type = ddl_output_type.singlefile
         End If
         s = ddlopt.To_String(False)
         msg_box(s, Me, "DDL Generation script", True, False, False, False, Nothing, False, Nothing, False, 0, False, False, "", False)
