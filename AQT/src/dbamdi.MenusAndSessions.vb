@@ -526,8 +526,9 @@ L0:
 
 
             ' This walks every open form of the application, not only MDI children, and matches on
-            ' Form.Name.
-            For Each m_form As Form In My.Application.OpenForms
+            ' Form.Name. It walks a copy: under Mono the message box that grid_write shows is a form
+            ' that joins OpenForms, which would end the walk after the first results window.
+            For Each m_form As Form In My.Application.OpenForms.Cast(Of Form).ToList()
                 If m_form.Name = "dbatab" Then
                     cnt_db = cnt_db + 1
                     f = CType(m_form, dbatab)

@@ -178,7 +178,8 @@ Public Class SqlTests
         End Try
     End Sub
 
-    ' Save Session then Open Session closes the windows and opens the SQL window again with its text.
+    ' Save Session then Open Session closes the windows and opens the SQL window again with its text, also when a
+    ' results window comes before it among the open windows.
     <Fact>
     Public Sub OpenSessionRestoresTheSavedSqlWindow()
         Dim db As AQTDatabase = Connect()
@@ -186,6 +187,10 @@ Public Class SqlTests
         Dim defdir As String = opt.defdir.value
         opt.defdir.value = dir
         Try
+            Dim r As dbasql = Forms.dbamdi.getsqlform(True, True)
+            r.setvars("select 1 as a", db)
+            r.menrunall.PerformClick() ' a results window, open before the SQL window that the session keeps
+            r.Close()
             Dim f As dbasql = Forms.dbamdi.getsqlform(True, True)
             f.setvars("select 42 as answer", db)
             Forms.dbamdi.SaveSession(True)
