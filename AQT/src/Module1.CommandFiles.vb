@@ -49,10 +49,10 @@ Partial Module Module1
         End If
 
         ' The row window may be fixed to the row only when a database is given, allow_update is
-        ' not 2 and the read-only option is off.
+        ' not updateoptions.no_ and the read-only option is off.
         dbawindow_fix_row = True
         If db IsNot Nothing Then
-            If db.allow_update = 2 Or opt.readonlymode.Item(db) Then
+            If db.allow_update = updateoptions.no_ Or opt.readonlymode.Item(db) Then
                 dbawindow_fix_row = False
             End If
         Else
@@ -208,7 +208,7 @@ ErrHandler:
                 For Each s In cfile
                     ' Lines are not trimmed here, so an indented line that starts with an
                     ' apostrophe is still parsed as a parameter.
-                    If s = "" Or CStr(s).StartsWith("'") Then
+                    If s = "" Or s.StartsWith("'") Then
                     Else
                         split_two(s, "=", parmname, parmval, True)
                         aqtlic_parmx = New aqtlic_parm
@@ -250,7 +250,7 @@ ErrHandler:
 
             For Each s In cfile
                 s = s.Trim()
-                If s = "" Or CStr(s).StartsWith("'") Then
+                If s = "" Or s.StartsWith("'") Then
                 Else
                     'expected format: delkey,include=...,exclude=...,user=...
                     acoll = splitup_line_coll(s, ",", True, False, False, "", False, False, False, False, False)

@@ -217,7 +217,7 @@ L0:
         If item.Data Is Nothing Then
             ' The first character of Value picks the type. Any other first character leaves
             ' objtype as it was.
-            Select Case CStr(Microsoft.VisualBasic.Left(item.Value, 1))
+            Select Case Microsoft.VisualBasic.Left(item.Value, 1)
                 Case "("
                     objtype = "obj"
                 Case "S"
@@ -227,8 +227,7 @@ L0:
             End Select
         Else
             If TypeOf (item.Data) Is AQTCfgObjectTypes Then
-                Dim t As AQTCfgObjectTypes = CType(item.Data, AQTCfgObjectTypes)
-                objtype = t.type
+                objtype = CType(item.Data, AQTCfgObjectTypes).type
             Else
                 ' Data of any other type clears objtype.
                 objtype = ""

@@ -74,15 +74,15 @@ Partial Friend Class dbaconnect2
 				If lvrecent.SelectedItems.Count > 1 Then
 					'. This is an array of profiles
 					user_db_list = New Collection
-						Dim influx As DB_list_type
+						Dim recent_entry As DB_list_type
 					For j = 1 To lvrecent.SelectedItems.Count
 						'.
 						'. Set up the array
                         '.
-                        influx = New DB_list_type
-						influx = lvrecent.SelectedItems(j - 1).Tag
+                        recent_entry = New DB_list_type
+						recent_entry = lvrecent.SelectedItems(j - 1).Tag
 						'. 
-						user_db_list.Add(influx)
+						user_db_list.Add(recent_entry)
 					Next j
 				Else
 					stype = lbltype.Text
@@ -90,10 +90,10 @@ Partial Friend Class dbaconnect2
 					' Entries of type "db2" or "o" set the flag passed on as
 					' add_userid_to_connection_string.
 					If stype <> "d" And lvrecent.SelectedItems.Count = 1 Then
-						Dim foo As DB_list_type = lvrecent.SelectedItems(0).Tag
-						conn = foo.connect_string
-						sqlite_special = foo.entrytype = "db2" Or foo.entrytype = "o"
-						entrytype = foo.entrytype
+						Dim recent_entry As DB_list_type = lvrecent.SelectedItems(0).Tag
+						conn = recent_entry.connect_string
+						sqlite_special = recent_entry.entrytype = "db2" Or recent_entry.entrytype = "o"
+						entrytype = recent_entry.entrytype
 					End If
 				End If
 			Case "f", "c", "a", "db2", "o", "sql", "mysql"
@@ -229,7 +229,7 @@ Partial Friend Class dbaconnect2
 
         Cursor.Current = Cursors.WaitCursor
         rv = do_connect(conn, bname, uid, password, database, prompt_type, Me, ToolStripStatusLabel1, True,
-                        (chkrpass.CheckState = 1), oraclepriv, have_had_pwd_locked, again, "", dbtype, Me,
+                        (chkrpass.CheckState = CheckState.Checked), oraclepriv, have_had_pwd_locked, again, "", dbtype, Me,
                         entrytype, tsl, add_userid_to_connection_string)
         Cursor.Current = Cursors.Default
 
@@ -625,8 +625,7 @@ do_filter_err:
     End Sub
 
     Private Sub lbldsnedit_Click(sender As System.Object, e As System.EventArgs)
-        Dim fname As String = txtdsndir.Text & "\" & lstdsn.SelectedItem & ".dsn"
-        edit_file(fname)
+        edit_file(txtdsndir.Text & "\" & lstdsn.SelectedItem & ".dsn")
 
     End Sub
 

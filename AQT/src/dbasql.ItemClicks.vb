@@ -337,7 +337,7 @@ err_menw:
             ' whether we can reset hidden columns
             Dim canunhide As Boolean = False
             If Not current_xg Is Nothing Then
-                menrownum.Checked = CType(current_xg, GridControl).RowSelectorPane.Visible
+                menrownum.Checked = current_xg.RowSelectorPane.Visible
                 mengby.Checked = grid_get_groupby_box(current_xg).Visible
                 Dim tuple As aqtsqlgridinfo = current_xg.Tag
                 ' Unhide is enabled only when hidden_cols exists and has entries.
@@ -360,28 +360,23 @@ err_menw:
     End Sub
 
     Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menshowrow.Click
-        Dim upmoden As Short = 0
-        Call open_dbarow(upmoden)
+        Call open_dbarow(0)
     End Sub
 
     Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
-        Dim upmoden As Short = 1
-        Call open_dbarow(upmoden)
+        Call open_dbarow(1)
     End Sub
 
     Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
-        Dim upmoden As Short = 2
-        Call open_dbarow(upmoden)
+        Call open_dbarow(2)
     End Sub
 
     Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
-        Dim upmoden As Short = 3
-        Call open_dbarow(upmoden)
+        Call open_dbarow(3)
     End Sub
 
     Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mennewrow.Click
-        Dim upmoden As Short = 4
-        Call open_dbarow(upmoden)
+        Call open_dbarow(4)
     End Sub
 
     Private Sub conXgAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles conXglAll.Click

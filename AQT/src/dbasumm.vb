@@ -383,7 +383,7 @@ Friend Class dbasumm
             col = dr.Cells(0).Value
             If fn <> "" Then col = replace_colon(fn, col)
         Else
-            Dim s As String = CType(dr.Cells(0).Value, Object).ToString
+            Dim s As String = dr.Cells(0).Value.ToString
             col = format_col_name(db, s)
             If fn <> "" Then col = replace_colon(fn, col)
         End If
@@ -774,7 +774,6 @@ Friend Class dbasumm
     End Sub
 
     Private Sub btnhelp_Click(sender As Object, e As EventArgs) Handles btnhelp.Click
-        Dim help_code As Integer = 1413
-        show_help(help_code)
+        show_help(1413)
     End Sub
 End Class

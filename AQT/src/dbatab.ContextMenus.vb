@@ -71,7 +71,7 @@ ErrHandler:
                 cm.Items.Add(tsep2)
             End If
 
-            admin_allowed = db.allow_update = 2 Or opt.readonlymode(db)
+            admin_allowed = db.allow_update = updateoptions.no_ Or opt.readonlymode(db)
 
             If strLeft(objtype, 1) = "B" And Not admin_allowed And db.aqt_type <> "B" Then
                 add_contextmenustrip_item(cm, "Run Procedure", "run", "", "run")
@@ -658,8 +658,7 @@ ErrHandler:
                     db_commit(db, True, False)
                     db_trans(db, False, True)
                 Else
-                    Dim iMsg1 As Short = 6
-                    Dim Result As Short = MsgBox(do_msg(iMsg1, db), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.Critical)
+                    Dim Result As Short = MsgBox(do_msg(6, db), MsgBoxStyle.Question + MsgBoxStyle.YesNoCancel + MsgBoxStyle.Critical)
                     Select Case Result
                         Case MsgBoxResult.Cancel
                             Cancel = True

@@ -485,8 +485,7 @@ Module sysadmin
             Case "type" : Return db.aqt_type
         End Select
         Dim found As Boolean
-        Dim v As String = adm_lookup_value(name, adm, Nothing, Nothing, 0, found)
-        Return v
+        Return adm_lookup_value(name, adm, Nothing, Nothing, 0, found)
     End Function
 
     ''' <summary>A value in a parameter's format: "upper", "lower", "trim" or "quote".</summary>
@@ -565,7 +564,7 @@ Module sysadmin
         Dim i As Integer = 0
         For Each p As admparm In adm.Parameters
             i += 1
-            If StrComp(CStr(p.id), CStr(id), CompareMethod.Text) = 0 Then Return i
+            If StrComp(p.id, id, CompareMethod.Text) = 0 Then Return i
         Next
         Return 0
     End Function

@@ -110,7 +110,7 @@ namespace Xceed.Grid
             set
             {
                 scrollBars = value;
-                view.ScrollBars = (System.Windows.Forms.ScrollBars)(int)value;
+                view.ScrollBars = (System.Windows.Forms.ScrollBars)value;
             }
         }
         public new bool Focused => base.Focused || view.Focused || (EditorControl != null && EditorControl.ContainsFocus);
@@ -255,7 +255,7 @@ namespace Xceed.Grid
         }
 
         // ---- notifications from the model ----
-        internal void DataRowsChangedBy()
+        internal void OnDataRowsChanged()
         {
             groupsDirty = true;
             ElementChanged();
@@ -268,7 +268,7 @@ namespace Xceed.Grid
             SortedColumnsChanged?.Invoke(this, EventArgs.Empty);
             Sorted?.Invoke(this, EventArgs.Empty);
         }
-        internal void SelectionChangedBy()
+        internal void OnSelectedRowsChanged()
         {
             if (!syncing) SyncSelection();
             SelectedRowsChanged?.Invoke(this, EventArgs.Empty);

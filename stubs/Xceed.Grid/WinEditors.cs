@@ -94,7 +94,7 @@ namespace Xceed.Editors
         public object SelectedItem
         {
             get => selected;
-            set { int i = Items.IndexOf(value); SelectedIndex = i; }
+            set => SelectedIndex = Items.IndexOf(value);
         }
         public int SelectedIndex
         {
@@ -174,7 +174,6 @@ namespace Xceed.Editors
 
 namespace Xceed.UI
 {
-    using System.Collections.Generic;
     public enum UIStyle { System, WindowsClassic, WindowsXP }
 
     public enum GradientMode { Horizontal, Vertical }
