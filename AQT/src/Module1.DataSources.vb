@@ -343,8 +343,11 @@ go_binary:
                     End If
                 End If
             Case 2 To 8, -5, -6  ' numeric: numeric, decimal, integer, float, double, bigint, tinyint, i.e. numeric values
-                ' Goes through Double, so "0012.50" shows as "12.5" and text that is not a number
-                ' raises an error. No maxcollen cut is applied.
+                ' Exact types go through Decimal while the value fits it, all else through Double, so
+                ' "0012.50" shows as "12.5" and text that is not a number raises an error. No
+                ' maxcollen cut is applied.
+                Dim decval As Decimal
+                If (valtype < 6 Or valtype > 8) AndAlso Decimal.TryParse(inval, decval) Then Return decval.ToString("G29")
                 Return CDbl(inval).ToString
             Case -2, -3, -4  ' binary: binary, varbinary, long varbinary
                 Return inval

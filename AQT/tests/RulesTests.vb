@@ -156,4 +156,13 @@ Public Class RulesTests
         Assert.Equal("'x?y' = c", replace_parms("? = c", p, n))
     End Sub
 
+    ' A bigint or a decimal value with more digits than a Double holds is shown with every digit, in
+    ' plain form; leading and trailing zeros are still dropped.
+    <Fact>
+    Public Sub NumericValueIsShownWithAllItsDigits()
+        Assert.Equal("9223372036854775807", format_value(Nothing, "9223372036854775807", -5, 19, False, 0, False, 100, False, ""))
+        Assert.Equal("12345678901234567.25", format_value(Nothing, "12345678901234567.250", 3, 21, False, 0, False, 100, False, ""))
+        Assert.Equal("12.5", format_value(Nothing, "0012.50", 3, 7, False, 0, False, 100, False, ""))
+    End Sub
+
 End Class
