@@ -293,8 +293,9 @@ do_revert_err:
                     dtype = "p"
             End Select
             ' Fields the grid does not show are taken unchanged from the admparm stored in the
-            ' row's Tag by load_data.
-            With CType(xelem.Tag, admparm)
+            ' row's Tag by load_data. A row added through the insertion row has no Tag and takes
+            ' them from a new, empty admparm.
+            With CType(If(xelem.Tag, New admparm), admparm)
                 exp = sysadmin.adm_save_parm(xelem.Cells(1).Value, xelem.Cells(0).Value, fld, disptype, .DataVals, .DefaultVal, .mand, .ReadOnly_Renamed, dtype, .SectionNo, .Desc, .Format_Parm, .Alter_SQL, u_chk, .Special_Type, .showif, .Enabled, .Alt_Enabled, .Do_Compare, CStr(xelem.Cells(7).Value), CStr(xelem.Cells(8).Value), False)
             End With
 
