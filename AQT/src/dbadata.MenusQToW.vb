@@ -446,9 +446,14 @@ mtc_err:
                 Else
                     newfile = curfile & "." & sendto(ind).fType
                 End If
-                ' Any earlier copy with the target name is removed before copying.
-                DeleteFile(newfile)
-                CopyFile(curfile, newfile, False)
+                ' Any earlier copy with the target name is removed before copying; a file that
+                ' already has the type's extension is opened as it is.
+                If StrComp(newfile, curfile, CompareMethod.Text) = 0 Then
+                    newfile = curfile
+                Else
+                    DeleteFile(newfile)
+                    CopyFile(curfile, newfile, False)
+                End If
             Else
                 ' One temp file per type, so each send of the same type overwrites the previous
                 ' value.

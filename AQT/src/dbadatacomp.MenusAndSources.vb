@@ -306,9 +306,13 @@ Save_Error:
             End If
 
             ' The target is replaced by a fresh copy, and the current file itself is left
-            ' unchanged.
-            DeleteFile(s_file)
-            CopyFile(current_file, s_file, False)
+            ' unchanged; a file that already has the type's extension is opened as it is.
+            If StrComp(s_file, current_file, CompareMethod.Text) = 0 Then
+                s_file = current_file
+            Else
+                DeleteFile(s_file)
+                CopyFile(current_file, s_file, False)
+            End If
 
         Else
             'Create file here

@@ -536,4 +536,25 @@ Public Class ResultsTests
         End Try
     End Sub
 
+    ' View As on a cell naming a file (<aqtfile>) that already has the chosen type's extension: the file is opened as
+    ' it is, not deleted to make room for a copy of itself.
+    <Fact>
+    Public Sub ViewAsAFileOfTheChosenTypeKeepsTheFile()
+        Dim db As AQTDatabase = SqlTests.Connect()
+        Dim f As String = IO.Path.Combine(IO.Path.GetTempPath(), "va" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".txt")
+        IO.File.WriteAllText(f, "lob")
+        Dim d As dbadata = Run(db, "select '<aqtfile>" & f & "' as f")
+        Try
+            sendto_build("Text,txt,/bin/true")
+            d.build_sendto()
+            d.GetXG().CurrentCell = d.GetXG().DataRows(0).Cells(0)
+            Assert.Empty(StartTests.Answering(Sub() d._s_1.PerformClick(), Function(giveup) True))
+            Assert.Equal("lob", IO.File.ReadAllText(f))
+        Finally
+            sendto_build(Get_Setting(OPTIONS, "FileTypes", "Text,txt;Html,html;Image,jpg", False, False))
+            d.Close()
+            IO.File.Delete(f)
+        End Try
+    End Sub
+
 End Class
