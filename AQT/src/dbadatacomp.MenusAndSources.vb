@@ -296,10 +296,11 @@ Save_Error:
         current_file = get_aqtfile(xgtext)
 
         If current_file <> "" Then
-            ' InStr is 1-based, so Left keeps everything up to and including the first dot in the
-            ' whole path. Example: "C:\out\res.sql" with type "csv" becomes "C:\out\res.csv".
-            j = InStr(current_file, ".")
-            If j > 0 Then
+            ' Left keeps everything up to and including the last dot when it falls after the last
+            ' backslash. Example: "C:\out\res.sql" with type "csv" becomes "C:\out\res.csv"; in
+            ' C:\a.b\res the dot belongs to a folder, so "." and the type are appended instead.
+            j = InStrRev(current_file, ".")
+            If j > InStrRev(current_file, "\") Then
                 s_file = Strings.Left(current_file, j) & sendto(sendtoindex).fType
             Else
                 s_file = current_file & "." & sendto(sendtoindex).fType
