@@ -558,9 +558,10 @@ L0:
                         connstr = connstr.Remove(pwd_index, pwd_end - pwd_index)
                         connstr = connstr.Insert(pwd_index, connstring)
                     Else
-                        ' A connect string without PWD is written to the session as an empty
-                        ' field.
-                        connstr = ""
+                        ' A connect string with no password part is written to the session as
+                        ' it is, and OpenSessionDB connects with it unchanged. One that holds a
+                        ' password under another keyword or case is written as an empty field.
+                        If InStr(1, connstr, "PWD", CompareMethod.Text) > 0 Or InStr(1, connstr, "PASSWORD", CompareMethod.Text) > 0 Then connstr = ""
                     End If
 
                     stmSession.WriteLine("db,""" & connstr & """," & enquote(db.basename, ",", """", """") & "," & enquote(DBdata, ",", """", """") & "," & enquote(DBlayout, ",", """", """"))

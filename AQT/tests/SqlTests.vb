@@ -231,4 +231,32 @@ Public Class SqlTests
         End Try
     End Sub
 
+    ' A database window whose connect string has no password (the login's password comes from PGPASSWORD) keeps its
+    ' connect string in the session file, so Open Session connects it again.
+    <Fact>
+    Public Sub OpenSessionReconnectsADatabaseWindowWhoseConnectStringHasNoPassword()
+        StartTests.Init()
+        Environment.SetEnvironmentVariable("PGPASSWORD", "aqtpw")
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "nopwdsess" & Process.GetCurrentProcess().Id)
+        Dim defdir As String = opt.defdir.value
+        opt.defdir.value = dir
+        Dim before As List(Of AQTDatabase) = Nothing
+        Try
+            Assert.Equal("", do_connect("DSN=AQT_POSTGRES;UID=aqt;", "", "", "", "", 0, Nothing))
+            AdminTests.Explorer(Databases.GetLastDB(), "public")
+            Forms.dbamdi.SaveSession(True)
+            before = Databases.Databases.Cast(Of AQTDatabase).ToList()
+            Assert.Empty(StartTests.Answering(Sub() Forms.dbamdi.OpenSession(True), Function(giveup) True))
+            Assert.Contains(Databases.Databases.Cast(Of AQTDatabase), Function(x) Not before.Contains(x) AndAlso x.dbobj.ConnectString = "DSN=AQT_POSTGRES;UID=aqt;")
+        Finally
+            Environment.SetEnvironmentVariable("PGPASSWORD", Nothing)
+            For Each w In Application.OpenForms.OfType(Of dbatab).Where(Function(x) x.db.dbobj.ConnectString = "DSN=AQT_POSTGRES;UID=aqt;").ToList() : w.Close() : Next
+            For Each extra As AQTDatabase In Databases.Databases.Cast(Of AQTDatabase).Where(Function(d) d.dbobj.ConnectString = "DSN=AQT_POSTGRES;UID=aqt;").ToList()
+                extra.dbobj.Disconnect() : Databases.Remove(extra)
+            Next
+            opt.defdir.value = defdir
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class
