@@ -225,6 +225,7 @@ err_handler:
         ' shows it again.
         xg.Visible = False
         xg.DataRows.Clear()
+        xg.Columns.Clear()
 
         'numbered row selector
         Dim RowSelectorTemplate As New Xceed.Grid.DataRow(New NumberedRowSelector())

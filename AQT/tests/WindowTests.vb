@@ -439,4 +439,32 @@ Public Class WindowTests
         End Try
     End Sub
 
+    ' View File (the detail window, a dialog) on a file: the cells of its first row while it shows.
+    Private Shared Function ViewedFirstRow(file As String, native As Boolean) As String()
+        Dim cells As String() = {}
+        StartTests.Answering(Sub() ViewFile(file, "Sheet1", "comma", "", native, True, Nothing),
+            Function(giveup)
+                If Not Forms.dbadetail.Visible Then Return giveup
+                cells = Forms.dbadetail.xgDetail.DataRows.Cast(Of Xceed.Grid.DataRow).First().Cells.Select(Function(c) CStr(c.Value)).ToArray()
+                Forms.dbadetail.Close()
+                Return True
+            End Function)
+        Return cells
+    End Function
+
+    ' View File on a csv file after another: the grid has the columns of the file viewed, not those of the one before too.
+    <Fact>
+    Public Sub FileViewerShowsOnlyTheColumnsOfTheFileViewed()
+        init_Options()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtview" & Guid.NewGuid().ToString("N") & ".csv")
+        Try
+            IO.File.WriteAllText(file, "a,b,c" & vbLf)
+            Assert.Equal(New String() {"a", "b", "c"}, ViewedFirstRow(file, False))
+            IO.File.WriteAllText(file, "x,y" & vbLf)
+            Assert.Equal(New String() {"x", "y"}, ViewedFirstRow(file, False))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
