@@ -2651,7 +2651,7 @@ err_handler:
         End Try
     End Function
 
-    Private Function excel_get_lastrow(ByVal xs As Microsoft.Office.Interop.Excel.Worksheet) As Integer
+    Friend Function excel_get_lastrow(ByVal xs As Microsoft.Office.Interop.Excel.Worksheet) As Integer
         Try
             If xs Is Nothing Then
                 Return 1
@@ -2675,7 +2675,7 @@ err_handler:
         End Try
     End Function
 
-    Private Function excel_get_lastcol(ByVal xs As Microsoft.Office.Interop.Excel.Worksheet) As Integer
+    Friend Function excel_get_lastcol(ByVal xs As Microsoft.Office.Interop.Excel.Worksheet) As Integer
         Try
             If xs Is Nothing Then
                 Return 1

@@ -445,7 +445,7 @@ Public Class WindowTests
         StartTests.Answering(Sub() ViewFile(file, "Sheet1", "comma", "", native, True, Nothing),
             Function(giveup)
                 If Not Forms.dbadetail.Visible Then Return giveup
-                cells = Forms.dbadetail.xgDetail.DataRows.Cast(Of Xceed.Grid.DataRow).First().Cells.Select(Function(c) CStr(c.Value)).ToArray()
+                cells = Forms.dbadetail.xgDetail.DataRows.Cast(Of Xceed.Grid.DataRow).First().Cells.Select(Function(c) Convert.ToString(c.Value)).ToArray()
                 Forms.dbadetail.Close()
                 Return True
             End Function)
@@ -462,6 +462,23 @@ Public Class WindowTests
             Assert.Equal(New String() {"a", "b", "c"}, ViewedFirstRow(file, False))
             IO.File.WriteAllText(file, "x,y" & vbLf)
             Assert.Equal(New String() {"x", "y"}, ViewedFirstRow(file, False))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' View File on a workbook, through the Excel engine and through the Excel interface: each column up to the
+    ' last that holds a value.
+    <Fact>
+    Public Sub FileViewerShowsAWorkbookInBothModes()
+        init_Options()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "aqtview" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim wb As Syncfusion.XlsIO.IWorkbook = New Syncfusion.XlsIO.ExcelEngine().Excel.Workbooks.Create(1)
+        wb.Worksheets(0).Range(1, 1).Value = "name" : wb.Worksheets(0).Range(1, 3).Value = "qty"
+        wb.SaveAs(file) : wb.Close()
+        Try
+            Assert.Equal(New String() {"name", "", "qty"}, ViewedFirstRow(file, True))
+            Assert.Equal(New String() {"name", "", "qty"}, ViewedFirstRow(file, False))
         Finally
             IO.File.Delete(file)
         End Try
