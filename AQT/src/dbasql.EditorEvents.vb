@@ -411,6 +411,7 @@ err_:
     '
     Private Sub ec_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ec.DragEnter
         Try
+            text_prior_to_drop = ec.Text
 
         Catch ex As Exception
 

@@ -450,4 +450,33 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' A file dropped on the editor opens in a SQL window of its own; the editor keeps the text it held.
+    <Fact>
+    Public Sub DroppedFileOpensInItsOwnWindowAndTheEditorKeepsItsText()
+        Dim f As dbasql = SqlWindow("select 1")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".sql")
+        IO.File.WriteAllText(file, "select 2")
+        Dim opened As dbasql = Nothing
+        Try
+            Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+            Dim messages = StartTests.Answering(Sub()
+                                                    For Each m As String In {"OnDragEnter", "OnDragDrop"}
+                                                        GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ec, {drop})
+                                                    Next
+                                                End Sub, Function(giveup) True)
+            Assert.Empty(messages)
+            opened = Application.OpenForms.OfType(Of dbasql).FirstOrDefault(Function(w) w IsNot f AndAlso w.ec.Text.Trim() = "select 2")
+            Assert.NotNull(opened)
+            Assert.Equal("select 1", f.ec.Text)
+        Finally
+            batchmode = True : f.Close()
+            ' the new window counts its file's text as changed: it is closed unasked
+            Dim keep As Boolean = opt.prompt_query.value
+            opt.prompt_query.value = False
+            If opened IsNot Nothing Then opened.Close()
+            opt.prompt_query.value = keep
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
