@@ -734,7 +734,7 @@ err_:
                             For Each tabcol As QTabCol In tab.Cols
                                 If StrComp(tabcol.Colname, aliascolname, CompareMethod.Text) = 0 Then
                                     ShowFunctionList(controller, tabcol.coltype, tab.db)
-                                    aliascolname = working_char 'lookding for table.colname pair, so used full name
+                                    ColumnName = working_char 'lookding for table.colname pair, so used full name
                                     DisplayFunction = True
                                     EnquoteName = False
                                 End If

@@ -479,4 +479,26 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' A column name and "." in a query on two aliased tables offer the aggregates of a grouped query; the one
+    ' chosen takes the place of the name, around it.
+    <Fact>
+    Public Sub FunctionChosenAfterAColumnNameIsPutAroundIt()
+        Dim f As dbasql = SqlWindow("")
+        Dim t As String = MakeTable(f.db)
+        Try
+            Dim sql = "select  from " & t & " a, " & t & " b group by a.id"
+            f.setvars(sql, f.db)
+            f.ec.SetSelection(8, 1, 8, 1)
+            f.ec.SelectedText = "id."
+            f.ec.ShowContextChoice()
+            Dim box As TextBox = f.ec.Controls.OfType(Of TextBox).First()
+            Dim enter As Message = Message.Create(box.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)
+            box.PreProcessMessage(enter)
+            Assert.Equal("select SUM(id) from " & t & " a, " & t & " b group by a.id", f.ec.Text.Trim())
+        Finally
+            f.db.dbobj.Execute("drop table " & t)
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
 End Class
