@@ -660,7 +660,7 @@ erret:
         Call LoadOptionGridOne(xgopts, "Continue after duplicate row errors?", base_loadopt.dup_continue, 7, teststr)
         Call LoadOptionGridOne(xgopts, "Number of dup errors before stopping", base_loadopt.dup_stopafter, 8)
         Call LoadOptionGridOne(xgopts, "When stop - Commit or Rollback?", base_loadopt.dup_commit, 9, teststr)
-        Call LoadOptionGridOne(xgopts, "Write Error rows to", base_loadopt.dupfile, 10)
+        Call LoadOptionGridOne(xgopts, "Write Error rows to", base_loadopt.errorfile, 10)
         Call LoadOptionGridOne(xgopts, "Continue after errors?", base_loadopt.err_continue, 11, teststr)
         Call LoadOptionGridOne(xgopts, "Number of errors before stopping", base_loadopt.err_stopafter, 12)
         Call LoadOptionGridOne(xgopts, "When stop - Commit or Rollback?", base_loadopt.err_commit, 13, teststr)
@@ -755,7 +755,7 @@ erret:
                     Case 9
                         base_loadopt.dup_commit = is_yes(val)
                     Case 10
-                        base_loadopt.dupfile = val
+                        base_loadopt.errorfile = val
                     Case 11
                         base_loadopt.err_continue = is_yes(val)
                     Case 12

@@ -64,6 +64,26 @@ Public Class TransferTests
         End Try
     End Sub
 
+    ' Tools > Load all Tables in Schema, its option "Write Error rows to": it shows the error file, and a file typed
+    ' there becomes the error file of the options (as View Options reads them), the duplicate rows' file left as it was.
+    <Fact>
+    Public Sub LoadAllTablesErrorRowsOptionSetsTheErrorFile()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Answering(Sub() tb.menloadM.PerformClick())
+        Dim f As dbaloadM = Forms.dbaloadM
+        Try
+            Dim xgopts = CType(f.Controls.Find("xgopts", True)(0), Xceed.Grid.GridControl)
+            Dim errrow = xgopts.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "Write Error rows to")
+            Assert.Equal(New AQTLoadOptions(True).errorfile, errrow.Cells(1).Value)
+            errrow.Cells(1).Value = "/tmp/typed_errors.csv"
+            f.set_options()
+            Assert.Contains(",errorfile=/tmp/typed_errors.csv", load_options_mult.loadopts)
+            Assert.DoesNotContain("dupfile=", load_options_mult.loadopts)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' Tools > Export all Tables in Schema: each ticked table of the schema is exported to a file of its name,
     ' in the format picked in the window's tree.
     <Fact>
