@@ -56,7 +56,7 @@ Partial Friend Class dbaconnect2
 						'. if the "set passwords" box is checked activate the matching dbname entries with 
 						'. the same password
 						If SetPwd = True Then
-							Dim db As String = txtdbs.Text
+							Dim db As String = ual_savedns.dbs
                             For Each ual As DB_list_type In recentdbs
                                 If ual.dbs = db Then
                                     ual_savedns.uid = ual.uid

@@ -413,6 +413,36 @@ Public Class CommandLineTests
         End Try
     End Sub
 
+    ' Connect window, two data sources picked together with Advanced > Set pwd when select dbs ticked: each connects
+    ' with the user, password and database of its own recent entry.
+    <Fact>
+    Public Sub DataSourcesPickedTogetherEachUseTheirOwnRecentEntry()
+        Alone(
+            Sub()
+                Dim keep As Collection = recentdbs
+                recentdbs = New Collection
+                For Each d In {"AQT_MARIADB", "AQT_POSTGRES"}
+                    Dim r As New DB_list_type With {.dbs = d, .uid = "aqt", .pwd = do_enc("aqtpw", 2), .database = If(d = "AQT_POSTGRES", "postgres", ""),
+                                                    .Desc = "", .connect_string = "", .driver = "", .entrytype = "d", .key = GetUniqueId()}
+                    recentdbs.Add(r, r.key)
+                Next
+                Try
+                    InConnectWindow(
+                        Sub(c)
+                            c.chksetpwd.Checked = True
+                            Pick(c, c.lvwall, "AQT_MARIADB")
+                            c.lvwall.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "AQT_POSTGRES").Selected = True
+                            c.btnsignon.PerformClick()
+                        End Sub)
+                Finally
+                    recentdbs = keep
+                End Try
+                Dim dbs = Databases.Databases.Cast(Of AQTDatabase).ToList()
+                Assert.Equal("aqttest", Value(dbs.Single(Function(d) d.Name = "AQT_MARIADB"), "select database()"))
+                Assert.Equal("postgres", Value(dbs.Single(Function(d) d.Name = "AQT_POSTGRES"), "select current_database()"))
+            End Sub)
+    End Sub
+
     ' Connect window, a filter typed with "-" in front: the data sources whose names hold the rest are hidden, and
     ' the box keeps the filter as typed.
     <Fact>
