@@ -139,8 +139,8 @@ Friend Class dbatoolbar
 		Dim counter As Integer = words_count
 		
 		For i = 1 To counter
-			If words(i) = "" Then
-				words(i) = "s"
+			If toolwords(i) = "" Then
+				toolwords(i) = "s"
 			End If
 		Next 
 		
