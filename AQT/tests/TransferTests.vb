@@ -64,23 +64,27 @@ Public Class TransferTests
         End Try
     End Sub
 
-    ' Tools > Load all Tables in Schema, its option "Write Error rows to": it shows the error file, and a file typed
-    ' there becomes the error file of the options (as View Options reads them), the duplicate rows' file left as it was.
+    ' Tools > Load all Tables in Schema, its options "Write Duplicate Rows to" and "Write Error rows to": the files typed
+    ' become the options' duplicates and error files (as View Options reads them), and the window opened again shows each
+    ' in its row.
     <Fact>
-    Public Sub LoadAllTablesErrorRowsOptionSetsTheErrorFile()
+    Public Sub LoadAllTablesKeepsTheDuplicatesAndErrorFilesApart()
         Dim tb As dbatab = AdminTests.Explorer()
-        Answering(Sub() tb.menloadM.PerformClick())
-        Dim f As dbaloadM = Forms.dbaloadM
+        Dim dir As String = NewDir()
+        Dim files As New Dictionary(Of String, String) From {{"Write Duplicate Rows to", IO.Path.Combine(dir, "dups.csv")}, {"Write Error rows to", IO.Path.Combine(dir, "errs.csv")}}
+        Dim row = Function(f As dbaloadM, name As String) CType(f.Controls.Find("xgopts", True)(0), Xceed.Grid.GridControl).DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = name)
         Try
-            Dim xgopts = CType(f.Controls.Find("xgopts", True)(0), Xceed.Grid.GridControl)
-            Dim errrow = xgopts.DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = "Write Error rows to")
-            Assert.Equal(New AQTLoadOptions(True).errorfile, errrow.Cells(1).Value)
-            errrow.Cells(1).Value = "/tmp/typed_errors.csv"
-            f.set_options()
-            Assert.Contains(",errorfile=/tmp/typed_errors.csv", load_options_mult.loadopts)
-            Assert.DoesNotContain("dupfile=", load_options_mult.loadopts)
+            Answering(Sub() tb.menloadM.PerformClick())
+            For Each kv In files : row(Forms.dbaloadM, kv.Key).Cells(1).Value = kv.Value : Next
+            Forms.dbaloadM.set_options()
+            Forms.dbaloadM.Close()
+            Assert.Contains(",dupfile=" & files("Write Duplicate Rows to"), load_options_mult.loadopts)
+            Assert.Contains(",errorfile=" & files("Write Error rows to"), load_options_mult.loadopts)
+            Answering(Sub() tb.menloadM.PerformClick())
+            For Each kv In files : Assert.Equal(kv.Value, row(Forms.dbaloadM, kv.Key).Cells(1).Value) : Next
         Finally
-            f.Close()
+            Forms.dbaloadM.Close()
+            IO.Directory.Delete(dir, True)
         End Try
     End Sub
 
