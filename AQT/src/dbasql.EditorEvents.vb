@@ -411,6 +411,7 @@ err_:
     '
     Private Sub ec_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ec.DragEnter
         Try
+            text_prior_to_drop = ec.Text
 
         Catch ex As Exception
 
@@ -733,7 +734,7 @@ err_:
                             For Each tabcol As QTabCol In tab.Cols
                                 If StrComp(tabcol.Colname, aliascolname, CompareMethod.Text) = 0 Then
                                     ShowFunctionList(controller, tabcol.coltype, tab.db)
-                                    aliascolname = working_char 'lookding for table.colname pair, so used full name
+                                    ColumnName = working_char 'lookding for table.colname pair, so used full name
                                     DisplayFunction = True
                                     EnquoteName = False
                                 End If

@@ -450,4 +450,55 @@ Public Class SqlWindowTests
         End Try
     End Sub
 
+    ' A file dropped on the editor opens in a SQL window of its own; the editor keeps the text it held.
+    <Fact>
+    Public Sub DroppedFileOpensInItsOwnWindowAndTheEditorKeepsItsText()
+        Dim f As dbasql = SqlWindow("select 1")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".sql")
+        IO.File.WriteAllText(file, "select 2")
+        Dim opened As dbasql = Nothing
+        Try
+            Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+            Dim messages = StartTests.Answering(Sub()
+                                                    For Each m As String In {"OnDragEnter", "OnDragDrop"}
+                                                        GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ec, {drop})
+                                                    Next
+                                                End Sub, Function(giveup) True)
+            Assert.Empty(messages)
+            opened = Application.OpenForms.OfType(Of dbasql).FirstOrDefault(Function(w) w IsNot f AndAlso w.ec.Text.Trim() = "select 2")
+            Assert.NotNull(opened)
+            Assert.Equal("select 1", f.ec.Text)
+        Finally
+            batchmode = True : f.Close()
+            ' the new window counts its file's text as changed: it is closed unasked
+            Dim keep As Boolean = opt.prompt_query.value
+            opt.prompt_query.value = False
+            If opened IsNot Nothing Then opened.Close()
+            opt.prompt_query.value = keep
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' A column name and "." in a query on two aliased tables offer the aggregates of a grouped query; the one
+    ' chosen takes the place of the name, around it.
+    <Fact>
+    Public Sub FunctionChosenAfterAColumnNameIsPutAroundIt()
+        Dim f As dbasql = SqlWindow("")
+        Dim t As String = MakeTable(f.db)
+        Try
+            Dim sql = "select  from " & t & " a, " & t & " b group by a.id"
+            f.setvars(sql, f.db)
+            f.ec.SetSelection(8, 1, 8, 1)
+            f.ec.SelectedText = "id."
+            f.ec.ShowContextChoice()
+            Dim box As TextBox = f.ec.Controls.OfType(Of TextBox).First()
+            Dim enter As Message = Message.Create(box.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)
+            box.PreProcessMessage(enter)
+            Assert.Equal("select SUM(id) from " & t & " a, " & t & " b group by a.id", f.ec.Text.Trim())
+        Finally
+            f.db.dbobj.Execute("drop table " & t)
+            batchmode = True : f.Close()
+        End Try
+    End Sub
+
 End Class

@@ -64,6 +64,30 @@ Public Class TransferTests
         End Try
     End Sub
 
+    ' Tools > Load all Tables in Schema, its options "Write Duplicate Rows to" and "Write Error rows to": the files typed
+    ' become the options' duplicates and error files (as View Options reads them), and the window opened again shows each
+    ' in its row.
+    <Fact>
+    Public Sub LoadAllTablesKeepsTheDuplicatesAndErrorFilesApart()
+        Dim tb As dbatab = AdminTests.Explorer()
+        Dim dir As String = NewDir()
+        Dim files As New Dictionary(Of String, String) From {{"Write Duplicate Rows to", IO.Path.Combine(dir, "dups.csv")}, {"Write Error rows to", IO.Path.Combine(dir, "errs.csv")}}
+        Dim row = Function(f As dbaloadM, name As String) CType(f.Controls.Find("xgopts", True)(0), Xceed.Grid.GridControl).DataRows.Cast(Of Xceed.Grid.DataRow).First(Function(r) CStr(r.Cells(0).Value) = name)
+        Try
+            Answering(Sub() tb.menloadM.PerformClick())
+            For Each kv In files : row(Forms.dbaloadM, kv.Key).Cells(1).Value = kv.Value : Next
+            Forms.dbaloadM.set_options()
+            Forms.dbaloadM.Close()
+            Assert.Contains(",dupfile=" & files("Write Duplicate Rows to"), load_options_mult.loadopts)
+            Assert.Contains(",errorfile=" & files("Write Error rows to"), load_options_mult.loadopts)
+            Answering(Sub() tb.menloadM.PerformClick())
+            For Each kv In files : Assert.Equal(kv.Value, row(Forms.dbaloadM, kv.Key).Cells(1).Value) : Next
+        Finally
+            Forms.dbaloadM.Close()
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     ' Tools > Export all Tables in Schema: each ticked table of the schema is exported to a file of its name,
     ' in the format picked in the window's tree.
     <Fact>
