@@ -158,9 +158,9 @@ err_:
             ' Actions with no mode are treated as "prop".
             If s = "" Then s = "prop" 'for backwards compat only
             If rightgrid Then
-                ' With rightgrid set, this overwrites the public fullname field with the name
-                ' built from detail1/detail2, and later actions on the left grid see that value.
-                fullname = get_tabname(db, detail1, detail2, True, "", False, False, "")
+                ' The name built from detail1/detail2 is kept in a local, so the public fullname
+                ' field stays that of the left grid's object.
+                Dim fullname As String = get_tabname(db, detail1, detail2, True, "", False, False, "")
                 If fullname <> "" Then sql = "Select * from " & fullname
                 ' When pass_fullname is False, neither the table name nor the generated Select is
                 ' passed on.

@@ -420,6 +420,44 @@ Public Class AdminTests
         End Try
     End Sub
 
+    ' A detail list whose rows the profile names as tables (Dependent Tables here) gets the tables' Administer menu: after
+    ' Compare Objects on a row of it, Compare Objects from the list's menu, its table still current, compares that table.
+    <Fact>
+    Public Sub ListActionAfterADetailActionTakesTheListsTable()
+        Dim db As AQTDatabase = OwnConnection()
+        Dim hide As Boolean = opt.adm_hide_adm.value
+        Dim t As String = ExplorerTests.MakeTable(db)
+        Assert.Equal("", db.dbobj.Execute("create table " & t & "d (id int, foreign key (id) references " & t & " (id))"))
+        Dim entry As AQTCfgObjDetailEntry = CType(db.db_group.FindObjDetail("T"), AQTCfjObjDetail).ObjDetailEntry.Cast(Of AQTCfgObjDetailEntry).First(Function(e) e.title = "Dependent Tables")
+        entry.entry_obj_type = "T"
+        opt.adm_hide_adm.value = False
+        Dim tb As dbatab = Explorer(db, t:=t)
+        ' The right-click menu of the grid shown, its Administer submenu opened and Compare Objects clicked.
+        Dim compared = Function(menu As ContextMenuStrip, grid As Control)
+                           Assert.Empty(StartTests.Answering(Sub()
+                                                                 menu.Show(grid, New Drawing.Point(20, 20))
+                                                                 Dim adm As ToolStripMenuItem = menu.Items("administer")
+                                                                 adm.ShowDropDown()
+                                                                 adm.DropDownItems("compare").PerformClick()
+                                                             End Sub, Function(giveup) True))
+                           Dim f As admcompare = Application.OpenForms.OfType(Of admcompare).Last()
+                           f.Close()
+                           Return f._txtobj_0.Text
+                       End Function
+        Try
+            tb.cmbdata.SelectedItem = tb.cmbdata.Items.Cast(Of ListItemObj).First(Function(i) i.Data Is entry)
+            tb.getxgdata().CurrentRow = tb.getxgdata().DataRows(0)
+            compared.Invoke(tb.menobjdet, tb.getxgdata())
+            Assert.Equal("aqttest." & t, compared(tb.menObjList, tb.getxgtab()))
+        Finally
+            entry.entry_obj_type = ""
+            db.dbobj.Execute("drop table " & t & "d")
+            db.dbobj.Execute("drop table " & t)
+            tb.Close() ' which ends the connection
+            opt.adm_hide_adm.value = hide
+        End Try
+    End Sub
+
     ' Administer > Generate DDL: a click on the Select check box of a second table ticks it beside the table picked in the
     ' list, and Generate gives the DDL of those two tables alone.
     <Fact>
