@@ -462,7 +462,7 @@ err_handler:
                             coltype = Mid(rowdata_set, CInt(j), 1)
                             rowdata(j) = coltype
 
-                            If words(j) Is Nothing Or words(j) = "" Then GoTo skipcol
+                            If words(j) Is Nothing Or words(j) = "" Then words(j) = "." 'default column name to one char, as for a query
                             newname = words(j)
                             If Not f.xgData.Columns.Item(newname) Is Nothing Then
                                 ' The counter is appended to the name built so far, so with "ID"
@@ -497,7 +497,6 @@ err_handler:
                             col = f.xgData.Columns.Item(CInt(j - 1))
 
                             col.Tag = c
-skipcol:
                         Else
 
                             ' A new grid row is started at the first column of each data line, and

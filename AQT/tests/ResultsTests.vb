@@ -169,6 +169,13 @@ Public Class ResultsTests
             Typing(Sub() d.menretrieve.PerformClick(), dir & "/r.grd")
             Assert.Equal(saved, Rows(d.GetXG()))
             Assert.Equal("region", d.GetXG().Columns(1).Title)
+            ' An empty title before the other columns (the third line) still keeps each value under its own column.
+            Dim lines As String() = IO.File.ReadAllLines(dir & "/r.grd")
+            lines(2) = lines(2).Substring(lines(2).IndexOf(vbTab))
+            IO.File.WriteAllLines(dir & "/r.grd", lines)
+            Typing(Sub() d.menretrieve.PerformClick(), dir & "/r.grd")
+            Assert.Equal(saved, Rows(d.GetXG()))
+            Assert.Equal("region", d.GetXG().Columns(1).Title)
         Finally
             d.Close()
             db.dbobj.Execute("drop table " & t)
